@@ -1,0 +1,57 @@
+Partial Class frmEnvio
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents fr_cabecera As System.Windows.Forms.Panel
+    Friend WithEvents ImagenTitulo As System.Windows.Forms.Button
+    Friend WithEvents fr_botones As System.Windows.Forms.Panel
+    Friend WithEvents cmdEnviar As System.Windows.Forms.Button
+    Friend WithEvents cmd_Ayuda As System.Windows.Forms.Button
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents Bandera As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTitulo As System.Windows.Forms.Label
+    Friend WithEvents _childPanel As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents cmdAdjuntarArchivo As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtAsunto As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtDirecciones As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents txtRemitente As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents fr_SeparacionH1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents frPedirUsuario As System.Windows.Forms.Panel
+    Friend WithEvents cmdGuardar As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtContraseña As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtUsuario As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents lblNomAdjuntos As System.Windows.Forms.Label
+    Friend WithEvents txtMensaje As System.Windows.Forms.TextBox
+    Friend WithEvents frEspera As System.Windows.Forms.Panel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents progreso As System.Windows.Forms.ProgressBar
+    Friend WithEvents tmrEspera As System.Windows.Forms.Timer
+    Friend WithEvents tmrEnvios As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents frConfirmacionEnvio As System.Windows.Forms.Panel
+    Friend WithEvents frAdvertencias As System.Windows.Forms.Panel
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lblTiempoEspera As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lblNumEnvios As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents fr_SeparacionH12 As System.Windows.Forms.Panel
+    Friend WithEvents cmdConfirmar As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+End Class

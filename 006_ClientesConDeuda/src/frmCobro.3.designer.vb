@@ -1,0 +1,4 @@
+Partial Class frmCobro
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmArbol
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents cmd_Salir As Button
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents fr_SeparacionH1 As Panel
+    Friend WithEvents ImagenTitulo As Button
+    Friend WithEvents lblTitulo As Label
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents lblPregunta As Label
+    Friend WithEvents txtRespuestaTexto As TextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents trvEnlaces As TreeView
+    Friend WithEvents cmdBuscar As Button
+    Friend WithEvents txtBuscar As TextBox
+    Friend WithEvents Button1 As Button
+    Friend WithEvents Button2 As Button
+    Friend WithEvents Label1 As Label
+    Friend WithEvents txtRespuestaCliente As TextBox
+    Friend WithEvents lblNoEncontrado As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Button3 As Button
+    Friend WithEvents LocucionVozMiniTexto1 As LocucionVoz.LocucionVozMiniTexto
+    Friend WithEvents pgBuscar As ProgressBar
+    Friend WithEvents tmrBarra As Timer
+    Friend WithEvents tmrLectura As Timer
+    Friend WithEvents LocucionVozTextoLectura As LocucionVoz.LocucionVozTexto
+    Friend WithEvents Button4 As Button
+    Friend WithEvents tmrResalto As Timer
+    Friend WithEvents lblNumVelocidad As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents TrackBar1 As TrackBar
+    Friend WithEvents PanelTeclado As Panel
+    Friend WithEvents Button24 As Button
+    Friend WithEvents Button25 As Button
+    Friend WithEvents Button26 As Button
+    Friend WithEvents Button27 As Button
+    Friend WithEvents Button28 As Button
+    Friend WithEvents Button32 As Button
+    Friend WithEvents Button33 As Button
+    Friend WithEvents Button11 As Button
+    Friend WithEvents Button13 As Button
+    Friend WithEvents Button10 As Button
+    Friend WithEvents Button14 As Button
+    Friend WithEvents Button9 As Button
+    Friend WithEvents Button15 As Button
+    Friend WithEvents Button16 As Button
+End Class

@@ -1,0 +1,158 @@
+Imports System.Data.OleDb
+Imports LocucionVoz
+Imports System.Security.Cryptography
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Public Class frmArbol
+    Inherits System.Windows.Forms.Form
+
+    Dim _connection As OleDbConnection 'Para conectar a la BD
+    Dim _dbAccess As ConexionBD
+    Dim _disk As String
+    Dim _processor As String
+    Dim _resizer As Redimensionar
+    Dim _code As String = ""
+    Dim _currentText As String = ""
+    Dim _lastText As String = ""
+    Dim _colorer As Colorear
+    Dim _widthRatio As Double
+    Dim _heightRatio As Double
+    Dim _currentLanguage As String
+    Dim _languages As Idiomas 'Tipo de lenguaje a verbalizar  (clase de Locución de Voz)
+    Dim _diskProcessor As String
+    Dim _components As System.ComponentModel.IContainer
+
+    Friend WithEvents _secondPanel As Panel
+    Friend WithEvents _exitButton As Button
+    Friend WithEvents _firstPanel As Panel
+    Friend WithEvents _horizontalSeparator As Panel
+    Friend WithEvents _titleImageButton As Button
+    Friend WithEvents _titleLabel As Label
+    Friend WithEvents _thirdPanel As Panel
+    Friend WithEvents _questionLabel As Label
+    Friend WithEvents _answerTextBox As TextBox
+    Friend WithEvents _helpLabel As Label
+    Friend WithEvents _linksTree As TreeView
+    Friend WithEvents _searchButton As Button
+    Friend WithEvents _searchTextBox As TextBox
+    Friend WithEvents _keyButton1 As Button
+    Friend WithEvents _keyButton2 As Button
+    Friend WithEvents _firstLabel As Label
+    Friend WithEvents _clientAnswerTextBox As TextBox
+    Friend WithEvents _notFoundLabel As Label
+    Friend WithEvents _thirdLabel As Label
+    Friend WithEvents _keyButton3 As Button
+    Friend WithEvents _miniSpeechText As LocucionVoz.LocucionVozMiniTexto
+    Friend WithEvents _searchProgressBar As ProgressBar
+    Friend WithEvents _barTimer As Timer
+    Friend WithEvents _readingTimer As Timer
+    Friend WithEvents _readingSpeech As LocucionVoz.LocucionVozTexto
+    Friend WithEvents _keyButton4 As Button
+    Friend WithEvents _highlightTimer As Timer
+    Friend WithEvents _speedValueLabel As Label
+    Friend WithEvents _secondLabel As Label
+    Friend WithEvents _speedTrackBar As TrackBar
+    Friend WithEvents _keyboardPanel As Panel
+    Friend WithEvents _keyButton24 As Button
+    Friend WithEvents _keyButton25 As Button
+    Friend WithEvents _keyButton26 As Button
+    Friend WithEvents _keyButton27 As Button
+    Friend WithEvents _keyButton28 As Button
+    Friend WithEvents _keyButton32 As Button
+    Friend WithEvents _keyButton33 As Button
+    Friend WithEvents _keyButton11 As Button
+    Friend WithEvents _keyButton13 As Button
+    Friend WithEvents _keyButton10 As Button
+    Friend WithEvents _keyButton14 As Button
+    Friend WithEvents _keyButton9 As Button
+    Friend WithEvents _keyButton15 As Button
+    Friend WithEvents _keyButton16 As Button
+    Friend WithEvents _button17 As Button
+    Friend WithEvents _button21 As Button
+    Friend WithEvents _button22 As Button
+    Friend WithEvents _button34 As Button
+    Friend WithEvents _button35 As Button
+    Friend WithEvents _button36 As Button
+    Friend WithEvents _button23 As Button
+    Friend WithEvents _button29 As Button
+    Friend WithEvents _button30 As Button
+    Friend WithEvents _button31 As Button
+    Friend WithEvents _button12 As Button
+    Friend WithEvents _button8 As Button
+    Friend WithEvents _button7 As Button
+    Friend WithEvents _button19 As Button
+    Friend WithEvents _button20 As Button
+    Friend WithEvents _button37 As Button
+    Friend WithEvents _keyboardButton As Button
+    Friend WithEvents _button5 As Button
+    Friend WithEvents _button6 As Button
+    Friend WithEvents _button18 As Button
+
+    Dim _dataSet As DataSet
+    Dim _dataTable As DataTable
+    Public lstCategoria As List(Of Categoria)
+    Dim _isActive As Boolean = True
+    Dim _categoryCode As Integer = 1
+    Dim _messageOne As String = ""
+    Dim _answerColumn As String = ""
+    Dim _messageThree As String = ""
+    ''' <summary>
+    ''' Starts at -1, meaning nothing is selected yet.
+    ''' </summary>
+    Dim _selectedIndex As Integer = -1
+    Dim _searchKey As String = ""
+    Dim _matchCount As Integer = 0
+    Dim _answerType As Integer = 0
+    Dim _audioText As String = ""
+    Dim _clickCount As Integer = 0
+    Dim _hiddenTextBox As TextBox
+    ''' <summary>
+    ''' Created at declaration so the history list is never Nothing, even before the first node is
+    ''' visited.
+    ''' </summary>
+    Dim _nodeHistory As List(Of TreeNode) = New List(Of TreeNode)()
+
+    Public Sub New(ByVal conexion As System.Data.OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Redimensionar _
+                             , ByVal idiomaTrad As String)
+        _connection = conexion
+        _disk = disco
+        _processor = proc
+        ' The caller owns this Redimensionar; the form keeps the same instance rather than
+        ' building a new one.
+        _resizer = tamaño
+        _currentLanguage = idiomaTrad
+
+        ' Built from the two values passed in; the parameterless constructor does not assign it.
+        _diskProcessor = _disk & _processor
+
+        'abrir la conexion desde el padre
+        _dbAccess = New ConexionBD(_connection)
+        _code = obtenerNombreBD()
+        ' The settings key is the assembly name, a dot, and the form's namespace-qualified type
+        ' name, so colours are stored per form class.
+        _colorer = New Colorear(_connection, _disk, _processor, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType.ToString)
+        lanzarPrincipal()
+        ' Runs after lanzarPrincipal, so it acts on whatever that call has set up; the
+        ' parameterless constructor never calls it.
+        ApplyTranslation()
+
+    End Sub
+
+    Public Sub New()
+
+        ' Runs first because the values in _disk and _processor are passed to Redimensionar and
+        ' Colorear below.
+        ObtenerDisco_Procesador(_disk, _processor)
+
+        ' This constructor opens its own connection instead of using one from the caller, and
+        ' takes _connection from it.
+        _dbAccess = ConexionBD.AbrirConexion()
+        _connection = _dbAccess._conexion
+        ' Sizing is read from stored settings here, whereas the other constructor receives a ready
+        ' Redimensionar.
+        _resizer = New Redimensionar(_connection, _disk, _processor)
+        _colorer = New Colorear(_connection, _disk, _processor, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType.ToString)
+        _code = obtenerNombreBD()
+        lanzarPrincipal()
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmDiseñoFolio
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,269 @@
+Imports Caja_TPV
+Imports System.Data.OleDb
+Imports System.Runtime.InteropServices
+Imports System.Windows.Forms
+Imports LibPrintTicket
+Imports PanelTactil.UserControls
+
+Namespace Global.A
+Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
+
+#Region "LINEAS"
+
+#Region "Consultas"
+
+    ''' <summary>
+    ''' Fills the grid with the open sales between the two dates for the chosen tipo, optionally
+    ''' narrowed to one table. When documents are picked by issue date, rows from the local history
+    ''' database are merged in. Otherwise the query result is bound straight to the grid.
+    ''' </summary>
+    Public Sub cb9cc6b1d6caf1e80f9b9b5a4ee368acf(ByVal cnx As OleDbConnection, ByVal tipo As String, ByVal fechaDesde As Date, ByVal fechaHasta As Date, ByVal grid As System.Windows.Forms.DataGridView)
+        Dim sql As String = ""
+        Dim cabecera As String = ""
+
+        ' Default date format for the query literals. It is swapped below when the main connection
+        ' string contains either marker, so the literal matches what that server expects.
+        Dim formatoFecha As String = "yyyy-MM-dd HH:mm:ss"
+
+        Dim btnDesglosar As Boolean = GENERALES_INI.GeneralesExt.chkDesglosarEnVentas
+
+        'SQL
+        If LCase(Conexion._conexion.ConnectionString).Contains(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(13013)) Or LCase(Conexion._conexion.ConnectionString).Contains(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(13022)) Then
+            btnDesglosar = GENERALES_INI.GeneralesExt.chkDesglosarEnVentasMSSQL
+            formatoFecha = GENERALES.formatFecha_mm_dd_yyyy_HH_mm_ss
+        End If
+
+        Dim ultimaHora As DateTime
+        Dim porFechaEmision As Boolean = GENERALES_INI.GeneralesExt.chkSeleccionarDocumentosPorFechaEmision
+
+        ' In restaurant mode, a full timestamp in agenda forces the merge path whatever the
+        ' setting says.
+        If c43eaf6be8e833062c6cc0ac74d442551 = GENERALES.Modo_Restaurante Then
+
+            Dim lector As DataTableReader = Conexion.ConsultaBD_DataTableReader($"select max(c_hora) as valor from agenda")
+
+            If lector.Read Then
+                If IsDBNull(lector("valor")) = False Then
+                    ' Only values longer than 10 characters are parsed, so a bare "yyyy-MM-dd"
+                    ' value leaves the setting as it was. ParseExact throws if the longer value is
+                    ' not exactly "yyyy-MM-dd HH:mm:ss".
+                    If lector("valor").ToString.Length > 10 Then
+                        ultimaHora = DateTime.ParseExact(lector("valor"), "yyyy-MM-dd HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+                        porFechaEmision = True
+                    End If
+                End If
+            End If
+
+            ' The reader is closed before any other query runs on the same connection helper.
+            lector.Close()
+
+        End If
+
+        If porFechaEmision = True Then
+
+            Select Case tipo
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90100)
+                    ' The "# AND #" between the two dates means both ends sit inside # literals
+                    ' that the surrounding query pieces open and close. Changing formatoFecha
+                    ' changes how those literals are read.
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90146) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+
+                    ' When a table is selected, a different query is used that also filters on it.
+                    ' Single quotes are doubled so the value cannot end the SQL string early, e.g.
+                    ' A'1 becomes A''1.
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                    End If
+
+                    cabecera = "ENTREGADO"
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(64921)
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                    End If
+
+                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(795)
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90119)
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                    End If
+
+                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94699)
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361)
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                    End If
+
+                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27863)
+
+            End Select
+
+            Dim lineasHistorico As New List(Of ce5b0ccef5d160dd09ea63af7cde7f593)
+            Dim lineasActuales As New List(Of ce5b0ccef5d160dd09ea63af7cde7f593)
+
+            ' Clears rows from a previous call so the merged lines do not pile up on old ones.
+            If grid.Rows.Count > 0 Then grid.Rows.Clear()
+
+            Dim ficheroHistorico As String = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29077)
+
+            ' If the history file is missing, only the current database is read. The same sql runs
+            ' against both databases, so it must be valid on each.
+            If System.IO.File.Exists(Application.StartupPath & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29092) & ficheroHistorico) Then
+                Dim cadenaConexion As String = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29107) & Application.StartupPath & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29092) & ficheroHistorico & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29200)
+                Dim cnxHistorico As New OleDbConnection(cadenaConexion)
+                ' The history connection is opened here and closed and disposed below once its
+                ' reader is done.
+                If cnxHistorico.State = ConnectionState.Closed Then cnxHistorico.Open()
+                Dim conexionHistorico As New Utilidades.ConexionBD(cnxHistorico)
+                Dim lectorHistorico As DataTableReader = conexionHistorico.ConsultaBD_DataTableReader(sql)
+                While lectorHistorico.Read
+                    Dim lineaHistorico As New ce5b0ccef5d160dd09ea63af7cde7f593(CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
+                    lineasHistorico.Add(lineaHistorico)
+                End While
+                lectorHistorico.Close()
+                cnxHistorico.Close()
+                cnxHistorico.Dispose()
+            End If
+
+            Dim lectorActual As DataTableReader = Conexion.ConsultaBD_DataTableReader(sql)
+            While lectorActual.Read
+                Dim lineaActual As New ce5b0ccef5d160dd09ea63af7cde7f593(CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
+                lineasActuales.Add(lineaActual)
+            End While
+            lectorActual.Close()
+
+            Dim lineasResultado As New List(Of ce5b0ccef5d160dd09ea63af7cde7f593)
+
+            ' If either side returned nothing, the other side is used as it is and no amounts are
+            ' added together.
+            If lineasHistorico.Count = 0 Then
+                lineasResultado = lineasActuales
+            ElseIf lineasActuales.Count = 0 Then
+                lineasResultado = lineasHistorico
+            Else
+                Dim lineaUnida As ce5b0ccef5d160dd09ea63af7cde7f593
+                Dim indice As Integer = -1
+                ' Each history line is matched against the first current line with the same key
+                ' (c1ad6a945ab087d7e3a180fe59931fc36). The merged line keeps the history values
+                ' and adds the two amounts, e.g. 10.5 + 4.5 gives one row of 15.0.
+                For Each lineaHistorico As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasHistorico
+                    indice = -1
+                    lineaUnida = Nothing
+                    For Each lineaActual As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasActuales
+                        If lineaHistorico.c1ad6a945ab087d7e3a180fe59931fc36 = lineaActual.c1ad6a945ab087d7e3a180fe59931fc36 Then
+                            indice = lineasActuales.IndexOf(lineaActual)
+                            lineaUnida = New ce5b0ccef5d160dd09ea63af7cde7f593(lineaHistorico.c1ad6a945ab087d7e3a180fe59931fc36, lineaHistorico.c4ed5d485639254c5d5d39b079dd65462, "", "", "", 0, lineaHistorico.c1d67d7ae6a90ae6dd8720f3e2e5c5025 + lineaActual.c1d67d7ae6a90ae6dd8720f3e2e5c5025, 0, 0, False, 0, 0)
+                            Exit For
+                        End If
+                    Next
+                    If indice > -1 Then
+                        ' The matched current line is removed so it is not listed again at the
+                        ' end. A later history line with the same key then pairs with the next
+                        ' current line, if there is one.
+                        lineasActuales.RemoveAt(indice)
+                        If IsNothing(lineaUnida) = False Then lineasResultado.Add(lineaUnida)
+                    Else
+                        ' A history line with no matching current line is shown alone, with its
+                        ' own amount.
+                        lineaUnida = lineaHistorico
+                        lineasResultado.Add(lineaUnida)
+                    End If
+                Next
+                ' Current lines left unmatched follow all history lines, so the grid lists history
+                ' order first.
+                For Each lineaActual As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasActuales
+                    lineasResultado.Add(lineaActual)
+                Next
+            End If
+
+            ' Cells are filled by column name, so the grid must already define these columns and
+            ' have no DataSource when Rows.Add is called.
+            For Each linea As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasResultado
+                Dim fila As Integer = grid.Rows.Add()
+                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96009)).Value = linea.c1d67d7ae6a90ae6dd8720f3e2e5c5025
+                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72341)).Value = linea.c4ed5d485639254c5d5d39b079dd65462
+                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72360)).Value = linea.c1ad6a945ab087d7e3a180fe59931fc36
+            Next
+
+        Else
+
+            Select Case tipo
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90100)
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90146) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                    End If
+
+                    cabecera = "ENTREGADO"
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(64921)
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                    End If
+
+                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(795)
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90119)
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                    End If
+
+                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94699)
+
+                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361)
+                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+
+                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                    End If
+
+                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27863)
+
+            End Select
+
+            ' Without the merge, the grid columns come from the query result, so the column names
+            ' used below must appear in that result.
+            Dim tabla As DataTable = Conexion.ConsultaBD_DataTable(sql)
+
+            tabla.TableName = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96032)
+            grid.DataSource = tabla
+
+        End If
+
+        ' Set after either path, so the header follows tipo even when the grid is rebound.
+        grid.Columns(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72341)).HeaderText = cabecera
+
+        ' Only the tipo checked here gets a different header on the second column. All other tipos
+        ' share the default one.
+        If tipo = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361) Then
+            grid.Columns(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72318)).HeaderText = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27954)
+        Else
+            grid.Columns(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72318)).HeaderText = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96041)
+        End If
+
+    End Sub
+
+#End Region
+
+#Region "Clases"
+#End Region
+
+#End Region
+
+End Module
+End Namespace

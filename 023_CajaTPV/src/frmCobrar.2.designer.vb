@@ -1,0 +1,50 @@
+Partial Class frmCobrar
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents txtDinDep As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmdCancelarDinDep As System.Windows.Forms.Button
+    Friend WithEvents cmdAceptarDinDep As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents frFactura As System.Windows.Forms.Panel
+    Friend WithEvents optAlbaran As System.Windows.Forms.RadioButton
+    Friend WithEvents optFactura As System.Windows.Forms.RadioButton
+    Friend WithEvents frAlbaran As System.Windows.Forms.Panel
+    Friend WithEvents cmdVolverAlbaran As System.Windows.Forms.Button
+    Friend WithEvents cmd3Copia As System.Windows.Forms.Button
+    Friend WithEvents cmd2Copia As System.Windows.Forms.Button
+    Friend WithEvents cmd1Copia As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents frObservacionesVenta As System.Windows.Forms.Panel
+    Friend WithEvents txtObsVenta As System.Windows.Forms.TextBox
+    Friend WithEvents lblCaracteresObsVenta As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents cmdapliVale As System.Windows.Forms.Button
+    Friend WithEvents cmdEntregarVale As System.Windows.Forms.Button
+    Friend WithEvents frPideVale As System.Windows.Forms.Panel
+    Friend WithEvents cmdAplicaVale As System.Windows.Forms.Button
+    Friend WithEvents cmdCancelaVale As System.Windows.Forms.Button
+    Friend WithEvents frNoExisteVale As System.Windows.Forms.Panel
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtnumVale As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lblInfoVale As System.Windows.Forms.Label
+    Friend WithEvents lblFaltaNumero As System.Windows.Forms.Label
+    Friend WithEvents lblNomCliente As System.Windows.Forms.Label
+    Friend WithEvents optFacturaA5 As System.Windows.Forms.RadioButton
+    Friend WithEvents bt_textovale As System.Windows.Forms.Button
+    Friend WithEvents bt_cancelarcomentario As System.Windows.Forms.Button
+    Friend WithEvents bt_aceptarcomentario As System.Windows.Forms.Button
+    Friend WithEvents Panel_comentarioticket As System.Windows.Forms.Panel
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtComentario As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents frBoletaFactura As System.Windows.Forms.GroupBox
+    Friend WithEvents rbFactura As System.Windows.Forms.RadioButton
+    Friend WithEvents optBoleta As System.Windows.Forms.RadioButton
+    Friend WithEvents lb_descripcionnum As System.Windows.Forms.Label
+    Friend WithEvents chkTicketEmail As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+End Class

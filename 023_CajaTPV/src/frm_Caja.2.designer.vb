@@ -1,0 +1,53 @@
+Partial Class frm_Caja
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents frModificandoCerrada As System.Windows.Forms.Panel
+    Friend WithEvents txtFPagoMod As System.Windows.Forms.TextBox
+    Friend WithEvents txtFechaMod As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumeroMod As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents tmrModificarVenta As System.Windows.Forms.Timer
+    Friend WithEvents frAbonoVenta As System.Windows.Forms.Panel
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents cmdAddNuevoDeposito As System.Windows.Forms.Button
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents cmd_TopClientes As System.Windows.Forms.Button
+    Friend WithEvents cmd_TopProductos As System.Windows.Forms.Button
+    Friend WithEvents cmdOpcionesCaja As System.Windows.Forms.Button
+    Friend WithEvents cmdReimprimir As System.Windows.Forms.Button
+    Friend WithEvents cmd_Borrar As System.Windows.Forms.Button
+    Friend WithEvents frTerminarIngresoDeposito As System.Windows.Forms.Panel
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents unidadesTop As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents nombretop As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents codigotop As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cmdCambioTactil As System.Windows.Forms.Button
+    Friend WithEvents lblUltimaFactura As System.Windows.Forms.Label
+    Friend WithEvents cmd_CambioEmpleado As System.Windows.Forms.Button
+    Friend WithEvents cmd_VentasActivas As System.Windows.Forms.Button
+    Friend WithEvents cmdNuevaVenta As System.Windows.Forms.Button
+    Friend WithEvents dtpFechaVenta As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblHora As System.Windows.Forms.Label
+    Friend WithEvents Frame4 As System.Windows.Forms.Panel
+    Friend WithEvents lbIdiomas As System.Windows.Forms.ListBox
+    Friend WithEvents fr_Zoom4 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom3 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom2 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom1 As System.Windows.Forms.Button
+    Friend WithEvents Bandera As System.Windows.Forms.PictureBox
+    Friend WithEvents cmdConversion As System.Windows.Forms.Button
+    Friend WithEvents cmdModificar As System.Windows.Forms.Button
+    Friend WithEvents lblNomProd As System.Windows.Forms.Label
+    Friend WithEvents txtCantidad As System.Windows.Forms.TextBox
+    Friend WithEvents lblCant As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents cmdAceptarNum As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,51 @@
+Partial Class frm_Caja
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmdBuscarProducto As System.Windows.Forms.PictureBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cmdBuscarCliente As System.Windows.Forms.PictureBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblStock As System.Windows.Forms.Label
+    Friend WithEvents lblPedido As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents picImagen As System.Windows.Forms.PictureBox
+    Friend WithEvents frImagen As System.Windows.Forms.Panel
+    Friend WithEvents imgProdZoom As System.Windows.Forms.PictureBox
+    Friend WithEvents tmrQuitarImg As System.Windows.Forms.Timer
+    Friend WithEvents cmd_Cajetin As System.Windows.Forms.Button
+    Friend WithEvents frTactil As System.Windows.Forms.Panel
+    Friend WithEvents frProductos As System.Windows.Forms.Panel
+    Friend WithEvents panelproductos As PanelTactil.PanelTactil
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtCodBarras As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents lblNomFiltro As System.Windows.Forms.Label
+    Friend WithEvents lblTitFiltro As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents frFiltros As System.Windows.Forms.Panel
+    Friend WithEvents panelSecciones As PanelTactil.PanelTactil
+    Friend WithEvents panelProveedores As PanelTactil.PanelTactil
+    Friend WithEvents cmdFiltroSecciones As System.Windows.Forms.Button
+    Friend WithEvents cmdFiltroProveedores As System.Windows.Forms.Button
+    Friend WithEvents fr_SeparacionH3 As System.Windows.Forms.Panel
+    Friend WithEvents fr_SeparacionV2 As System.Windows.Forms.Panel
+    Friend WithEvents tmrResalto As System.Windows.Forms.Timer
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents grid_Detalles As System.Windows.Forms.DataGridView
+    Friend WithEvents lblDescuento As System.Windows.Forms.Label
+    Friend WithEvents lblInfoTarifa As System.Windows.Forms.Label
+    Friend WithEvents tmrResaltoTipoCaja As System.Windows.Forms.Timer
+    Friend WithEvents fr_UltimaVenta As System.Windows.Forms.Panel
+    Friend WithEvents SeparacionH5 As System.Windows.Forms.Panel
+    Friend WithEvents cmdImpTicketRegalo As System.Windows.Forms.Button
+End Class

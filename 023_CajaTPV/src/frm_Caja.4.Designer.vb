@@ -1,0 +1,56 @@
+Partial Class frm_Caja
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents lblFormaPago As System.Windows.Forms.Label
+    Friend WithEvents txtCambio As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtEntrega As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents tmr_Promo_1 As System.Windows.Forms.Timer
+    Friend WithEvents cmdGenPresupuesto As System.Windows.Forms.Button
+    Friend WithEvents lblNomMoneda As System.Windows.Forms.Label
+    Friend WithEvents chk_Moneda As System.Windows.Forms.CheckBox
+    Friend WithEvents frMoneda As System.Windows.Forms.Panel
+    Friend WithEvents cmdTarjetaRegalo As System.Windows.Forms.Button
+    Friend WithEvents btnObsPieTRegalo As System.Windows.Forms.Button
+    Friend WithEvents picEmpleado As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents frNuevoProducto As System.Windows.Forms.Panel
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtCantidad_item As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents txtnombre_item As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txtTotalArticulos As System.Windows.Forms.TextBox
+    Friend WithEvents cmdTicketBai As System.Windows.Forms.Button
+    Friend WithEvents tmrResaltoTicketBai As System.Windows.Forms.Timer
+    Friend WithEvents tmrSinConexion As System.Windows.Forms.Timer
+    Friend WithEvents frSinConexion As System.Windows.Forms.Panel
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents BotonAyuda1 As BotonAyuda.BotonAyuda
+    Friend WithEvents frPromoAzure As System.Windows.Forms.Panel
+    Friend WithEvents cmdComprarPromo As System.Windows.Forms.Button
+    Friend WithEvents lblHoras As System.Windows.Forms.Label
+    Friend WithEvents lblDescPromoAzure As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents lblCodPromo As System.Windows.Forms.Label
+    Friend WithEvents LocucionVoz1 As LocucionVoz.LocucionVoz
+    Friend WithEvents cmdAsistenteIA As System.Windows.Forms.Button
+    Friend WithEvents picInfoTB As System.Windows.Forms.PictureBox
+    Friend WithEvents cmd_TopMinimos As System.Windows.Forms.Button
+    Friend WithEvents frStockMinimo As System.Windows.Forms.Panel
+    Friend WithEvents gridStockMinimo As System.Windows.Forms.DataGridView
+    Friend WithEvents cmdSalirMinimos As System.Windows.Forms.Button
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents tmrStockMinimo As System.Windows.Forms.Timer
+    Friend WithEvents tmrStockMinimoBaja As System.Windows.Forms.Timer
+    Friend WithEvents txtFiltroNombre As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class frm_ProdElaborado
+    Inherits System.Windows.Forms.Form
+
+End Class

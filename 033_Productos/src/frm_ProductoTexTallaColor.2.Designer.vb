@@ -1,0 +1,50 @@
+Partial Class frm_ProductoTexTallaColor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtCodBarrasTC As System.Windows.Forms.TextBox
+    Friend WithEvents lblColorInfo As System.Windows.Forms.Label
+    Friend WithEvents lblTallaInfo As System.Windows.Forms.Label
+    Friend WithEvents lblNomProd As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtPrecioTC As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtCosteTC As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtImpTC As System.Windows.Forms.TextBox
+    Friend WithEvents btMuestraPrecios As System.Windows.Forms.Button
+    Friend WithEvents btMuestraStock As System.Windows.Forms.Button
+    Friend WithEvents gridPrecios As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents frTallas As System.Windows.Forms.Panel
+    Friend WithEvents lblNomProdTallaInfo As System.Windows.Forms.Label
+    Friend WithEvents btCerrarTallas As System.Windows.Forms.Button
+    Friend WithEvents panelTallas As PanelTactil.PanelTactil
+    Friend WithEvents panelTallasAsignadas As PanelTactil.PanelTactil
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents frColores As System.Windows.Forms.Panel
+    Friend WithEvents lblNomProdColorInfo As System.Windows.Forms.Label
+    Friend WithEvents btCerrarColor As System.Windows.Forms.Button
+    Friend WithEvents panelColores As PanelTactil.PanelTactil
+    Friend WithEvents panelColoresAsignados As PanelTactil.PanelTactil
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents btPrecios As System.Windows.Forms.Button
+    Friend WithEvents btTallas As System.Windows.Forms.Button
+    Friend WithEvents btcolores As System.Windows.Forms.Button
+    Friend WithEvents cbMarca As System.Windows.Forms.ComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtCodProveedor As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents chMostrarEnCaja As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents picImagen As System.Windows.Forms.PictureBox
+    Friend WithEvents lblEjemploColor As System.Windows.Forms.Label
+    Friend WithEvents picColor As System.Windows.Forms.PictureBox
+    Friend WithEvents txtCodigoBarras As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,57 @@
+Partial Class frm_ProductoTexTallaColor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lblFiltro As System.Windows.Forms.Label
+    Friend WithEvents panelSeccionesF As PanelTactil.PanelTactil
+    Friend WithEvents panelProveedoresF As PanelTactil.PanelTactil
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents grid_Productos As System.Windows.Forms.DataGridView
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtnombre As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtcodigo As System.Windows.Forms.TextBox
+    Friend WithEvents fr_SeparacionH1 As System.Windows.Forms.Panel
+    Friend WithEvents lblCodigo As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom2 As System.Windows.Forms.Label
+    Friend WithEvents lblInfo_bandera As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom1 As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom4 As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom3 As System.Windows.Forms.Label
+    Friend WithEvents lblNomSeccion As System.Windows.Forms.Label
+    Friend WithEvents lblNomProveedor As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents btDatosProducto As System.Windows.Forms.Button
+    Friend WithEvents tmrPasos As System.Windows.Forms.Timer
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents panelSecciones As PanelTactil.PanelTactil
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents panelProveedores As PanelTactil.PanelTactil
+    Friend WithEvents lblInfoEliminacion As System.Windows.Forms.Label
+    Friend WithEvents lblInfoModificacion As System.Windows.Forms.Label
+    Friend WithEvents lblInfoNuevo As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents lblMargen As System.Windows.Forms.Label
+    Friend WithEvents txtmargen As System.Windows.Forms.TextBox
+    Friend WithEvents cbTemporada As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTemporada As System.Windows.Forms.Label
+    Friend WithEvents CodigoCliente As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Nombre As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Precio As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cmdQuitarImagen As Button
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents txtBuscaNomSeccion As TextBox
+    Friend WithEvents Panel9 As Panel
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents txtBuscaNombreProv As TextBox
+    Friend WithEvents cmdImprimirEtiqueta As Button
+    Friend WithEvents objpanel_ProvF As PanelTactil.ObjetoPanel
+End Class

@@ -1,0 +1,53 @@
+Partial Class frm_ProductoTexTallaColor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents fr_cabecera As System.Windows.Forms.Panel
+    Friend WithEvents lblTitulo As System.Windows.Forms.Label
+    Friend WithEvents fr_NuevoCodigo As System.Windows.Forms.Panel
+    Friend WithEvents fr_NuevoCodigo_2 As System.Windows.Forms.Panel
+    Friend WithEvents lblProducto As System.Windows.Forms.Label
+    Friend WithEvents cmdCancelarCod As System.Windows.Forms.Button
+    Friend WithEvents grid_Codigos As System.Windows.Forms.DataGridView
+    Friend WithEvents codbarras As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents fechacodbarras As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents txtNuevoCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Frame4 As System.Windows.Forms.Panel
+    Friend WithEvents lbIdiomas As System.Windows.Forms.ListBox
+    Friend WithEvents fr_Zoom4 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom3 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom2 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom1 As System.Windows.Forms.Button
+    Friend WithEvents ImagenTitulo As System.Windows.Forms.Button
+    Friend WithEvents fr_botones As System.Windows.Forms.Panel
+    Friend WithEvents fm_boton As System.Windows.Forms.Panel
+    Friend WithEvents cmdCancelar As System.Windows.Forms.Button
+    Friend WithEvents cmdAceptar As System.Windows.Forms.Button
+    Friend WithEvents lblMensajeEliminar As System.Windows.Forms.Label
+    Friend WithEvents cmdNuevoCodigo As System.Windows.Forms.Button
+    Friend WithEvents cmdEliminar As System.Windows.Forms.Button
+    Friend WithEvents cmdBuscar As System.Windows.Forms.Button
+    Friend WithEvents cmdNuevo As System.Windows.Forms.Button
+    Friend WithEvents cmdRecuperar As System.Windows.Forms.Button
+    Friend WithEvents cmdUltimo As System.Windows.Forms.Button
+    Friend WithEvents cmdSiguiente As System.Windows.Forms.Button
+    Friend WithEvents cmdAnterior As System.Windows.Forms.Button
+    Friend WithEvents cmdPrimero As System.Windows.Forms.Button
+    Friend WithEvents cmd_Ayuda As System.Windows.Forms.Button
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents Bandera As System.Windows.Forms.PictureBox
+    Friend WithEvents PanelChild As System.Windows.Forms.Panel
+    Friend WithEvents frPrecios As System.Windows.Forms.Panel
+    Friend WithEvents btCerrarPrecios As System.Windows.Forms.Button
+    Friend WithEvents frProductoTC As System.Windows.Forms.Panel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents cmdCancelarPrecio As System.Windows.Forms.Button
+    Friend WithEvents cmdAceptarPrecio As System.Windows.Forms.Button
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtStockTC As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+End Class
