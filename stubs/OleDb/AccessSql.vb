@@ -1,0 +1,102 @@
+' Stand-in for the MS Access database engine: turns Access SQL (and the T-SQL sent through SQLNCLI11) into SQLite's,
+' only where the two differ: #date# literals, "text", &, True/False/Yes/No, TOP n, DISTINCTROW, Mod, @@IDENTITY,
+' + between texts, the functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and
+' ? / @name parameters, which become @p0, @p1... in order of appearance.
+Imports System.Text.RegularExpressions
+
+Namespace System.Data.OleDb
+    Friend Module AccessSql
+        Private ReadOnly TokenAccess As New Regex("'(?:[^']|'')*'|""(?:[^""]|"""")*""|\[[^\]]*\]|`[^`]*`|#[^#\r\n]*#|@@?\w+|\d+(?:\.\d+)?(?:[eE][+-]?\d+)?|\w+|\s+|<>|<=|>=|\|\||.", RegexOptions.Singleline)
+        Private ReadOnly TokenTSql As New Regex("'(?:[^']|'')*'|""(?:[^""]|"""")*""|\[[^\]]*\]|@@?\w+|\d+(?:\.\d+)?(?:[eE][+-]?\d+)?|\w+|\s+|<>|<=|>=|\|\||.", RegexOptions.Singleline)
+        Private ReadOnly TextFunctions As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
+            "TRIM", "LTRIM", "RTRIM", "STR", "MID", "ACC_LEFT", "ACC_RIGHT", "LEFT", "RIGHT", "UCASE", "LCASE", "UPPER", "LOWER",
+            "FORMAT", "CSTR", "SPACE", "REPLACE", "SUBSTRING", "SUBSTR", "CONVERT", "TSQL_CONVERT", "CONCAT"}
+
+        Friend Function Rewrite(sql As String, tsql As Boolean, ByRef paramCount As Integer) As String
+            Dim t As List(Of String) = (If(tsql, TokenTSql, TokenAccess)).Matches(If(sql, "")).Cast(Of Match)().Select(Function(m) m.Value).ToList()
+            paramCount = 0
+            Dim tops As New List(Of Integer)
+            For i As Integer = 0 To t.Count - 1
+                Dim s As String = t(i), u As String = s.ToUpperInvariant()
+                If s = "?" OrElse (s.StartsWith("@") AndAlso Not s.StartsWith("@@")) Then
+                    t(i) = "@p" & paramCount : paramCount += 1
+                ElseIf u = "@@IDENTITY" Then
+                    t(i) = "last_insert_rowid()"
+                ElseIf u = "SCOPE_IDENTITY" Then
+                    t(i) = "last_insert_rowid"
+                ElseIf Not tsql AndAlso s.Length > 1 AndAlso s.StartsWith("#") AndAlso s.EndsWith("#") Then
+                    Dim d = AccessValues.ToDate(s.Trim("#"c), monthFirst:=True)
+                    t(i) = "'" & If(d.HasValue, AccessValues.DateText(d.Value), s.Trim("#"c).Replace("'", "''")) & "'"
+                ElseIf Not tsql AndAlso s.Length > 1 AndAlso s.StartsWith("""") Then
+                    t(i) = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
+                ElseIf Not tsql AndAlso s = "&" Then
+                    t(i) = "||"
+                ElseIf Not tsql AndAlso (u = "TRUE" OrElse u = "YES") Then
+                    t(i) = "-1"
+                ElseIf Not tsql AndAlso (u = "FALSE" OrElse u = "NO") Then
+                    t(i) = "0"
+                ElseIf u = "DISTINCTROW" Then
+                    t(i) = "DISTINCT"
+                ElseIf u = "MOD" Then
+                    t(i) = "%"
+                ElseIf (u = "ISNULL" OrElse u = "LEFT" OrElse u = "RIGHT") AndAlso NextToken(t, i) = "(" Then
+                    t(i) = "acc_" & s
+                ElseIf u = "CONVERT" AndAlso NextToken(t, i) = "(" Then
+                    ' CONVERT(type, value[, style]): the type becomes a text argument.
+                    t(i) = "tsql_convert"
+                    Dim j As Integer = t.IndexOf("(", i) + 1, depth As Integer = 0, typeName As String = ""
+                    While j < t.Count AndAlso Not (depth = 0 AndAlso t(j) = ",")
+                        If t(j) = "(" Then depth += 1
+                        If t(j) = ")" Then depth -= 1
+                        typeName &= t(j) : t(j) = ""
+                        j += 1
+                    End While
+                    t(j - 1) = "'" & typeName.Trim().Replace("'", "''") & "'"
+                ElseIf u = "TOP" AndAlso IsNumeric(NextToken(t, i)) Then
+                    tops.Add(i)
+                ElseIf s = "+" AndAlso (Texty(t, i, -1) OrElse Texty(t, i, 1)) Then
+                    t(i) = "||"
+                End If
+            Next
+            ' SELECT TOP n ... -> SELECT ... LIMIT n, at the end of that SELECT (its closing parenthesis, ; or the end).
+            For k As Integer = tops.Count - 1 To 0 Step -1
+                Dim i As Integer = tops(k)
+                Dim n As Integer = t.FindIndex(i + 1, Function(x) x.Trim() <> "")
+                Dim count As String = t(n)
+                t(i) = "" : t(n) = ""
+                Dim depth As Integer = 0, j As Integer = n + 1
+                While j < t.Count
+                    If t(j) = "(" Then depth += 1
+                    If t(j) = ")" Then depth -= 1
+                    If depth < 0 OrElse (depth = 0 AndAlso t(j) = ";") Then Exit While
+                    j += 1
+                End While
+                t.Insert(j, " LIMIT " & count & " ")
+            Next
+            Return String.Concat(t)
+        End Function
+
+        Private Function NextToken(t As List(Of String), i As Integer) As String
+            Dim j As Integer = t.FindIndex(i + 1, Function(x) x.Trim() <> "")
+            Return If(j < 0, "", t(j))
+        End Function
+
+        ' Whether the operand on one side of a + is text: a quoted text, or a call of a function that gives text.
+        Private Function Texty(t As List(Of String), i As Integer, side As Integer) As Boolean
+            Dim j As Integer = i + side
+            While j >= 0 AndAlso j < t.Count AndAlso t(j).Trim() = "" : j += side : End While
+            If j < 0 OrElse j >= t.Count Then Return False
+            If t(j).StartsWith("'") OrElse t(j).StartsWith("""") Then Return True
+            If side > 0 Then Return TextFunctions.Contains(t(j)) AndAlso NextToken(t, j) = "("
+            If t(j) <> ")" Then Return False
+            Dim depth As Integer = 0
+            Do
+                If t(j) = ")" Then depth += 1
+                If t(j) = "(" Then depth -= 1
+                j -= 1
+            Loop While j >= 0 AndAlso depth > 0
+            While j >= 0 AndAlso t(j).Trim() = "" : j -= 1 : End While
+            Return j >= 0 AndAlso TextFunctions.Contains(t(j))
+        End Function
+    End Module
+End Namespace
