@@ -82,7 +82,7 @@ Namespace System.Data.OleDb
     End Class
     <SqliteFunction(Name:="str", Arguments:=1)> Friend Class FStr : Inherits AccessFunction
         Protected Overrides Function Calc(a As Object()) As Object
-            Return VBA.Str(a(0))
+            Return If(IsNull(a(0)), DBNull.Value, VBA.Str(a(0)))
         End Function
     End Class
     <SqliteFunction(Name:="mid", Arguments:=-1)> Friend Class FMid : Inherits AccessFunction

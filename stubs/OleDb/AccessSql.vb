@@ -1,7 +1,7 @@
 ' Stand-in for the MS Access database engine: turns Access SQL (and the T-SQL sent through SQLNCLI11) into SQLite's,
 ' only where the two differ: #date# literals, "text", &, True/False/Yes/No, TOP n, DISTINCTROW, Mod, @@IDENTITY,
 ' + between texts, the functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and
-' ? / @name parameters, which become @p0, @p1... in order of appearance.
+' UPDATE t SET t.col, ? / @name parameters, which become @p0, @p1... in order of appearance.
 Imports System.Text.RegularExpressions
 
 Namespace System.Data.OleDb
@@ -58,6 +58,14 @@ Namespace System.Data.OleDb
                     t(i) = "||"
                 End If
             Next
+            ' UPDATE t SET t.a = ...: SQLite takes no table name before the columns of the table it updates.
+            Dim first As Integer = t.FindIndex(Function(x) x.Trim() <> "")
+            If first >= 0 AndAlso t(first).ToUpperInvariant() = "UPDATE" Then
+                Dim table As String = NextToken(t, first).Trim("[]`".ToCharArray())
+                For i As Integer = 0 To t.Count - 2
+                    If t(i + 1) = "." AndAlso String.Equals(t(i).Trim("[]`".ToCharArray()), table, StringComparison.OrdinalIgnoreCase) Then t(i) = "" : t(i + 1) = ""
+                Next
+            End If
             ' SELECT TOP n ... -> SELECT ... LIMIT n, at the end of that SELECT (its closing parenthesis, ; or the end).
             For k As Integer = tops.Count - 1 To 0 Step -1
                 Dim i As Integer = tops(k)

@@ -83,6 +83,16 @@ Namespace System.Data.OleDb
         Public Overrides Sub ChangeDatabase(databaseName As String)
             Throw New NotSupportedException()
         End Sub
+        ' SQLite's schema collections (Tables, Columns, DataSourceInformation for the command builder...).
+        Public Overrides Function GetSchema(collectionName As String, restrictionValues As String()) As DataTable
+            Return Inner.GetSchema(collectionName, restrictionValues)
+        End Function
+        Public Overrides Function GetSchema(collectionName As String) As DataTable
+            Return Inner.GetSchema(collectionName)
+        End Function
+        Public Overrides Function GetSchema() As DataTable
+            Return Inner.GetSchema()
+        End Function
         Public Function Clone() As Object Implements ICloneable.Clone
             Return New OleDbConnection(_connectionString)
         End Function

@@ -107,10 +107,10 @@ Namespace System.Data.OleDb
         End Function
         Protected Overrides Sub SetRowUpdatingHandler(adapter As DbDataAdapter)
             Dim a As OleDbDataAdapter = CType(adapter, OleDbDataAdapter)
-            If a Is DataAdapter Then
-                AddHandler a.RowUpdating, AddressOf OnRowUpdating
-            Else
+            If a Is DataAdapter Then ' called with the old adapter before the new one is set
                 RemoveHandler a.RowUpdating, AddressOf OnRowUpdating
+            Else
+                AddHandler a.RowUpdating, AddressOf OnRowUpdating
             End If
         End Sub
         Private Sub OnRowUpdating(sender As Object, e As RowUpdatingEventArgs)
