@@ -254,6 +254,11 @@ Namespace System.Data.OleDb
             Return If(dt.HasValue, CObj(dt.Value), a(0))
         End Function
     End Class
+    <SqliteFunction(Name:="acc_normbool", Arguments:=1)> Friend Class FNormBool : Inherits AccessFunction
+        Protected Overrides Function Calc(a As Object()) As Object
+            Return If(IsNull(a(0)), DBNull.Value, CObj(AccessValues.Truth(a(0))))
+        End Function
+    End Class
     <SqliteFunction(Name:="cdbl", Arguments:=1)> Friend Class FCDbl : Inherits AccessFunction
         Protected Overrides Function Calc(a As Object()) As Object
             Return N(a(0))

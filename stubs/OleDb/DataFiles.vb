@@ -74,13 +74,14 @@ Namespace System.Data.OleDb
             If Not Directory.Exists(dir) Then Return
             Using c As New SqliteConnection("Data Source=" & file & ";Version=3")
                 c.Open()
+                Run(c, "PRAGMA journal_mode=WAL") ' readers and a writer on other connections do not lock each other out, as in Access
                 Using t = c.BeginTransaction()
                     For Each f In Directory.GetFiles(dir, "*.sql").OrderBy(Function(x) x)
                         For Each stmt In Regex.Split(IO.File.ReadAllText(f), ";\s*(?:\r?\n|$)")
                             If stmt.Trim() <> "" Then Apply(c, stmt)
                         Next
                     Next
-                    AddDateTriggers(c)
+                    AddNormalizingTriggers(c)
                     t.Commit()
                 End Using
             End Using
@@ -124,9 +125,9 @@ Namespace System.Data.OleDb
             Return names
         End Function
 
-        ' Access turns any text or number written into a Date/Time column into a date: these triggers keep such values in
-        ' the stored form ('yyyy-MM-dd HH:mm:ss'), so that dates compare in order.
-        Private Sub AddDateTriggers(c As SqliteConnection)
+        ' Access turns any text or number written into a Date/Time column into a date, and into a Yes/No column into -1/0:
+        ' these triggers keep such values in the stored form ('yyyy-MM-dd HH:mm:ss', -1/0), so that they compare as in Access.
+        Private Sub AddNormalizingTriggers(c As SqliteConnection)
             Dim tables As New List(Of String)
             Using cmd = c.CreateCommand()
                 cmd.CommandText = "SELECT name FROM sqlite_master WHERE type='table' AND name NOT LIKE 'sqlite%'"
@@ -135,19 +136,21 @@ Namespace System.Data.OleDb
                 End Using
             End Using
             For Each table In tables
-                Dim dates As New List(Of String)
+                Dim norms As New List(Of String)
                 Using cmd = c.CreateCommand()
                     cmd.CommandText = "PRAGMA table_info([" & table & "])"
                     Using r = cmd.ExecuteReader()
                         While r.Read()
-                            If AccessValues.FieldType(r.GetString(2)) Is GetType(Date) Then dates.Add(r.GetString(1))
+                            Dim type As Type = AccessValues.FieldType(r.GetString(2))
+                            If type Is GetType(Date) Then norms.Add("[" & r.GetString(1) & "] = acc_normdate([" & r.GetString(1) & "])")
+                            If type Is GetType(Boolean) Then norms.Add("[" & r.GetString(1) & "] = acc_normbool([" & r.GetString(1) & "])")
                         End While
                     End Using
                 End Using
-                If dates.Count = 0 Then Continue For
-                Dim sets As String = String.Join(", ", dates.Select(Function(d) "[" & d & "] = acc_normdate([" & d & "])"))
+                If norms.Count = 0 Then Continue For
+                Dim sets As String = String.Join(", ", norms)
                 For Each ev In {"INSERT", "UPDATE"}
-                    Run(c, "CREATE TRIGGER [acc_dates_" & ev & "_" & table & "] AFTER " & ev & " ON [" & table & "] BEGIN UPDATE [" & table &
+                    Run(c, "CREATE TRIGGER [acc_norm_" & ev & "_" & table & "] AFTER " & ev & " ON [" & table & "] BEGIN UPDATE [" & table &
                         "] SET " & sets & " WHERE rowid = NEW.rowid; END")
                 Next
             Next

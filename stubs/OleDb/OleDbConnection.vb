@@ -66,7 +66,7 @@ Namespace System.Data.OleDb
                 file = DataFiles.Resolve(_connectionString, IsTSql)
                 _dataSource = If(IsTSql, DataFiles.Setting(_connectionString, "Data Source"), file)
                 DataFiles.EnsureCreated(file)
-                Inner = New SqliteConnection("Data Source=" & file & ";Version=3")
+                Inner = New SqliteConnection("Data Source=" & file & ";Version=3;Default Timeout=10")
                 Inner.Open()
             Catch ex As Exception When Not TypeOf ex Is OleDbException
                 Inner = Nothing
