@@ -1,7 +1,7 @@
 ' Stand-in for the MS Access database engine: turns Access SQL (and the T-SQL sent through SQLNCLI11) into SQLite's,
 ' only where the two differ: #date# literals, "text", &, True/False/Yes/No, TOP n, DISTINCTROW, Mod, @@IDENTITY,
 ' + between texts, the functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and
-' UPDATE t SET t.col, ? / @name parameters, which become @p0, @p1... in order of appearance.
+' DELETE * FROM, UPDATE t SET t.col, ? / @name parameters, which become @p0, @p1... in order of appearance.
 Imports System.Text.RegularExpressions
 
 Namespace System.Data.OleDb
@@ -60,6 +60,15 @@ Namespace System.Data.OleDb
             Next
             ' UPDATE t SET t.a = ...: SQLite takes no table name before the columns of the table it updates.
             Dim first As Integer = t.FindIndex(Function(x) x.Trim() <> "")
+            If first >= 0 AndAlso t(first).ToUpperInvariant() = "DELETE" Then
+                ' DELETE * FROM t, DELETE t.* FROM t (Access), DELETE t (T-SQL) -> DELETE FROM t
+                Dim from As Integer = t.FindIndex(Function(x) x.ToUpperInvariant() = "FROM")
+                If from < 0 Then
+                    t(first) &= " FROM"
+                Else
+                    For i As Integer = first + 1 To from - 1 : t(i) = " " : Next
+                End If
+            End If
             If first >= 0 AndAlso t(first).ToUpperInvariant() = "UPDATE" Then
                 Dim table As String = NextToken(t, first).Trim("[]`".ToCharArray())
                 For i As Integer = 0 To t.Count - 2
