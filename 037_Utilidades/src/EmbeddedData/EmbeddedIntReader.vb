@@ -17,7 +17,7 @@ Namespace EmbeddedData
                 Dim datos As Byte() = Convert.FromBase64String(nombre)
                 nombre = Encoding.UTF8.GetString(datos, 0, datos.Length)
                 Dim flujo As Stream = Assembly.GetExecutingAssembly().GetManifestResourceStream(nombre)
-                ResourceBytes = ResourceDecoder.UnpackSafe(97L, flujo)
+                ResourceBytes = ResourceDecoder.DecodeWithFallback(97L, flujo)
             End If
         End Sub
 

@@ -7,7 +7,7 @@ Namespace Utilidades
 ''' falling back to a fixed default on any failure. It also reads and advances the column index and
 ''' checks which forms restrict editing.
 ''' </summary>
-Public Class Colorear
+Partial Public Class Colorear
 
     ''' <summary>
     ''' Each value is text such as "240|240|240". A database null is stored as "0", which none of
