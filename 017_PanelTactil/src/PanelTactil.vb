@@ -175,10 +175,10 @@ Public Class PanelTactil
     End Sub
     Private Sub MostrarBotonesPanel(tlp As TableLayoutPanel, Mostrar As Boolean)
         For Each ctl As Control In tlp.Controls
-            ' Every control in the grids must be a BotonTactil.BotonTactil, or this CType throws.
+            ' Every control in the grids must be an ObjetoPanel, or this CType throws.
             ' Only buttons currently placed in a grid are changed; list items not loaded into any
             ' grid keep their setting.
-            CType(ctl, BotonTactil.BotonTactil).MostrarBoton = Mostrar
+            CType(ctl, ObjetoPanel).MostrarBoton = Mostrar
         Next
     End Sub
 
