@@ -1,0 +1,79 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports Utilidades
+Imports Xunit
+
+''' <summary>
+''' Utilidades.ConexionBD as the parts call it, on a fresh Access data file (the SQLite stand-in of stubs/OleDb makes it
+''' from the shipped schema), with Access-dialect statements as the parts write them.
+''' </summary>
+Public Class ConexionBDTests
+    Private ReadOnly _fichero As String = Path.Combine(Path.GetTempPath(), "oledb_" & Guid.NewGuid().ToString("N"), "datos", "Prueba.mdb")
+    Private ReadOnly _cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _fichero.Replace("/", "\") & ";Jet OLEDB:Database Password=clave")
+    Private ReadOnly _bd As ConexionBD
+
+    Public Sub New()
+        _cn.Open()
+        _bd = New ConexionBD(_cn)
+    End Sub
+
+    <Fact>
+    Public Sub AbrirUnFicheroQueNoExisteLoCreaConElEsquema()
+        Assert.True(File.Exists(_fichero))
+        Dim dt As DataTable = _bd.ConsultaBD_DataTable("SELECT TOP 1 * FROM PANTALLA")
+        Assert.Equal(0, dt.Rows.Count)
+        Assert.Equal(GetType(Integer), dt.Columns("RESOLICUSR").DataType)
+    End Sub
+
+    <Fact>
+    Public Sub GrabacionBDYConsultaBDConSqlDeAccess()
+        Assert.Equal(1, _bd.GrabacionBD("INSERT INTO Incidencia (fechaMsg, horaMsg, codigoIncidencia, TextoLibre, codEmpleado) VALUES (#12/15/2026#, #10:30:00 AM#, ""7"", 'a' & 'b', 3)"))
+        Assert.Equal(1, _bd.GrabacionBD("UPDATE Incidencia SET Incidencia.codEmpleado = codEmpleado + 1 WHERE fechaMsg BETWEEN #12/01/2026# AND #12/31/2026# AND UCASE(TextoLibre) = UCASE('AB')"))
+        Dim lector As OleDbDataReader = _bd.ConsultaBD("SELECT fechaMsg, codEmpleado, TextoLibre & '!' AS t, Format(fechaMsg, 'dd/mm/yyyy') AS f FROM Incidencia WHERE codigoIncidencia = '7'")
+        Assert.True(lector.Read())
+        Assert.Equal(New Date(2026, 12, 15), lector("fechaMsg"))
+        Assert.Equal(4, lector("codEmpleado"))
+        Assert.Equal("ab!", lector("t"))
+        Assert.Equal("15/12/2026", lector("f"))
+        lector.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ConsultaBD_DataTableConTopEIIf()
+        _bd.GrabacionBD("INSERT INTO TblVersionDeError (Tabla, Numero) VALUES ('REP_01_xxx', 4)")
+        _bd.GrabacionBD("INSERT INTO TblVersionDeError (Tabla, Numero) VALUES ('rep_01_XXX', 9)")
+        Dim dt As DataTable = _bd.ConsultaBD_DataTable("SELECT TOP 1 Numero, IIf(IsNull(Numero), 0, Numero) AS n FROM TblVersionDeError WHERE Tabla='REP_01_xxx' ORDER BY Numero DESC")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(9, dt.Rows(0)("Numero"))
+        Dim vacia As DataTable = _bd.ConsultaBD_DataTable("select MAX(Numero) as p  from TblVersionDeError where Tabla='REP_02_xxx'")
+        Assert.True(IsDBNull(vacia.Rows(0)("p")))
+    End Sub
+
+    <Fact>
+    Public Sub InsertUpdateYDeleteBD_Local()
+        _bd.Insert_BD_Local("PANTALLA", "NOMBREDISC=Caja1, RESOLICUSR=800, RESOLALTUSR=600, , , , , , ", "", False)
+        Assert.Equal(800, _bd.ConsultaBD_DataTable("SELECT RESOLICUSR FROM PANTALLA WHERE NOMBREDISC='CAJA1'").Rows(0)(0))
+        _bd.Update_BD_Local("PANTALLA", "RESOLICUSR=1024, ", "", False, "NOMBREDISC='Caja1'")
+        Assert.Equal(1024, _bd.ConsultaBD_DataTable("SELECT RESOLICUSR FROM PANTALLA WHERE NOMBREDISC='Caja1'").Rows(0)(0))
+        _bd.Delete_BD_Local("PANTALLA", "", False, "NOMBREDISC='Caja1'")
+        Assert.Equal(0, _bd.ConsultaBD_DataTable("SELECT * FROM PANTALLA").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub GenerarIncidenciaGuardaLaFechaDeHoy()
+        _bd.GenerarIncidencia("Productos", "Codigo=5", "", "", "3", 7, "precio cambiado")
+        Dim dt As DataTable = _bd.ConsultaBD_DataTable("SELECT * FROM Incidencia WHERE codigoIncidencia='3'")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(Date.Today, dt.Rows(0)("fechaMsg"))
+        Assert.Equal("Codigo=5", dt.Rows(0)("condIncidencia"))
+        Assert.Equal(7, dt.Rows(0)("codEmpleado"))
+    End Sub
+
+    <Fact>
+    Public Sub UnaSentenciaErroneaLanzaOleDbException()
+        Assert.Equal(0, _bd.GrabacionBD("INSERT INTO TablaQueNoExiste VALUES (1)"))
+        Assert.Null(_bd.ConsultaBD("SELEC * FROM PANTALLA"))
+        Dim ex = Assert.Throws(Of OleDbException)(Sub() Call New OleDbCommand("DELETE * FROM TablaQueNoExiste", _cn).ExecuteNonQuery())
+        Assert.NotEqual(0, ex.ErrorCode)
+    End Sub
+End Class
