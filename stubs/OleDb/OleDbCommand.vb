@@ -130,7 +130,7 @@ Namespace System.Data.OleDb
         End Function
         Public Shadows Function ExecuteReader(behavior As CommandBehavior) As OleDbDataReader
             Try
-                Return New OleDbDataReader(Build().ExecuteReader(behavior))
+                Return New OleDbDataReader(Build(), behavior, _connection)
             Catch ex As SqliteException
                 Throw New OleDbException(ex.Message, ex)
             End Try
