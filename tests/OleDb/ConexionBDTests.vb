@@ -49,14 +49,28 @@ Public Class ConexionBDTests
         Assert.True(IsDBNull(vacia.Rows(0)("p")))
     End Sub
 
+    ''' Insert_BD_Local takes "campo=valor, ..." with six empty entries after the last pair.
     <Fact>
-    Public Sub InsertUpdateYDeleteBD_Local()
+    Public Sub Insert_BD_LocalAnadeLaFila()
         _bd.Insert_BD_Local("PANTALLA", "NOMBREDISC=Caja1, RESOLICUSR=800, RESOLALTUSR=600, , , , , , ", "", False)
-        Assert.Equal(800, _bd.ConsultaBD_DataTable("SELECT RESOLICUSR FROM PANTALLA WHERE NOMBREDISC='CAJA1'").Rows(0)(0))
+        Dim fila As DataRow = _bd.ConsultaBD_DataTable("SELECT * FROM PANTALLA WHERE NOMBREDISC='CAJA1'").Rows(0)
+        Assert.Equal(800, fila("RESOLICUSR"))
+        Assert.Equal(600, fila("RESOLALTUSR"))
+    End Sub
+
+    <Fact>
+    Public Sub Update_BD_LocalCambiaLaFilaDeLaCondicion()
+        _bd.GrabacionBD("INSERT INTO PANTALLA (NOMBREDISC, RESOLICUSR) VALUES ('Caja1', 800)")
         _bd.Update_BD_Local("PANTALLA", "RESOLICUSR=1024, ", "", False, "NOMBREDISC='Caja1'")
         Assert.Equal(1024, _bd.ConsultaBD_DataTable("SELECT RESOLICUSR FROM PANTALLA WHERE NOMBREDISC='Caja1'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Delete_BD_LocalBorraLaFilaDeLaCondicion()
+        _bd.GrabacionBD("INSERT INTO PANTALLA (NOMBREDISC) VALUES ('Caja1')")
+        _bd.GrabacionBD("INSERT INTO PANTALLA (NOMBREDISC) VALUES ('Caja2')")
         _bd.Delete_BD_Local("PANTALLA", "", False, "NOMBREDISC='Caja1'")
-        Assert.Equal(0, _bd.ConsultaBD_DataTable("SELECT * FROM PANTALLA").Rows.Count)
+        Assert.Equal("Caja2", _bd.ConsultaBD_DataTable("SELECT * FROM PANTALLA").Rows(0)("NOMBREDISC"))
     End Sub
 
     <Fact>
