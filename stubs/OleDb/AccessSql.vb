@@ -1,6 +1,6 @@
 ' Stand-in for the MS Access database engine: turns Access SQL (and the T-SQL sent through SQLNCLI11) into SQLite's,
 ' only where the two differ: #date# literals, "text", &, True/False/Yes/No, TOP n, DISTINCTROW, Mod, @@IDENTITY,
-' + between texts, the functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and
+' + between texts, a text compared with a Date/Time column, the functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and
 ' DELETE * FROM, UPDATE t SET t.col, ? / @name parameters, which become @p0, @p1... in order of appearance.
 Imports System.Text.RegularExpressions
 
@@ -12,7 +12,9 @@ Namespace System.Data.OleDb
             "TRIM", "LTRIM", "RTRIM", "STR", "MID", "ACC_LEFT", "ACC_RIGHT", "LEFT", "RIGHT", "UCASE", "LCASE", "UPPER", "LOWER",
             "FORMAT", "CSTR", "SPACE", "REPLACE", "SUBSTRING", "SUBSTR", "CONVERT", "TSQL_CONVERT", "CONCAT"}
 
-        Friend Function Rewrite(sql As String, tsql As Boolean, ByRef paramCount As Integer) As String
+        Private ReadOnly Comparisons As New HashSet(Of String) From {"=", "<>", "<", ">", "<=", ">="}
+
+        Friend Function Rewrite(sql As String, tsql As Boolean, dateColumns As HashSet(Of String), ByRef paramCount As Integer) As String
             Dim t As List(Of String) = (If(tsql, TokenTSql, TokenAccess)).Matches(If(sql, "")).Cast(Of Match)().Select(Function(m) m.Value).ToList()
             paramCount = 0
             Dim tops As New List(Of Integer)
@@ -56,6 +58,10 @@ Namespace System.Data.OleDb
                     tops.Add(i)
                 ElseIf s = "+" AndAlso (Texty(t, i, -1) OrElse Texty(t, i, 1)) Then
                     t(i) = "||"
+                ElseIf s.StartsWith("'") AndAlso DateCompared(t, i, dateColumns) Then
+                    ' Fecha >= '15/12/2026': Access (and SQL Server) read the text as a date.
+                    Dim d = AccessValues.ToDate(s.Substring(1, s.Length - 2).Replace("''", "'"))
+                    If d.HasValue Then t(i) = "'" & AccessValues.DateText(d.Value) & "'"
                 End If
             Next
             ' UPDATE t SET t.a = ...: SQLite takes no table name before the columns of the table it updates.
@@ -91,6 +97,23 @@ Namespace System.Data.OleDb
                 t.Insert(j, " LIMIT " & count & " ")
             Next
             Return String.Concat(t)
+        End Function
+
+        ' Whether the quoted text at i is compared with a Date/Time column: col op 'x', 'x' op col, col BETWEEN 'x' AND 'y'.
+        Private Function DateCompared(t As List(Of String), i As Integer, dateColumns As HashSet(Of String)) As Boolean
+            Dim near As New List(Of String)
+            For j As Integer = i - 1 To 0 Step -1
+                If t(j).Trim() <> "" Then near.Add(t(j).Trim("[]`".ToCharArray()).ToUpperInvariant())
+                If near.Count = 4 Then Exit For
+            Next
+            While near.Count < 4 : near.Add("") : End While
+            Dim after As String = NextToken(t, i)
+            Dim j2 As Integer = t.FindIndex(i + 1, Function(x) x.Trim() <> "")
+            Dim afterCol As String = If(j2 >= 0, NextToken(t, j2), "").Trim("[]`".ToCharArray())
+            Return (Comparisons.Contains(near(0)) AndAlso dateColumns.Contains(near(1))) OrElse
+                   (near(0) = "BETWEEN" AndAlso dateColumns.Contains(near(1))) OrElse
+                   (near(0) = "AND" AndAlso near(1).StartsWith("'") AndAlso near(2) = "BETWEEN" AndAlso dateColumns.Contains(near(3))) OrElse
+                   (Comparisons.Contains(after) AndAlso dateColumns.Contains(afterCol))
         End Function
 
         Private Function NextToken(t As List(Of String), i As Integer) As String

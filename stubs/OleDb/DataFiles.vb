@@ -1,5 +1,5 @@
 ' Stand-in for the MS Access database engine: where a connection string's data lives and how a new data file is made.
-' Jet/ACE: the Data Source path (backslashes, |DataDirectory|, any letter case) is a SQLite file; a drive letter or a
+' Jet/ACE: the Data Source path (backslashes, |DataDirectory|, any letter case) is a SQLite file; a drive letter, \x or a
 ' \\server\share path is taken under the folder of OleDb.dll (drives/C/..., unc/server/...), so nothing leaves this machine.
 ' SQLNCLI11: the server name is looked up in the environment variable OLEDB_SQLSERVER (one file for every server) or in
 ' OleDb.ini beside OleDb.dll (lines "server=file"); else it is the file datos/<server>.sqlite beside OleDb.dll.
@@ -29,7 +29,9 @@ Namespace System.Data.OleDb
             If isTSql Then Return ServerFile(source)
             If source = "" Then Throw New OleDbException("No Data Source in the connection string.", Nothing)
             Dim dataDir = TryCast(AppDomain.CurrentDomain.GetData("DataDirectory"), String)
-            source = source.Replace("|DataDirectory|", If(dataDir, AppDomain.CurrentDomain.BaseDirectory)).Replace("\"c, "/"c)
+            source = source.Replace("|DataDirectory|", If(dataDir, AppDomain.CurrentDomain.BaseDirectory))
+            If source.StartsWith("\") AndAlso Not source.StartsWith("\\") Then source = "C:" & source ' the root of the current drive
+            source = source.Replace("\"c, "/"c)
             If source.StartsWith("//") Then
                 source = Path.Combine(Home, "unc", source.TrimStart("/"c))
             ElseIf Regex.IsMatch(source, "^[A-Za-z]:") Then

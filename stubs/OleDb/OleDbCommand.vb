@@ -100,7 +100,7 @@ Namespace System.Data.OleDb
             If CommandType = CommandType.TableDirect Then text = "SELECT * FROM [" & text & "]"
             Dim count As Integer
             Dim sc As SqliteCommand = _connection.Inner.CreateCommand()
-            sc.CommandText = AccessSql.Rewrite(text, _connection.IsTSql, count)
+            sc.CommandText = AccessSql.Rewrite(text, _connection.IsTSql, _connection.DateColumns, count)
             If _transaction IsNot Nothing Then sc.Transaction = _transaction.Inner
             For i As Integer = 0 To count - 1
                 Dim v As Object = DBNull.Value

@@ -73,6 +73,26 @@ Namespace System.Data.OleDb
                 Throw New OleDbException(ex.Message, ex)
             End Try
         End Sub
+        ' The names of the Date/Time columns of the data file (a name that is a Date/Time column in every table having it).
+        Private _dateColumns As HashSet(Of String)
+        Friend ReadOnly Property DateColumns As HashSet(Of String)
+            Get
+                If _dateColumns Is Nothing Then
+                    Dim dates As New HashSet(Of String), others As New HashSet(Of String)
+                    Using cmd = Inner.CreateCommand()
+                        cmd.CommandText = "SELECT p.name, p.type FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table', 'view')"
+                        Using r = cmd.ExecuteReader()
+                            While r.Read()
+                                If AccessValues.FieldType(r.GetString(1)) Is GetType(Date) Then dates.Add(r.GetString(0).ToUpperInvariant()) Else others.Add(r.GetString(0).ToUpperInvariant())
+                            End While
+                        End Using
+                    End Using
+                    dates.ExceptWith(others)
+                    _dateColumns = dates
+                End If
+                Return _dateColumns
+            End Get
+        End Property
         Public Overrides Sub Close()
             If Inner IsNot Nothing Then Inner.Close()
         End Sub
