@@ -8,8 +8,9 @@ Imports Xunit
 ''' from the shipped schema), with Access-dialect statements as the parts write them.
 ''' </summary>
 Public Class ConexionBDTests
-    Private ReadOnly _fichero As String = Path.Combine(Path.GetTempPath(), "oledb_" & Guid.NewGuid().ToString("N"), "datos", "Prueba.mdb")
-    Private ReadOnly _cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _fichero.Replace("/", "\") & ";Jet OLEDB:Database Password=clave")
+    Private ReadOnly _carpeta As String = Path.Combine(Path.GetTempPath(), "oledb_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _fichero As String = Path.Combine(_carpeta, "datos", "Prueba.mdb")
+    Private ReadOnly _cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _carpeta & "\datos\Prueba.mdb;Jet OLEDB:Database Password=clave")
     Private ReadOnly _bd As ConexionBD
 
     Public Sub New()
