@@ -8,6 +8,7 @@ Imports Xunit
 ''' from the shipped schema), with Access-dialect statements as the parts write them.
 ''' </summary>
 Public Class ConexionBDTests
+    Implements IDisposable
     Private ReadOnly _carpeta As String = Path.Combine(Path.GetTempPath(), "oledb_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _fichero As String = Path.Combine(_carpeta, "datos", "Prueba.mdb")
     Private ReadOnly _cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _carpeta & "\datos\Prueba.mdb;Jet OLEDB:Database Password=clave")
@@ -16,6 +17,11 @@ Public Class ConexionBDTests
     Public Sub New()
         _cn.Open()
         _bd = New ConexionBD(_cn)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _cn.Close()
+        Directory.Delete(_carpeta, True)
     End Sub
 
     <Fact>
