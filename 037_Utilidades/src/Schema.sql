@@ -56,3 +56,11 @@ CREATE TABLE tblDisco (
   Num INTEGER,
   Revision INTEGER
 );
+CREATE TABLE Language (
+  Id_idioma INTEGER
+);
+CREATE TABLE Idiomas (
+  Id_idioma INTEGER,
+  textBase TEXT COLLATE NOCASE,
+  text TEXT COLLATE NOCASE
+);

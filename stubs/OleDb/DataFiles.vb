@@ -9,7 +9,7 @@ Imports Mono.Data.Sqlite
 
 Namespace System.Data.OleDb
     Friend Module DataFiles
-        Friend ReadOnly Home As String = Path.GetDirectoryName(GetType(DataFiles).Assembly.Location)
+        Friend ReadOnly Home As String = Path.GetDirectoryName(New Uri(GetType(DataFiles).Assembly.CodeBase).LocalPath)
 
         Friend Function Setting(connectionString As String, key As String) As String
             For Each part In If(connectionString, "").Split(";"c)
