@@ -217,7 +217,7 @@ Partial Public Class frmPrincipal
     ''' Any exception from closing the connection is caught and dropped. This includes the case
     ''' where con was never set, so the close can't stop the window from shutting down.
     ''' </summary>
-    Private Sub frmPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmPrincipal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' Closing an OleDbConnection that is already closed does not throw, so repeated closes
             ' are harmless here.
@@ -228,6 +228,124 @@ Partial Public Class frmPrincipal
 
     End Sub
 
+
+#End Region
+
+#Region "GASTOS"
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' The year the grid shows, one column a month.
+    ''' </summary>
+    Dim anio As Integer = Date.Today.Year
+
+    Private Sub frmPrincipal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        CargarGastos()
+    End Sub
+
+    ''' <summary>
+    ''' One row a concept with its expenses by month of the year shown, and the totals below.
+    ''' </summary>
+    Private Sub CargarGastos()
+        lblTitulo.Text = "Control de Gastos " & anio
+        gridGastos.Rows.Clear()
+        gridTotales.Rows.Clear()
+        Dim totales(12) As Decimal
+        Dim filas As New Dictionary(Of String, DataGridViewRow)(StringComparer.OrdinalIgnoreCase)
+        Using cmd As New OleDbCommand("SELECT codigo_indice, Concepto, Fecha, Importe FROM Gastos WHERE Fecha >= ? AND Fecha < ? ORDER BY codigo_indice", con)
+            cmd.Parameters.AddWithValue("@desde", New Date(anio, 1, 1))
+            cmd.Parameters.AddWithValue("@hasta", New Date(anio + 1, 1, 1))
+            Using dr As OleDbDataReader = cmd.ExecuteReader()
+                While dr.Read()
+                    Dim concepto As String = CStr(dr("Concepto"))
+                    If Not filas.ContainsKey(concepto) Then
+                        Dim nueva As Integer = gridGastos.Rows.Add()
+                        filas(concepto) = gridGastos.Rows(nueva)
+                        filas(concepto).Cells("Concepto").Value = concepto
+                        filas(concepto).Cells("codigo_indice").Value = dr("codigo_indice")
+                        filas(concepto).Cells("Importe").Value = 0D
+                    End If
+                    Dim mes As Integer = CDate(dr("Fecha")).Month
+                    Dim importe As Decimal = If(IsDBNull(dr("Importe")), 0D, CDec(dr("Importe")))
+                    Dim celda As DataGridViewCell = filas(concepto).Cells(gridGastos.Columns(mes + 1).Index)
+                    celda.Value = If(celda.Value Is Nothing, 0D, CDec(celda.Value)) + importe
+                    filas(concepto).Cells("Importe").Value = CDec(filas(concepto).Cells("Importe").Value) + importe
+                    totales(mes) += importe
+                    totales(0) += importe
+                End While
+            End Using
+        End Using
+        Dim total As Integer = gridTotales.Rows.Add()
+        gridTotales.Rows(total).Cells(0).Value = "Total"
+        For mes As Integer = 1 To 12
+            gridTotales.Rows(total).Cells(mes).Value = totales(mes)
+        Next
+        txtTotalGeneral.Text = FormatNumber(totales(0), 2)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the concept box for a new expense line.
+    ''' </summary>
+    Private Sub cmdNuevoGasto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNuevoGasto.Click
+        txtConcepto.Text = ""
+        Panel3.Visible = True
+        txtConcepto.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the new concept as a line of the grid, with no amount yet, and asks for its amount.
+    ''' </summary>
+    Private Sub btnGuardarDescrip_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGuardarDescrip.Click
+        If Trim(txtConcepto.Text) = "" Then
+            MsgBox("Introduzca el concepto del gasto.", MsgBoxStyle.Exclamation, "Control de Gastos")
+            Exit Sub
+        End If
+        GrabarGasto(Trim(txtConcepto.Text), New Date(anio, 1, 1), 0D)
+        Panel3.Visible = False
+        For Each fila As DataGridViewRow In gridGastos.Rows
+            If String.Equals(CStr(fila.Cells("Concepto").Value), Trim(txtConcepto.Text), StringComparison.OrdinalIgnoreCase) Then gridGastos.CurrentCell = fila.Cells("Concepto")
+        Next
+        Panel2.Visible = True
+        txtImporte.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the amount for the concept of the chosen line on the chosen date.
+    ''' </summary>
+    Private Sub cmdGuardar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdGuardar.Click
+        If gridGastos.CurrentRow Is Nothing Then
+            MsgBox("Seleccione el concepto del gasto.", MsgBoxStyle.Exclamation, "Control de Gastos")
+            Exit Sub
+        End If
+        If Not IsNumeric(txtImporte.Text) Then
+            MsgBox("Introduzca el importe del gasto.", MsgBoxStyle.Exclamation, "Control de Gastos")
+            Exit Sub
+        End If
+        GrabarGasto(CStr(gridGastos.CurrentRow.Cells("Concepto").Value), dtpFecha.Value.Date, CDec(txtImporte.Text))
+        txtImporte.Text = ""
+        Panel2.Visible = False
+    End Sub
+
+    Private Sub GrabarGasto(ByVal concepto As String, ByVal fecha As Date, ByVal importe As Decimal)
+        Using cmd As New OleDbCommand("INSERT INTO Gastos (Concepto, Fecha, Importe) VALUES (?, ?, ?)", con)
+            cmd.Parameters.AddWithValue("@concepto", concepto)
+            cmd.Parameters.AddWithValue("@fecha", fecha)
+            cmd.Parameters.AddWithValue("@importe", importe)
+            cmd.ExecuteNonQuery()
+        End Using
+        CargarGastos()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the next twelve months.
+    ''' </summary>
+    Private Sub cmdSiguiente_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSiguiente.Click
+        anio += 1
+        CargarGastos()
+    End Sub
 
 #End Region
 End Class

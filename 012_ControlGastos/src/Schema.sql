@@ -1,0 +1,6 @@
+CREATE TABLE Gastos (
+  codigo_indice INTEGER PRIMARY KEY AUTOINCREMENT,
+  Concepto TEXT COLLATE NOCASE,
+  Fecha DATETIME,
+  Importe CURRENCY
+);
