@@ -95,7 +95,7 @@ Partial Public Class frm_Principal
     Private Sub llenar_componente(ByVal comboBox As ComboBox) 'Al momento de buscar un producto
 
         Dim str_Consulta As String = My.Resources.c01639086c1596c4920598a5dd9e4ea5e
-        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conn)
+        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conex)
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
@@ -114,7 +114,7 @@ Partial Public Class frm_Principal
     Private Sub llenar_impuesto_producto(ByVal comboBox As ComboBox)
 
         Dim str_Consulta As String = "select * from impuesto"
-        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conn)
+        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conex)
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
@@ -135,7 +135,7 @@ Partial Public Class frm_Principal
     Public Sub CargarComboMarcas(ByVal comboBox As ComboBox)
 
         Dim str_Consulta As String = "select * from impuesto"
-        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conn)
+        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conex)
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
@@ -150,7 +150,7 @@ Partial Public Class frm_Principal
     Private Sub llenar_combo_producto(ByVal comboBox As ComboBox)
 
         Dim str_Consulta As String = "select * from grupo_producto"
-        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conn)
+        Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conex)
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 

@@ -15,7 +15,7 @@ Partial Class frm_Principal
         Dim Alto_form As Double = Me.Height
         Me.Width = Inicio_ANCHO
         Me.Height = Inicio_ALTO
-        CambiarTamaño(Me, Inicio_ANCHO, Inicio_ALTO, Ancho_form, Alto_form, gl_RestaurarResolucion)
+        redimension.CambiarTamaño(Me, Inicio_ANCHO, Inicio_ALTO, Ancho_form, Alto_form, gl_RestaurarResolucion)
 
         ' These are re-read after CambiarTamaño so the next resize starts from the size the form
         ' actually ends with.
@@ -32,7 +32,7 @@ Partial Class frm_Principal
             Dim Alto_form As Double = Me.Height
             Me.Width = Inicio_ANCHO
             Me.Height = Inicio_ALTO
-            CambiarTamaño(Me, Inicio_ANCHO, Inicio_ALTO, Ancho_form, Alto_form, gl_RestaurarResolucion)
+            redimension.CambiarTamaño(Me, Inicio_ANCHO, Inicio_ALTO, Ancho_form, Alto_form, gl_RestaurarResolucion)
 
             Inicio_ANCHO = Me.Width
             Inicio_ALTO = Me.Height
@@ -40,7 +40,7 @@ Partial Class frm_Principal
     End Sub
 
     Private Sub Principal_Load_1(sender As Object, e As EventArgs)
-        ReducirResolucion(Me)
+        redimension.ReducirResolucion(Me)
     End Sub
 
     Private Sub cmd_restaurar_Click(sender As Object, e As EventArgs)
@@ -56,8 +56,8 @@ Partial Class frm_Principal
     Private Sub Button1_Click(sender As Object, e As EventArgs)
         ' The index is advanced first, so the form gets the next theme rather than repainting the
         ' current one.
-        Call objColorear.AumentarIndicecol()
-        Call objColorear.ColorearFormulario(Me)
+        Call coloreador.AumentarIndicecol()
+        Call coloreador.ColorearFormulario(Me)
     End Sub
 
 End Class

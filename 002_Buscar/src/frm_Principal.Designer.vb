@@ -25,6 +25,342 @@ Partial Class frm_Principal
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer
 
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'The plainest working layout of the declared controls: header, one filter panel at a time
+    '(ConfigurarPaneles stacks them at frClientes' place), buttons, results grid, on-screen keyboard.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.fr_cabecera = New Panel() : Me.fr_cabecera.Name = "fr_cabecera"
+        Me.lblTitulo = New Label() : Me.lblTitulo.Name = "lblTitulo"
+        Me.frHijo = New Panel() : Me.frHijo.Name = "frHijo"
+        Me.fr_botones = New Panel() : Me.fr_botones.Name = "fr_botones"
+        Me.ImagenTitulo = New Button() : Me.ImagenTitulo.Name = "ImagenTitulo"
+        Me.cmd_Salir = New Button() : Me.cmd_Salir.Name = "cmd_Salir"
+        Me.frClientes = New Panel() : Me.frClientes.Name = "frClientes"
+        Me.Label2 = New Label() : Me.Label2.Name = "Label2"
+        Me.txtNombre = New TextBox() : Me.txtNombre.Name = "txtNombre"
+        Me.Label1 = New Label() : Me.Label1.Name = "Label1"
+        Me.bt_letra44 = New Button() : Me.bt_letra44.Name = "bt_letra44"
+        Me.bt_letra51 = New Button() : Me.bt_letra51.Name = "bt_letra51"
+        Me.bt_letra50 = New Button() : Me.bt_letra50.Name = "bt_letra50"
+        Me.bt_letra49 = New Button() : Me.bt_letra49.Name = "bt_letra49"
+        Me.bt_letra54 = New Button() : Me.bt_letra54.Name = "bt_letra54"
+        Me.bt_letra53 = New Button() : Me.bt_letra53.Name = "bt_letra53"
+        Me.bt_letra52 = New Button() : Me.bt_letra52.Name = "bt_letra52"
+        Me.bt_letra48 = New Button() : Me.bt_letra48.Name = "bt_letra48"
+        Me.bt_letra57 = New Button() : Me.bt_letra57.Name = "bt_letra57"
+        Me.bt_letra56 = New Button() : Me.bt_letra56.Name = "bt_letra56"
+        Me.bt_letra55 = New Button() : Me.bt_letra55.Name = "bt_letra55"
+        Me.bt_letra13 = New Button() : Me.bt_letra13.Name = "bt_letra13"
+        Me.bt_letra8 = New Button() : Me.bt_letra8.Name = "bt_letra8"
+        Me.bt_letra32 = New Button() : Me.bt_letra32.Name = "bt_letra32"
+        Me.bt_letra77 = New Button() : Me.bt_letra77.Name = "bt_letra77"
+        Me.bt_letra78 = New Button() : Me.bt_letra78.Name = "bt_letra78"
+        Me.bt_letra66 = New Button() : Me.bt_letra66.Name = "bt_letra66"
+        Me.bt_letra86 = New Button() : Me.bt_letra86.Name = "bt_letra86"
+        Me.bt_letra67 = New Button() : Me.bt_letra67.Name = "bt_letra67"
+        Me.bt_letra88 = New Button() : Me.bt_letra88.Name = "bt_letra88"
+        Me.bt_letra90 = New Button() : Me.bt_letra90.Name = "bt_letra90"
+        Me.bt_letra209 = New Button() : Me.bt_letra209.Name = "bt_letra209"
+        Me.bt_letra76 = New Button() : Me.bt_letra76.Name = "bt_letra76"
+        Me.bt_letra75 = New Button() : Me.bt_letra75.Name = "bt_letra75"
+        Me.bt_letra74 = New Button() : Me.bt_letra74.Name = "bt_letra74"
+        Me.bt_letra72 = New Button() : Me.bt_letra72.Name = "bt_letra72"
+        Me.bt_letra71 = New Button() : Me.bt_letra71.Name = "bt_letra71"
+        Me.bt_letra70 = New Button() : Me.bt_letra70.Name = "bt_letra70"
+        Me.bt_letra68 = New Button() : Me.bt_letra68.Name = "bt_letra68"
+        Me.bt_letra83 = New Button() : Me.bt_letra83.Name = "bt_letra83"
+        Me.bt_letra65 = New Button() : Me.bt_letra65.Name = "bt_letra65"
+        Me.bt_letra80 = New Button() : Me.bt_letra80.Name = "bt_letra80"
+        Me.bt_letra79 = New Button() : Me.bt_letra79.Name = "bt_letra79"
+        Me.bt_letra73 = New Button() : Me.bt_letra73.Name = "bt_letra73"
+        Me.bt_letra85 = New Button() : Me.bt_letra85.Name = "bt_letra85"
+        Me.bt_letra89 = New Button() : Me.bt_letra89.Name = "bt_letra89"
+        Me.bt_letra84 = New Button() : Me.bt_letra84.Name = "bt_letra84"
+        Me.bt_letra82 = New Button() : Me.bt_letra82.Name = "bt_letra82"
+        Me.bt_letra69 = New Button() : Me.bt_letra69.Name = "bt_letra69"
+        Me.bt_letra87 = New Button() : Me.bt_letra87.Name = "bt_letra87"
+        Me.bt_letra81 = New Button() : Me.bt_letra81.Name = "bt_letra81"
+        Me.Panel2 = New Panel() : Me.Panel2.Name = "Panel2"
+        Me.grid_resultado = New DataGridView() : Me.grid_resultado.Name = "grid_resultado"
+        Me.Label11 = New Label() : Me.Label11.Name = "Label11"
+        Me.cmdLimpiar = New Button() : Me.cmdLimpiar.Name = "cmdLimpiar"
+        Me.cmdBuscar = New Button() : Me.cmdBuscar.Name = "cmdBuscar"
+        Me.fechaHasta = New DateTimePicker() : Me.fechaHasta.Name = "fechaHasta"
+        Me.Label10 = New Label() : Me.Label10.Name = "Label10"
+        Me.fechaDesde = New DateTimePicker() : Me.fechaDesde.Name = "fechaDesde"
+        Me.Label9 = New Label() : Me.Label9.Name = "Label9"
+        Me.txtDNI = New TextBox() : Me.txtDNI.Name = "txtDNI"
+        Me.Label8 = New Label() : Me.Label8.Name = "Label8"
+        Me.txtEmail = New TextBox() : Me.txtEmail.Name = "txtEmail"
+        Me.Label7 = New Label() : Me.Label7.Name = "Label7"
+        Me.txtCodigo = New TextBox() : Me.txtCodigo.Name = "txtCodigo"
+        Me.Label6 = New Label() : Me.Label6.Name = "Label6"
+        Me.txtMovil = New TextBox() : Me.txtMovil.Name = "txtMovil"
+        Me.Label5 = New Label() : Me.Label5.Name = "Label5"
+        Me.txtTelefono = New TextBox() : Me.txtTelefono.Name = "txtTelefono"
+        Me.Label4 = New Label() : Me.Label4.Name = "Label4"
+        Me.txtApellidos = New TextBox() : Me.txtApellidos.Name = "txtApellidos"
+        Me.Label3 = New Label() : Me.Label3.Name = "Label3"
+        Me.Label12 = New Label() : Me.Label12.Name = "Label12"
+        Me.frEmpleados = New Panel() : Me.frEmpleados.Name = "frEmpleados"
+        Me.txtDNIEmp = New TextBox() : Me.txtDNIEmp.Name = "txtDNIEmp"
+        Me.Label15 = New Label() : Me.Label15.Name = "Label15"
+        Me.txtCodEmp = New TextBox() : Me.txtCodEmp.Name = "txtCodEmp"
+        Me.Label17 = New Label() : Me.Label17.Name = "Label17"
+        Me.txtMovilEmp = New TextBox() : Me.txtMovilEmp.Name = "txtMovilEmp"
+        Me.Label18 = New Label() : Me.Label18.Name = "Label18"
+        Me.txtTlfEmp = New TextBox() : Me.txtTlfEmp.Name = "txtTlfEmp"
+        Me.Label19 = New Label() : Me.Label19.Name = "Label19"
+        Me.txtApeEmp = New TextBox() : Me.txtApeEmp.Name = "txtApeEmp"
+        Me.Label20 = New Label() : Me.Label20.Name = "Label20"
+        Me.Label21 = New Label() : Me.Label21.Name = "Label21"
+        Me.txtNomEmp = New TextBox() : Me.txtNomEmp.Name = "txtNomEmp"
+        Me.Label22 = New Label() : Me.Label22.Name = "Label22"
+        Me.frServicios = New Panel() : Me.frServicios.Name = "frServicios"
+        Me.txtSecServ = New ComboBox() : Me.txtSecServ.Name = "txtSecServ"
+        Me.txtCodServ = New TextBox() : Me.txtCodServ.Name = "txtCodServ"
+        Me.Label14 = New Label() : Me.Label14.Name = "Label14"
+        Me.Label29 = New Label() : Me.Label29.Name = "Label29"
+        Me.Label30 = New Label() : Me.Label30.Name = "Label30"
+        Me.Label31 = New Label() : Me.Label31.Name = "Label31"
+        Me.txtNomServ = New TextBox() : Me.txtNomServ.Name = "txtNomServ"
+        Me.Label32 = New Label() : Me.Label32.Name = "Label32"
+        Me.frProductos = New Panel() : Me.frProductos.Name = "frProductos"
+        Me.txtSecProd = New ComboBox() : Me.txtSecProd.Name = "txtSecProd"
+        Me.txtCodBarrasProd = New TextBox() : Me.txtCodBarrasProd.Name = "txtCodBarrasProd"
+        Me.Label23 = New Label() : Me.Label23.Name = "Label23"
+        Me.txtcodProd = New TextBox() : Me.txtcodProd.Name = "txtcodProd"
+        Me.Label24 = New Label() : Me.Label24.Name = "Label24"
+        Me.Label25 = New Label() : Me.Label25.Name = "Label25"
+        Me.Label26 = New Label() : Me.Label26.Name = "Label26"
+        Me.Label27 = New Label() : Me.Label27.Name = "Label27"
+        Me.txtNomProd = New TextBox() : Me.txtNomProd.Name = "txtNomProd"
+        Me.Label28 = New Label() : Me.Label28.Name = "Label28"
+        Me.frProveedores = New Panel() : Me.frProveedores.Name = "frProveedores"
+        Me.txtNIFProv = New TextBox() : Me.txtNIFProv.Name = "txtNIFProv"
+        Me.Label34 = New Label() : Me.Label34.Name = "Label34"
+        Me.txtCodProv = New TextBox() : Me.txtCodProv.Name = "txtCodProv"
+        Me.Label36 = New Label() : Me.Label36.Name = "Label36"
+        Me.txtContactoProv = New TextBox() : Me.txtContactoProv.Name = "txtContactoProv"
+        Me.Label37 = New Label() : Me.Label37.Name = "Label37"
+        Me.txtTlfProv = New TextBox() : Me.txtTlfProv.Name = "txtTlfProv"
+        Me.Label38 = New Label() : Me.Label38.Name = "Label38"
+        Me.Label40 = New Label() : Me.Label40.Name = "Label40"
+        Me.txtNomProv = New TextBox() : Me.txtNomProv.Name = "txtNomProv"
+        Me.Label41 = New Label() : Me.Label41.Name = "Label41"
+        Me.txtPrecioProd = New TextBox() : Me.txtPrecioProd.Name = "txtPrecioProd"
+        Me.txtPrecioServ = New TextBox() : Me.txtPrecioServ.Name = "txtPrecioServ"
+        Me.txtProvProd = New ComboBox() : Me.txtProvProd.Name = "txtProvProd"
+        Me.Label16 = New Label() : Me.Label16.Name = "Label16"
+        Me.frPackServicios = New Panel() : Me.frPackServicios.Name = "frPackServicios"
+        Me.txtPrecioPackS = New TextBox() : Me.txtPrecioPackS.Name = "txtPrecioPackS"
+        Me.cbSeccionPackS = New ComboBox() : Me.cbSeccionPackS.Name = "cbSeccionPackS"
+        Me.txtCodigoPackS = New TextBox() : Me.txtCodigoPackS.Name = "txtCodigoPackS"
+        Me.Label13 = New Label() : Me.Label13.Name = "Label13"
+        Me.Label33 = New Label() : Me.Label33.Name = "Label33"
+        Me.Label35 = New Label() : Me.Label35.Name = "Label35"
+        Me.Label39 = New Label() : Me.Label39.Name = "Label39"
+        Me.txtNomPackS = New TextBox() : Me.txtNomPackS.Name = "txtNomPackS"
+        Me.Label42 = New Label() : Me.Label42.Name = "Label42"
+        Me.frPackSPA = New Panel() : Me.frPackSPA.Name = "frPackSPA"
+        Me.txtPrecioSPA = New TextBox() : Me.txtPrecioSPA.Name = "txtPrecioSPA"
+        Me.cbSeccionSPA = New ComboBox() : Me.cbSeccionSPA.Name = "cbSeccionSPA"
+        Me.txtCodSpa = New TextBox() : Me.txtCodSpa.Name = "txtCodSpa"
+        Me.Label43 = New Label() : Me.Label43.Name = "Label43"
+        Me.Label44 = New Label() : Me.Label44.Name = "Label44"
+        Me.Label45 = New Label() : Me.Label45.Name = "Label45"
+        Me.Label46 = New Label() : Me.Label46.Name = "Label46"
+        Me.txtNomSPA = New TextBox() : Me.txtNomSPA.Name = "txtNomSPA"
+        Me.Label47 = New Label() : Me.Label47.Name = "Label47"
+        Me.frMarca = New Panel() : Me.frMarca.Name = "frMarca"
+        Me.txtCodMarca = New TextBox() : Me.txtCodMarca.Name = "txtCodMarca"
+        Me.Label49 = New Label() : Me.Label49.Name = "Label49"
+        Me.Label52 = New Label() : Me.Label52.Name = "Label52"
+        Me.txtNomMarca = New TextBox() : Me.txtNomMarca.Name = "txtNomMarca"
+        Me.Label53 = New Label() : Me.Label53.Name = "Label53"
+        Me.frTallas = New Panel() : Me.frTallas.Name = "frTallas"
+        Me.txtDescCortaTalla = New TextBox() : Me.txtDescCortaTalla.Name = "txtDescCortaTalla"
+        Me.Label48 = New Label() : Me.Label48.Name = "Label48"
+        Me.Label50 = New Label() : Me.Label50.Name = "Label50"
+        Me.txtNombreTalla = New TextBox() : Me.txtNombreTalla.Name = "txtNombreTalla"
+        Me.Label51 = New Label() : Me.Label51.Name = "Label51"
+        Me.frColoresTextil = New Panel() : Me.frColoresTextil.Name = "frColoresTextil"
+        Me.Label55 = New Label() : Me.Label55.Name = "Label55"
+        Me.txtColoresTextil = New TextBox() : Me.txtColoresTextil.Name = "txtColoresTextil"
+        Me.Label56 = New Label() : Me.Label56.Name = "Label56"
+        Me.frArreglos = New Panel() : Me.frArreglos.Name = "frArreglos"
+        Me.txtPrecioArreglo = New TextBox() : Me.txtPrecioArreglo.Name = "txtPrecioArreglo"
+        Me.txtcodArreglo = New TextBox() : Me.txtcodArreglo.Name = "txtcodArreglo"
+        Me.Label54 = New Label() : Me.Label54.Name = "Label54"
+        Me.Label57 = New Label() : Me.Label57.Name = "Label57"
+        Me.Label59 = New Label() : Me.Label59.Name = "Label59"
+        Me.txtNomArreglo = New TextBox() : Me.txtNomArreglo.Name = "txtNomArreglo"
+        Me.Label60 = New Label() : Me.Label60.Name = "Label60"
+        Me.frSecciones = New Panel() : Me.frSecciones.Name = "frSecciones"
+        Me.Label58 = New Label() : Me.Label58.Name = "Label58"
+        Me.txtNomSeccion = New TextBox() : Me.txtNomSeccion.Name = "txtNomSeccion"
+        Me.Label61 = New Label() : Me.Label61.Name = "Label61"
+        Me.frFormaPago = New Panel() : Me.frFormaPago.Name = "frFormaPago"
+        Me.Label62 = New Label() : Me.Label62.Name = "Label62"
+        Me.txtNomFormaPago = New TextBox() : Me.txtNomFormaPago.Name = "txtNomFormaPago"
+        Me.Label63 = New Label() : Me.Label63.Name = "Label63"
+        Me.frTemporadas = New Panel() : Me.frTemporadas.Name = "frTemporadas"
+        Me.Label64 = New Label() : Me.Label64.Name = "Label64"
+        Me.txtNomTemporada = New TextBox() : Me.txtNomTemporada.Name = "txtNomTemporada"
+        Me.Label65 = New Label() : Me.Label65.Name = "Label65"
+        Me.frAutor = New Panel() : Me.frAutor.Name = "frAutor"
+        Me.txtApeAutor = New TextBox() : Me.txtApeAutor.Name = "txtApeAutor"
+        Me.Label68 = New Label() : Me.Label68.Name = "Label68"
+        Me.Label66 = New Label() : Me.Label66.Name = "Label66"
+        Me.txtNomAutor = New TextBox() : Me.txtNomAutor.Name = "txtNomAutor"
+        Me.Label67 = New Label() : Me.Label67.Name = "Label67"
+        Me.frLenguas = New Panel() : Me.frLenguas.Name = "frLenguas"
+        Me.Label76 = New Label() : Me.Label76.Name = "Label76"
+        Me.txtNomLengua = New TextBox() : Me.txtNomLengua.Name = "txtNomLengua"
+        Me.Label77 = New Label() : Me.Label77.Name = "Label77"
+        Me.frGeneros = New Panel() : Me.frGeneros.Name = "frGeneros"
+        Me.Label74 = New Label() : Me.Label74.Name = "Label74"
+        Me.txtNomGenero = New TextBox() : Me.txtNomGenero.Name = "txtNomGenero"
+        Me.Label75 = New Label() : Me.Label75.Name = "Label75"
+        Me.frEditoriales = New Panel() : Me.frEditoriales.Name = "frEditoriales"
+        Me.Label69 = New Label() : Me.Label69.Name = "Label69"
+        Me.txtNomEditorial = New TextBox() : Me.txtNomEditorial.Name = "txtNomEditorial"
+        Me.Label70 = New Label() : Me.Label70.Name = "Label70"
+        Me.txtIsbn = New TextBox() : Me.txtIsbn.Name = "txtIsbn"
+        Me.lblIsbn = New Label() : Me.lblIsbn.Name = "lblIsbn"
+        Me.frRazas = New Panel() : Me.frRazas.Name = "frRazas"
+        Me.Label71 = New Label() : Me.Label71.Name = "Label71"
+        Me.txtNomRaza = New TextBox() : Me.txtNomRaza.Name = "txtNomRaza"
+        Me.Label72 = New Label() : Me.Label72.Name = "Label72"
+        Me.cmdNuevoCliente = New Button() : Me.cmdNuevoCliente.Name = "cmdNuevoCliente"
+        Me.txtTipoImpuestoProd = New ComboBox() : Me.txtTipoImpuestoProd.Name = "txtTipoImpuestoProd"
+        Me.Label73 = New Label() : Me.Label73.Name = "Label73"
+        Me.cbMarca = New ComboBox() : Me.cbMarca.Name = "cbMarca"
+        Me.lblMArca = New Label() : Me.lblMArca.Name = "lblMArca"
+        Me.SuspendLayout()
+        '
+        'fr_cabecera
+        '
+        Me.fr_cabecera.BackColor = System.Drawing.SystemColors.ControlText
+        Me.fr_cabecera.Dock = DockStyle.Top
+        Me.fr_cabecera.Height = 50
+        Me.fr_cabecera.Controls.AddRange(New Control() {Me.ImagenTitulo, Me.lblTitulo})
+        Me.ImagenTitulo.SetBounds(5, 5, 40, 40)
+        Me.ImagenTitulo.BackColor = Color.WhiteSmoke
+        Me.lblTitulo.SetBounds(55, 12, 600, 28)
+        Me.lblTitulo.ForeColor = Color.WhiteSmoke
+        Me.lblTitulo.Font = New Font("Microsoft Sans Serif", 14.0!, FontStyle.Bold)
+        Me.lblTitulo.Text = "Buscar"
+        '
+        'frHijo
+        '
+        Me.frHijo.BackColor = Color.FromArgb(64, 64, 64)
+        Me.frHijo.Dock = DockStyle.Fill
+        Me.frHijo.Controls.AddRange(New Control() {Me.frClientes, Me.frEmpleados, Me.frServicios, Me.frProductos, Me.frProveedores,
+            Me.frPackServicios, Me.frPackSPA, Me.frMarca, Me.frTallas, Me.frColoresTextil, Me.frArreglos, Me.frSecciones,
+            Me.frFormaPago, Me.frTemporadas, Me.frAutor, Me.frLenguas, Me.frGeneros, Me.frEditoriales, Me.frRazas,
+            Me.fr_botones, Me.grid_resultado, Me.Label11, Me.Panel2})
+        Panel_Filtro(Me.frClientes, Me.Label1, "Clientes", Me.Label2, "Nombre", Me.txtNombre, Me.Label3, "Apellidos", Me.txtApellidos,
+            Me.Label4, "Teléfono", Me.txtTelefono, Me.Label5, "Móvil", Me.txtMovil, Me.Label6, "Código postal", Me.txtCodigo,
+            Me.Label7, "Email", Me.txtEmail, Me.Label8, "DNI", Me.txtDNI, Me.Label9, "Nacimiento desde", Me.fechaDesde,
+            Me.Label10, "Nacimiento hasta", Me.fechaHasta, Me.Label12, "", Nothing)
+        Panel_Filtro(Me.frEmpleados, Me.Label21, "Empleados", Me.Label22, "Nombre", Me.txtNomEmp, Me.Label20, "Apellidos", Me.txtApeEmp,
+            Me.Label19, "Teléfono", Me.txtTlfEmp, Me.Label18, "Móvil", Me.txtMovilEmp, Me.Label17, "Código", Me.txtCodEmp,
+            Me.Label15, "DNI", Me.txtDNIEmp)
+        Panel_Filtro(Me.frServicios, Me.Label31, "Servicios", Me.Label32, "Nombre", Me.txtNomServ, Me.Label14, "Código", Me.txtCodServ,
+            Me.Label30, "Precio", Me.txtPrecioServ, Me.Label29, "Sección", Me.txtSecServ)
+        Panel_Filtro(Me.frProductos, Me.Label27, "Productos", Me.Label28, "Nombre", Me.txtNomProd, Me.Label24, "Código", Me.txtcodProd,
+            Me.Label23, "Código de barras", Me.txtCodBarrasProd, Me.Label25, "Precio", Me.txtPrecioProd, Me.Label26, "Sección", Me.txtSecProd,
+            Me.Label16, "Proveedor", Me.txtProvProd, Me.Label73, "Impuesto", Me.txtTipoImpuestoProd, Me.lblIsbn, "ISBN", Me.txtIsbn,
+            Me.lblMArca, "Marca", Me.cbMarca)
+        Me.lblIsbn.Visible = False : Me.txtIsbn.Visible = False : Me.lblMArca.Visible = False : Me.cbMarca.Visible = False
+        Panel_Filtro(Me.frProveedores, Me.Label40, "Proveedores", Me.Label41, "Nombre", Me.txtNomProv, Me.Label37, "Contacto", Me.txtContactoProv,
+            Me.Label38, "Teléfono", Me.txtTlfProv, Me.Label36, "Código", Me.txtCodProv, Me.Label34, "NIF", Me.txtNIFProv)
+        Panel_Filtro(Me.frPackServicios, Me.Label39, "Packs de servicios", Me.Label42, "Nombre", Me.txtNomPackS, Me.Label13, "Código", Me.txtCodigoPackS,
+            Me.Label33, "Precio", Me.txtPrecioPackS, Me.Label35, "Sección", Me.cbSeccionPackS)
+        Panel_Filtro(Me.frPackSPA, Me.Label46, "Packs SPA", Me.Label47, "Nombre", Me.txtNomSPA, Me.Label43, "Código", Me.txtCodSpa,
+            Me.Label44, "Precio", Me.txtPrecioSPA, Me.Label45, "Sección", Me.cbSeccionSPA)
+        Panel_Filtro(Me.frMarca, Me.Label52, "Marcas", Me.Label53, "Nombre", Me.txtNomMarca, Me.Label49, "Código", Me.txtCodMarca)
+        Panel_Filtro(Me.frTallas, Me.Label50, "Tallas", Me.Label51, "Nombre", Me.txtNombreTalla, Me.Label48, "Descripción corta", Me.txtDescCortaTalla)
+        Panel_Filtro(Me.frColoresTextil, Me.Label55, "Colores", Me.Label56, "Color", Me.txtColoresTextil)
+        Panel_Filtro(Me.frArreglos, Me.Label59, "Arreglos", Me.Label60, "Nombre", Me.txtNomArreglo, Me.Label54, "Código", Me.txtcodArreglo,
+            Me.Label57, "Precio", Me.txtPrecioArreglo)
+        Panel_Filtro(Me.frSecciones, Me.Label58, "Secciones", Me.Label61, "Nombre", Me.txtNomSeccion)
+        Panel_Filtro(Me.frFormaPago, Me.Label62, "Formas de pago", Me.Label63, "Nombre", Me.txtNomFormaPago)
+        Panel_Filtro(Me.frTemporadas, Me.Label64, "Temporadas", Me.Label65, "Nombre", Me.txtNomTemporada)
+        Panel_Filtro(Me.frAutor, Me.Label66, "Autores", Me.Label67, "Nombre", Me.txtNomAutor, Me.Label68, "Apellidos", Me.txtApeAutor)
+        Panel_Filtro(Me.frLenguas, Me.Label76, "Lenguas", Me.Label77, "Nombre", Me.txtNomLengua)
+        Panel_Filtro(Me.frGeneros, Me.Label74, "Géneros", Me.Label75, "Nombre", Me.txtNomGenero)
+        Panel_Filtro(Me.frEditoriales, Me.Label69, "Editoriales", Me.Label70, "Nombre", Me.txtNomEditorial)
+        Panel_Filtro(Me.frRazas, Me.Label71, "Razas", Me.Label72, "Nombre", Me.txtNomRaza)
+        '
+        'fr_botones
+        '
+        Me.fr_botones.SetBounds(10, 345, 470, 50)
+        Me.fr_botones.Controls.AddRange(New Control() {Me.cmdBuscar, Me.cmdLimpiar, Me.cmdNuevoCliente, Me.cmd_Salir})
+        Me.cmdBuscar.SetBounds(0, 5, 110, 40) : Me.cmdBuscar.Text = "Buscar"
+        Me.cmdLimpiar.SetBounds(118, 5, 110, 40) : Me.cmdLimpiar.Text = "Limpiar"
+        Me.cmdNuevoCliente.SetBounds(236, 5, 110, 40) : Me.cmdNuevoCliente.Text = "Nuevo"
+        Me.cmd_Salir.SetBounds(354, 5, 110, 40) : Me.cmd_Salir.Text = "Salir"
+        For Each b As Button In Me.fr_botones.Controls
+            b.BackColor = Color.White
+        Next
+        '
+        'grid_resultado
+        '
+        Me.grid_resultado.SetBounds(490, 10, 520, 400)
+        Me.grid_resultado.AllowUserToAddRows = False
+        Me.grid_resultado.AllowUserToDeleteRows = False
+        Me.grid_resultado.ReadOnly = True
+        Me.grid_resultado.RowHeadersVisible = False
+        Me.grid_resultado.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        Me.grid_resultado.BackgroundColor = Color.White
+        Me.Label11.SetBounds(490, 415, 520, 25)
+        Me.Label11.ForeColor = Color.WhiteSmoke
+        '
+        'Panel2: on-screen keyboard; each key's name ends with the character code it types
+        '
+        Me.Panel2.SetBounds(10, 445, 1000, 220)
+        Dim filas()() As Button = {
+            New Button() {Me.bt_letra49, Me.bt_letra50, Me.bt_letra51, Me.bt_letra52, Me.bt_letra53, Me.bt_letra54, Me.bt_letra55, Me.bt_letra56, Me.bt_letra57, Me.bt_letra48, Me.bt_letra8},
+            New Button() {Me.bt_letra81, Me.bt_letra87, Me.bt_letra69, Me.bt_letra82, Me.bt_letra84, Me.bt_letra89, Me.bt_letra85, Me.bt_letra73, Me.bt_letra79, Me.bt_letra80, Me.bt_letra13},
+            New Button() {Me.bt_letra65, Me.bt_letra83, Me.bt_letra68, Me.bt_letra70, Me.bt_letra71, Me.bt_letra72, Me.bt_letra74, Me.bt_letra75, Me.bt_letra76, Me.bt_letra209},
+            New Button() {Me.bt_letra90, Me.bt_letra88, Me.bt_letra67, Me.bt_letra86, Me.bt_letra66, Me.bt_letra78, Me.bt_letra77, Me.bt_letra44, Me.bt_letra32}}
+        For f As Integer = 0 To filas.Length - 1
+            For c As Integer = 0 To filas(f).Length - 1
+                Dim tecla As Button = filas(f)(c)
+                Dim codigo As Integer = CInt(tecla.Name.Substring(8))
+                tecla.SetBounds(5 + c * 80 + f * 20, 5 + f * 52, If(codigo < 33, 150, 75), 48)
+                tecla.Text = If(codigo = 8, "Borrar", If(codigo = 13, "Intro", If(codigo = 32, "Espacio", ChrW(codigo).ToString)))
+                tecla.BackColor = Color.White
+                tecla.TabStop = False
+                Me.Panel2.Controls.Add(tecla)
+            Next
+        Next
+        '
+        'frm_Principal
+        '
+        Me.AutoScaleMode = AutoScaleMode.Font
+        Me.ClientSize = New Size(1024, 720)
+        Me.Controls.Add(Me.frHijo)
+        Me.Controls.Add(Me.fr_cabecera)
+        Me.Name = "frm_Principal"
+        Me.StartPosition = FormStartPosition.CenterScreen
+        Me.Text = "Buscar"
+        Me.ResumeLayout(False)
+    End Sub
+
     Friend WithEvents fr_cabecera As Panel
     Friend WithEvents lblTitulo As Label
     Friend WithEvents frHijo As Panel

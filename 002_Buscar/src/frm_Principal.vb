@@ -14,7 +14,7 @@ Partial Public Class frm_Principal
 
     Public ReadOnly Property MyResultado As String
         Get
-            MyResultado = _resultado
+            MyResultado = codigo_longitud
         End Get
     End Property
 

@@ -6,13 +6,13 @@ Imports System.Data.OleDb
 Public Class Generos
     Public Function Recuperar(con As OleDbConnection) As String
         ' This empty default is what the caller gets whenever the dialog ends other than with
-        ' Guardar, so an empty result means cancelled or nothing picked.
+        ' OK, so an empty result means cancelled or nothing picked.
         Recuperar = ""
-        ' The table name must match a Case in frm_Principal.MiEstilo exactly. A name with no
-        ' match still loads, but gets only the global grid style.
+        ' The table name must match a Case in frm_Principal.lanzarGreaterStatusOK_KO exactly. A name with no
+        ' match opens with an empty list.
         Dim frm As frm_Principal = New frm_Principal(con, "Generos")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 ' A form shown with ShowDialog is not disposed when it closes, so its grid
                 ' selection can still be read here.
                 Recuperar = frm.MyResultado
@@ -24,7 +24,7 @@ Public Class Lenguas
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Lenguas")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -34,7 +34,7 @@ Public Class Marcas
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Marcas")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -43,10 +43,10 @@ Public Class PackServicios
     Public Function Recuperar(con As OleDbConnection) As String
         Recuperar = ""
         ' The table name is the plural "PacksServicios", not the class name. It must stay in
-        ' step with the Case in MiEstilo.
+        ' step with the Case in lanzarGreaterStatusOK_KO.
         Dim frm As frm_Principal = New frm_Principal(con, "PacksServicios")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -55,10 +55,10 @@ Public Class PackSpa
     Public Function Recuperar(con As OleDbConnection) As String
         Recuperar = ""
         ' Likewise "PacksSPA" must keep the same spelling and capitals as its Case in
-        ' MiEstilo.
+        ' lanzarGreaterStatusOK_KO.
         Dim frm As frm_Principal = New frm_Principal(con, "PacksSPA")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -68,7 +68,7 @@ Public Class Productos
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Productos")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -78,7 +78,7 @@ Public Class Proveedores
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Proveedores")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -88,7 +88,7 @@ Public Class Razas
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Razas")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -98,7 +98,7 @@ Public Class Secciones
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Secciones")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -108,7 +108,7 @@ Public Class Servicios
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Servicios")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -118,7 +118,7 @@ Public Class Tallas
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Tallas")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -128,7 +128,7 @@ Public Class Talleres
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Talleres")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
@@ -138,7 +138,7 @@ Public Class Temporadas
         Recuperar = ""
         Dim frm As frm_Principal = New frm_Principal(con, "Temporadas")
         Select Case frm.ShowDialog()
-            Case FormReturn.Guardar
+            Case DialogResult.OK
                 Recuperar = frm.MyResultado
         End Select
     End Function
