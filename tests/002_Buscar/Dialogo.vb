@@ -5,6 +5,11 @@ Imports System.Reflection
 Public Module Dialogo
 
     Public Function Conexion() As OleDbConnection
+        ' The workstation the program runs on (disk and processor ids), read from StartupPath\Equipo.mdb.
+        Using equipo As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Equipo.mdb")
+            equipo.Open()
+            If CInt(Valor(equipo, "SELECT COUNT(*) FROM Equipo")) = 0 Then Ejecutar(equipo, "INSERT INTO Equipo (ENTORNO, PROCESADOR) VALUES ('1', '1')")
+        End Using
         Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "prueba_" & Guid.NewGuid.ToString("N") & ".mdb")
         Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta)
         con.Open()
