@@ -48,9 +48,10 @@ Partial Public Class frm_Principal
     Private Const _P145 As String = " AND Nombre LIKE '%"
     Private Const _P150 As String = " AND Apellidos LIKE '%"
 
-    ' Columns of the chosen row that grid_resultado_CellDoubleClick joins into the result.
-    Private B6_cod_postal As String = "Codigo"
-    Private B7_cod As String = "Nombre"
+    ' Columns of the chosen row that grid_resultado_CellDoubleClick joins into the result (customers: postal
+    ' code and code; ConfigurarBase sets those of the other kinds).
+    Private B6_cod_postal As String = "CodPostal"
+    Private B7_cod As String = "Codigo"
 
     Private myConjuntoDatos As DataTable
     Private Inicio_ANCHO As Double
@@ -67,12 +68,12 @@ Partial Public Class frm_Principal
         nombreBDBuscar = que_busca
         Select Case que_busca
             Case "Clientes"
-                Tabla = "SCTRCLTE" : APartador = "Clientes" : B6_cod_postal = "Codigo" : B7_cod = "Cliente"
+                Tabla = "SCTRCLTE" : APartador = "Clientes"
             Case "Empleados"
-                Tabla = "SCTREMPLDOS" : APartador = "Empleado" : B6_cod_postal = "cod_empleado" : B7_cod = "apellidos"
+                Tabla = "SCTREMPLDOS" : APartador = "Empleado" : B6_cod_postal = "Codigo" : B7_cod = "apellidos"
                 nombreBDBuscar = "Empresas"
             Case "Proveedores"
-                Tabla = "SCTRPRVDRS" : APartador = "Proveedor"
+                Tabla = "SCTRPRVDRS" : APartador = "Proveedor" : B6_cod_postal = "Codigo" : B7_cod = "Nombre"
             Case "Productos"
                 Tabla = "SCTRPRDCTS" : APartador = "Producto" : B6_cod_postal = "prod_codigo" : B7_cod = "prod_nombre"
             Case "ProductosTextilGenerico", "ProductosTextil_TallaColor"
