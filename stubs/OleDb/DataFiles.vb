@@ -71,22 +71,40 @@ Namespace System.Data.OleDb
         Friend Sub EnsureCreated(file As String)
             If IO.File.Exists(file) Then Return
             Directory.CreateDirectory(Path.GetDirectoryName(file))
-            SqliteConnection.CreateFile(file)
+            Dim made As String = file & ".new" ' made aside and moved in whole, so a failure leaves no half-made file
+            IO.File.Delete(made)
+            SqliteConnection.CreateFile(made)
             Dim dir As String = Path.Combine(Home, "schema")
-            If Not Directory.Exists(dir) Then Return
-            Using c As New SqliteConnection("Data Source=" & file & ";Version=3")
+            Using c As New SqliteConnection("Data Source=" & made & ";Version=3")
                 c.Open()
                 Run(c, "PRAGMA journal_mode=WAL") ' readers and a writer on other connections do not lock each other out, as in Access
-                Using t = c.BeginTransaction()
+                Dim pending As New List(Of String)
+                If Directory.Exists(dir) Then
                     For Each f In Directory.GetFiles(dir, "*.sql").OrderBy(Function(x) x)
-                        For Each stmt In Regex.Split(IO.File.ReadAllText(f), ";\s*(?:\r?\n|$)")
-                            If stmt.Trim() <> "" Then Apply(c, stmt)
-                        Next
+                        Dim text As String = Regex.Replace(IO.File.ReadAllText(f), "--[^\n]*", "")
+                        pending.AddRange(Regex.Split(text, ";\s*(?:\r?\n|$)").Where(Function(x) x.Trim() <> ""))
                     Next
-                    AddNormalizingTriggers(c)
-                    t.Commit()
-                End Using
+                End If
+                ' A statement that fails (a view over a table of a later file...) is tried again after the others.
+                Dim t = c.BeginTransaction()
+                Dim errors As New List(Of String)
+                Do
+                    Dim count As Integer = pending.Count
+                    errors.Clear()
+                    For Each stmt In pending.ToList()
+                        Try
+                            Apply(c, stmt) : pending.Remove(stmt)
+                        Catch ex As SqliteException
+                            errors.Add(ex.Message.Replace(vbLf, " ") & ": " & stmt.Trim())
+                        End Try
+                    Next
+                    If pending.Count = 0 OrElse pending.Count = count Then Exit Do
+                Loop
+                For Each e In errors : Console.Error.WriteLine("OleDb stand-in, schema: " & e) : Next
+                AddNormalizingTriggers(c)
+                t.Commit()
             End Using
+            IO.File.Move(made, file)
         End Sub
 
         Private Function Run(c As SqliteConnection, sql As String) As Integer
