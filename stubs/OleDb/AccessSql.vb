@@ -1,7 +1,8 @@
 ' Stand-in for the MS Access database engine: turns Access SQL (and the T-SQL sent through SQLNCLI11) into SQLite's,
-' only where the two differ: #date# literals, "text", &, True/False/Yes/No, TOP n, DISTINCTROW, Mod, @@IDENTITY,
-' + between texts, a text compared with a Date/Time column, the functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and
-' DELETE * FROM, UPDATE t SET t.col, ? / @name parameters, which become @p0, @p1... in order of appearance.
+' only where the two differ: #date# literals, "text", &, / (floating point), True/False/Yes/No, TOP n, DISTINCTROW,
+' Mod, @@IDENTITY, + between texts, a text compared with a Date/Time column, DELETE * FROM, UPDATE t SET t.col, the
+' functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and ? / @name parameters, which
+' become @p0, @p1... in order of appearance.
 Imports System.Text.RegularExpressions
 
 Namespace System.Data.OleDb
@@ -33,6 +34,8 @@ Namespace System.Data.OleDb
                     t(i) = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
                 ElseIf Not tsql AndAlso s = "&" Then
                     t(i) = "||"
+                ElseIf Not tsql AndAlso s = "/" Then
+                    t(i) = "* 1.0 /" ' Access divides as floating point, SQLite divides integers as integers
                 ElseIf Not tsql AndAlso (u = "TRUE" OrElse u = "YES") Then
                     t(i) = "-1"
                 ElseIf Not tsql AndAlso (u = "FALSE" OrElse u = "NO") Then
