@@ -182,6 +182,11 @@ Partial Public Class frm_Principal
         fm_boton.Visible = EmbeddedResourceReader.ReadInt32(1932) <> 0
     End Sub
 
+    Private Sub cmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptar.Click
+        guardar_datos()
+        fm_boton.Visible = False
+    End Sub
+
     Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         HideButtonPanelAndReload()
     End Sub

@@ -29,6 +29,16 @@ Partial Public Class frm_Principal
         Me.panelBanderas.MostrarLista(ListaPanelesBanderas)
     End Sub
 
+    ''' <summary>
+    ''' A flag chosen on the panel: its country is taken and its picture shown as the selected one.
+    ''' </summary>
+    Private Sub BotonSeleccionado(ByVal sender As Object, ByVal contenedor As PanelTactil.ObjetoPanel)
+        Dim pais As FormState = contenedor.Valor
+        _currentLanguage = pais.First
+        picBanderaSel.Image = contenedor.ImagenPictureBox
+        _isDirty = True
+    End Sub
+
     Public Function CrearObjetoPanel(ByVal valor As Object, ByVal tamLetra As Integer) As PanelTactil.ObjetoPanel
         Dim result As New PanelTactil.ObjetoPanel
         ' valor must hold a FormState; First becomes the label text and Second the flag file name.

@@ -50,6 +50,8 @@ Partial Public Class frm_Principal
 
     Dim _languages As Idiomas
 
+    Dim nReg As Long
+
 #End Region
 
 #Region "Declaraciones"
@@ -117,7 +119,7 @@ Partial Public Class frm_Principal
     Friend WithEvents label9 As System.Windows.Forms.Label
     Friend WithEvents panel12 As System.Windows.Forms.Panel
     Friend WithEvents panel13 As System.Windows.Forms.Panel
-    Friend WithEvents opt24H2 As System.Windows.Forms.RadioButton
+    Friend WithEvents opt24H As System.Windows.Forms.RadioButton
     Friend WithEvents opt12h2 As System.Windows.Forms.RadioButton
     Friend WithEvents label6 As System.Windows.Forms.Label
     Friend WithEvents panel14 As System.Windows.Forms.Panel
@@ -126,7 +128,7 @@ Partial Public Class frm_Principal
     Friend WithEvents label7 As System.Windows.Forms.Label
     Friend WithEvents panel10 As System.Windows.Forms.Panel
     Friend WithEvents panel11 As System.Windows.Forms.Panel
-    Friend WithEvents optNoQuitar_Punit2 As System.Windows.Forms.RadioButton
+    Friend WithEvents optNoQuitar_Punit As System.Windows.Forms.RadioButton
     Friend WithEvents optQuitar_Punit2 As System.Windows.Forms.RadioButton
     Friend WithEvents label5 As System.Windows.Forms.Label
     Friend WithEvents panel8 As System.Windows.Forms.Panel
