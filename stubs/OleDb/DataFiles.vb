@@ -67,27 +67,49 @@ Namespace System.Data.OleDb
             Return current
         End Function
 
-        ' A data file that does not exist yet is made with every part's schema (schema/*.sql beside OleDb.dll).
+        ' A data file that does not exist yet is made with every part's schema (schema/*.sql beside OleDb.dll); a file made
+        ' before a schema changed gets the tables and columns it lacks (the schema's hash is kept in PRAGMA user_version).
+        Private _statements As List(Of String)
+        Private _version As Integer
         Friend Sub EnsureCreated(file As String)
-            If IO.File.Exists(file) Then Return
+            If _statements Is Nothing Then
+                Dim dir As String = Path.Combine(Home, "schema"), all As String = ""
+                If Directory.Exists(dir) Then
+                    For Each f In Directory.GetFiles(dir, "*.sql").OrderBy(Function(x) x)
+                        all &= Regex.Replace(IO.File.ReadAllText(f), "--[^\n]*", "") & vbLf
+                    Next
+                End If
+                _statements = Regex.Split(all, ";\s*(?:\r?\n|$|(?=(?:CREATE|INSERT)\b))", RegexOptions.IgnoreCase).Where(Function(x) x.Trim() <> "").ToList()
+                _version = all.GetHashCode() Or 1
+            End If
+            If IO.File.Exists(file) Then
+                Using c As New SqliteConnection("Data Source=" & file & ";Version=3")
+                    c.Open()
+                    Using cmd = c.CreateCommand()
+                        cmd.CommandText = "PRAGMA user_version"
+                        If CInt(cmd.ExecuteScalar()) <> _version Then ApplySchema(c, existing:=True)
+                    End Using
+                End Using
+                Return
+            End If
             Directory.CreateDirectory(Path.GetDirectoryName(file))
             Dim made As String = file & ".new" ' made aside and moved in whole, so a failure leaves no half-made file
             IO.File.Delete(made)
             SqliteConnection.CreateFile(made)
-            Dim dir As String = Path.Combine(Home, "schema")
             Using c As New SqliteConnection("Data Source=" & made & ";Version=3")
                 c.Open()
                 Run(c, "PRAGMA journal_mode=WAL") ' readers and a writer on other connections do not lock each other out, as in Access
-                Dim pending As New List(Of String)
-                If Directory.Exists(dir) Then
-                    For Each f In Directory.GetFiles(dir, "*.sql").OrderBy(Function(x) x)
-                        Dim text As String = Regex.Replace(IO.File.ReadAllText(f), "--[^\n]*", "")
-                        pending.AddRange(Regex.Split(text, ";\s*(?:\r?\n|$)").Where(Function(x) x.Trim() <> ""))
-                    Next
-                End If
+                ApplySchema(c, existing:=False)
+            End Using
+            IO.File.Move(made, file)
+        End Sub
+
+        Private Sub ApplySchema(c As SqliteConnection, existing As Boolean)
+            ' An existing file keeps its rows: only the CREATE statements are run on it.
+            Dim pending As List(Of String) = _statements.Where(Function(x) Not existing OrElse x.TrimStart().StartsWith("CREATE", StringComparison.OrdinalIgnoreCase)).ToList()
+            Dim errors As New List(Of String)
+            Using t = c.BeginTransaction()
                 ' A statement that fails (a view over a table of a later file...) is tried again after the others.
-                Dim t = c.BeginTransaction()
-                Dim errors As New List(Of String)
                 Do
                     Dim count As Integer = pending.Count
                     errors.Clear()
@@ -100,11 +122,11 @@ Namespace System.Data.OleDb
                     Next
                     If pending.Count = 0 OrElse pending.Count = count Then Exit Do
                 Loop
-                For Each e In errors : Console.Error.WriteLine("OleDb stand-in, schema: " & e) : Next
                 AddNormalizingTriggers(c)
+                Run(c, "PRAGMA user_version = " & _version)
                 t.Commit()
             End Using
-            IO.File.Move(made, file)
+            For Each e In errors.Where(Function(x) Not x.Contains("already exists")) : Console.Error.WriteLine("OleDb stand-in, schema: " & e) : Next
         End Sub
 
         Private Function Run(c As SqliteConnection, sql As String) As Integer
@@ -170,7 +192,7 @@ Namespace System.Data.OleDb
                 If norms.Count = 0 Then Continue For
                 Dim sets As String = String.Join(", ", norms)
                 For Each ev In {"INSERT", "UPDATE"}
-                    Run(c, "CREATE TRIGGER [acc_norm_" & ev & "_" & table & "] AFTER " & ev & " ON [" & table & "] BEGIN UPDATE [" & table &
+                    Run(c, "CREATE TRIGGER IF NOT EXISTS [acc_norm_" & ev & "_" & table & "] AFTER " & ev & " ON [" & table & "] BEGIN UPDATE [" & table &
                         "] SET " & sets & " WHERE rowid = NEW.rowid; END")
                 Next
             Next
