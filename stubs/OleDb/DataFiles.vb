@@ -71,6 +71,7 @@ Namespace System.Data.OleDb
         ' before a schema changed gets the tables and columns it lacks (the schema's hash is kept in PRAGMA user_version).
         Private _statements As List(Of String)
         Private _version As Integer
+        Private ReadOnly _seen As New HashSet(Of String) ' the files looked at in this run
         Friend Sub EnsureCreated(file As String)
             If _statements Is Nothing Then
                 Dim dir As String = Path.Combine(Home, "schema"), all As String = ""
@@ -83,6 +84,7 @@ Namespace System.Data.OleDb
                 _version = all.GetHashCode() Or 1
             End If
             If IO.File.Exists(file) Then
+                If Not _seen.Add(file) Then Return
                 Using c As New SqliteConnection("Data Source=" & file & ";Version=3")
                     c.Open()
                     Using cmd = c.CreateCommand()
@@ -102,6 +104,7 @@ Namespace System.Data.OleDb
                 ApplySchema(c, existing:=False)
             End Using
             IO.File.Move(made, file)
+            _seen.Add(file)
         End Sub
 
         Private Sub ApplySchema(c As SqliteConnection, existing As Boolean)
