@@ -14,7 +14,7 @@ Public Class frm_Incidencias
     Dim nombre_bd As String
     Dim aliasBD As String
     Dim _idioma As Utilidades.Idiomas
-    Dim _formatoFecha As String = "20DM"
+    Dim _formatoFecha As String = "MM/dd/yyyy"
     Dim usuario_windows As Boolean = False
     Private Shared _instancia As frm_Incidencias
     Dim conbddef As Utilidades.ConexionBD
@@ -356,7 +356,7 @@ Public Class frm_Incidencias
         Dim partes(6) As String
         ' The range is inclusive at both ends. Each date comes from the selection start of its
         ' calendar, is formatted with _formatoFecha and is placed between # delimiters.
-        partes(0) = "Select Fecha,Hora,zzzEInformes.dbo.DecodificaContenidoIncidencia(Descripcion) as Descripcion from Incidencias where Fecha >= #"
+        partes(0) = "Select Fecha,Hora,zzzEInformes.dbo.DecodificaContenidoIncidencia(Descripcion) as Descripcion,Operario,Dato1,Dato1_ant,Dato1_New,Dato2,Dato2_ant,Dato2_New,Dato3,Dato3_ant,Dato3_New,Observacion,Programa from Incidencias where Fecha >= #"
         partes(1) = Format(Me.calendar1.SelectionStart, _formatoFecha)
         partes(2) = "# and Fecha <= #"
         partes(3) = Format(Me.calendar2.SelectionStart, _formatoFecha)
@@ -452,6 +452,17 @@ Public Class frm_Incidencias
     ''' <summary>
     ''' Obtiene el nombre de usuario
     ''' </summary>
+    ''' <summary>
+    ''' The incident's text: the program that recorded it, then its description.
+    ''' </summary>
+    Private Function ConstruccionIncidencia(ByVal fila As Integer) As String
+        Dim celdas As DataGridViewCellCollection = Me.grid_Incidencias.Rows.Item(fila).Cells
+        Dim programa As String = celdas("Programa").Value.ToString()
+        Dim descripcion As String = celdas("Descripcion").Value.ToString()
+        If programa = "" Then Return descripcion
+        Return "[" & programa & "] " & descripcion
+    End Function
+
     Private Function ConstruccionUsuario(ByVal usuario As String) As String
 
         If usuario.Length > 0 Then
@@ -480,7 +491,7 @@ Public Class frm_Incidencias
         ' '3' and operator 01. It runs inside lanzarPrincipal, so conbddef must already be set and
         ' _formatoFecha still has its initial value.
         Dim fechaProceso As System.DateTime = DateTime.Now.AddYears(-1)
-        Dim resultado As Integer = Me.conbddef.GrabacionBD("insert into incidencias (Fecha,Hora,Programa,CodIncidencia,Operario,Dato1,Dato2,Dato3,Descripcion) values (" & Format(fechaProceso, _formatoFecha) & ",#12:00:00 AM#,'frm_Incidencias','3',01,null,null,null,'Se inicia el programa de control de incidencias.')")
+        Dim resultado As Integer = Me.conbddef.GrabacionBD("insert into incidencias (Fecha,Hora,Programa,CodIncidencia,Operario,Dato1,Dato2,Dato3,Descripcion) values (#" & Format(fechaProceso, _formatoFecha) & "#,#12:00:00 AM#,'frm_Incidencias','3',01,null,null,null,'Se inicia el programa de control de incidencias.')")
     End Sub
     ''' <summary>
     ''' Al cerrar el formulario se anula la instancia unica de la ventana

@@ -309,4 +309,11 @@ Namespace System.Data.OleDb
             Return Math.Sign(N(a(0)))
         End Function
     End Class
+    ' The reporting server's function that gives an incident's text (019 Incidencias); the texts this program records
+    ' are plain, so it gives them back as they are.
+    <SqliteFunction(Name:="DecodificaContenidoIncidencia", Arguments:=1)> Friend Class FDecodificaContenidoIncidencia : Inherits AccessFunction
+        Protected Overrides Function Calc(a As Object()) As Object
+            Return a(0)
+        End Function
+    End Class
 End Namespace

@@ -1,7 +1,7 @@
 ' Stand-in for the MS Access database engine: turns Access SQL (and the T-SQL sent through SQLNCLI11) into SQLite's,
 ' only where the two differ: #date# literals, "text", &, True/False/Yes/No, TOP n, DISTINCTROW, Mod, @@IDENTITY,
 ' + between texts, the functions SQLite can't parse under their own name (ISNULL, LEFT, RIGHT, CONVERT), and
-' DELETE * FROM, UPDATE t SET t.col, ? / @name parameters, which become @p0, @p1... in order of appearance.
+' DELETE * FROM, UPDATE t SET t.col, base.dbo.Function(...), ? / @name parameters, which become @p0, @p1... in order of appearance.
 Imports System.Text.RegularExpressions
 
 Namespace System.Data.OleDb
@@ -35,6 +35,9 @@ Namespace System.Data.OleDb
                     t(i) = "-1"
                 ElseIf Not tsql AndAlso (u = "FALSE" OrElse u = "NO") Then
                     t(i) = "0"
+                ElseIf u = "DBO" AndAlso i >= 2 AndAlso i + 1 < t.Count AndAlso t(i - 1) = "." AndAlso t(i + 1) = "." Then
+                    ' A function of another database (base.dbo.Function): served here under its own name.
+                    t(i - 2) = "" : t(i - 1) = "" : t(i) = "" : t(i + 1) = ""
                 ElseIf u = "DISTINCTROW" Then
                     t(i) = "DISTINCT"
                 ElseIf u = "MOD" Then

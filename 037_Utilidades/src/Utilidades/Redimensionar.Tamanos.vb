@@ -7,9 +7,9 @@ Partial Public Class Redimensionar
     ''' ratios, capped at 1, so text only shrinks or stays.
     ''' </summary>
     Public Sub CambiarTamaño(ByVal form As Control, ByVal anchoAnt As Double, ByVal altoAnt As Double, ByVal anchoNuevo As Double, ByVal altoNuevo As Double, Optional ByVal grabarNuevoTamaño As Boolean = True)
-        ' A zero old size keeps the ratio at 1 and avoids dividing by zero.
-        Dim anchoProporcion As Double = If(anchoAnt = 0, 1, anchoNuevo / anchoAnt)
-        Dim altoProporcion As Double = If(altoAnt = 0, 1, altoNuevo / altoAnt)
+        ' A zero size, old or new (none stored yet for this workstation), keeps the ratio at 1.
+        Dim anchoProporcion As Double = If(anchoAnt = 0 Or anchoNuevo = 0, 1, anchoNuevo / anchoAnt)
+        Dim altoProporcion As Double = If(altoAnt = 0 Or altoNuevo = 0, 1, altoNuevo / altoAnt)
         form.Width = form.Width * anchoProporcion
         form.Height = form.Height * altoProporcion
         CambiarTamañoHijos(form, anchoProporcion, altoProporcion, Math.Min(1, (altoProporcion + anchoProporcion) / 2))
