@@ -381,7 +381,7 @@ Partial Public Class ConexionBD
         Return resultado
     End Function
     Private Function optimizacion_SQL2_NoNum(ByVal tabla As String, ByVal campos() As String, ByVal valores() As String) As String
-        Dim prefijo As String = "DoubleQuote"
+        Dim prefijo As String = "[" & tabla & "]"
         Dim i As Integer
         Dim resultado As String = ""
         Dim cadena As String = ""
