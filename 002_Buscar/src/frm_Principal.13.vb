@@ -70,7 +70,7 @@ Partial Public Class frm_Principal
             Case "Clientes"
                 Tabla = "SCTRCLTE" : APartador = "Clientes"
             Case "Empleados"
-                Tabla = "SCTREMPLDOS" : APartador = "Empleado" : B6_cod_postal = "Codigo" : B7_cod = "apellidos"
+                Tabla = "SCTREMPLDOS" : APartador = "Empleado" : B6_cod_postal = "Codigo" : B7_cod = "Nombre"
                 nombreBDBuscar = "Empresas"
             Case "Proveedores"
                 Tabla = "SCTRPRVDRS" : APartador = "Proveedor" : B6_cod_postal = "Codigo" : B7_cod = "Nombre"

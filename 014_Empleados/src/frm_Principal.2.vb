@@ -119,6 +119,7 @@ Partial Public Class frm_Principal
 
 
         UtilidadesEN = New Utilidades.Utilidades1(conexionInformes, discoSalida, procesadorSalida, nombreComercial, System.Windows.Forms.Application.StartupPath)
+        obj_funciones = UtilidadesEN : clasesUtilidades = UtilidadesEN : db = conexionInformes
 
         ' Order matters: MostrarEmpleado runs after cargarGridEmpleados so the grid already holds
         ' rows.

@@ -96,7 +96,7 @@ Partial Public Class frm_Principal
 
     Private Sub ActualizarEstadoEmpleado()
         Dim valores As String = "" & CStr(1) & SEPARADOR_LISTA
-        Update_BD_Local("", valores, BDLocal, ServidorLocal, "" & CStr(CodEmpleadoActual), True, CStr(0), "", "", EquipoLocal)
+        conexionInformes.Update_BD_Local("", valores, BDLocal, ServidorLocal, "" & CStr(CodEmpleadoActual), True, CStr(0), "", "", EquipoLocal)
         cargarGridEmpleados()
         MostrarEmpleado()
     End Sub
@@ -143,7 +143,7 @@ Partial Public Class frm_Principal
 
         Dim sql = "SELECT MAX(SIGUIENTE_OBSERVACIONES) AS NOTA FROM contadores where CONTADOR_NEMPRESA = " & cod
         Dim valor
-        Dim dtr = ConsultaBD_DataTableReader(sql)
+        Dim dtr = conexionInformes.ConsultaBD_DataTableReader(sql)
         If dtr.Read Then
 
             valor = dtr!NOTA
@@ -234,7 +234,7 @@ Partial Public Class frm_Principal
 
     Private Function ObtenerEmailEmpleado(codEmpleado As String) As String
         Dim emailEmp As String = ""
-        Dim dtr2 = ConsultaBD_DataTableReader(SELECT_price_email & codEmpleado)
+        Dim dtr2 = conexionInformes.ConsultaBD_DataTableReader(SELECT_price_email & codEmpleado)
         If dtr2.Read Then
             emailEmp = dtr2!email_empleado
         End If

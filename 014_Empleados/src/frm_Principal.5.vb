@@ -58,7 +58,7 @@ Partial Public Class frm_Principal
     End Function
 
     Private Sub cmdContConfi_Click(sender As Object, e As EventArgs) Handles cmdContConfi.Click
-        Dim frmComisiones As Comisiones.frm_Principal = Comisiones.frm_Principal.Instance(ConexionGeneral, discoDatos, procAyuda, tamaño, idiomaTrad)
+        Dim frmComisiones As Global.Comisiones.frm_Principal = Global.Comisiones.frm_Principal.Instance(ConexionGeneral, discoDatos, procAyuda, tamaño, idiomaTrad)
         frmComisiones.Show()
     End Sub
 

@@ -16,7 +16,7 @@ Partial Public Class frm_Principal
         ' receives both the old and the new size from the same starting point.
         Me.Width = CInt(V_AnchoForm)
         Me.Height = CInt(V_AltoForm)
-        CambiarTamaño(Me, V_AnchoForm, V_AltoForm, AnchoNuevo, AltoNuevo, True)
+        tamaño.CambiarTamaño(Me, V_AnchoForm, V_AltoForm, AnchoNuevo, AltoNuevo, True)
         ' Store the size after rescaling so the next resize is measured from it.
         V_AnchoForm = Me.Width
         V_AltoForm = Me.Height
@@ -30,14 +30,14 @@ Partial Public Class frm_Principal
             Dim AltoNuevo As Double = Me.Height
             Me.Width = CInt(V_AnchoForm)
             Me.Height = CInt(V_AltoForm)
-            CambiarTamaño(Me, V_AnchoForm, V_AltoForm, AnchoNuevo, AltoNuevo, True)
+            tamaño.CambiarTamaño(Me, V_AnchoForm, V_AltoForm, AnchoNuevo, AltoNuevo, True)
             V_AnchoForm = Me.Width
             V_AltoForm = Me.Height
         End If
     End Sub
 
     Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        ReducirResolucion(Me)
+        tamaño.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>

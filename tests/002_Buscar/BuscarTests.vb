@@ -21,7 +21,7 @@ Public Class BuscarTests
     End Sub
 
     <Fact>
-    Public Sub Empleados_busca_por_nombre_y_devuelve_codigo_y_apellidos()
+    Public Sub Empleados_busca_por_nombre_y_devuelve_codigo_y_nombre()
         Dim con = Conexion()
         Ejecutar(con, "INSERT INTO regional (id_regional, nombre) VALUES (1, 'España')",
                  "INSERT INTO EMPLEADOS (Codigo, cod_empleado, Nombre, apellidos, id_pais, fecha_alta) VALUES (9, 'E9', 'Luis', 'Pérez', 1, '2024-03-01')",
@@ -32,7 +32,7 @@ Public Class BuscarTests
                               Pulsar(f, "cmdBuscar")
                               DobleClic(f, 0)
                           End Sub)
-        Assert.Equal("9-Pérez", r)
+        Assert.Equal("9 - Luis", r)
     End Sub
 
     <Fact>
