@@ -51,7 +51,7 @@ Partial Public Class frmPermisos
         Return BuildPermisoTree
     End Function
 
-    Private Sub OnTrvPermisosAfterCheck(sender As Object, e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub OnTrvPermisosAfterCheck(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles trvPermisos.AfterCheck
 
         If _isLoaded = False Then
             'Evita que la subrutina se vuelva a llamar mientras se marcan los nodos hijos
@@ -92,7 +92,7 @@ Partial Public Class frmPermisos
         nodo.Text = Nodo_Actual
     End Sub
 
-    Private Sub ClearAllPermisos(sender As Object, e As EventArgs)
+    Private Sub ClearAllPermisos(sender As Object, e As EventArgs) Handles Button2.Click
         If Not _isLoaded Then
             For Each elNodo As TreeNode In trvPermisos.Nodes
                 elNodo.Checked = False
@@ -106,7 +106,7 @@ Partial Public Class frmPermisos
 
 #Region "CAMBIO DE CONTRASEÑA"
 
-    Private Sub ShowPasswordPanel(sender As Object, e As EventArgs)
+    Private Sub ShowPasswordPanel(sender As Object, e As EventArgs) Handles cmdCambiarContraseña.Click
         frCambioContraseñas.Visible = True
     End Sub
 
@@ -114,7 +114,7 @@ Partial Public Class frmPermisos
         frCambioContraseñas.Visible = False
     End Sub
 
-    Private Sub ChangePassword(sender As Object, e As EventArgs)
+    Private Sub ChangePassword(sender As Object, e As EventArgs) Handles cmdAceptar.Click
         If txtAntigua.Text = _currentEmployee.contraseña And (txtNueva.Text = txtConfirmacion.Text) Then
             _conexionBD.Update_BD_Local(ResourceStringPool.ReadPooledString(22874), ResourceStringPool.ReadPooledString(22893) & txtNueva.Text.Replace("'", "''") & ResourceStringPool.ReadPooledString(7296), _localDbName, _migrationFlag, ResourceStringPool.ReadPooledString(10978) & _currentEmployee.codigo, False, "", "", "", -1L)
             Panel4.Visible = False

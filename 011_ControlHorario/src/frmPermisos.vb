@@ -96,7 +96,7 @@ Partial Public Class frmPermisos
         lanzarPrincipal()
     End Sub
 
-    Private Sub OnCloseClicked(sender As Object, e As System.EventArgs)
+    Private Sub OnCloseClicked(sender As Object, e As System.EventArgs) Handles cmd_Salir.Click
         Me.Close()
     End Sub
 
@@ -157,12 +157,12 @@ Partial Public Class frmPermisos
         SessionData.tamaño.AbrirAyuda(_sCodigo, System.Windows.Forms.Application.StartupPath & ResourceStringPool.ReadPooledString(11886))
     End Sub
 
-    Private Sub OnOpenRegionalConfig(sender As Object, e As EventArgs)
+    Private Sub OnOpenRegionalConfig(sender As Object, e As EventArgs) Handles Bandera.Click
         Dim frmConfRegional = New ConfRegional.frm_Principal(SessionData.conexionComunes, SessionData.discoComunes, SessionData.procComunes, SessionData.tamaño, SessionData.idiomaTraduccion)
         frmConfRegional.Show()
     End Sub
 
-    Private Sub OnApplyChanges(sender As Object, e As EventArgs)
+    Private Sub OnApplyChanges(sender As Object, e As EventArgs) Handles cmdAplicarCambios.Click
         'Aplicar los cambios de filas seleccionadas las grabamos.
         Dim grabadoPadre = _conexionBD.GrabacionBD(ResourceStringPool.ReadPooledString(11947) & _currentEmployee.codigo)
         SaveCheckedPermissions()
