@@ -1,0 +1,79 @@
+Imports System.Data.OleDb
+Imports Xunit
+
+Public Class ControlHorarioTests
+
+    ''' <summary>Luis (password 1234) works here; the window opens on a workstation whose screen size is known.</summary>
+    Private Shared Function Datos() As OleDbConnection
+        Dim con = Conexion()
+        Ejecutar(con, "INSERT INTO EMPLEADOS (Codigo, Nombre, apellidos, Clave) VALUES (4, 'Luis', 'Pérez', '1234')",
+                 "INSERT INTO EMPLEADOS (Codigo, Nombre, apellidos, Clave, Status) VALUES (5, 'Baja', 'Antigua', '1', 0)",
+                 "INSERT INTO PANTALLA (NOMBREDISC, RESOLICUSR, RESOLALTUSR) VALUES ('11', 1024, 768)")
+        Return con
+    End Function
+
+    ''' <summary>Shows the window and presses the touch-panel button of the employee; returns the names on the panel.</summary>
+    Private Shared Function Elegir(f As Form, nombre As String) As List(Of String)
+        f.Show()
+        Application.DoEvents()
+        Dim botones = Todos(f).OfType(Of PanelTactil.ObjetoPanel)().ToList()
+        Dim boton = botones.First(Function(o) o.TextoLabel.StartsWith(nombre))
+        Todos(boton).OfType(Of Button)().First().PerformClick()
+        Return botones.Select(Function(o) o.TextoLabel).ToList()
+    End Function
+
+    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
+    End Function
+
+    <Fact>
+    Public Sub Fichar_entrada_y_salida_escribe_sus_filas()
+        Dim con = Datos()
+        Dim f As New Control_Horario.frmPrincipal(con, "1", "1", Nothing, "CAS")
+        Dim nombres = Elegir(f, "Luis")
+        For Each boton In {"bt_entrada", "bt_salida"}
+            Ctl(Of TextBox)(f, "txtClaveEmpleado").Text = "1234"
+            Pulsar(f, boton)
+        Next
+        Dim aviso = Ctl(Of Label)(f, "Label1").Text
+        f.Close()
+        Assert.Equal({"Luis Pérez"}, nombres)
+        Assert.StartsWith("Salida de Luis Pérez", aviso)
+        Assert.Equal("E,S", CStr(Valor(con, "SELECT group_concat(Tipo) FROM Fichajes WHERE CodEmpleado = 4")))
+    End Sub
+
+    <Fact>
+    Public Sub Sin_la_contraseña_no_se_ficha()
+        Dim con = Datos()
+        Dim f As New Control_Horario.frmPrincipal(con, "1", "1", Nothing, "CAS")
+        Pulsar(f, "bt_entrada")
+        Dim sinEmpleado = Ctl(Of Label)(f, "Label1").Text
+        Elegir(f, "Luis")
+        Pulsar(f, "Button4")
+        Pulsar(f, "bt_entrada")
+        Dim aviso = Ctl(Of Label)(f, "Label1").Text
+        f.Close()
+        Assert.Equal("Seleccione su nombre.", sinEmpleado)
+        Assert.Equal("La contraseña no es correcta.", aviso)
+        Assert.Equal(0L, CLng(Valor(con, "SELECT COUNT(*) FROM Fichajes")))
+    End Sub
+
+    <Fact>
+    Public Sub Una_observacion_nueva_se_guarda_y_se_lista()
+        Dim con = Datos()
+        Dim principal As New Control_Horario.frmPrincipal(con, "1", "1", Nothing, "CAS")
+        Dim f As New Control_Horario.frmEmpleados()
+        Elegir(f, "Luis")
+        For Each tecla In {"1", "2", "3", "4"}
+            Todos(f).OfType(Of Button)().First(Function(b) b.Text = tecla).PerformClick()
+        Next
+        Pulsar(f, "Button2")
+        Ctl(Of TextBox)(f, "txtObservaciones").Text = "Llega tarde por la huelga"
+        Pulsar(f, "cmdAceptarNuevo")
+        Dim filas = Ctl(Of DataGridView)(f, "lb_Observaciones").Rows.Count
+        f.Close() : principal.Close()
+        Assert.Equal(1, filas)
+        Assert.Equal("Llega tarde por la huelga", CStr(Valor(con, "SELECT Observacion FROM ObservacionesEmpleados WHERE CodEmpleado = 4 AND numObservacion = 1")))
+    End Sub
+
+End Class
