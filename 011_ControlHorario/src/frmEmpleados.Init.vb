@@ -115,6 +115,7 @@ Partial Public Class frmEmpleados
         Poner(frHijo, Panel_empleados, 10, 10, 480, 300)
         Poner(Panel_empleados, lb_seleccion, 0, 0, 480, 25, "Seleccione su nombre")
         Poner(Panel_empleados, panelEmpleados, 0, 28, 480, 270)
+        panelEmpleados.NumFilasPanelInterno = 3 : panelEmpleados.NumColumnasPanelInterno = 3
         Poner(frHijo, fr_SeparacionH1, 495, 10, 3, 300)
         Poner(frHijo, Panel_contras, 505, 10, 490, 95)
         Poner(Panel_contras, Label3, 0, 5, 120, 22, "Empleado:") : Poner(Panel_contras, lblEmpSeleccionado, 125, 5, 360, 22, "")

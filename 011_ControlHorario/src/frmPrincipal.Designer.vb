@@ -99,6 +99,7 @@ Partial Public Class frmPrincipal
         Poner(frHijo, Panel_empleados, 10, 10, 600, 330)
         Poner(Panel_empleados, lb_seleccion, 0, 0, 600, 25, "Seleccione su nombre")
         Poner(Panel_empleados, panelEmpleados, 0, 28, 600, 300)
+        panelEmpleados.NumFilasPanelInterno = 3 : panelEmpleados.NumColumnasPanelInterno = 3
         Poner(frHijo, fr_SeparacionH1, 615, 10, 3, 330)
         Poner(frHijo, Group_control, 625, 10, 380, 330, "Fichaje")
         Poner(Group_control, Label3, 10, 25, 360, 22, "Empleado:")
