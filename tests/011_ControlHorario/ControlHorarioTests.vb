@@ -46,6 +46,7 @@ Public Class ControlHorarioTests
     Public Sub Sin_la_contraseña_no_se_ficha()
         Dim con = Datos()
         Dim f As New Control_Horario.frmPrincipal(con, "1", "1", Nothing, "CAS")
+        f.Show()
         Pulsar(f, "bt_entrada")
         Dim sinEmpleado = Ctl(Of Label)(f, "Label1").Text
         Elegir(f, "Luis")
@@ -65,7 +66,7 @@ Public Class ControlHorarioTests
         Dim f As New Control_Horario.frmEmpleados()
         Elegir(f, "Luis")
         For Each tecla In {"1", "2", "3", "4"}
-            Todos(f).OfType(Of Button)().First(Function(b) b.Text = tecla).PerformClick()
+            Todos(Ctl(Of Panel)(f, "Panel_teclado")).OfType(Of Button)().First(Function(b) b.Text = tecla).PerformClick()
         Next
         Pulsar(f, "Button2")
         Ctl(Of TextBox)(f, "txtObservaciones").Text = "Llega tarde por la huelga"
