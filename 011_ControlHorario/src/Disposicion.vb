@@ -26,7 +26,6 @@ Friend Module Disposicion
             Poner(marcoIdiomas, idiomas, 0, 0, 130, 50)
             marcoIdiomas.Visible = False
         End If
-        form.Controls.Add(cabecera)
     End Sub
 
     ''' <summary>The window's frame: buttons at the bottom, the body filling the rest, the header on top.</summary>
