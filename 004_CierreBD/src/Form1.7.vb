@@ -27,14 +27,14 @@ Partial Public Class Form1
         ' an earlier closing on the same day is removed before the rename reuses its name.
         If File.Exists(Application.StartupPath & "\" & _databaseFileName & "Copia" & Now.Day & Now.Month & Now.Year & ".mdb") Then
 
-            DocumentConversion.Io.FileOps.FileSystem.DeleteFile(Application.StartupPath & "\" & _databaseFileName & "Copia" & Now.Day & Now.Month & Now.Year & ".mdb")
+            FileIO.FileSystem.DeleteFile(Application.StartupPath & "\" & _databaseFileName & "Copia" & Now.Day & Now.Month & Now.Year & ".mdb")
 
         End If
 
         'borramos la copia y renombramos la compactada
-        DocumentConversion.Io.FileOps.FileSystem.RenameFile(origen, _databaseFileName & "Copia" & Now.Day & Now.Month & Now.Year & ".mdb")
+        FileIO.FileSystem.RenameFile(origen, _databaseFileName & "Copia" & Now.Day & Now.Month & Now.Year & ".mdb")
 
-        DocumentConversion.Io.FileOps.FileSystem.RenameFile(destino, _databaseFileName & "Copia.mdb")
+        FileIO.FileSystem.RenameFile(destino, _databaseFileName & "Copia.mdb")
 
 
 
@@ -48,13 +48,13 @@ Partial Public Class Form1
 
             If File.Exists(ORIGEN_copia & Now.Day & Now.Month & Now.Year & ".mdb") Then
 
-                DocumentConversion.Io.FileOps.FileSystem.DeleteFile(ORIGEN_copia & Now.Day & Now.Month & Now.Year & ".mdb")
+                FileIO.FileSystem.DeleteFile(ORIGEN_copia & Now.Day & Now.Month & Now.Year & ".mdb")
 
             End If
 
-            DocumentConversion.Io.FileOps.FileSystem.RenameFile(ORIGEN_copia, _databaseFileName & "Copia" & Now.Day & Now.Month & Now.Year & ".mdb")
+            FileIO.FileSystem.RenameFile(ORIGEN_copia, _databaseFileName & "Copia" & Now.Day & Now.Month & Now.Year & ".mdb")
 
-            DocumentConversion.Io.FileOps.FileSystem.RenameFile(DESTINO_copia, _databaseFileName & "CopiaCompactada.mdb")
+            FileIO.FileSystem.RenameFile(DESTINO_copia, _databaseFileName & "CopiaCompactada.mdb")
 
         End If
 
