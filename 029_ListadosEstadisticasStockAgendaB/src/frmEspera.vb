@@ -62,11 +62,11 @@ Public Class frmEspera
     Private Sub tmrEspera_Tick(sender As Object, e As EventArgs) Handles tmrEspera.Tick
 
         If progreso.Value = 100 Then
-            If fin Then
+            If fin OrElse Modal Then
                 tmrEspera.Enabled = False
                 Me.Close()
             Else
-                ' Without fin the bar keeps restarting, so ParaReloj has to close the form.
+                ' Without fin (and shown modeless) the bar keeps restarting, so Cerrar has to close the form.
                 progreso.Value = 0 'Ponemos la barra a 0
             End If
         Else
@@ -78,7 +78,7 @@ Public Class frmEspera
 
     End Sub
 
-    Friend Sub ParaReloj()
+    Public Sub Cerrar()
         tmrEspera.Enabled = False
         Me.Close()
     End Sub
