@@ -6,10 +6,6 @@ Imports CajaData
 
 Partial Public Class Listados_Caja
     Dim CashRegisterFilter$
-    Dim CashClosureId&
-    Dim SeriesFilter%
-    Dim DecimalPlaces%
-    Dim DateFormat$
 
     Public Function ObtenerCajaInicial() As Double 'Damos por supuesto que solo existe una caja inicial y definida por dia por terminal
         Dim sql As String, totder As Double = 0, dr As OleDbDataReader
