@@ -6,7 +6,7 @@ Imports Utilidades
 ''' Fills the Agenda_Bonos report table for one run. Each run is logged in Listados, and when migrar
 ''' is set it is also queued in Listados_A3 with Estado '0'.
 ''' </summary>
-Public Class Listados_Agenda_Bonos
+Partial Public Class Listados_Agenda_Bonos
     Private tienda As String = ""
     Private idioma As String = ""
     Private empresa As String = ""

@@ -7,7 +7,7 @@ Partial Public Class Listados_Estadisticas
     Public tiendaSel As String
     Public desde, hasta As Date
     Public list_completo As Boolean
-    Private DateFormat As String
+    Private DateFormat As String = Varios.Formatos.FormatoFecha
     Public bd_anterior As Utilidades.ConexionBD
 
     Public Sub CrearListadoOcupacionXHoras()

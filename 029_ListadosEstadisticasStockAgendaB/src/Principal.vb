@@ -15,7 +15,7 @@ Imports Microsoft.Win32
 ''' Shared lookups. Each one runs a single query on the given connection, closes its reader and
 ''' returns a default when no row is found.
 ''' </summary>
-Module Principal
+Public Module Principal
 
     ''' <summary>
     ''' tipo_venta chooses the table that holds the item's seccion column. An unlisted code leaves
@@ -327,7 +327,7 @@ Module Principal
     ''' <summary>
     ''' True when informes holds at least one row.
     ''' </summary>
-    Friend Function HayDatos(bdinformes As ConexionBD) As Boolean
+    Public Function HayDatos(bdinformes As ConexionBD) As Boolean
         HayDatos = False
         Dim drw As OleDb.OleDbDataReader = bdinformes.ConsultaBD("Select count(*) as cantidad from informes")
         If drw.Read Then
