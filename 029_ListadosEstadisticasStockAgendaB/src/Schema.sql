@@ -1,0 +1,52 @@
+CREATE TABLE opciones (
+  nombre TEXT COLLATE NOCASE,
+  direccion TEXT COLLATE NOCASE,
+  cif TEXT COLLATE NOCASE,
+  modulofacturas TEXT COLLATE NOCASE
+);
+CREATE TABLE historicoStock (
+  Id INTEGER PRIMARY KEY AUTOINCREMENT,
+  tipo INTEGER,
+  fecha DATETIME,
+  codigo INTEGER,
+  nombre TEXT COLLATE NOCASE,
+  Cantidad REAL,
+  coste REAL,
+  ticket INTEGER,
+  pedido INTEGER,
+  empleado INTEGER
+);
+CREATE TABLE productos (
+  codigo INTEGER PRIMARY KEY,
+  nombre TEXT COLLATE NOCASE,
+  coste REAL,
+  proveedor INTEGER
+);
+CREATE TABLE proveedores (
+  codigo INTEGER PRIMARY KEY,
+  nombre TEXT COLLATE NOCASE
+);
+CREATE TABLE empleados (
+  codigo INTEGER PRIMARY KEY,
+  nombre TEXT COLLATE NOCASE,
+  apellidos TEXT COLLATE NOCASE
+);
+CREATE TABLE informes (
+  Id INTEGER PRIMARY KEY AUTOINCREMENT,
+  Fecha1 DATETIME,
+  texto1 TEXT COLLATE NOCASE,
+  texto2 TEXT COLLATE NOCASE,
+  texto22 TEXT COLLATE NOCASE,
+  texto23 TEXT COLLATE NOCASE,
+  texto30 TEXT COLLATE NOCASE,
+  texto33 TEXT COLLATE NOCASE,
+  texto34 TEXT COLLATE NOCASE,
+  texto35 TEXT COLLATE NOCASE,
+  numerico1 REAL,
+  numerico2 REAL
+);
+CREATE TABLE SubInformes (
+  Id INTEGER PRIMARY KEY AUTOINCREMENT,
+  texto1 TEXT COLLATE NOCASE,
+  numerico1 REAL
+);
