@@ -148,10 +148,10 @@ Partial Public Class Listados_Agenda_Bonos
         Dim num2 As Integer = da.Update(dt)
         ' Date() is evaluated by the database. The filter dates use Varios.FormatoFecha, not
         ' formatoFecha.
-        Dim Registro As Integer = conexionInformes.GrabacionBD("insert into Listados (Fecha_Listado,Nombre,Contador_Tiendas,Empresa,Tipo_Filtro,Filtro_Fecha_Desde,Filtro_Fecha_Hasta) Values(Date(),'Agenda_Bonos','" & Replace(tienda, "'", "''") & "','" & Replace(espacio, "'", "''") & "','" & tipoFiltro & "','" & Format(desde, Varios.FormatoFecha) & "','" & Format(hasta, Varios.FormatoFecha) & "'")
+        Dim Registro As Integer = conexionInformes.GrabacionBD("insert into Listados (Fecha_Listado,Nombre,Contador_Tiendas,Empresa,Tipo_Filtro,Filtro_Fecha_Desde,Filtro_Fecha_Hasta) Values(Date(),'Agenda_Bonos','" & Replace(tienda, "'", "''") & "','" & Replace(espacio, "'", "''") & "','" & tipoFiltro & "','" & Format(desde, Varios.FormatoFecha) & "','" & Format(hasta, Varios.FormatoFecha) & "')")
         If migrar Then
             ' The queued entry carries the selected store, not the configured tienda counter.
-            conexionInformes.GrabacionBD("insert into Listados_A3 (Fecha_Listado,Nombre,Estado,Contador_Tiendas) Values(Date(),'Agenda_Bonos','0','" & Replace(tiendaSel, "'", "''") & "'")
+            conexionInformes.GrabacionBD("insert into Listados_A3 (Fecha_Listado,Nombre,Estado,Contador_Tiendas) Values(Date(),'Agenda_Bonos','0','" & Replace(tiendaSel, "'", "''") & "')")
         End If
     End Sub
     ''' <summary>
@@ -228,9 +228,9 @@ Partial Public Class Listados_Agenda_Bonos
         End While
         Dim num2 As Integer = da.Update(dt)
         ' The logged range is the computed 365-day window, not desde and hasta.
-        conexionInformes.GrabacionBD("insert into Listados (Fecha_Listado,Nombre,Contador_Tiendas,Empresa,Tipo_Filtro,Filtro_Fecha_Desde,Filtro_Fecha_Hasta) Values(Date(),'Agenda_Bonos','" & Replace(tienda, "'", "''") & "','" & Replace(espacio, "'", "''") & "','" & tipoFiltro & "','" & Format(DateTime.Now.AddDays(-365), Varios.FormatoFecha) & "','" & Format(Date.Now, Varios.FormatoFecha) & "'")
+        conexionInformes.GrabacionBD("insert into Listados (Fecha_Listado,Nombre,Contador_Tiendas,Empresa,Tipo_Filtro,Filtro_Fecha_Desde,Filtro_Fecha_Hasta) Values(Date(),'Agenda_Bonos','" & Replace(tienda, "'", "''") & "','" & Replace(espacio, "'", "''") & "','" & tipoFiltro & "','" & Format(DateTime.Now.AddDays(-365), Varios.FormatoFecha) & "','" & Format(Date.Now, Varios.FormatoFecha) & "')")
         If migrar Then
-            Dim Registro2 As Integer = conexionInformes.GrabacionBD("insert into Listados_A3 (Fecha_Listado,Nombre,Estado,Contador_Tiendas) Values(Date(),'Agenda_Bonos','0','" & Replace(tiendaSel, "'", "''") & "'")
+            Dim Registro2 As Integer = conexionInformes.GrabacionBD("insert into Listados_A3 (Fecha_Listado,Nombre,Estado,Contador_Tiendas) Values(Date(),'Agenda_Bonos','0','" & Replace(tiendaSel, "'", "''") & "')")
         End If
     End Sub
 End Class

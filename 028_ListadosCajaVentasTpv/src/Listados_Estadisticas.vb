@@ -34,7 +34,7 @@ Partial Public Class Listados_Estadisticas
         End If
         txt = txt & " group by DATEPART(""y"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
         Resul = bd_anterior.ConsultaBD(txt)
-        Dim fechaant As Date
+        Dim fechaant As Integer
         Dim drSQLOcupHoras As DataRow
         drSQLOcupHoras = dtOCUPHORAS.NewRow
         ' The first record is read apart so fechaant holds a key before the loop compares against
@@ -62,6 +62,7 @@ Partial Public Class Listados_Estadisticas
                 drSQLOcupHoras("ClientesN_FLD") = Resul("CUANTOS")
             End If
         Loop
+        dtOCUPHORAS.Rows.Add(drSQLOcupHoras)
         txt = "SELECT DATEPART(""ww"",FECHA) AS FECHAn, DATEPART(""h"",HORAsolo) AS FECHAHn, count(*) as Cuantos  from movimientos  WHERE FECHA BETWEEN #" & Format(desde, DateFormat) & "# AND #" & Format(hasta, DateFormat) & "#"
         If tiendaSel <> "" Then
             txt = txt & " AND tienda = '" & Replace(tiendaSel, "'", "''") & "'"

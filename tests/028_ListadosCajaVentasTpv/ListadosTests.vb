@@ -1,0 +1,116 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports Listados_Caja_Ventas_Tpv
+Imports Listados_Estadisticas_Stock_Agenda_Bonos
+Imports Utilidades
+Imports Xunit
+
+''' <summary>
+''' The listings as a host runs them, on temp databases made from the shipped schema: the main database, the informes
+''' database the report tables live in, and the earlier/spooler database the listings read.
+''' </summary>
+Public Class ListadosTests
+
+    Private ReadOnly carpeta As String = Path.Combine(Path.GetTempPath(), "listados028_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly conexion As OleDbConnection
+    Private ReadOnly informes As OleDbConnection
+
+    Public Sub New()
+        Directory.CreateDirectory(carpeta)
+        AppDomain.CurrentDomain.SetData("DataDirectory", carpeta)
+        conexion = Abrir(Path.Combine(carpeta, "Datos.mdb"))
+        informes = Abrir(Path.Combine(carpeta, "Informes.mdb"))
+    End Sub
+
+    Private Shared Function Abrir(archivo As String) As OleDbConnection
+        Dim c As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & archivo)
+        c.Open()
+        Return c
+    End Function
+
+    Private Shared Sub Ejecutar(c As OleDbConnection, ParamArray sql As String())
+        For Each s As String In sql
+            Using cmd As New OleDbCommand(s, c)
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Private Shared Function Tabla(c As OleDbConnection, sql As String) As DataTable
+        Dim t As New DataTable
+        Dim da As New OleDbDataAdapter(sql, c)
+        da.Fill(t)
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub OcupacionPorHorasCuentaLosClientesDeCadaHora()
+        Ejecutar(conexion, "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:15:00', 1, 'Centro')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:40:00', 2, 'Centro')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 14:05:00', 3, 'Centro')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 14:05:00', 4, 'Norte')")
+        Dim listado As New Listados_Estadisticas With {.bdInformes = New ConexionBD(informes), .conexionInformes = informes,
+            .bd_anterior = New ConexionBD(conexion), .desde = #3/1/2024#, .hasta = #3/31/2024#, .tiendaSel = "Centro",
+            .Emp_Nombre = "Peluquería Sol", .espacio = "Mayor 1"}
+
+        listado.CrearListadoOcupacionXHoras()
+
+        Dim dia As DataRow = Tabla(informes, "select * from OCUPHORAS where DIAN_FLD = 65").Rows(0)
+        Assert.Equal(2L, CLng(dia("HORA4")))
+        Assert.Equal(1L, CLng(dia("HORA8")))
+        Assert.Equal(3L, CLng(dia("ClientesN_FLD")))
+        Assert.Equal("Peluquería Sol", dia("EMP_NOM_FLD"))
+    End Sub
+
+    <Fact>
+    Public Sub ClientesPerdidosSonLosQueNoVuelvenDesdeLaFecha()
+        Ejecutar(conexion, "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (1, 'Ana', 'Ruiz', 'Centro')",
+                 "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (2, 'Luis', 'Gil', 'Centro')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:15:00', 2, 'Centro')")
+        Dim listado As New Listados_Estadisticas With {.bdInformes = New ConexionBD(informes), .conexionInformes = informes,
+            .bd_anterior = New ConexionBD(conexion), .desde = #3/1/2024#, .tiendaSel = "", .Emp_Nombre = "", .espacio = ""}
+
+        listado.CrearListadoClientesPerdidos()
+
+        Dim fila As DataRow = Tabla(informes, "select * from OCUPHORAS").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("Ana Ruiz", fila("NOMBRE_FLD"))
+        Assert.Equal(0L, CLng(fila("cp2_fld")))
+    End Sub
+
+    <Fact>
+    Public Sub AgendaDeBonosListaLosPendientesYLaMuestra()
+        Dim marca As String = Path.Combine(Application.StartupPath, "Spooler_SQLite.txt")
+        Dim spooler As String = Path.Combine(Application.StartupPath, "Spooler_SQLite_Agenda_Bonos.mdb")
+        File.WriteAllText(marca, "")
+        Try
+            Using bonos As OleDbConnection = Abrir(spooler)
+                Ejecutar(bonos, "delete from Seguimientos_Bonos", "delete from relacion_bonos_descuento",
+                         "insert into Seguimientos_Bonos (Codigo, tipo, desde, hasta, tienda, contador_tiendas, recogido, total_pendiente_dev, usuario, num_albaran, num_factura) values ('B7', 'Bono', '" & Format(Today.AddDays(-30), "yyyy-MM-dd") & "', '" & Format(Today.AddDays(-1), "yyyy-MM-dd") & "', '', 'T1', 20, 30, 1, 55, 0)",
+                         "insert into relacion_bonos_descuento (cod_vta_real, tienda, fecha_recogido, usuario, num_factura, tipo) values ('B7', '', '2024-03-05', 'Eva', 120, 'Factura')")
+            End Using
+            Ejecutar(conexion, "insert into configuracion_ventas (contador_tiendas, Idioma, empresa) values ('T1', 'ES', 'Peluquería Sol')")
+            Dim listado As New Listados_Agenda_Bonos(conexion, informes, "Español", "Peluqueria", False, Today.AddDays(-60), Today)
+
+            listado.CrearListadoAgendaBonos(New Point(0, 0), New Size(400, 100), New Colorear(conexion, "1", "1", "Listados"), New Redimensionar(conexion, "1", "1"))
+
+            Dim grafico As frmGrafico = Application.OpenForms.OfType(Of frmGrafico)().Last()
+            grafico.Close()
+            Dim fila As DataRow = CType(grafico.ReportViewer1.LocalReport.DataSources(0).Value, DataTable).Rows.Cast(Of DataRow).Single()
+            Assert.Equal("B7", fila("idiomas"))
+            Assert.Equal("55", fila("albaran"))
+            Assert.Equal("Vta: 1", fila("descripcion"))
+            Assert.Equal("120 F", fila("num_factura"))
+            Assert.Equal("Solo Activos", Tabla(informes, "select Tipo_Filtro from Listados where Nombre = 'Agenda_Bonos'").Rows(0)(0))
+        Finally
+            For Each f As String In {marca, spooler, spooler & "-wal", spooler & "-shm"}
+                File.Delete(f)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ElListadoDeCajaSeDetieneEnLasCadenasOcultas()
+        Assert.ThrowsAny(Of Exception)(Function() New Listados_Caja(conexion, informes, New Point(0, 0), New Size(400, 100), Nothing, Nothing, "", "", False))
+    End Sub
+
+End Class
