@@ -29,17 +29,12 @@ Public Class ListadosStockTests
     End Sub
 
     Private Function Abrir(archivo As String) As OleDbConnection
-        Dim c As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(carpeta, archivo))
-        c.Open()
-        Return c
+        Abrir = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(carpeta, archivo))
+        Abrir.Open()
     End Function
 
     Private Shared Sub Ejecutar(c As OleDbConnection, ParamArray sql As String())
-        For Each s As String In sql
-            Using cmd As New OleDbCommand(s, c)
-                cmd.ExecuteNonQuery()
-            End Using
-        Next
+        Array.ForEach(sql, Sub(s) Call New OleDbCommand(s, c).ExecuteNonQuery())
     End Sub
 
     Private Function Listado(migracion As Boolean) As Listados_Stock
