@@ -171,7 +171,7 @@ Partial Public Class GraficosCaja
             Application.DoEvents()
 
             If thologin = False Then
-                espera.Finalizar()
+                espera.Cerrar()
             End If
         Loop While thologin
 
@@ -244,7 +244,7 @@ Partial Public Class GraficosCaja
             Application.DoEvents()
 
             If thologin = False Then
-                espera.Finalizar()
+                espera.Cerrar()
             End If
         Loop While thologin
 
@@ -314,7 +314,7 @@ Partial Public Class GraficosCaja
             Application.DoEvents()
 
             If thologin = False Then
-                espera.Finalizar()
+                espera.Cerrar()
             End If
         Loop While thologin
 
@@ -379,7 +379,7 @@ Partial Public Class GraficosCaja
             Application.DoEvents()
 
             If thologin = False Then
-                espera.Finalizar()
+                espera.Cerrar()
             End If
         Loop While thologin
 

@@ -159,7 +159,7 @@ Public Class GraficosVentasXFormaPago
 
             'Si el Hilo ha terminado se cierra la espera.
             If Not _cargando Then
-                Espera.CerrarEspera()
+                Espera.Cerrar()
             End If
         Loop While _cargando
 
