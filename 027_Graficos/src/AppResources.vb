@@ -72,9 +72,9 @@ Namespace Global.App.Resources
         Public Const BD_MARIADB As String = "mariadb"
         Public Const GRAFICO_TARTA As String = "TARTA"
         Public Const GRAFICO_BARRAS As String = "BARRAS"
-        ' The shop's address and telephone; the closing hour is the twelfth column (index 11) of CONFIGURACION.
+        ' The shop's address and telephone; the closing hour is the twelfth column (index 11) of the same row.
         Public Const CONSULTA_TIENDAS_INFODB As String = "SELECT Address, Telephone FROM TIENDAS"
-        Public Const CONSULTA_HORACIERRE As String = "SELECT * FROM CONFIGURACION"
+        Public Const CONSULTA_HORACIERRE As String = "SELECT Codigo, Nombre, Address, Telephone, Ciudad, CP, Provincia, Pais, Email, Web, Apertura, HoraCierre FROM TIENDAS"
     End Module
 
     Public Module Constantes

@@ -1,6 +1,6 @@
 Partial Public Class GraficosCaja
 
-    ' The closing hour as CONFIGURACION holds it, and the folder of the report files beside the program.
+    ' The closing hour as TIENDAS holds it, and the folder of the report files beside the program.
     Private Const FORMATO_HORA_CIERRE As String = "HH:mm"
     Private Const RutaArchivosInformes As String = "\Informes\"
 

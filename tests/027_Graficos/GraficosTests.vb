@@ -1,0 +1,59 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports App.Resources
+Imports Graficos
+Imports Listados_Estadisticas_Stock_Agenda_Bonos
+Imports Xunit
+
+''' <summary>
+''' The sales charts as a host runs them: the host sets the connections in AppConfig (the sales database and the
+''' informes database the chart tables live in, temp files from the shipped schema) and calls a chart.
+''' </summary>
+Public Class GraficosTests
+
+    Private ReadOnly carpeta As String = Path.Combine(Path.GetTempPath(), "graficos027_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly ventas As OleDbConnection
+    Private ReadOnly informes As OleDbConnection
+
+    Public Sub New()
+        Directory.CreateDirectory(carpeta)
+        AppDomain.CurrentDomain.SetData("DataDirectory", carpeta)
+        ventas = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(carpeta, "Ventas.mdb"))
+        ventas.Open()
+        informes = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(carpeta, "Informes.mdb"))
+        informes.Open()
+        AppConfig.SQLCONEXION = ventas
+        AppConfig.OLECONEXION2 = informes
+        AppConfig.Colorear = New Utilidades.Colorear(ventas, "1", "1", "Graficos")
+        AppConfig.Redimensionar = New Utilidades.Redimensionar(ventas, "1", "1")
+        For Each s As String In {"insert into EMPRESA (RazonSocialEmpre, NombreEmpre) values ('Sol SL', 'Peluquería Sol')",
+                                 "insert into formapago (codigo, nombre) values (1, 'Efectivo')",
+                                 "insert into formapago (codigo, nombre) values (2, 'Tarjeta')",
+                                 "insert into formapago (codigo, nombre) values (3, 'Cheque')",
+                                 "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2024-03-05', 'T', 3, 30, 0)",
+                                 "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2024-03-05', 'T', 3, 99, 1)",
+                                 "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETARJETA, IMPORTERECIBIDO, IMPORTETOTAL, ELIMINADO) values ('2024-04-02', 'T', 2, 25, 5, 30, 0)",
+                                 "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2023-04-02', 'T', 3, 12, 0)"}
+            Call New OleDbCommand(s, ventas).ExecuteNonQuery()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub VentasPorFormaDePagoLlenanLaTablaDelGraficoYLaMuestran()
+        Dim grafico As New GraficosVentasXFormaPago(New Point(0, 0), New Size(400, 100), "Español", False)
+
+        grafico.MostrarReportXFormasDePago("Ventas por forma de pago", 2024, 0, 0, False, "")
+
+        Dim ventana As frmGrafico = Application.OpenForms.OfType(Of frmGrafico)().Last()
+        ventana.Close()
+        Assert.Equal("Graficos.InfVentasXClientesComparacionDosAños_v1.rdlc", ventana.ReportViewer1.LocalReport.ReportEmbeddedResource)
+        Dim filas = CType(ventana.ReportViewer1.LocalReport.DataSources.Single(Function(d) d.Name = "TEMPORAL_FORMASPAGO").Value, DataTable).Rows.Cast(Of DataRow) _
+            .Select(Function(r) r("TIPOPAGO") & "=" & CDbl(r("PRECIO")) & "@" & r("PERIODO")).ToList()
+        Assert.Contains("Cheque=30@2024", filas)
+        Assert.Contains("Tarjeta=25@", filas)
+        Assert.Contains("Efectivo=5@2024", filas)
+        Assert.DoesNotContain("Cheque=99@2024", filas)
+        Assert.DoesNotContain("Cheque=12@2024", filas)
+    End Sub
+
+End Class
