@@ -26,6 +26,8 @@ Public Class GraficosTests
         AppConfig.OLECONEXION2 = informes
         AppConfig.Colorear = New Utilidades.Colorear(ventas, "1", "1", "Graficos")
         AppConfig.Redimensionar = New Utilidades.Redimensionar(ventas, "1", "1")
+        AppConfig.gc_BD_Trabajo = ventas : AppConfig.gc_BD_Actual = informes : AppConfig.miConexion = informes
+        AppConfig.gc_Colorear = AppConfig.Colorear : AppConfig.gc_Redimensionar = AppConfig.Redimensionar
         For Each s As String In {"insert into EMPRESA (RazonSocialEmpre, NombreEmpre) values ('Sol SL', 'Peluquería Sol')",
                                  "insert into formapago (codigo, nombre) values (1, 'Efectivo')",
                                  "insert into formapago (codigo, nombre) values (2, 'Tarjeta')",
@@ -33,7 +35,11 @@ Public Class GraficosTests
                                  "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2024-03-05', 'T', 3, 30, 0)",
                                  "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2024-03-05', 'T', 3, 99, 1)",
                                  "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETARJETA, IMPORTERECIBIDO, IMPORTETOTAL, ELIMINADO) values ('2024-04-02', 'T', 2, 25, 5, 30, 0)",
-                                 "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2023-04-02', 'T', 3, 12, 0)"}
+                                 "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2023-04-02', 'T', 3, 12, 0)",
+                                 "insert into TIENDAS (Codigo, Address, Telephone) values (1, 'Mayor 1', '900100200')",
+                                 "insert into MovimientosCaja (Fecha, Tipo, TipoObjetivo, Ingreso, Ticsa) values ('2024-03-05', 'COBRO', 1, 40, 0)",
+                                 "insert into MovimientosCaja (Fecha, Tipo, TipoObjetivo, Ingreso, Ticsa) values ('2024-05-05', 'COBRO', 1, 60, 0)",
+                                 "insert into MovimientosCaja (Fecha, Tipo, TipoObjetivo, Ingreso, Ticsa) values ('2023-05-05', 'COBRO', 0, 70, 0)"}
             Call New OleDbCommand(s, ventas).ExecuteNonQuery()
         Next
     End Sub
@@ -54,6 +60,21 @@ Public Class GraficosTests
         Assert.Contains("Efectivo=5@2024", filas)
         Assert.DoesNotContain("Cheque=99@2024", filas)
         Assert.DoesNotContain("Cheque=12@2024", filas)
+    End Sub
+
+    <Fact>
+    Public Sub ComparacionDeAñosSumaLosCobrosDeCadaAño()
+        Dim grafico As New GraficosCaja(New Point(0, 0), New Size(400, 100), "Español", False)
+
+        grafico.MostrarComparacionAnyos("Cobros", 2024, 2023, False, "", Comunes.GRAFICO_BARRAS)
+
+        Dim ventana As frmGrafico = Application.OpenForms.OfType(Of frmGrafico)().Last()
+        ventana.Close()
+        Assert.Equal("Graficos.GraficoComparacionBarras.rdlc", ventana.ReportViewer1.LocalReport.ReportEmbeddedResource)
+        Dim filas = CType(ventana.ReportViewer1.LocalReport.DataSources.Single(Function(d) d.Name = "GRAFICOCAJA").Value, DataTable).Rows.Cast(Of DataRow) _
+            .Where(Function(r) CDbl(r("Importe")) <> 0).Select(Function(r) r("IDGrafico") & ":" & r("Texto") & "=" & CDbl(r("Importe"))).ToList()
+        Assert.Equal({"2024:1=100", "2023:0=70"}, filas)
+        Assert.Equal("Mayor 1", New OleDbCommand("select Descripcion from CABECERAGRAFICO", informes).ExecuteScalar())
     End Sub
 
 End Class
