@@ -59,7 +59,7 @@ Public Class ConexionBDTests
     ''' Insert_BD_Local takes "campo=valor, ..." with six empty entries after the last pair.
     <Fact>
     Public Sub Insert_BD_LocalAnadeLaFila()
-        _bd.Insert_BD_Local("PANTALLA", "NOMBREDISC=Caja1, RESOLICUSR=800, RESOLALTUSR=600, , , , , , ", "", False)
+        _bd.Insert_BD_Local("PANTALLA", "NOMBREDISC=Caja1, RESOLICUSR=800, RESOLALTUSR=600, ", "", False)
         Dim fila As DataRow = _bd.ConsultaBD_DataTable("SELECT * FROM PANTALLA WHERE NOMBREDISC='CAJA1'").Rows(0)
         Assert.Equal(800, fila("RESOLICUSR"))
         Assert.Equal(600, fila("RESOLALTUSR"))

@@ -157,7 +157,7 @@ Partial Public Class ConexionBD
     Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "")
         Dim consulta As String = "("
         Dim txt_pares() As String = Split(Campos_Valores, ", ")
-        For k As Integer = 0 To UBound(txt_pares) - 7
+        For k As Integer = 0 To UBound(txt_pares) - 1
             If InStr(txt_pares(k), "=") <= 0 Then
                 txt_pares(k - 1) = txt_pares(k - 1) + txt_pares(k)
                 txt_pares(k) = ""
@@ -171,7 +171,7 @@ Partial Public Class ConexionBD
             If txt_pares(k) <> "" Then
                 campos(k) = Split(txt_pares(k), "=")(0)
                 valores(k) = Replace(Split(txt_pares(k), "=")(1), ", ", " ")
-                If k < UBound(txt_pares) - 6 Then
+                If k < UBound(txt_pares) - 1 Then
                     consulta = consulta + campos(k) + ", "
                 Else
                     If tienda.Length > 0 Then
@@ -200,7 +200,7 @@ Partial Public Class ConexionBD
         Dim Consulta As String = "("
         Dim txt_pares() As String = Split(Campos_Valores, ", ")
 
-        For k = 0 To UBound(txt_pares) - 6
+        For k = 0 To UBound(txt_pares) - 1
             If InStr(txt_pares(k), "=") <= 0 Then
                 txt_pares(k - 1) = txt_pares(k - 1) + txt_pares(k)
                 txt_pares(k) = ""
@@ -212,7 +212,7 @@ Partial Public Class ConexionBD
             If txt_pares(k) <> "" Then
                 campos(k) = Split(txt_pares(k), "=")(0)
                 valores(k) = Replace(Split(txt_pares(k), "=")(1), ", ", " ")
-                If k < UBound(txt_pares) - 5 Then
+                If k < UBound(txt_pares) - 1 Then
                     Consulta = Consulta + campos(k) + ", "
                 Else
                     Consulta = Consulta + campos(k) + ")"
