@@ -172,7 +172,7 @@ Public Class frmAsistente
     Public Sub enviarMensaje()
         ' Configurar la solicitud
         System.Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.Tls12
-        Dim apiUrl = "https://api.openai.com/v1/engines/text-davinci-003/completions" ' Reemplaza con la URL de tu API de destino
+        Dim apiUrl = BarcodeApp.Settings.UrlAsistenteIA ' Reemplaza con la URL de tu API de destino
 
         ' Crear una solicitud POST
         Dim request As Net.HttpWebRequest = Net.WebRequest.Create(apiUrl)
@@ -248,7 +248,7 @@ Public Class frmAsistente
         Dim contenidoSolicitud As New StringContent(datosSolicitudJson, Encoding.UTF8, "application/json")
 
         ' Realizar la solicitud POST a la API de OpenAI
-        Dim respuesta As HttpResponseMessage = Await clienteHttp.PostAsync("https://api.openai.com/v1/engines/text-davinci-003/completions", contenidoSolicitud).ConfigureAwait(False)
+        Dim respuesta As HttpResponseMessage = Await clienteHttp.PostAsync(BarcodeApp.Settings.UrlAsistenteIA, contenidoSolicitud).ConfigureAwait(False)
 
         ' A failed status is returned as text rather than thrown, so it shows up in the chat log.
         If respuesta.IsSuccessStatusCode Then

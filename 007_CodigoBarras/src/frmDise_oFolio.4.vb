@@ -16,7 +16,7 @@ Partial Public Class frmDiseñoFolio
         ' code of 41 gives 42. An empty table returns NULL, which maps to 0, so the first layout
         ' gets code 1.
         Dim consulta As String = "SELECT MAX(Codigo) AS id_seguimiento FROM ETIQUETAS_QUAROVIA"
-        Dim dt As DataTableReader = ConsultaBD_DataTableReader(consulta)
+        Dim dt As DataTableReader = _conexionBd.ConsultaBD_DataTableReader(consulta)
         Dim maxid As Integer
         If dt.Read Then
             ' IIf evaluates both branches, but reading the DBNull value does not throw; only
@@ -39,7 +39,7 @@ Partial Public Class frmDiseñoFolio
             DataTable = New DataTable()
             ' The command builder derives the INSERT from this SELECT's columns.
             ' GetInsertCommand(True) names parameters after the columns.
-            OleDbDataAdapter1 = New OleDbDataAdapter("SELECT * FROM ETIQUETAS_QUAROVIA", _conexion)
+            OleDbDataAdapter1 = New OleDbDataAdapter("SELECT * FROM ETIQUETAS_QUAROVIA", _conexionBd._conexion)
             OleDbCmmandBuilder1 = New OleDbCommandBuilder(OleDbDataAdapter1)
             OleDbDataAdapter1.InsertCommand = OleDbCmmandBuilder1.GetInsertCommand(True)
             OleDbDataAdapter1.Fill(DataTable)
@@ -171,7 +171,7 @@ Partial Public Class frmDiseñoFolio
             DataTable.Dispose()
             OleDbCmmandBuilder1.Dispose()
             OleDbDataAdapter1.Dispose()
-            GrabacionBD("ldsjkfkjdsfsdfsdklfj")
+            _conexionBd.GrabacionBD("ldsjkfkjdsfsdfsdklfj")
             ' The save button is hidden here and again after the branch, so a second click cannot
             ' insert a duplicate row.
             cmdGuardarDiseño.Visible = False
@@ -277,7 +277,7 @@ Partial Public Class frmDiseñoFolio
             condicion = condicion & ",UNIDADES='" & Replace(_printerName, "'", "''") & "'"
             ' The row to change is selected through the code shown in lb_codigoetiqueta, read with
             ' Val, not through numero_etiqueta. The MAX lookup above is unused on this path.
-            Update_BD_Local("ETIQUETAS_QUAROVIA", condicion, "", False, "BASICO='ACTIVO'" & Val(lb_codigoetiqueta.Text) & "", False, "", "", "", -1L)
+            _conexionBd.Update_BD_Local("ETIQUETAS_QUAROVIA", condicion, "", False, "BASICO='ACTIVO'" & Val(lb_codigoetiqueta.Text) & "", False, "", "", "", -1L)
         End If
         ' Both save paths finish here. The save button is hidden and the modify button is shown.
         cmdGuardarDiseño.Visible = False

@@ -6,9 +6,6 @@ Imports BarcodeApp
 Partial Public Class frm_imprimiretiquetas
     Inherits System.Windows.Forms.Form
 
-    Private _statusMessage As String = StringTable.ReadString(23475)
-    Private _currencySymbol As String = StringTable.ReadString(31327)
-
     Public Sub New()
 
         ' Must run first because the resizer and colorizer below need the disk and processor

@@ -73,8 +73,10 @@ Partial Public Class frm_imprimiretiquetas
 
     ' REALIZAR LA SELECCION  ================GRID PRODUCTO---------------------------------------------------
     Private Sub QuantityKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_cantidadetiquetas.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter Then ConfirmQuantity()
+    End Sub
 
+    Private Sub ConfirmQuantity()
             'cargar datos para la vista previa 
             _labelCountText = txt_cantidadetiquetas.Text
             ' The count field must be set before this call, because the method reads it and not
@@ -92,7 +94,6 @@ Partial Public Class frm_imprimiretiquetas
             txt_cantidadetiquetas.BackColor = _colorizer.ObtenercolorTextBox
             lb_nombreproducto.Text = ""
 
-        End If
     End Sub
 
 

@@ -186,8 +186,8 @@ Partial Public Class FrmMenu
     End Sub
 
     Private Sub btnAntiguo_Click(sender As Object, e As EventArgs) Handles btnAntiguo.Click
-        Dim pantalla As frmSeleccionEtiquetasTpv
-        pantalla = frmSeleccionEtiquetasTpv.Instance(conexionIn, discoAplicacion, procesadorAplicacion, dimensiones, idiomaDefecto)
+        Dim pantalla As frm_imprimiretiquetas
+        pantalla = frm_imprimiretiquetas.Instance(conexionIn, discoAplicacion, procesadorAplicacion, dimensiones, idiomaDefecto)
         pantalla.Show()
     End Sub
 
