@@ -30,6 +30,10 @@ Partial Public Class frmArbol
     Dim _answerColumn As String = ""
     Dim _messageThree As String = ""
     ''' <summary>
+    ''' Working table the search fills with the matching tree rows before it is shown.
+    ''' </summary>
+    Dim hverArbol_Nueva As String = "verArbol_Nueva"
+    ''' <summary>
     ''' Starts at -1, meaning nothing is selected yet.
     ''' </summary>
     Dim _selectedIndex As Integer = -1
