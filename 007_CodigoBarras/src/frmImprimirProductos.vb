@@ -61,7 +61,7 @@ Public Class frmImprimirProductos
         ' string passes this test. obtenerNombreBD uses the same test, so keep both in step.
         If LCase(accesoBD._conexion.ConnectionString).Contains(Chr(100)) Or LCase(accesoBD._conexion.ConnectionString).Contains(Chr(116)) Then
             esDemo = True
-            titulo_app = Chr(999) + Chr(104) + Chr(117) + Chr(110) + Chr(103) + Chr(65) + Chr(103) + Chr(64) + Chr(102) + Chr(111) + Chr(102) + Chr(90) + Chr(85) + Chr(33)
+            titulo_app = ChrW(999) + Chr(104) + Chr(117) + Chr(110) + Chr(103) + Chr(65) + Chr(103) + Chr(64) + Chr(102) + Chr(111) + Chr(102) + Chr(90) + Chr(85) + Chr(33)
         End If
     End Sub
 
@@ -94,7 +94,7 @@ Public Class frmImprimirProductos
 
         If LCase(accesoBD._conexion.ConnectionString).Contains(Chr(100)) Or LCase(accesoBD._conexion.ConnectionString).Contains(Chr(116)) Then
             esDemo = True
-            titulo_app = Chr(999) + Chr(104) + Chr(117) + Chr(110) + Chr(103) + Chr(65) + Chr(103) + Chr(64) + Chr(102) + Chr(111) + Chr(102) + Chr(90) + Chr(85) + Chr(33)
+            titulo_app = ChrW(999) + Chr(104) + Chr(117) + Chr(110) + Chr(103) + Chr(65) + Chr(103) + Chr(64) + Chr(102) + Chr(111) + Chr(102) + Chr(90) + Chr(85) + Chr(33)
         End If
     End Sub
 
@@ -117,7 +117,7 @@ Public Class frmImprimirProductos
 
         If LCase(accesoBD._conexion.ConnectionString).Contains(Chr(100)) Or LCase(accesoBD._conexion.ConnectionString).Contains(Chr(116)) Then
             esDemo = True
-            titulo_app = Chr(999) + Chr(104) + Chr(117) + Chr(110) + Chr(103) + Chr(65) + Chr(103) + Chr(64) + Chr(102) + Chr(111) + Chr(102) + Chr(90) + Chr(85) + Chr(33)
+            titulo_app = ChrW(999) + Chr(104) + Chr(117) + Chr(110) + Chr(103) + Chr(65) + Chr(103) + Chr(64) + Chr(102) + Chr(111) + Chr(102) + Chr(90) + Chr(85) + Chr(33)
         End If
     End Sub
 

@@ -1,0 +1,81 @@
+Imports System.Data.OleDb
+Imports Xunit
+
+''' <summary>
+''' 007's jobs on a temp data file made from the shipped schemas. Printing goes to the CUPS printer
+''' named PDF (cups-pdf); the assistant window talks to the AsistenteIA stand-in on 127.0.0.1.
+''' </summary>
+Public Class CodigoBarrasTests
+
+    Private Shared Function Conexion() As OleDbConnection
+        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "etiq_" & Guid.NewGuid.ToString("N") & ".mdb")
+        Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta)
+        con.Open()
+        Return con
+    End Function
+
+    Private Shared Sub Ejecutar(con As OleDbConnection, ParamArray sql() As String)
+        For Each s In sql
+            Using cmd As New OleDbCommand(s, con)
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
+        Return CType(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    Private Shared Function TrabajosPDF() As Integer
+        Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim salida As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return salida.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+    End Function
+
+    <Fact>
+    Public Sub Imprime_las_etiquetas_de_un_producto_en_la_impresora_PDF()
+        Dim con = Conexion()
+        Ejecutar(con, "INSERT INTO Empresa (Divisa) VALUES ('EUR')",
+                 "INSERT INTO CProductos (IdProducto, Nombre, [Codigo barras], [PVP conIva]) VALUES (5, 'Camisa lino', '8412345', 25.5)",
+                 "INSERT INTO Etiqueta (Codigo, Nombre, Ubicacion, [Pvp conIva], [Codigo barras], Columnas, impresora) VALUES (1, -1, '', -1, -1, 1, 'PDF')")
+        Dim antes As Integer = TrabajosPDF()
+        Dim f As New CodigoBarras.frmImprimirProductos(con, "1", "1", New Utilidades.Redimensionar(con, "1", "1"), "0", New Point(0, 0), New Size(800, 600), 5)
+        f.Show()
+        Application.DoEvents()
+        Dim combo = Ctl(Of ComboBox)(f, "cmbEtiquetas")
+        Assert.Equal(1, combo.Items.Count)
+        combo.SelectedIndex = 0
+        Ctl(Of TextBox)(f, "txt_cantidadetiquetas").Text = "3"
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        Assert.Equal(antes + 1, TrabajosPDF())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub El_asistente_pregunta_al_servicio_y_muestra_la_respuesta()
+        Dim exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AsistenteIA.exe")
+        Dim servicio = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 8077") With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(1500)
+            Dim con = Conexion()
+            Dim f As New CodigoBarras.frmAsistente(con, "1", "1", New Utilidades.Redimensionar(con, "1", "1"), "es")
+            f.Show()
+            Ctl(Of TextBox)(f, "txtBuscar").Text = "imprimir etiquetas"
+            Ctl(Of Button)(f, "cmdBuscar").PerformClick()
+            Assert.Contains("IA: Sin modelo de lenguaje en este equipo. Pregunta recibida: imprimir etiquetas", Ctl(Of RichTextBox)(f, "txtRespuestaTexto").Text)
+            f.Dispose()
+        Finally
+            servicio.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Las_pantallas_de_disenos_se_detienen_en_los_textos_ocultos()
+        Dim con = Conexion()
+        Dim r As New Utilidades.Redimensionar(con, "1", "1")
+        Assert.Throws(Of TypeInitializationException)(Function() CodigoBarras.frm_principal.Instance(con, "1", "1", r, "0"))
+        Assert.Throws(Of TypeInitializationException)(Function() New CodigoBarras.frmDiseñoFolio(con, "1", "1", r, "0", 0))
+    End Sub
+
+End Class
