@@ -72,7 +72,7 @@ Partial Class frmDiseñoEtiqueta
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.lblTitulo = New System.Windows.Forms.Label()
         Me.Panel2 = New System.Windows.Forms.Panel()
-        Me.panelImpresoras = New PanelTactil()
+        Me.panelImpresoras = New PanelTactil.PanelTactil()
         Me.Group_diseno.SuspendLayout()
         Me.Group_impresora.SuspendLayout()
         Me.Panel3.SuspendLayout()
@@ -798,6 +798,6 @@ Partial Class frmDiseñoEtiqueta
     Friend WithEvents cmdDosColumnas As System.Windows.Forms.Button
     Friend WithEvents cmdUnaColumna As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents panelImpresoras As PanelTactil
+    Friend WithEvents panelImpresoras As PanelTactil.PanelTactil
     Friend WithEvents LocucionVoz1 As LocucionVoz.LocucionVoz
 End Class

@@ -81,7 +81,7 @@ Partial Class frmDiseñoFolio
         Me.Preset33Button = New System.Windows.Forms.Button()
         Me.Preset44Button = New System.Windows.Forms.Button()
         Me.Preset27Button = New System.Windows.Forms.Button()
-        Me.panel_impresoras = New CodigoBarras.PanelTactil()
+        Me.panel_impresoras = New PanelTactil.PanelTactil()
         Me.GroupNumEtiquetas = New System.Windows.Forms.GroupBox()
         Me.Preset40Button = New System.Windows.Forms.Button()
         Me.Preset60Button = New System.Windows.Forms.Button()

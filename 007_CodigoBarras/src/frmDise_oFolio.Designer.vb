@@ -105,7 +105,7 @@ Partial Public Class frmDiseñoFolio
     Friend WithEvents Preset40Button As Button
     Friend WithEvents Preset60Button As Button
     Friend WithEvents Preset80Button As Button
-    Friend WithEvents panel_impresoras As PanelTactil
+    Friend WithEvents panel_impresoras As PanelTactil.PanelTactil
     Friend WithEvents LocucionVoz1 As LocucionVoz.LocucionVoz
     Friend WithEvents GroupBox3 As GroupBox
     Friend WithEvents Preset33Button As Button

@@ -25,7 +25,7 @@ Partial Class frmDiseñoGondola
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDiseñoGondola))
         Me.txt_nombreetiqueta = New System.Windows.Forms.TextBox()
         Me.Panel2 = New System.Windows.Forms.Panel()
-        Me.panelImpresoras = New PanelTactil()
+        Me.panelImpresoras = New PanelTactil.PanelTactil()
         Me.fr_horizontal = New System.Windows.Forms.Panel()
         Me.lb_nombreetiqueta = New System.Windows.Forms.Label()
         Me.Group_datos = New System.Windows.Forms.GroupBox()
@@ -566,7 +566,7 @@ Partial Class frmDiseñoGondola
     End Sub
     Friend WithEvents txt_nombreetiqueta As System.Windows.Forms.TextBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents panelImpresoras As PanelTactil
+    Friend WithEvents panelImpresoras As PanelTactil.PanelTactil
     Friend WithEvents fr_horizontal As System.Windows.Forms.Panel
     Friend WithEvents lb_nombreetiqueta As System.Windows.Forms.Label
     Friend WithEvents Group_datos As System.Windows.Forms.GroupBox

@@ -30,7 +30,7 @@ Partial Class frm_imprimiretiquetas
     Friend WithEvents Color As DataGridViewTextBoxColumn
     Friend WithEvents PVP As DataGridViewTextBoxColumn
     Friend WithEvents CodigoInterno As DataGridViewTextBoxColumn
-    Friend WithEvents panelEtiquetas As PanelTactil
+    Friend WithEvents panelEtiquetas As PanelTactil.PanelTactil
     Friend WithEvents lblNomEtiqueta As Label
     Friend WithEvents frImprimirAPartir As Panel
     Friend WithEvents txt_empezar As TextBox

@@ -12,7 +12,7 @@ Partial Class frm_imprimiretiquetas
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.LocucionVoz1 = New LocucionVoz.LocucionVoz()
         Me.lblNomEtiqueta = New System.Windows.Forms.Label()
-        Me.panelEtiquetas = New CodigoBarras.PanelTactil()
+        Me.panelEtiquetas = New PanelTactil.PanelTactil()
         Me.fr_horizontal = New System.Windows.Forms.Panel()
         Me.lblTitulo = New System.Windows.Forms.Label()
         Me.bt_salir_imprimir = New System.Windows.Forms.Button()
