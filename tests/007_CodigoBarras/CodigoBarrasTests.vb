@@ -48,6 +48,10 @@ Public Class CodigoBarrasTests
         combo.SelectedIndex = 0
         Ctl(Of TextBox)(f, "txt_cantidadetiquetas").Text = "3"
         Ctl(Of Button)(f, "Button1").PerformClick()
+        For i As Integer = 1 To 25
+            If TrabajosPDF() > antes Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
         Assert.Equal(antes + 1, TrabajosPDF())
         f.Dispose()
     End Sub
@@ -57,7 +61,14 @@ Public Class CodigoBarrasTests
         Dim exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AsistenteIA.exe")
         Dim servicio = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 8077") With {.UseShellExecute = False})
         Try
-            Threading.Thread.Sleep(1500)
+            For i As Integer = 1 To 50
+                Try
+                    Using c As New Net.Sockets.TcpClient("127.0.0.1", 8077) : End Using
+                    Exit For
+                Catch ex As Net.Sockets.SocketException
+                    Threading.Thread.Sleep(200)
+                End Try
+            Next
             Dim con = Conexion()
             Dim f As New CodigoBarras.frmAsistente(con, "1", "1", New Utilidades.Redimensionar(con, "1", "1"), "es")
             f.Show()
