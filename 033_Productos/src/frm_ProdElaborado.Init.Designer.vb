@@ -140,16 +140,16 @@ Partial Class frm_ProdElaborado
         'fr_cabecera
         '
         Me.fr_cabecera.Location = New System.Drawing.Point(8, 8)
-        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 352)
+        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 1724)
         Me.fr_cabecera.Name = "fr_cabecera"
         Me.Controls.Add(Me.fr_cabecera)
         '
         'fr_NuevoCodigo_2
         '
-        Me.fr_NuevoCodigo_2.Location = New System.Drawing.Point(588, 1461)
+        Me.fr_NuevoCodigo_2.Location = New System.Drawing.Point(8, 1104)
         Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(330, 254)
         Me.fr_NuevoCodigo_2.Name = "fr_NuevoCodigo_2"
-        Me.Controls.Add(Me.fr_NuevoCodigo_2)
+        Me.ChildPanel.Controls.Add(Me.fr_NuevoCodigo_2)
         '
         'lblProducto
         '
@@ -189,11 +189,11 @@ Partial Class frm_ProdElaborado
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(468, 1461)
+        Me.Label25.Location = New System.Drawing.Point(742, 1077)
         Me.Label25.Size = New System.Drawing.Size(110, 20)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Label25"
-        Me.Controls.Add(Me.Label25)
+        Me.ChildPanel.Controls.Add(Me.Label25)
         '
         'txtNuevoCodigo
         '
@@ -212,11 +212,11 @@ Partial Class frm_ProdElaborado
         '
         'Label16
         '
-        Me.Label16.Location = New System.Drawing.Point(348, 1461)
+        Me.Label16.Location = New System.Drawing.Point(622, 1077)
         Me.Label16.Size = New System.Drawing.Size(110, 20)
         Me.Label16.Name = "Label16"
         Me.Label16.Text = "Label16"
-        Me.Controls.Add(Me.Label16)
+        Me.ChildPanel.Controls.Add(Me.Label16)
         '
         'Frame4
         '
@@ -410,199 +410,199 @@ Partial Class frm_ProdElaborado
         '
         'ChildPanel
         '
-        Me.ChildPanel.Location = New System.Drawing.Point(8, 1461)
-        Me.ChildPanel.Size = New System.Drawing.Size(330, 16)
+        Me.ChildPanel.Location = New System.Drawing.Point(8, 350)
+        Me.ChildPanel.Size = New System.Drawing.Size(1148, 1366)
         Me.ChildPanel.Name = "ChildPanel"
-        Me.Controls.Add(Me.ChildPanel)
+        Me.fr_cabecera.Controls.Add(Me.ChildPanel)
         '
         'cmbUnidad
         '
-        Me.cmbUnidad.Location = New System.Drawing.Point(942, 1434)
+        Me.cmbUnidad.Location = New System.Drawing.Point(462, 1077)
         Me.cmbUnidad.Size = New System.Drawing.Size(150, 21)
         Me.cmbUnidad.Name = "cmbUnidad"
-        Me.Controls.Add(Me.cmbUnidad)
+        Me.ChildPanel.Controls.Add(Me.cmbUnidad)
         '
         'Label29
         '
-        Me.Label29.Location = New System.Drawing.Point(828, 1434)
+        Me.Label29.Location = New System.Drawing.Point(348, 1077)
         Me.Label29.Size = New System.Drawing.Size(110, 20)
         Me.Label29.Name = "Label29"
         Me.Label29.Text = "Unidad"
-        Me.Controls.Add(Me.Label29)
+        Me.ChildPanel.Controls.Add(Me.Label29)
         '
         'frCaracteristicas
         '
-        Me.frCaracteristicas.Location = New System.Drawing.Point(488, 1434)
+        Me.frCaracteristicas.Location = New System.Drawing.Point(8, 1077)
         Me.frCaracteristicas.Size = New System.Drawing.Size(330, 16)
         Me.frCaracteristicas.Name = "frCaracteristicas"
-        Me.Controls.Add(Me.frCaracteristicas)
+        Me.ChildPanel.Controls.Add(Me.frCaracteristicas)
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(368, 1434)
+        Me.Label17.Location = New System.Drawing.Point(802, 1051)
         Me.Label17.Size = New System.Drawing.Size(110, 20)
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "Label17"
-        Me.Controls.Add(Me.Label17)
+        Me.ChildPanel.Controls.Add(Me.Label17)
         '
         'Label19
         '
-        Me.Label19.Location = New System.Drawing.Point(248, 1434)
+        Me.Label19.Location = New System.Drawing.Point(682, 1051)
         Me.Label19.Size = New System.Drawing.Size(110, 20)
         Me.Label19.Name = "Label19"
         Me.Label19.Text = "Label19"
-        Me.Controls.Add(Me.Label19)
+        Me.ChildPanel.Controls.Add(Me.Label19)
         '
         'Label21
         '
-        Me.Label21.Location = New System.Drawing.Point(128, 1434)
+        Me.Label21.Location = New System.Drawing.Point(562, 1051)
         Me.Label21.Size = New System.Drawing.Size(110, 20)
         Me.Label21.Name = "Label21"
         Me.Label21.Text = "Label21"
-        Me.Controls.Add(Me.Label21)
+        Me.ChildPanel.Controls.Add(Me.Label21)
         '
         'Label20
         '
-        Me.Label20.Location = New System.Drawing.Point(8, 1434)
+        Me.Label20.Location = New System.Drawing.Point(442, 1051)
         Me.Label20.Size = New System.Drawing.Size(110, 20)
         Me.Label20.Name = "Label20"
         Me.Label20.Text = "Label20"
-        Me.Controls.Add(Me.Label20)
+        Me.ChildPanel.Controls.Add(Me.Label20)
         '
         'txtStockMinimo
         '
-        Me.txtStockMinimo.Location = New System.Drawing.Point(1016, 1408)
+        Me.txtStockMinimo.Location = New System.Drawing.Point(282, 1051)
         Me.txtStockMinimo.Size = New System.Drawing.Size(150, 20)
         Me.txtStockMinimo.Name = "txtStockMinimo"
-        Me.Controls.Add(Me.txtStockMinimo)
+        Me.ChildPanel.Controls.Add(Me.txtStockMinimo)
         '
         'txtCI
         '
-        Me.txtCI.Location = New System.Drawing.Point(856, 1408)
+        Me.txtCI.Location = New System.Drawing.Point(122, 1051)
         Me.txtCI.Size = New System.Drawing.Size(150, 20)
         Me.txtCI.Name = "txtCI"
-        Me.Controls.Add(Me.txtCI)
+        Me.ChildPanel.Controls.Add(Me.txtCI)
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(742, 1408)
+        Me.Label15.Location = New System.Drawing.Point(8, 1051)
         Me.Label15.Size = New System.Drawing.Size(110, 20)
         Me.Label15.Name = "Label15"
         Me.Label15.Text = "CI"
-        Me.Controls.Add(Me.Label15)
+        Me.ChildPanel.Controls.Add(Me.Label15)
         '
         'frPrecio
         '
-        Me.frPrecio.Location = New System.Drawing.Point(402, 1408)
+        Me.frPrecio.Location = New System.Drawing.Point(796, 1025)
         Me.frPrecio.Size = New System.Drawing.Size(330, 16)
         Me.frPrecio.Name = "frPrecio"
-        Me.Controls.Add(Me.frPrecio)
+        Me.ChildPanel.Controls.Add(Me.frPrecio)
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(282, 1408)
+        Me.Label7.Location = New System.Drawing.Point(676, 1025)
         Me.Label7.Size = New System.Drawing.Size(110, 20)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Label7"
-        Me.Controls.Add(Me.Label7)
+        Me.ChildPanel.Controls.Add(Me.Label7)
         '
         'txtSegundoImpuesto
         '
-        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(122, 1408)
+        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(516, 1025)
         Me.txtSegundoImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtSegundoImpuesto.Name = "txtSegundoImpuesto"
-        Me.Controls.Add(Me.txtSegundoImpuesto)
+        Me.ChildPanel.Controls.Add(Me.txtSegundoImpuesto)
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(8, 1408)
+        Me.Label8.Location = New System.Drawing.Point(402, 1025)
         Me.Label8.Size = New System.Drawing.Size(110, 20)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Segundo Impuesto"
-        Me.Controls.Add(Me.Label8)
+        Me.ChildPanel.Controls.Add(Me.Label8)
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(830, 1382)
+        Me.Label4.Location = New System.Drawing.Point(282, 1025)
         Me.Label4.Size = New System.Drawing.Size(110, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Label4"
-        Me.Controls.Add(Me.Label4)
+        Me.ChildPanel.Controls.Add(Me.Label4)
         '
         'txtImpuesto
         '
-        Me.txtImpuesto.Location = New System.Drawing.Point(670, 1382)
+        Me.txtImpuesto.Location = New System.Drawing.Point(122, 1025)
         Me.txtImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtImpuesto.Name = "txtImpuesto"
-        Me.Controls.Add(Me.txtImpuesto)
+        Me.ChildPanel.Controls.Add(Me.txtImpuesto)
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(556, 1382)
+        Me.Label11.Location = New System.Drawing.Point(8, 1025)
         Me.Label11.Size = New System.Drawing.Size(110, 20)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Impuesto"
-        Me.Controls.Add(Me.Label11)
+        Me.ChildPanel.Controls.Add(Me.Label11)
         '
         'txtPrecio
         '
-        Me.txtPrecio.Location = New System.Drawing.Point(396, 1382)
+        Me.txtPrecio.Location = New System.Drawing.Point(820, 999)
         Me.txtPrecio.Size = New System.Drawing.Size(150, 20)
         Me.txtPrecio.Name = "txtPrecio"
-        Me.Controls.Add(Me.txtPrecio)
+        Me.ChildPanel.Controls.Add(Me.txtPrecio)
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(282, 1382)
+        Me.Label12.Location = New System.Drawing.Point(706, 999)
         Me.Label12.Size = New System.Drawing.Size(110, 20)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "Precio"
-        Me.Controls.Add(Me.Label12)
+        Me.ChildPanel.Controls.Add(Me.Label12)
         '
         'txtCoste
         '
-        Me.txtCoste.Location = New System.Drawing.Point(122, 1382)
+        Me.txtCoste.Location = New System.Drawing.Point(546, 999)
         Me.txtCoste.Size = New System.Drawing.Size(150, 20)
         Me.txtCoste.Name = "txtCoste"
-        Me.Controls.Add(Me.txtCoste)
+        Me.ChildPanel.Controls.Add(Me.txtCoste)
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(8, 1382)
+        Me.Label14.Location = New System.Drawing.Point(432, 999)
         Me.Label14.Size = New System.Drawing.Size(110, 20)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Coste"
-        Me.Controls.Add(Me.Label14)
+        Me.ChildPanel.Controls.Add(Me.Label14)
         '
         'txtmargen
         '
-        Me.txtmargen.Location = New System.Drawing.Point(952, 1304)
+        Me.txtmargen.Location = New System.Drawing.Point(272, 999)
         Me.txtmargen.Size = New System.Drawing.Size(150, 20)
         Me.txtmargen.Name = "txtmargen"
-        Me.Controls.Add(Me.txtmargen)
+        Me.ChildPanel.Controls.Add(Me.txtmargen)
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(838, 1304)
+        Me.Label13.Location = New System.Drawing.Point(158, 999)
         Me.Label13.Size = New System.Drawing.Size(110, 20)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Margen"
-        Me.Controls.Add(Me.Label13)
+        Me.ChildPanel.Controls.Add(Me.Label13)
         '
         'chMostrarEnCaja
         '
-        Me.chMostrarEnCaja.Location = New System.Drawing.Point(688, 1304)
+        Me.chMostrarEnCaja.Location = New System.Drawing.Point(8, 999)
         Me.chMostrarEnCaja.Size = New System.Drawing.Size(140, 20)
         Me.chMostrarEnCaja.Name = "chMostrarEnCaja"
         Me.chMostrarEnCaja.Text = "Mostrar En Caja"
-        Me.Controls.Add(Me.chMostrarEnCaja)
+        Me.ChildPanel.Controls.Add(Me.chMostrarEnCaja)
         '
         'Panel5
         '
-        Me.Panel5.Location = New System.Drawing.Point(348, 1304)
+        Me.Panel5.Location = New System.Drawing.Point(688, 913)
         Me.Panel5.Size = New System.Drawing.Size(330, 62)
         Me.Panel5.Name = "Panel5"
-        Me.Controls.Add(Me.Panel5)
+        Me.ChildPanel.Controls.Add(Me.Panel5)
         '
         'optPeso
         '
@@ -630,10 +630,10 @@ Partial Class frm_ProdElaborado
         '
         'Panel4
         '
-        Me.Panel4.Location = New System.Drawing.Point(8, 1304)
+        Me.Panel4.Location = New System.Drawing.Point(348, 913)
         Me.Panel4.Size = New System.Drawing.Size(330, 72)
         Me.Panel4.Name = "Panel4"
-        Me.Controls.Add(Me.Panel4)
+        Me.ChildPanel.Controls.Add(Me.Panel4)
         '
         'lblPos
         '
@@ -669,10 +669,10 @@ Partial Class frm_ProdElaborado
         '
         'Panel3
         '
-        Me.Panel3.Location = New System.Drawing.Point(562, 1218)
+        Me.Panel3.Location = New System.Drawing.Point(8, 913)
         Me.Panel3.Size = New System.Drawing.Size(330, 80)
         Me.Panel3.Name = "Panel3"
-        Me.Controls.Add(Me.Panel3)
+        Me.ChildPanel.Controls.Add(Me.Panel3)
         '
         'lblEjemploColor
         '
@@ -692,116 +692,116 @@ Partial Class frm_ProdElaborado
         '
         'cbSeccion
         '
-        Me.cbSeccion.Location = New System.Drawing.Point(402, 1218)
+        Me.cbSeccion.Location = New System.Drawing.Point(742, 886)
         Me.cbSeccion.Size = New System.Drawing.Size(150, 21)
         Me.cbSeccion.Name = "cbSeccion"
-        Me.Controls.Add(Me.cbSeccion)
+        Me.ChildPanel.Controls.Add(Me.cbSeccion)
         '
         'txtCodigoBarras
         '
-        Me.txtCodigoBarras.Location = New System.Drawing.Point(242, 1218)
+        Me.txtCodigoBarras.Location = New System.Drawing.Point(582, 886)
         Me.txtCodigoBarras.Size = New System.Drawing.Size(150, 20)
         Me.txtCodigoBarras.Name = "txtCodigoBarras"
         Me.txtCodigoBarras.Visible = False
-        Me.Controls.Add(Me.txtCodigoBarras)
+        Me.ChildPanel.Controls.Add(Me.txtCodigoBarras)
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(128, 1218)
+        Me.Label5.Location = New System.Drawing.Point(468, 886)
         Me.Label5.Size = New System.Drawing.Size(110, 20)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Codigo Barras"
         Me.Label5.Visible = False
-        Me.Controls.Add(Me.Label5)
+        Me.ChildPanel.Controls.Add(Me.Label5)
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(8, 1218)
+        Me.Label6.Location = New System.Drawing.Point(348, 886)
         Me.Label6.Size = New System.Drawing.Size(110, 20)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Label6"
-        Me.Controls.Add(Me.Label6)
+        Me.ChildPanel.Controls.Add(Me.Label6)
         '
         'frGrids
         '
-        Me.frGrids.Location = New System.Drawing.Point(727, 1182)
+        Me.frGrids.Location = New System.Drawing.Point(8, 886)
         Me.frGrids.Size = New System.Drawing.Size(330, 16)
         Me.frGrids.Name = "frGrids"
-        Me.Controls.Add(Me.frGrids)
+        Me.ChildPanel.Controls.Add(Me.frGrids)
         '
         'frCantidad
         '
-        Me.frCantidad.Location = New System.Drawing.Point(387, 1182)
+        Me.frCantidad.Location = New System.Drawing.Point(507, 850)
         Me.frCantidad.Size = New System.Drawing.Size(330, 16)
         Me.frCantidad.Name = "frCantidad"
-        Me.Controls.Add(Me.frCantidad)
+        Me.ChildPanel.Controls.Add(Me.frCantidad)
         '
         'cmdAceptarCantidad
         '
-        Me.cmdAceptarCantidad.Location = New System.Drawing.Point(282, 1182)
+        Me.cmdAceptarCantidad.Location = New System.Drawing.Point(402, 850)
         Me.cmdAceptarCantidad.Size = New System.Drawing.Size(95, 30)
         Me.cmdAceptarCantidad.Name = "cmdAceptarCantidad"
         Me.cmdAceptarCantidad.Text = "Aceptar Cantidad"
-        Me.Controls.Add(Me.cmdAceptarCantidad)
+        Me.ChildPanel.Controls.Add(Me.cmdAceptarCantidad)
         '
         'txtCantidad
         '
-        Me.txtCantidad.Location = New System.Drawing.Point(122, 1182)
+        Me.txtCantidad.Location = New System.Drawing.Point(242, 850)
         Me.txtCantidad.Size = New System.Drawing.Size(150, 20)
         Me.txtCantidad.Name = "txtCantidad"
-        Me.Controls.Add(Me.txtCantidad)
+        Me.ChildPanel.Controls.Add(Me.txtCantidad)
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(8, 1182)
+        Me.Label10.Location = New System.Drawing.Point(128, 850)
         Me.Label10.Size = New System.Drawing.Size(110, 20)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Cantidad"
-        Me.Controls.Add(Me.Label10)
+        Me.ChildPanel.Controls.Add(Me.Label10)
         '
         'lblUnidades
         '
-        Me.lblUnidades.Location = New System.Drawing.Point(1043, 936)
+        Me.lblUnidades.Location = New System.Drawing.Point(8, 850)
         Me.lblUnidades.Size = New System.Drawing.Size(110, 20)
         Me.lblUnidades.Name = "lblUnidades"
         Me.lblUnidades.Text = "Unidades"
-        Me.Controls.Add(Me.lblUnidades)
+        Me.ChildPanel.Controls.Add(Me.lblUnidades)
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(923, 936)
+        Me.Label9.Location = New System.Drawing.Point(923, 604)
         Me.Label9.Size = New System.Drawing.Size(110, 20)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Label9"
-        Me.Controls.Add(Me.Label9)
+        Me.ChildPanel.Controls.Add(Me.Label9)
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(803, 936)
+        Me.Label3.Location = New System.Drawing.Point(803, 604)
         Me.Label3.Size = New System.Drawing.Size(110, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Label3"
-        Me.Controls.Add(Me.Label3)
+        Me.ChildPanel.Controls.Add(Me.Label3)
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(683, 936)
+        Me.Label1.Location = New System.Drawing.Point(683, 604)
         Me.Label1.Size = New System.Drawing.Size(110, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Label1"
-        Me.Controls.Add(Me.Label1)
+        Me.ChildPanel.Controls.Add(Me.Label1)
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(578, 936)
+        Me.Button1.Location = New System.Drawing.Point(578, 604)
         Me.Button1.Size = New System.Drawing.Size(95, 30)
         Me.Button1.Name = "Button1"
         Me.Button1.Text = "Button1"
-        Me.Controls.Add(Me.Button1)
+        Me.ChildPanel.Controls.Add(Me.Button1)
         '
         'gridIngredientes
         '
-        Me.gridIngredientes.Location = New System.Drawing.Point(8, 936)
+        Me.gridIngredientes.Location = New System.Drawing.Point(8, 604)
         Me.gridIngredientes.Size = New System.Drawing.Size(560, 240)
         Me.gridIngredientes.Name = "gridIngredientes"
         Me.gridIngredientes.AllowUserToAddRows = False
@@ -809,11 +809,11 @@ Partial Class frm_ProdElaborado
         Me.gridIngredientes.RowHeadersVisible = False
         Me.gridIngredientes.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.gridIngredientes.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.codclienteIng, Me.NombreIng, Me.CantidadIng, Me.codigoIngrediente})
-        Me.Controls.Add(Me.gridIngredientes)
+        Me.ChildPanel.Controls.Add(Me.gridIngredientes)
         '
         'grid_Productos
         '
-        Me.grid_Productos.Location = New System.Drawing.Point(402, 690)
+        Me.grid_Productos.Location = New System.Drawing.Point(402, 358)
         Me.grid_Productos.Size = New System.Drawing.Size(560, 240)
         Me.grid_Productos.Name = "grid_Productos"
         Me.grid_Productos.AllowUserToAddRows = False
@@ -821,52 +821,52 @@ Partial Class frm_ProdElaborado
         Me.grid_Productos.RowHeadersVisible = False
         Me.grid_Productos.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grid_Productos.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CodigoCliente, Me.Nombre, Me.Precio})
-        Me.Controls.Add(Me.grid_Productos)
+        Me.ChildPanel.Controls.Add(Me.grid_Productos)
         '
         'Label24
         '
-        Me.Label24.Location = New System.Drawing.Point(282, 690)
+        Me.Label24.Location = New System.Drawing.Point(282, 358)
         Me.Label24.Size = New System.Drawing.Size(110, 20)
         Me.Label24.Name = "Label24"
         Me.Label24.Text = "Label24"
-        Me.Controls.Add(Me.Label24)
+        Me.ChildPanel.Controls.Add(Me.Label24)
         '
         'txtnombre
         '
-        Me.txtnombre.Location = New System.Drawing.Point(122, 690)
+        Me.txtnombre.Location = New System.Drawing.Point(122, 358)
         Me.txtnombre.Size = New System.Drawing.Size(150, 20)
         Me.txtnombre.Name = "txtnombre"
-        Me.Controls.Add(Me.txtnombre)
+        Me.ChildPanel.Controls.Add(Me.txtnombre)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(8, 690)
+        Me.Label2.Location = New System.Drawing.Point(8, 358)
         Me.Label2.Size = New System.Drawing.Size(110, 20)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Nombre"
-        Me.Controls.Add(Me.Label2)
+        Me.ChildPanel.Controls.Add(Me.Label2)
         '
         'txtcodigo
         '
-        Me.txtcodigo.Location = New System.Drawing.Point(918, 664)
+        Me.txtcodigo.Location = New System.Drawing.Point(918, 332)
         Me.txtcodigo.Size = New System.Drawing.Size(150, 20)
         Me.txtcodigo.Name = "txtcodigo"
-        Me.Controls.Add(Me.txtcodigo)
+        Me.ChildPanel.Controls.Add(Me.txtcodigo)
         '
         'fr_SeparacionH1
         '
-        Me.fr_SeparacionH1.Location = New System.Drawing.Point(8, 664)
+        Me.fr_SeparacionH1.Location = New System.Drawing.Point(8, 332)
         Me.fr_SeparacionH1.Size = New System.Drawing.Size(900, 4)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
-        Me.Controls.Add(Me.fr_SeparacionH1)
+        Me.ChildPanel.Controls.Add(Me.fr_SeparacionH1)
         '
         'lblCodigo
         '
-        Me.lblCodigo.Location = New System.Drawing.Point(1038, 418)
+        Me.lblCodigo.Location = New System.Drawing.Point(348, 306)
         Me.lblCodigo.Size = New System.Drawing.Size(110, 20)
         Me.lblCodigo.Name = "lblCodigo"
         Me.lblCodigo.Text = "Codigo"
-        Me.Controls.Add(Me.lblCodigo)
+        Me.ChildPanel.Controls.Add(Me.lblCodigo)
         '
         'LblInfo_Zoom2
         '
@@ -915,22 +915,22 @@ Partial Class frm_ProdElaborado
         '
         'Panel8
         '
-        Me.Panel8.Location = New System.Drawing.Point(698, 418)
+        Me.Panel8.Location = New System.Drawing.Point(8, 306)
         Me.Panel8.Size = New System.Drawing.Size(330, 16)
         Me.Panel8.Name = "Panel8"
-        Me.Controls.Add(Me.Panel8)
+        Me.ChildPanel.Controls.Add(Me.Panel8)
         '
         'Label30
         '
-        Me.Label30.Location = New System.Drawing.Point(578, 418)
+        Me.Label30.Location = New System.Drawing.Point(698, 60)
         Me.Label30.Size = New System.Drawing.Size(110, 20)
         Me.Label30.Name = "Label30"
         Me.Label30.Text = "Label30"
-        Me.Controls.Add(Me.Label30)
+        Me.ChildPanel.Controls.Add(Me.Label30)
         '
         'gridIngDisponibles
         '
-        Me.gridIngDisponibles.Location = New System.Drawing.Point(8, 418)
+        Me.gridIngDisponibles.Location = New System.Drawing.Point(128, 60)
         Me.gridIngDisponibles.Size = New System.Drawing.Size(560, 240)
         Me.gridIngDisponibles.Name = "gridIngDisponibles"
         Me.gridIngDisponibles.AllowUserToAddRows = False
@@ -938,132 +938,132 @@ Partial Class frm_ProdElaborado
         Me.gridIngDisponibles.RowHeadersVisible = False
         Me.gridIngDisponibles.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.gridIngDisponibles.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.codclienteIngrediente, Me.nombreIngrediente, Me.codingrediente, Me.unidadmedida})
-        Me.Controls.Add(Me.gridIngDisponibles)
+        Me.ChildPanel.Controls.Add(Me.gridIngDisponibles)
         '
         'lblTitIngDisponibles
         '
-        Me.lblTitIngDisponibles.Location = New System.Drawing.Point(948, 392)
+        Me.lblTitIngDisponibles.Location = New System.Drawing.Point(8, 60)
         Me.lblTitIngDisponibles.Size = New System.Drawing.Size(110, 20)
         Me.lblTitIngDisponibles.Name = "lblTitIngDisponibles"
         Me.lblTitIngDisponibles.Text = "Tit Ing Disponibles"
-        Me.Controls.Add(Me.lblTitIngDisponibles)
+        Me.ChildPanel.Controls.Add(Me.lblTitIngDisponibles)
         '
         'frIngredientes
         '
-        Me.frIngredientes.Location = New System.Drawing.Point(608, 392)
+        Me.frIngredientes.Location = New System.Drawing.Point(728, 34)
         Me.frIngredientes.Size = New System.Drawing.Size(330, 16)
         Me.frIngredientes.Name = "frIngredientes"
-        Me.Controls.Add(Me.frIngredientes)
+        Me.ChildPanel.Controls.Add(Me.frIngredientes)
         '
         'Label31
         '
-        Me.Label31.Location = New System.Drawing.Point(488, 392)
+        Me.Label31.Location = New System.Drawing.Point(608, 34)
         Me.Label31.Size = New System.Drawing.Size(110, 20)
         Me.Label31.Name = "Label31"
         Me.Label31.Text = "Label31"
-        Me.Controls.Add(Me.Label31)
+        Me.ChildPanel.Controls.Add(Me.Label31)
         '
         'Label27
         '
-        Me.Label27.Location = New System.Drawing.Point(368, 392)
+        Me.Label27.Location = New System.Drawing.Point(488, 34)
         Me.Label27.Size = New System.Drawing.Size(110, 20)
         Me.Label27.Name = "Label27"
         Me.Label27.Text = "Label27"
-        Me.Controls.Add(Me.Label27)
+        Me.ChildPanel.Controls.Add(Me.Label27)
         '
         'txtStock
         '
-        Me.txtStock.Location = New System.Drawing.Point(248, 392)
+        Me.txtStock.Location = New System.Drawing.Point(368, 34)
         Me.txtStock.Size = New System.Drawing.Size(110, 20)
         Me.txtStock.Name = "txtStock"
         Me.txtStock.Text = "Stock"
-        Me.Controls.Add(Me.txtStock)
+        Me.ChildPanel.Controls.Add(Me.txtStock)
         '
         'txtSalida
         '
-        Me.txtSalida.Location = New System.Drawing.Point(128, 392)
+        Me.txtSalida.Location = New System.Drawing.Point(248, 34)
         Me.txtSalida.Size = New System.Drawing.Size(110, 20)
         Me.txtSalida.Name = "txtSalida"
         Me.txtSalida.Text = "Salida"
-        Me.Controls.Add(Me.txtSalida)
+        Me.ChildPanel.Controls.Add(Me.txtSalida)
         '
         'txtEntrada
         '
-        Me.txtEntrada.Location = New System.Drawing.Point(8, 392)
+        Me.txtEntrada.Location = New System.Drawing.Point(128, 34)
         Me.txtEntrada.Size = New System.Drawing.Size(110, 20)
         Me.txtEntrada.Name = "txtEntrada"
         Me.txtEntrada.Text = "Entrada"
-        Me.Controls.Add(Me.txtEntrada)
+        Me.ChildPanel.Controls.Add(Me.txtEntrada)
         '
         'Label32
         '
-        Me.Label32.Location = New System.Drawing.Point(1036, 366)
+        Me.Label32.Location = New System.Drawing.Point(8, 34)
         Me.Label32.Size = New System.Drawing.Size(110, 20)
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "Label32"
-        Me.Controls.Add(Me.Label32)
+        Me.ChildPanel.Controls.Add(Me.Label32)
         '
         'Label33
         '
-        Me.Label33.Location = New System.Drawing.Point(916, 366)
+        Me.Label33.Location = New System.Drawing.Point(916, 8)
         Me.Label33.Size = New System.Drawing.Size(110, 20)
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "Label33"
-        Me.Controls.Add(Me.Label33)
+        Me.ChildPanel.Controls.Add(Me.Label33)
         '
         'Label35
         '
-        Me.Label35.Location = New System.Drawing.Point(796, 366)
+        Me.Label35.Location = New System.Drawing.Point(796, 8)
         Me.Label35.Size = New System.Drawing.Size(110, 20)
         Me.Label35.Name = "Label35"
         Me.Label35.Text = "Label35"
-        Me.Controls.Add(Me.Label35)
+        Me.ChildPanel.Controls.Add(Me.Label35)
         '
         'Label34
         '
-        Me.Label34.Location = New System.Drawing.Point(676, 366)
+        Me.Label34.Location = New System.Drawing.Point(676, 8)
         Me.Label34.Size = New System.Drawing.Size(110, 20)
         Me.Label34.Name = "Label34"
         Me.Label34.Text = "Label34"
-        Me.Controls.Add(Me.Label34)
+        Me.ChildPanel.Controls.Add(Me.Label34)
         '
         'Label28
         '
-        Me.Label28.Location = New System.Drawing.Point(556, 366)
+        Me.Label28.Location = New System.Drawing.Point(556, 8)
         Me.Label28.Size = New System.Drawing.Size(110, 20)
         Me.Label28.Name = "Label28"
         Me.Label28.Text = "Label28"
-        Me.Controls.Add(Me.Label28)
+        Me.ChildPanel.Controls.Add(Me.Label28)
         '
         'txtBuscaNombre
         '
-        Me.txtBuscaNombre.Location = New System.Drawing.Point(396, 366)
+        Me.txtBuscaNombre.Location = New System.Drawing.Point(396, 8)
         Me.txtBuscaNombre.Size = New System.Drawing.Size(150, 20)
         Me.txtBuscaNombre.Name = "txtBuscaNombre"
-        Me.Controls.Add(Me.txtBuscaNombre)
+        Me.ChildPanel.Controls.Add(Me.txtBuscaNombre)
         '
         'Label36
         '
-        Me.Label36.Location = New System.Drawing.Point(282, 366)
+        Me.Label36.Location = New System.Drawing.Point(282, 8)
         Me.Label36.Size = New System.Drawing.Size(110, 20)
         Me.Label36.Name = "Label36"
         Me.Label36.Text = "Busca Nombre"
-        Me.Controls.Add(Me.Label36)
+        Me.ChildPanel.Controls.Add(Me.Label36)
         '
         'txtBuscaCod
         '
-        Me.txtBuscaCod.Location = New System.Drawing.Point(122, 366)
+        Me.txtBuscaCod.Location = New System.Drawing.Point(122, 8)
         Me.txtBuscaCod.Size = New System.Drawing.Size(150, 20)
         Me.txtBuscaCod.Name = "txtBuscaCod"
-        Me.Controls.Add(Me.txtBuscaCod)
+        Me.ChildPanel.Controls.Add(Me.txtBuscaCod)
         '
         'Label37
         '
-        Me.Label37.Location = New System.Drawing.Point(8, 366)
+        Me.Label37.Location = New System.Drawing.Point(8, 8)
         Me.Label37.Size = New System.Drawing.Size(110, 20)
         Me.Label37.Name = "Label37"
         Me.Label37.Text = "Busca Cod"
-        Me.Controls.Add(Me.Label37)
+        Me.ChildPanel.Controls.Add(Me.Label37)
         Me.codbarras.Name = "codbarras"
         Me.codbarras.HeaderText = "Código de barras"
         Me.fechacodbarras.Name = "fechacodbarras"
