@@ -2,7 +2,7 @@ Imports Utilidades
 Imports FACTURAELE = FacturacionElectronicaPV
 Imports System.Data.OleDb
 
-Public Class Principal
+Partial Public Class Principal
 
     ''' <summary>
     ''' Read-only holder. All five values are fixed by the constructor.
