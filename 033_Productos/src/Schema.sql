@@ -1,0 +1,99 @@
+CREATE TABLE FMFamilia (
+  IdArticulo INTEGER PRIMARY KEY,
+  ID INTEGER,
+  Codigo TEXT COLLATE NOCASE,
+  Familia TEXT COLLATE NOCASE,
+  Referencia TEXT COLLATE NOCASE,
+  ReferenciaProveedor TEXT COLLATE NOCASE,
+  ReferenciaBloque TEXT COLLATE NOCASE,
+  CodigoBarras TEXT COLLATE NOCASE,
+  Precio REAL,
+  Coste REAL,
+  Margen REAL,
+  Impuesto REAL,
+  Impuesto2 REAL,
+  Entrada REAL,
+  Salida REAL,
+  StockMinimo REAL,
+  Stock REAL,
+  CI REAL,
+  Seccion TEXT COLLATE NOCASE,
+  IdGSeccion INTEGER,
+  Proveedor TEXT COLLATE NOCASE,
+  Marca TEXT COLLATE NOCASE,
+  Temporada TEXT COLLATE NOCASE,
+  Editorial TEXT COLLATE NOCASE,
+  Autor TEXT COLLATE NOCASE,
+  Isbn2007 TEXT COLLATE NOCASE,
+  IdLibro INTEGER,
+  NombreCorto TEXT COLLATE NOCASE,
+  Canon REAL,
+  EmpleadoPesa INTEGER,
+  Descripcion2 TEXT COLLATE NOCASE,
+  DescripcionAlternativa2 TEXT COLLATE NOCASE,
+  DescATipoSimple TEXT COLLATE NOCASE,
+  DescBTipoSimple TEXT COLLATE NOCASE,
+  DescCTipoSimple TEXT COLLATE NOCASE,
+  DescDBaseImponible TEXT COLLATE NOCASE,
+  DescATipoTalla TEXT COLLATE NOCASE,
+  DescBTipoTalla TEXT COLLATE NOCASE,
+  DescCTipoTalla TEXT COLLATE NOCASE,
+  Color TEXT COLLATE NOCASE,
+  Imagen TEXT COLLATE NOCASE,
+  Posicion TEXT COLLATE NOCASE,
+  MostrarEnCaja INTEGER DEFAULT 0,
+  TipoVenta INTEGER DEFAULT 0,
+  Unidad TEXT COLLATE NOCASE,
+  FechaCreacion TEXT COLLATE NOCASE,
+  FechaModificacion TEXT COLLATE NOCASE,
+  Inhibido INTEGER DEFAULT 0
+);
+CREATE TABLE FMFICHA (
+  GM3 INTEGER,
+  GM4 INTEGER
+);
+CREATE TABLE ArticulosPadresHijos (
+  Id INTEGER PRIMARY KEY,
+  Codigo TEXT COLLATE NOCASE,
+  CodigoBarras TEXT COLLATE NOCASE,
+  Fecha TEXT COLLATE NOCASE,
+  IdArticuloPadre INTEGER,
+  IdArticuloHijo INTEGER
+);
+CREATE TABLE GSeccion (
+  ID INTEGER PRIMARY KEY,
+  Seccion TEXT COLLATE NOCASE,
+  Imagen TEXT COLLATE NOCASE,
+  Color TEXT COLLATE NOCASE
+);
+CREATE TABLE FProveed (
+  RefProveed TEXT COLLATE NOCASE,
+  Proveedor TEXT COLLATE NOCASE
+);
+CREATE TABLE GConfiguracion (
+  IdConfiguracion TEXT COLLATE NOCASE,
+  Nombre TEXT COLLATE NOCASE,
+  Valor TEXT COLLATE NOCASE,
+  NumEmpresa TEXT COLLATE NOCASE,
+  NombreEmpresa TEXT COLLATE NOCASE
+);
+CREATE TABLE GConfiguracionNoExportable (
+  IdConfiguracionNoExportable TEXT COLLATE NOCASE,
+  Valor TEXT COLLATE NOCASE
+);
+CREATE TABLE DatConfig (
+  Campo TEXT COLLATE NOCASE,
+  TIKTAX49 INTEGER,
+  TIKTAX51 TEXT COLLATE NOCASE
+);
+CREATE TABLE Usuario_ (
+  IdUsuario INTEGER,
+  CodUsuario INTEGER
+);
+CREATE TABLE datos_locales (
+  anexo_cr INTEGER
+);
+CREATE TABLE UsuarioInstalador (
+  DiscoDuro TEXT COLLATE NOCASE,
+  Procesador TEXT COLLATE NOCASE
+);
