@@ -25,10 +25,9 @@ Partial Public Class frm_Principal
 #End Region
 
     Public Sub lanzarPrincipal()
-        ' Change tracking is off while the controls are built, so the TextChanged events fired
-        ' during setup do not mark the product as modified.
+        ' The controls are already built by New (InitializeComponent); a second build would leave the
+        ' first set, unwired, on top of the second.
         _autoSaveEnabled = False
-        InitializeComponent()
         _autoSaveEnabled = True
 
         ' set theme colors

@@ -148,7 +148,7 @@ Partial Public Class frm_ProductoLibro
         ' The filter is built from the localized ID column name, giving a condition of the form
         ' "<ID> = 42".
         _database.Delete_BD_Local("producto_libro_textil", _barcodeReference, Me._barcodeFlag, Idioma.RetDato("ID") & " = " & Me._currentProductId)
-        _principal.cargarGridProductos(_connection, grid_Productos, _productBindingSource)
+        _principal.cargarGridProductos(_connection, grid_Productos, _productBindingSource, True, True, True, True, True)
         MostrarProducto()
     End Sub
 

@@ -148,7 +148,7 @@ Partial Public Class frm_ProductoTexGenerico
             ' "NADA" means nothing was recovered, so the grid is left as it is.
             If a1 <> "NADA" Then
                 Dim seccion, seccionBBDD As String
-                PrincipalLogic.cargarGridProductos(_connection, grid_Productos, _bindingSource)
+                PrincipalLogic.cargarGridProductos(_connection, grid_Productos, _bindingSource, True, False, False, False, False)
                 ' The recovery result is "section;dbsection". The split stops at the first ";", so
                 ' the second part keeps any further semicolons.
                 seccion = Split(a1, ";", 2)(0)

@@ -194,7 +194,7 @@ Partial Public Class frm_ProductoTexTallaColor
         Dim protrec As New Recuperar.Productos
         r = protrec.Recuperar(_dbConnection)
         If r <> "EXITO" Then
-            _mainForm.cargarGridProductos(_dbConnection, grid_Productos, _bindingSource)
+            _mainForm.cargarGridProductos(_dbConnection, grid_Productos, _bindingSource, True, False)
             ' Any result other than "EXITO" must hold two parts separated by "|-|". Both are
             ' passed to BuscarEnGrid after the grid is reloaded, so the search runs over current
             ' rows.
