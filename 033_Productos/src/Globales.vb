@@ -167,3 +167,8 @@ Public Class Idioma
         Return If(Captions.ContainsKey(clave), Captions(clave), clave)
     End Function
 End Class
+
+' Forms the windows clear their shared instance to: none.
+Public Class formularios
+    Public Shared ReadOnly Ventas As Form = Nothing
+End Class
