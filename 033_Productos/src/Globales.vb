@@ -113,6 +113,24 @@ Public Module Globales
     Public Const NOM_BBDD_PANTONE As String = "Pantone"
     Public Const NOM_TALLA As String = "Talla"
 
+    Public Const Valor_Inicial As Integer = Principal.Valor_Inicial
+    Public Const ExisteCodigoBarras As String = "El código de barras ya está asignado al producto: "
+    Public Const Mensaje As String = "Aviso"
+    Public Const NTraducc5 As String = "Antes de seguir, termine los datos del producto."
+    Public Const NTraduccion33 As String = "Aviso"
+    Public Const str_SinDatos As Integer = -1
+    Public Const licDemo As String = "2"
+    Public Const GRIDBUSQUEDAUTOCodigo As String = "Codigo"
+    Public Const _NomTablaP As String = "Codigo"
+    Public Const _CampoCodPto As String = "CodigoPadre"
+    Public bd_decimales As Integer = 2
+
+    Public ReadOnly Property La_Imagen_Por_Defecto As Image
+        Get
+            Return My.Resources.noimage
+        End Get
+    End Property
+
     ' Screen options (1 shows the part)
     Public gVerSegundoImpuesto As Integer = 0
     Public gNumeroBotonesDesplazamientos As Integer = 1

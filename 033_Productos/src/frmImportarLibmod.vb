@@ -102,7 +102,7 @@ Public Class frmImportarLibmod
     End Sub
 
     Private Function NormalizarIsbnBD(ByVal Texto As String) As String
-        Dim normalizado As New Text.StringBuilder
+        Dim normalizado As New System.Text.StringBuilder
 
         Texto = If(Texto Is Nothing, "", Texto)
 

@@ -131,11 +131,10 @@ Public Class frmImportarSinli
                     EanFinal = BuscarIsbnsEnBaseDeDatos(isbnsNormalizados, isbnsEnBaseDeDatos)
                     If EanFinal = 0 Then
                         estado = "Libro nuevo"
+                        contadorNuevos += 1
                     ElseIf EanFinal > 0 Then
                         estado = "Libro a modificar"
                         contadorActualizables += 1
-                    Else
-                        contadorNuevos += 1
                     End If
                 End If
 

@@ -55,6 +55,10 @@ Partial Class frm_ProductoLibro
         Me.lblInfoEliminando = New System.Windows.Forms.Label()
         Me.lblInfoModificando = New System.Windows.Forms.Label()
         Me.lblInfoAlta = New System.Windows.Forms.Label()
+        Me.chkconsumicion = New System.Windows.Forms.CheckBox()
+        Me.chkbaja = New System.Windows.Forms.CheckBox()
+        Me.chkstock10 = New System.Windows.Forms.CheckBox()
+        Me.chkstockA = New System.Windows.Forms.CheckBox()
         Me.cmdUltimo = New System.Windows.Forms.Button()
         Me.cmdAnterior = New System.Windows.Forms.Button()
         Me.cmdPrimero = New System.Windows.Forms.Button()
@@ -130,7 +134,7 @@ Partial Class frm_ProductoLibro
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(8, 890)
+        Me.Label10.Location = New System.Drawing.Point(608, 890)
         Me.Label10.Size = New System.Drawing.Size(110, 20)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Label10"
@@ -145,7 +149,7 @@ Partial Class frm_ProductoLibro
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(1002, 863)
+        Me.Label6.Location = New System.Drawing.Point(488, 890)
         Me.Label6.Size = New System.Drawing.Size(110, 20)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Label6"
@@ -217,7 +221,7 @@ Partial Class frm_ProductoLibro
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(882, 863)
+        Me.Label3.Location = New System.Drawing.Point(368, 890)
         Me.Label3.Size = New System.Drawing.Size(110, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Label3"
@@ -225,7 +229,7 @@ Partial Class frm_ProductoLibro
         '
         'lblPorcentajeImpuesto2
         '
-        Me.lblPorcentajeImpuesto2.Location = New System.Drawing.Point(762, 863)
+        Me.lblPorcentajeImpuesto2.Location = New System.Drawing.Point(248, 890)
         Me.lblPorcentajeImpuesto2.Size = New System.Drawing.Size(110, 20)
         Me.lblPorcentajeImpuesto2.Name = "lblPorcentajeImpuesto2"
         Me.lblPorcentajeImpuesto2.Text = "Porcentaje Impuesto2"
@@ -240,7 +244,7 @@ Partial Class frm_ProductoLibro
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(642, 863)
+        Me.Label2.Location = New System.Drawing.Point(128, 890)
         Me.Label2.Size = New System.Drawing.Size(110, 20)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Label2"
@@ -331,7 +335,7 @@ Partial Class frm_ProductoLibro
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(522, 863)
+        Me.Label25.Location = New System.Drawing.Point(8, 890)
         Me.Label25.Size = New System.Drawing.Size(110, 20)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Label25"
@@ -354,7 +358,7 @@ Partial Class frm_ProductoLibro
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(402, 863)
+        Me.Label4.Location = New System.Drawing.Point(1002, 863)
         Me.Label4.Size = New System.Drawing.Size(110, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Label4"
@@ -459,7 +463,7 @@ Partial Class frm_ProductoLibro
         '
         'lblTituloTextil
         '
-        Me.lblTituloTextil.Location = New System.Drawing.Point(282, 863)
+        Me.lblTituloTextil.Location = New System.Drawing.Point(882, 863)
         Me.lblTituloTextil.Size = New System.Drawing.Size(110, 20)
         Me.lblTituloTextil.Name = "lblTituloTextil"
         Me.lblTituloTextil.Text = "Titulo Textil"
@@ -529,6 +533,38 @@ Partial Class frm_ProductoLibro
         Me.lblInfoAlta.Text = "Alta"
         Me.lblInfoAlta.Visible = False
         Me.fm_boton.Controls.Add(Me.lblInfoAlta)
+        '
+        'chkconsumicion
+        '
+        Me.chkconsumicion.Location = New System.Drawing.Point(732, 863)
+        Me.chkconsumicion.Size = New System.Drawing.Size(140, 20)
+        Me.chkconsumicion.Name = "chkconsumicion"
+        Me.chkconsumicion.Text = "Consumición"
+        Me.frHijo.Controls.Add(Me.chkconsumicion)
+        '
+        'chkbaja
+        '
+        Me.chkbaja.Location = New System.Drawing.Point(582, 863)
+        Me.chkbaja.Size = New System.Drawing.Size(140, 20)
+        Me.chkbaja.Name = "chkbaja"
+        Me.chkbaja.Text = "De baja"
+        Me.frHijo.Controls.Add(Me.chkbaja)
+        '
+        'chkstock10
+        '
+        Me.chkstock10.Location = New System.Drawing.Point(432, 863)
+        Me.chkstock10.Size = New System.Drawing.Size(140, 20)
+        Me.chkstock10.Name = "chkstock10"
+        Me.chkstock10.Text = "Stock < 10"
+        Me.frHijo.Controls.Add(Me.chkstock10)
+        '
+        'chkstockA
+        '
+        Me.chkstockA.Location = New System.Drawing.Point(282, 863)
+        Me.chkstockA.Size = New System.Drawing.Size(140, 20)
+        Me.chkstockA.Name = "chkstockA"
+        Me.chkstockA.Text = "Con stock"
+        Me.frHijo.Controls.Add(Me.chkstockA)
         '
         'cmdUltimo
         '
