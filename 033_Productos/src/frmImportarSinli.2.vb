@@ -13,7 +13,7 @@ Partial Public Class frmImportarSinli
             For i As Integer = 0 To _libros.Count - 1
                 Dim estado As String = _isbnNormalizados(i)
                 If estado <> "Libro nuevo" AndAlso estado <> "Libro a modificar" Then Continue For
-                Dim libro As LibroSinli = _libros(i)
+                Dim libro As Sinli.LibroSinli = _libros(i)
                 Dim isbn13 As String = NormalizarIsbn(libro.Isbn)
                 Dim valores As Object() = {
                     isbn13, ObtenerIsbn10(NormalizarEan(libro.Ean)), NormalizarEan(libro.Ean),
