@@ -15,3 +15,14 @@ Partial Public Class frm_ProductoTexTallaColor
     Private Sub cargarControladorClase()
     End Sub
 End Class
+
+Partial Public Class frm_ProdElaborado
+    ' A product is saved only with a code and a name.
+    Private Function PuedeGuardar() As Boolean
+        If txtcodigo.Text.Trim = "" OrElse txtnombre.Text.Trim = "" Then
+            MsgBox("El producto necesita código y nombre.", MsgBoxStyle.Exclamation, Mensaje)
+            Return False
+        End If
+        Return True
+    End Function
+End Class
