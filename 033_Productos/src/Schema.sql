@@ -97,3 +97,25 @@ CREATE TABLE UsuarioInstalador (
   DiscoDuro TEXT COLLATE NOCASE,
   Procesador TEXT COLLATE NOCASE
 );
+CREATE TABLE Pro_DeshabilitarCampos (
+  DeshabilCampo TEXT COLLATE NOCASE
+);
+CREATE TABLE Pro_OperGuardadas (
+  ICPOper TEXT COLLATE NOCASE,
+  ICPasistentes TEXT COLLATE NOCASE,
+  ICPDescripcion TEXT COLLATE NOCASE
+);
+CREATE TABLE Pro_OperAdmin (
+  Formulario TEXT COLLATE NOCASE,
+  Campo TEXT COLLATE NOCASE,
+  discoempresa TEXT COLLATE NOCASE,
+  procedimientoempresa TEXT COLLATE NOCASE
+);
+CREATE TABLE Utl_Parametros (
+  Pro_Parametro INTEGER
+);
+CREATE TABLE PANTALLA (
+  NOMBREDISC TEXT COLLATE NOCASE,
+  RESOLICUSR REAL,
+  RESOLALTUSR REAL
+);
