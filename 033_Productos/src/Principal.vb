@@ -624,10 +624,10 @@ Partial Public Class Principal
                 If nuevocodigo <> "" Then
                     'AÑADO DESCRIPCIONES
                     Dim Sql = ""
-                    Sql = Sql & "Codigo='" & Replace(nuevocodigo, "'", "''") & "',"
+                    Sql = Sql & "Codigo=" & nuevocodigo & ", "
                     ' Fecha is written as the current date and time in the machine's text format.
-                    Sql = Sql & "Fecha='" & Date.Now & "',"
-                    Sql = Sql & "IdArticuloPadre='" & codigo & "',"
+                    Sql = Sql & "Fecha=" & Date.Now & ", "
+                    Sql = Sql & "IdArticuloPadre=" & codigo & ", "
                     bd.Insert_BD_Local("ArticulosPadresHijos", Sql, nomTienda, migracion, "")
                 End If
                 CargarCodigosBarras(con, grid, codigo)
@@ -642,10 +642,10 @@ Partial Public Class Principal
 
     Public Sub EliminarCodigoBarras(bd As ConexionBD, con As OleDb.OleDbConnection, nuevocodigo As String, codigo As Long, ByRef grid As DataGridView, nomTienda As String, migracion As Boolean)
         If nuevocodigo <> "" Then
-            ' Removes every row of this parent whose CodigoBarras equals the text, then reloads
+            ' Removes every row of this parent whose Codigo (the barcode AñadirCodigoBarras writes) equals the text, then reloads
             ' the grid so it matches the table.
             bd.Delete_BD_Local("ArticulosPadresHijos", nomTienda, migracion,
-                                  "IdArticuloPadre=" & codigo & " and CodigoBarras='" & Replace(nuevocodigo, "'", "''") & "'")
+                                  "IdArticuloPadre=" & codigo & " and Codigo='" & Replace(nuevocodigo, "'", "''") & "'")
             CargarCodigosBarras(con, grid, codigo)
         End If
     End Sub

@@ -1,0 +1,119 @@
+Imports System.Data.OleDb
+Imports System.Reflection
+Imports Xunit
+
+' The product file (frm_Principal) on a temp database made from the shipped schema. The window's
+' licence reader is hidden (absent here), so the tests begin behind it: they put the window in the state
+' its passing branch leaves and go on from there.
+Public Class FichaProductoTests
+    Implements IDisposable
+
+    Private ReadOnly _ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "productos_" & Guid.NewGuid().ToString("N") & ".mdb")
+    Private ReadOnly _con As OleDbConnection
+    Private ReadOnly _f As frm_Principal
+
+    Public Sub New()
+        _con = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _ruta)
+        _con.Open()
+        Ejecutar("INSERT INTO FMFICHA (GM3, GM4) VALUES (3, 100)")
+        Ejecutar("INSERT INTO FMFICHA (GM3, GM4) VALUES (2, 500)")
+        Ejecutar("INSERT INTO GSeccion (Seccion) VALUES ('BEBIDAS')")
+        Ejecutar("INSERT INTO FProveed (RefProveed, Proveedor) VALUES ('P1', 'Proveedor Uno')")
+        _con.Close()
+        _f = New frm_Principal(_con, "1", "1", New Utilidades.Redimensionar(_con, "1", "1"), LITerror)
+        Poner("_dbConnection", New Utilidades.ConexionBD(_con))
+        Dim p As New Principal
+        p.CargarComboSecciones(_con, Control(Of ComboBox)("cbSeccion"), False)
+        p.CargarComboProveedores(_con, Control(Of ComboBox)("cbProveedor"), False)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _f.Dispose()
+        _con.Close()
+    End Sub
+
+    Private Sub Ejecutar(sql As String)
+        Using cmd As New OleDbCommand(sql, _con)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Function Escalar(sql As String) As Object
+        Dim abierta As Boolean = _con.State = ConnectionState.Open
+        If Not abierta Then _con.Open()
+        Using cmd As New OleDbCommand(sql, _con)
+            Escalar = cmd.ExecuteScalar()
+        End Using
+        If Not abierta Then _con.Close()
+    End Function
+
+    Private Function Campo(nombre As String) As FieldInfo
+        Return GetType(frm_Principal).GetField(nombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+    End Function
+
+    Private Sub Poner(nombre As String, valor As Object)
+        Campo(nombre).SetValue(_f, valor)
+    End Sub
+
+    Private Function Control(Of T)(nombre As String) As T
+        Dim p As PropertyInfo = GetType(frm_Principal).GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Return CType(p.GetValue(_f), T)
+    End Function
+
+    Private Sub Llamar(nombre As String, ParamArray args() As Object)
+        GetType(frm_Principal).GetMethod(nombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(_f, args)
+    End Sub
+
+    ' As TryEnterNewProduct leaves the window once the item limit lets it through.
+    Private Sub EntrarEnAlta()
+        Dim codigo As Long
+        Call New Principal().darcodigo(New Utilidades.ConexionBD(_con), codigo, Control(Of TextBox)("txtcodigo"))
+        Poner("_codeNumber", codigo)
+        Poner("_currentAction", "Anyadir")
+    End Sub
+
+    <Fact>
+    Public Sub UnProductoNuevoSeGuardaYSeEncuentraDeNuevo()
+        EntrarEnAlta()
+        Assert.Equal("101", Control(Of TextBox)("txtcodigo").Text)
+        Control(Of TextBox)("txtnombre").Text = "Agua mineral"
+        Control(Of TextBox)("txtPrecio").Text = "1.5"
+        Control(Of TextBox)("txtCoste").Text = "0.5"
+        Control(Of ComboBox)("cbSeccion").SelectedValue = "BEBIDAS"
+        Llamar("SaveProduct", _f, EventArgs.Empty)
+
+        Assert.Equal("Agua mineral", CStr(Escalar("SELECT Familia FROM FMFamilia WHERE Codigo = '101' AND Inhibido = 0")))
+        Assert.Equal(101L, CLng(Escalar("SELECT GM4 FROM FMFICHA WHERE GM3 = 3")))
+        Dim grid As DataGridView = Control(Of DataGridView)("grid_Productos")
+        Assert.True(New Principal().BuscarEnGrid("101", "", "Codigo", "", grid))
+        _f.MostrarProducto()
+        Assert.Equal("Agua mineral", Control(Of TextBox)("txtnombre").Text)
+        Assert.Equal("BEBIDAS", Control(Of ComboBox)("cbSeccion").SelectedValue)
+    End Sub
+
+    <Fact>
+    Public Sub UnCodigoDeBarrasSeAnadeYNoSeRepiteEnOtroProducto()
+        EntrarEnAlta()
+        Control(Of TextBox)("txtnombre").Text = "Agua mineral"
+        Llamar("SaveProduct", _f, EventArgs.Empty)
+        Control(Of TextBox)("txtNuevoCodigo").Text = "8410000000017"
+        Llamar("HandleBarcodeEntry", _f, New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM ArticulosPadresHijos WHERE Codigo = '8410000000017' AND IdArticuloPadre = 101")))
+        Assert.True(_f.ExisteCodBarrasEnGrid("8410000000017"))
+        ' A code already in the list is ignored.
+        Control(Of TextBox)("txtNuevoCodigo").Text = "8410000000017"
+        Llamar("HandleBarcodeEntry", _f, New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM ArticulosPadresHijos")))
+    End Sub
+
+    <Fact>
+    Public Sub ElLimiteDeArticulosSigueEnVigor()
+        ' Without the licence data the licence checker cannot be built, so "new" never enters add mode.
+        Assert.ThrowsAny(Of Exception)(Function() New Utilidades.Utilidades1(New Utilidades.ConexionBD(_con), "1", "1", "", ""))
+        Dim e As Exception = Record.Exception(Sub() Llamar("TryEnterNewProduct", _f, EventArgs.Empty))
+        Assert.NotNull(e)
+        Assert.NotEqual("Anyadir", CStr(Campo("_currentAction").GetValue(_f)))
+        Assert.Equal(0, CInt(Escalar("SELECT COUNT(*) FROM FMFamilia")))
+    End Sub
+
+End Class
