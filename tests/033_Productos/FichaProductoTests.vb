@@ -13,13 +13,13 @@ Public Class FichaProductoTests
     Private ReadOnly _f As frm_Principal
 
     Public Sub New()
+        ' Open, as ConexionBD.AbrirConexion hands it to the window.
         _con = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _ruta)
         _con.Open()
         Ejecutar("INSERT INTO FMFICHA (GM3, GM4) VALUES (3, 100)")
         Ejecutar("INSERT INTO FMFICHA (GM3, GM4) VALUES (2, 500)")
         Ejecutar("INSERT INTO GSeccion (Seccion) VALUES ('BEBIDAS')")
         Ejecutar("INSERT INTO FProveed (RefProveed, Proveedor) VALUES ('P1', 'Proveedor Uno')")
-        _con.Close()
         _f = New frm_Principal(_con, "1", "1", New Utilidades.Redimensionar(_con, "1", "1"), LITerror)
         Poner("_dbConnection", New Utilidades.ConexionBD(_con))
         Dim p As New Principal
