@@ -262,12 +262,12 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub OpenBarcodePrint(sender As Object, e As EventArgs) Handles cmdImprimirEtiqueta.Click
-        Dim tamCod As CodigoBarras.Redimensionar
+        Dim tamCod As Utilidades.Redimensionar
         Dim frm As CodigoBarras.frmImprimirProductos
         Dim PtB As Point
         Dim tambusSel As Size
 
-        tamCod = New CodigoBarras.Redimensionar(_oleDbConnection, _diskPath, _editCode)
+        tamCod = New Utilidades.Redimensionar(_oleDbConnection, _diskPath, _editCode)
         ' Opens the print dialog 5 pixels to the right of the print button.
         PtB = New Point(cmdImprimirEtiqueta.Left + cmdImprimirEtiqueta.Width + 5, Me.Height - 20 - 10)
         tambusSel = New Size(598, 432)

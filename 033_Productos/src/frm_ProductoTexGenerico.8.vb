@@ -84,7 +84,7 @@ Partial Public Class frm_ProductoTexGenerico
     End Sub
 
     Private Sub OpenPrintDialog(sender As Object, e As EventArgs) Handles cmdImprimirEtiqueta.Click
-        Dim Redi As New CodigoBarras.Redimensionar(_connection, Disk, Processor)
+        Dim Redi As New Utilidades.Redimensionar(_connection, Disk, Processor)
         Dim Punto As New Point(cmdImprimirEtiqueta.Left + cmdImprimirEtiqueta.Width + 10, Me.Height - 35 - 25)
         Dim Size As New Size(400, 430)
         ' CInt throws OverflowException if _lastInsertId is outside the Integer range.

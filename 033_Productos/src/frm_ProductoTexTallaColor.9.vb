@@ -77,7 +77,7 @@ Partial Public Class frm_ProductoTexTallaColor
     End Sub
 
     Private Sub OpenPrintLabels(sender As Object, e As EventArgs) Handles cmdImprimirEtiqueta.Click
-        Dim objRedimensionar As New CodigoBarras.Redimensionar(_dbConnection, _diskId, _loginPassword)
+        Dim objRedimensionar As New Utilidades.Redimensionar(_dbConnection, _diskId, _loginPassword)
         ' The label dialog opens 5 pixels to the right of the print button.
         Dim pos As New Point(cmdImprimirEtiqueta.Left + cmdImprimirEtiqueta.Width + 5, Me.Height - BinaryResourceReader.ReadInt32(34100) - BinaryResourceReader.ReadInt32(34104))
 
