@@ -119,3 +119,178 @@ CREATE TABLE PANTALLA (
   RESOLICUSR REAL,
   RESOLALTUSR REAL
 );
+CREATE TABLE GTemporada (
+  Temporada TEXT COLLATE NOCASE
+);
+CREATE TABLE GAutores (
+  IdAutores INTEGER,
+  NombreAutor TEXT COLLATE NOCASE
+);
+CREATE TABLE GEditorial (
+  IdEditorial INTEGER,
+  NombreEditorial TEXT COLLATE NOCASE
+);
+CREATE TABLE GGenero (
+  IdGenero INTEGER,
+  NombreGenero TEXT COLLATE NOCASE
+);
+CREATE TABLE GLengua (
+  IdLengua INTEGER,
+  NombreLengua TEXT COLLATE NOCASE
+);
+CREATE TABLE GMarcas (
+  IdMarca INTEGER,
+  NombreMarca TEXT COLLATE NOCASE
+);
+CREATE TABLE producto_libro_textil (
+  ID INTEGER,
+  Genero TEXT COLLATE NOCASE,
+  Lengua TEXT COLLATE NOCASE,
+  Paginas TEXT COLLATE NOCASE,
+  Encuadernacion TEXT COLLATE NOCASE,
+  Ubicacion TEXT COLLATE NOCASE,
+  Sinopsis TEXT COLLATE NOCASE
+);
+CREATE TABLE prod_insert (
+  ID INTEGER,
+  Imagen TEXT COLLATE NOCASE
+);
+CREATE TABLE proveedores (
+  codigo INTEGER,
+  nombre TEXT COLLATE NOCASE
+);
+CREATE TABLE proveedores_producto (
+  productos_codigo INTEGER,
+  proveedores_codigo INTEGER,
+  orden INTEGER,
+  preferido INTEGER
+);
+CREATE TABLE Color (
+  CodColor INTEGER,
+  Descripcion TEXT COLLATE NOCASE,
+  Pantone TEXT COLLATE NOCASE
+);
+CREATE TABLE ArticuloColor (
+  CodArticulo INTEGER,
+  CodColor INTEGER
+);
+CREATE TABLE Talla (
+  CodTalla INTEGER,
+  Descripcion TEXT COLLATE NOCASE
+);
+CREATE TABLE ArticuloTalla (
+  CodArticulo INTEGER,
+  CodTalla INTEGER
+);
+CREATE TABLE productos_texTallaColor (
+  codigo_barra TEXT COLLATE NOCASE,
+  codigo_p_hijo TEXT COLLATE NOCASE,
+  nombre TEXT COLLATE NOCASE,
+  nombre_talla TEXT COLLATE NOCASE,
+  nombre_color TEXT COLLATE NOCASE
+);
+CREATE TABLE productos_hijos_texTallaColor (
+  codigo_barra TEXT COLLATE NOCASE,
+  codigo_p_hijo TEXT COLLATE NOCASE
+);
+CREATE TABLE codigos_barras_productos_tex (
+  codigo_barra TEXT COLLATE NOCASE,
+  nombre TEXT COLLATE NOCASE
+);
+CREATE TABLE Ingredientes (
+  CodProducto INTEGER,
+  CodIngrediente INTEGER,
+  Cantidad REAL,
+  Lote TEXT COLLATE NOCASE,
+  FechaCaducidad TEXT COLLATE NOCASE
+);
+CREATE TABLE CV7_IMAGENES_PRODUCTO (
+  idCV7_IMAGENES_PRODUCTO INTEGER,
+  id_producto INTEGER,
+  idImagen INTEGER,
+  url TEXT COLLATE NOCASE,
+  url_miniatura TEXT COLLATE NOCASE,
+  importe1 REAL,
+  importe2 REAL,
+  importe3 REAL,
+  importe4 REAL,
+  cantidad REAL,
+  codigo TEXT COLLATE NOCASE
+);
+CREATE TABLE Imagenes_Tienda (
+  idImg INTEGER
+);
+CREATE TABLE T_Libros (
+  Codigo INTEGER,
+  Isbn TEXT COLLATE NOCASE,
+  Isbn10 TEXT COLLATE NOCASE,
+  Isbn13 TEXT COLLATE NOCASE,
+  Titulo TEXT COLLATE NOCASE,
+  Subtitulo TEXT COLLATE NOCASE,
+  CodAutor INTEGER,
+  CodEditorial INTEGER,
+  Encuadernacion TEXT COLLATE NOCASE,
+  Lengua TEXT COLLATE NOCASE,
+  FechaEdicion TEXT COLLATE NOCASE,
+  Paginas INTEGER,
+  Pvp REAL,
+  Iva REAL,
+  CodProveedor TEXT COLLATE NOCASE,
+  CodSeccion TEXT COLLATE NOCASE
+);
+CREATE TABLE T_Autores (
+  Codigo INTEGER,
+  Nombre TEXT COLLATE NOCASE,
+  Apellidos TEXT COLLATE NOCASE
+);
+CREATE TABLE T_Editoriales (
+  Codigo INTEGER,
+  Nombre TEXT COLLATE NOCASE
+);
+CREATE TABLE T_Proveedores (
+  Cod_Proveedor TEXT COLLATE NOCASE,
+  Nombre TEXT COLLATE NOCASE
+);
+CREATE TABLE Tpv_Secciones (
+  Codigo TEXT COLLATE NOCASE,
+  Nombre TEXT COLLATE NOCASE
+);
+CREATE TABLE articulos (
+  codigo INTEGER,
+  nombre TEXT COLLATE NOCASE,
+  titulo TEXT COLLATE NOCASE,
+  autor TEXT COLLATE NOCASE,
+  isbn TEXT COLLATE NOCASE,
+  isyn TEXT COLLATE NOCASE,
+  ean TEXT COLLATE NOCASE,
+  codigobarras TEXT COLLATE NOCASE,
+  referencia TEXT COLLATE NOCASE,
+  StkWeb TEXT COLLATE NOCASE,
+  pvpconiva REAL,
+  precio REAL,
+  iva TEXT COLLATE NOCASE
+);
+CREATE TABLE pedidos (
+  numPedido TEXT COLLATE NOCASE,
+  IDFactura TEXT COLLATE NOCASE,
+  disIva TEXT COLLATE NOCASE,
+  iva TEXT COLLATE NOCASE,
+  precioIvaMin TEXT COLLATE NOCASE,
+  ncantidad REAL,
+  disReferencia TEXT COLLATE NOCASE,
+  nCodigo TEXT COLLATE NOCASE,
+  disreferenciaAlb TEXT COLLATE NOCASE,
+  criReferencia TEXT COLLATE NOCASE,
+  total_pedido TEXT COLLATE NOCASE,
+  total_envio TEXT COLLATE NOCASE,
+  base TEXT COLLATE NOCASE,
+  subtotal TEXT COLLATE NOCASE
+);
+CREATE TABLE lineasPedido (
+  numPedido TEXT COLLATE NOCASE,
+  codigo TEXT COLLATE NOCASE,
+  cantidad TEXT COLLATE NOCASE,
+  base TEXT COLLATE NOCASE,
+  isbn TEXT COLLATE NOCASE,
+  fecha TEXT COLLATE NOCASE
+);

@@ -354,7 +354,7 @@ Public Class frmImportarSinli
                     sqlInsert = "INSERT INTO T_Autores (Codigo, Nombre, Apellidos) VALUES (" &
                                 codigoNuevo.ToString(CultureInfo.InvariantCulture) & ", '" &
                                 nombreSql & "', '" & apellidosSql & "')"
-                    _baseDatos.Insert_BD_Local("T_Autores", sqlInsert, _tienda, _migracion, "")
+                    _baseDatos.GrabacionBD(sqlInsert)
                     'Ahora se recupera para confirmar que se ha añadido en la BBDD
                     comprobacion = _baseDatos.ConsultaBD_DataTableReader("SELECT Codigo FROM T_Autores WHERE Codigo = " &
                                                                           codigoNuevo.ToString(CultureInfo.InvariantCulture))
@@ -398,7 +398,7 @@ Public Class frmImportarSinli
                 sqlInsert = "INSERT INTO T_Editoriales (Codigo, Nombre) VALUES (" &
                             codigoNuevo.ToString(CultureInfo.InvariantCulture) & ", '" &
                             nombreSql & "')"
-                _baseDatos.Insert_BD_Local("T_Editoriales", sqlInsert, _tienda, _migracion, "")
+                _baseDatos.GrabacionBD(sqlInsert)
                 'Ahora se recupera para confirmar que se ha añadido en la BBDD
                 comprobacion = _baseDatos.ConsultaBD_DataTableReader("SELECT Codigo FROM T_Editoriales WHERE Codigo = " &
                                                                       codigoNuevo.ToString(CultureInfo.InvariantCulture))

@@ -1,0 +1,56 @@
+Imports System.Data.OleDb
+Imports System.Reflection
+Imports Xunit
+
+' A SINLI book catalogue made here, read and imported by frmImportarSinli into T_Libros, T_Autores and T_Editoriales.
+Public Class SinliTests
+
+    Private Shared Function Campo(texto As String, longitud As Integer) As String
+        Return texto.PadRight(longitud).Substring(0, longitud)
+    End Function
+
+    Private Shared Function LineaLibro() As String
+        Dim linea As New Text.StringBuilder(New String(" "c, 3718))
+        Dim poner = Sub(inicio As Integer, longitud As Integer, texto As String)
+                        linea.Remove(inicio, longitud).Insert(inicio, Campo(texto, longitud))
+                    End Sub
+        poner(&HB, 13, "9788467040012")
+        poner(&H1C, 13, "9788467040012")
+        poner(&H38, 95, "El libro de prueba")
+        poner(&H106, 45, "Pérez, Ana")
+        poner(&H135, 95, "Editorial Ejemplo")
+        poner(&H1A2, 8, "202401")
+        poner(&H1BB, 5, "320")
+        poner(&H1D6, 9, "000250000")
+        poner(&H1DF, 5, "40000")
+        Return linea.ToString()
+    End Function
+
+    <Fact>
+    Public Sub UnCatalogoSeImportaEnSusTablas()
+        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "sinli_" & Guid.NewGuid().ToString("N"))
+        Dim fichero As String = ruta & ".txt"
+        IO.File.WriteAllLines(fichero, {"ISinli" & New String(" "c, 32) & "V7.4", Campo("690Distribuidora Ejemplo", 42), LineaLibro()}, Text.Encoding.GetEncoding("iso-8859-1"))
+        Using con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ".mdb")
+            con.Open()
+            Using f As New frmImportarSinli(con, New Utilidades.ConexionBD(con), "", False, New Utilidades.Redimensionar(con, "1", "1"),
+                                            New Utilidades.Colorear(con, "1", "1", "Productos.frmImportarSinli"), Nothing)
+                Dim tipo As Type = GetType(frmImportarSinli)
+                Dim txtRuta As TextBox = CType(tipo.GetProperty("txtRuta", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), TextBox)
+                txtRuta.Text = fichero
+                tipo.GetMethod("LeerFicheroSinli", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                tipo.GetMethod("btnImportar_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
+            End Using
+            Using cmd As New OleDbCommand("SELECT l.Titulo, l.Pvp, a.Apellidos, e.Nombre FROM T_Libros AS l INNER JOIN T_Autores AS a ON a.Codigo = l.CodAutor INNER JOIN T_Editoriales AS e ON e.Codigo = l.CodEditorial WHERE l.Isbn13 = '9788467040012'", con)
+                Using r = cmd.ExecuteReader()
+                    Assert.True(r.Read())
+                    Assert.Equal("El libro de prueba", r.GetString(0))
+                    Assert.Equal(25.0, Convert.ToDouble(r(1)))
+                    Assert.Equal("Pérez", r.GetString(2))
+                    Assert.Equal("Editorial Ejemplo", r.GetString(3))
+                End Using
+            End Using
+        End Using
+    End Sub
+
+End Class
