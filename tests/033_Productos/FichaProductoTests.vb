@@ -107,6 +107,21 @@ Public Class FichaProductoTests
     End Sub
 
     <Fact>
+    Public Sub ElPanelDeSeccionesFiltraLaLista()
+        Ejecutar("INSERT INTO GSeccion (Seccion) VALUES ('COMIDA')")
+        Ejecutar("INSERT INTO FMFamilia (IdArticulo, Codigo, Familia, Seccion, Inhibido) VALUES (1, '1', 'Agua', 'BEBIDAS', 0)")
+        Ejecutar("INSERT INTO FMFamilia (IdArticulo, Codigo, Familia, Seccion, Inhibido) VALUES (2, '2', 'Bocadillo', 'COMIDA', 0)")
+        Dim grid As DataGridView = Control(Of DataGridView)("grid_Productos")
+        Call New Principal().cargarGridProductos(_con, grid, CType(Campo("_bindingSource").GetValue(_f), BindingSource), False, False)
+        Llamar("LoadPanels")
+        ' The last button made is the last section, COMIDA.
+        Llamar("ApplySecondaryFilter", Nothing, Control(Of PanelTactil.ObjetoPanel)("objpanel_Secc"))
+        Assert.Equal("COMIDA", Control(Of Label)("lblFiltro").Text)
+        Assert.Equal(1, grid.Rows.Count)
+        Assert.Equal("Bocadillo", CStr(grid.Rows(0).Cells("Familia").Value))
+    End Sub
+
+    <Fact>
     Public Sub ElLimiteDeArticulosSigueEnVigor()
         ' Without the licence data the licence checker cannot be built, so "new" never enters add mode.
         Assert.ThrowsAny(Of Exception)(Function() New Utilidades.Utilidades1(New Utilidades.ConexionBD(_con), "1", "1", "", ""))
