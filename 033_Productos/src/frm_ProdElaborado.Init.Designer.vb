@@ -140,20 +140,20 @@ Partial Class frm_ProdElaborado
         'fr_cabecera
         '
         Me.fr_cabecera.Location = New System.Drawing.Point(8, 8)
-        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 1724)
+        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 1748)
         Me.fr_cabecera.Name = "fr_cabecera"
         Me.Controls.Add(Me.fr_cabecera)
         '
         'fr_NuevoCodigo_2
         '
-        Me.fr_NuevoCodigo_2.Location = New System.Drawing.Point(8, 1104)
-        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(330, 254)
+        Me.fr_NuevoCodigo_2.Location = New System.Drawing.Point(8, 8)
+        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(564, 202)
         Me.fr_NuevoCodigo_2.Name = "fr_NuevoCodigo_2"
         Me.ChildPanel.Controls.Add(Me.fr_NuevoCodigo_2)
         '
         'lblProducto
         '
-        Me.lblProducto.Location = New System.Drawing.Point(113, 190)
+        Me.lblProducto.Location = New System.Drawing.Point(113, 164)
         Me.lblProducto.Size = New System.Drawing.Size(110, 20)
         Me.lblProducto.Name = "lblProducto"
         Me.lblProducto.Text = ""
@@ -161,7 +161,7 @@ Partial Class frm_ProdElaborado
         '
         'cmdCancelarCod
         '
-        Me.cmdCancelarCod.Location = New System.Drawing.Point(8, 190)
+        Me.cmdCancelarCod.Location = New System.Drawing.Point(8, 164)
         Me.cmdCancelarCod.Size = New System.Drawing.Size(95, 30)
         Me.cmdCancelarCod.Name = "cmdCancelarCod"
         Me.cmdCancelarCod.Text = "Cancelar Cod"
@@ -169,7 +169,7 @@ Partial Class frm_ProdElaborado
         '
         'grid_Codigos
         '
-        Me.grid_Codigos.Location = New System.Drawing.Point(8, 34)
+        Me.grid_Codigos.Location = New System.Drawing.Point(168, 8)
         Me.grid_Codigos.Size = New System.Drawing.Size(330, 150)
         Me.grid_Codigos.Name = "grid_Codigos"
         Me.grid_Codigos.AllowUserToAddRows = False
@@ -181,7 +181,7 @@ Partial Class frm_ProdElaborado
         '
         'Label26
         '
-        Me.Label26.Location = New System.Drawing.Point(128, 226)
+        Me.Label26.Location = New System.Drawing.Point(353, 164)
         Me.Label26.Size = New System.Drawing.Size(110, 20)
         Me.Label26.Name = "Label26"
         Me.Label26.Text = "Label26"
@@ -189,7 +189,7 @@ Partial Class frm_ProdElaborado
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(742, 1077)
+        Me.Label25.Location = New System.Drawing.Point(402, 1339)
         Me.Label25.Size = New System.Drawing.Size(110, 20)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Label25"
@@ -204,7 +204,7 @@ Partial Class frm_ProdElaborado
         '
         'Label23
         '
-        Me.Label23.Location = New System.Drawing.Point(8, 226)
+        Me.Label23.Location = New System.Drawing.Point(233, 164)
         Me.Label23.Size = New System.Drawing.Size(110, 20)
         Me.Label23.Name = "Label23"
         Me.Label23.Text = "Label23"
@@ -212,7 +212,7 @@ Partial Class frm_ProdElaborado
         '
         'Label16
         '
-        Me.Label16.Location = New System.Drawing.Point(622, 1077)
+        Me.Label16.Location = New System.Drawing.Point(282, 1339)
         Me.Label16.Size = New System.Drawing.Size(110, 20)
         Me.Label16.Name = "Label16"
         Me.Label16.Text = "Label16"
@@ -220,7 +220,7 @@ Partial Class frm_ProdElaborado
         '
         'Frame4
         '
-        Me.Frame4.Location = New System.Drawing.Point(113, 182)
+        Me.Frame4.Location = New System.Drawing.Point(600, 96)
         Me.Frame4.Size = New System.Drawing.Size(330, 162)
         Me.Frame4.Name = "Frame4"
         Me.fr_cabecera.Controls.Add(Me.Frame4)
@@ -266,7 +266,7 @@ Partial Class frm_ProdElaborado
         '
         'ImagenTitulo
         '
-        Me.ImagenTitulo.Location = New System.Drawing.Point(8, 182)
+        Me.ImagenTitulo.Location = New System.Drawing.Point(764, 8)
         Me.ImagenTitulo.Size = New System.Drawing.Size(95, 30)
         Me.ImagenTitulo.Name = "ImagenTitulo"
         Me.ImagenTitulo.Text = "Elaborados"
@@ -274,22 +274,22 @@ Partial Class frm_ProdElaborado
         '
         'fr_botones
         '
-        Me.fr_botones.Location = New System.Drawing.Point(8, 42)
-        Me.fr_botones.Size = New System.Drawing.Size(1148, 134)
+        Me.fr_botones.Location = New System.Drawing.Point(600, 44)
+        Me.fr_botones.Size = New System.Drawing.Size(1148, 46)
         Me.fr_botones.Name = "fr_botones"
         Me.fr_cabecera.Controls.Add(Me.fr_botones)
         '
         'fm_boton
         '
-        Me.fm_boton.Location = New System.Drawing.Point(8, 44)
-        Me.fm_boton.Size = New System.Drawing.Size(330, 82)
+        Me.fm_boton.Location = New System.Drawing.Point(8, 8)
+        Me.fm_boton.Size = New System.Drawing.Size(330, 46)
         Me.fm_boton.Name = "fm_boton"
         Me.fm_boton.Visible = False
         Me.fr_botones.Controls.Add(Me.fm_boton)
         '
         'cmdCancelar
         '
-        Me.cmdCancelar.Location = New System.Drawing.Point(8, 44)
+        Me.cmdCancelar.Location = New System.Drawing.Point(113, 8)
         Me.cmdCancelar.Size = New System.Drawing.Size(95, 30)
         Me.cmdCancelar.Name = "cmdCancelar"
         Me.cmdCancelar.Text = "Cancelar"
@@ -297,7 +297,7 @@ Partial Class frm_ProdElaborado
         '
         'cmdAceptar
         '
-        Me.cmdAceptar.Location = New System.Drawing.Point(128, 8)
+        Me.cmdAceptar.Location = New System.Drawing.Point(8, 8)
         Me.cmdAceptar.Size = New System.Drawing.Size(95, 30)
         Me.cmdAceptar.Name = "cmdAceptar"
         Me.cmdAceptar.Text = "Aceptar"
@@ -394,7 +394,7 @@ Partial Class frm_ProdElaborado
         '
         'Bandera
         '
-        Me.Bandera.Location = New System.Drawing.Point(722, 8)
+        Me.Bandera.Location = New System.Drawing.Point(714, 8)
         Me.Bandera.Size = New System.Drawing.Size(40, 28)
         Me.Bandera.Name = "Bandera"
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -402,7 +402,7 @@ Partial Class frm_ProdElaborado
         '
         'lblTitulo
         '
-        Me.lblTitulo.Location = New System.Drawing.Point(608, 8)
+        Me.lblTitulo.Location = New System.Drawing.Point(600, 8)
         Me.lblTitulo.Size = New System.Drawing.Size(110, 20)
         Me.lblTitulo.Name = "lblTitulo"
         Me.lblTitulo.Text = "Productos / Elaborados"
@@ -410,21 +410,21 @@ Partial Class frm_ProdElaborado
         '
         'ChildPanel
         '
-        Me.ChildPanel.Location = New System.Drawing.Point(8, 350)
-        Me.ChildPanel.Size = New System.Drawing.Size(1148, 1366)
+        Me.ChildPanel.Location = New System.Drawing.Point(8, 8)
+        Me.ChildPanel.Size = New System.Drawing.Size(580, 1732)
         Me.ChildPanel.Name = "ChildPanel"
         Me.fr_cabecera.Controls.Add(Me.ChildPanel)
         '
         'cmbUnidad
         '
-        Me.cmbUnidad.Location = New System.Drawing.Point(462, 1077)
+        Me.cmbUnidad.Location = New System.Drawing.Point(122, 1339)
         Me.cmbUnidad.Size = New System.Drawing.Size(150, 21)
         Me.cmbUnidad.Name = "cmbUnidad"
         Me.ChildPanel.Controls.Add(Me.cmbUnidad)
         '
         'Label29
         '
-        Me.Label29.Location = New System.Drawing.Point(348, 1077)
+        Me.Label29.Location = New System.Drawing.Point(8, 1339)
         Me.Label29.Size = New System.Drawing.Size(110, 20)
         Me.Label29.Name = "Label29"
         Me.Label29.Text = "Unidad"
@@ -432,14 +432,14 @@ Partial Class frm_ProdElaborado
         '
         'frCaracteristicas
         '
-        Me.frCaracteristicas.Location = New System.Drawing.Point(8, 1077)
+        Me.frCaracteristicas.Location = New System.Drawing.Point(8, 1708)
         Me.frCaracteristicas.Size = New System.Drawing.Size(330, 16)
         Me.frCaracteristicas.Name = "frCaracteristicas"
         Me.ChildPanel.Controls.Add(Me.frCaracteristicas)
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(802, 1051)
+        Me.Label17.Location = New System.Drawing.Point(248, 1313)
         Me.Label17.Size = New System.Drawing.Size(110, 20)
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "Label17"
@@ -447,7 +447,7 @@ Partial Class frm_ProdElaborado
         '
         'Label19
         '
-        Me.Label19.Location = New System.Drawing.Point(682, 1051)
+        Me.Label19.Location = New System.Drawing.Point(128, 1313)
         Me.Label19.Size = New System.Drawing.Size(110, 20)
         Me.Label19.Name = "Label19"
         Me.Label19.Text = "Label19"
@@ -455,7 +455,7 @@ Partial Class frm_ProdElaborado
         '
         'Label21
         '
-        Me.Label21.Location = New System.Drawing.Point(562, 1051)
+        Me.Label21.Location = New System.Drawing.Point(8, 1313)
         Me.Label21.Size = New System.Drawing.Size(110, 20)
         Me.Label21.Name = "Label21"
         Me.Label21.Text = "Label21"
@@ -463,7 +463,7 @@ Partial Class frm_ProdElaborado
         '
         'Label20
         '
-        Me.Label20.Location = New System.Drawing.Point(442, 1051)
+        Me.Label20.Location = New System.Drawing.Point(442, 1287)
         Me.Label20.Size = New System.Drawing.Size(110, 20)
         Me.Label20.Name = "Label20"
         Me.Label20.Text = "Label20"
@@ -471,21 +471,21 @@ Partial Class frm_ProdElaborado
         '
         'txtStockMinimo
         '
-        Me.txtStockMinimo.Location = New System.Drawing.Point(282, 1051)
+        Me.txtStockMinimo.Location = New System.Drawing.Point(282, 1287)
         Me.txtStockMinimo.Size = New System.Drawing.Size(150, 20)
         Me.txtStockMinimo.Name = "txtStockMinimo"
         Me.ChildPanel.Controls.Add(Me.txtStockMinimo)
         '
         'txtCI
         '
-        Me.txtCI.Location = New System.Drawing.Point(122, 1051)
+        Me.txtCI.Location = New System.Drawing.Point(122, 1287)
         Me.txtCI.Size = New System.Drawing.Size(150, 20)
         Me.txtCI.Name = "txtCI"
         Me.ChildPanel.Controls.Add(Me.txtCI)
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(8, 1051)
+        Me.Label15.Location = New System.Drawing.Point(8, 1287)
         Me.Label15.Size = New System.Drawing.Size(110, 20)
         Me.Label15.Name = "Label15"
         Me.Label15.Text = "CI"
@@ -493,14 +493,14 @@ Partial Class frm_ProdElaborado
         '
         'frPrecio
         '
-        Me.frPrecio.Location = New System.Drawing.Point(796, 1025)
+        Me.frPrecio.Location = New System.Drawing.Point(8, 1686)
         Me.frPrecio.Size = New System.Drawing.Size(330, 16)
         Me.frPrecio.Name = "frPrecio"
         Me.ChildPanel.Controls.Add(Me.frPrecio)
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(676, 1025)
+        Me.Label7.Location = New System.Drawing.Point(402, 1261)
         Me.Label7.Size = New System.Drawing.Size(110, 20)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Label7"
@@ -508,14 +508,14 @@ Partial Class frm_ProdElaborado
         '
         'txtSegundoImpuesto
         '
-        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(516, 1025)
+        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(242, 1261)
         Me.txtSegundoImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtSegundoImpuesto.Name = "txtSegundoImpuesto"
         Me.ChildPanel.Controls.Add(Me.txtSegundoImpuesto)
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(402, 1025)
+        Me.Label8.Location = New System.Drawing.Point(128, 1261)
         Me.Label8.Size = New System.Drawing.Size(110, 20)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Segundo Impuesto"
@@ -523,7 +523,7 @@ Partial Class frm_ProdElaborado
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(282, 1025)
+        Me.Label4.Location = New System.Drawing.Point(8, 1261)
         Me.Label4.Size = New System.Drawing.Size(110, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Label4"
@@ -531,14 +531,14 @@ Partial Class frm_ProdElaborado
         '
         'txtImpuesto
         '
-        Me.txtImpuesto.Location = New System.Drawing.Point(122, 1025)
+        Me.txtImpuesto.Location = New System.Drawing.Point(396, 1235)
         Me.txtImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtImpuesto.Name = "txtImpuesto"
         Me.ChildPanel.Controls.Add(Me.txtImpuesto)
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(8, 1025)
+        Me.Label11.Location = New System.Drawing.Point(282, 1235)
         Me.Label11.Size = New System.Drawing.Size(110, 20)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Impuesto"
@@ -546,14 +546,14 @@ Partial Class frm_ProdElaborado
         '
         'txtPrecio
         '
-        Me.txtPrecio.Location = New System.Drawing.Point(820, 999)
+        Me.txtPrecio.Location = New System.Drawing.Point(122, 1235)
         Me.txtPrecio.Size = New System.Drawing.Size(150, 20)
         Me.txtPrecio.Name = "txtPrecio"
         Me.ChildPanel.Controls.Add(Me.txtPrecio)
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(706, 999)
+        Me.Label12.Location = New System.Drawing.Point(8, 1235)
         Me.Label12.Size = New System.Drawing.Size(110, 20)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "Precio"
@@ -561,14 +561,14 @@ Partial Class frm_ProdElaborado
         '
         'txtCoste
         '
-        Me.txtCoste.Location = New System.Drawing.Point(546, 999)
+        Me.txtCoste.Location = New System.Drawing.Point(396, 1209)
         Me.txtCoste.Size = New System.Drawing.Size(150, 20)
         Me.txtCoste.Name = "txtCoste"
         Me.ChildPanel.Controls.Add(Me.txtCoste)
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(432, 999)
+        Me.Label14.Location = New System.Drawing.Point(282, 1209)
         Me.Label14.Size = New System.Drawing.Size(110, 20)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Coste"
@@ -576,14 +576,14 @@ Partial Class frm_ProdElaborado
         '
         'txtmargen
         '
-        Me.txtmargen.Location = New System.Drawing.Point(272, 999)
+        Me.txtmargen.Location = New System.Drawing.Point(122, 1209)
         Me.txtmargen.Size = New System.Drawing.Size(150, 20)
         Me.txtmargen.Name = "txtmargen"
         Me.ChildPanel.Controls.Add(Me.txtmargen)
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(158, 999)
+        Me.Label13.Location = New System.Drawing.Point(8, 1209)
         Me.Label13.Size = New System.Drawing.Size(110, 20)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Margen"
@@ -591,7 +591,7 @@ Partial Class frm_ProdElaborado
         '
         'chMostrarEnCaja
         '
-        Me.chMostrarEnCaja.Location = New System.Drawing.Point(8, 999)
+        Me.chMostrarEnCaja.Location = New System.Drawing.Point(288, 1182)
         Me.chMostrarEnCaja.Size = New System.Drawing.Size(140, 20)
         Me.chMostrarEnCaja.Name = "chMostrarEnCaja"
         Me.chMostrarEnCaja.Text = "Mostrar En Caja"
@@ -599,7 +599,7 @@ Partial Class frm_ProdElaborado
         '
         'Panel5
         '
-        Me.Panel5.Location = New System.Drawing.Point(688, 913)
+        Me.Panel5.Location = New System.Drawing.Point(8, 1618)
         Me.Panel5.Size = New System.Drawing.Size(330, 62)
         Me.Panel5.Name = "Panel5"
         Me.ChildPanel.Controls.Add(Me.Panel5)
@@ -630,7 +630,7 @@ Partial Class frm_ProdElaborado
         '
         'Panel4
         '
-        Me.Panel4.Location = New System.Drawing.Point(348, 913)
+        Me.Panel4.Location = New System.Drawing.Point(8, 1540)
         Me.Panel4.Size = New System.Drawing.Size(330, 72)
         Me.Panel4.Name = "Panel4"
         Me.ChildPanel.Controls.Add(Me.Panel4)
@@ -669,7 +669,7 @@ Partial Class frm_ProdElaborado
         '
         'Panel3
         '
-        Me.Panel3.Location = New System.Drawing.Point(8, 913)
+        Me.Panel3.Location = New System.Drawing.Point(8, 1454)
         Me.Panel3.Size = New System.Drawing.Size(330, 80)
         Me.Panel3.Name = "Panel3"
         Me.ChildPanel.Controls.Add(Me.Panel3)
@@ -692,14 +692,14 @@ Partial Class frm_ProdElaborado
         '
         'cbSeccion
         '
-        Me.cbSeccion.Location = New System.Drawing.Point(742, 886)
+        Me.cbSeccion.Location = New System.Drawing.Point(128, 1182)
         Me.cbSeccion.Size = New System.Drawing.Size(150, 21)
         Me.cbSeccion.Name = "cbSeccion"
         Me.ChildPanel.Controls.Add(Me.cbSeccion)
         '
         'txtCodigoBarras
         '
-        Me.txtCodigoBarras.Location = New System.Drawing.Point(582, 886)
+        Me.txtCodigoBarras.Location = New System.Drawing.Point(8, 8)
         Me.txtCodigoBarras.Size = New System.Drawing.Size(150, 20)
         Me.txtCodigoBarras.Name = "txtCodigoBarras"
         Me.txtCodigoBarras.Visible = False
@@ -707,7 +707,7 @@ Partial Class frm_ProdElaborado
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(468, 886)
+        Me.Label5.Location = New System.Drawing.Point(8, 8)
         Me.Label5.Size = New System.Drawing.Size(110, 20)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Codigo Barras"
@@ -716,7 +716,7 @@ Partial Class frm_ProdElaborado
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(348, 886)
+        Me.Label6.Location = New System.Drawing.Point(8, 1182)
         Me.Label6.Size = New System.Drawing.Size(110, 20)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Label6"
@@ -724,21 +724,21 @@ Partial Class frm_ProdElaborado
         '
         'frGrids
         '
-        Me.frGrids.Location = New System.Drawing.Point(8, 886)
+        Me.frGrids.Location = New System.Drawing.Point(8, 1432)
         Me.frGrids.Size = New System.Drawing.Size(330, 16)
         Me.frGrids.Name = "frGrids"
         Me.ChildPanel.Controls.Add(Me.frGrids)
         '
         'frCantidad
         '
-        Me.frCantidad.Location = New System.Drawing.Point(507, 850)
+        Me.frCantidad.Location = New System.Drawing.Point(8, 1410)
         Me.frCantidad.Size = New System.Drawing.Size(330, 16)
         Me.frCantidad.Name = "frCantidad"
         Me.ChildPanel.Controls.Add(Me.frCantidad)
         '
         'cmdAceptarCantidad
         '
-        Me.cmdAceptarCantidad.Location = New System.Drawing.Point(402, 850)
+        Me.cmdAceptarCantidad.Location = New System.Drawing.Point(402, 1146)
         Me.cmdAceptarCantidad.Size = New System.Drawing.Size(95, 30)
         Me.cmdAceptarCantidad.Name = "cmdAceptarCantidad"
         Me.cmdAceptarCantidad.Text = "Aceptar Cantidad"
@@ -746,14 +746,14 @@ Partial Class frm_ProdElaborado
         '
         'txtCantidad
         '
-        Me.txtCantidad.Location = New System.Drawing.Point(242, 850)
+        Me.txtCantidad.Location = New System.Drawing.Point(242, 1146)
         Me.txtCantidad.Size = New System.Drawing.Size(150, 20)
         Me.txtCantidad.Name = "txtCantidad"
         Me.ChildPanel.Controls.Add(Me.txtCantidad)
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(128, 850)
+        Me.Label10.Location = New System.Drawing.Point(128, 1146)
         Me.Label10.Size = New System.Drawing.Size(110, 20)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Cantidad"
@@ -761,7 +761,7 @@ Partial Class frm_ProdElaborado
         '
         'lblUnidades
         '
-        Me.lblUnidades.Location = New System.Drawing.Point(8, 850)
+        Me.lblUnidades.Location = New System.Drawing.Point(8, 1146)
         Me.lblUnidades.Size = New System.Drawing.Size(110, 20)
         Me.lblUnidades.Name = "lblUnidades"
         Me.lblUnidades.Text = "Unidades"
@@ -769,7 +769,7 @@ Partial Class frm_ProdElaborado
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(923, 604)
+        Me.Label9.Location = New System.Drawing.Point(353, 1110)
         Me.Label9.Size = New System.Drawing.Size(110, 20)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Label9"
@@ -777,7 +777,7 @@ Partial Class frm_ProdElaborado
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(803, 604)
+        Me.Label3.Location = New System.Drawing.Point(233, 1110)
         Me.Label3.Size = New System.Drawing.Size(110, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Label3"
@@ -785,7 +785,7 @@ Partial Class frm_ProdElaborado
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(683, 604)
+        Me.Label1.Location = New System.Drawing.Point(113, 1110)
         Me.Label1.Size = New System.Drawing.Size(110, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Label1"
@@ -793,7 +793,7 @@ Partial Class frm_ProdElaborado
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(578, 604)
+        Me.Button1.Location = New System.Drawing.Point(8, 1110)
         Me.Button1.Size = New System.Drawing.Size(95, 30)
         Me.Button1.Name = "Button1"
         Me.Button1.Text = "Button1"
@@ -801,7 +801,7 @@ Partial Class frm_ProdElaborado
         '
         'gridIngredientes
         '
-        Me.gridIngredientes.Location = New System.Drawing.Point(8, 604)
+        Me.gridIngredientes.Location = New System.Drawing.Point(8, 864)
         Me.gridIngredientes.Size = New System.Drawing.Size(560, 240)
         Me.gridIngredientes.Name = "gridIngredientes"
         Me.gridIngredientes.AllowUserToAddRows = False
@@ -813,7 +813,7 @@ Partial Class frm_ProdElaborado
         '
         'grid_Productos
         '
-        Me.grid_Productos.Location = New System.Drawing.Point(402, 358)
+        Me.grid_Productos.Location = New System.Drawing.Point(8, 618)
         Me.grid_Productos.Size = New System.Drawing.Size(560, 240)
         Me.grid_Productos.Name = "grid_Productos"
         Me.grid_Productos.AllowUserToAddRows = False
@@ -825,7 +825,7 @@ Partial Class frm_ProdElaborado
         '
         'Label24
         '
-        Me.Label24.Location = New System.Drawing.Point(282, 358)
+        Me.Label24.Location = New System.Drawing.Point(282, 592)
         Me.Label24.Size = New System.Drawing.Size(110, 20)
         Me.Label24.Name = "Label24"
         Me.Label24.Text = "Label24"
@@ -833,14 +833,14 @@ Partial Class frm_ProdElaborado
         '
         'txtnombre
         '
-        Me.txtnombre.Location = New System.Drawing.Point(122, 358)
+        Me.txtnombre.Location = New System.Drawing.Point(122, 592)
         Me.txtnombre.Size = New System.Drawing.Size(150, 20)
         Me.txtnombre.Name = "txtnombre"
         Me.ChildPanel.Controls.Add(Me.txtnombre)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(8, 358)
+        Me.Label2.Location = New System.Drawing.Point(8, 592)
         Me.Label2.Size = New System.Drawing.Size(110, 20)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Nombre"
@@ -848,21 +848,21 @@ Partial Class frm_ProdElaborado
         '
         'txtcodigo
         '
-        Me.txtcodigo.Location = New System.Drawing.Point(918, 332)
+        Me.txtcodigo.Location = New System.Drawing.Point(242, 566)
         Me.txtcodigo.Size = New System.Drawing.Size(150, 20)
         Me.txtcodigo.Name = "txtcodigo"
         Me.ChildPanel.Controls.Add(Me.txtcodigo)
         '
         'fr_SeparacionH1
         '
-        Me.fr_SeparacionH1.Location = New System.Drawing.Point(8, 332)
-        Me.fr_SeparacionH1.Size = New System.Drawing.Size(900, 4)
+        Me.fr_SeparacionH1.Location = New System.Drawing.Point(348, 1388)
+        Me.fr_SeparacionH1.Size = New System.Drawing.Size(4, 4)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
         Me.ChildPanel.Controls.Add(Me.fr_SeparacionH1)
         '
         'lblCodigo
         '
-        Me.lblCodigo.Location = New System.Drawing.Point(348, 306)
+        Me.lblCodigo.Location = New System.Drawing.Point(128, 566)
         Me.lblCodigo.Size = New System.Drawing.Size(110, 20)
         Me.lblCodigo.Name = "lblCodigo"
         Me.lblCodigo.Text = "Codigo"
@@ -870,7 +870,7 @@ Partial Class frm_ProdElaborado
         '
         'LblInfo_Zoom2
         '
-        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(488, 8)
+        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom2.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom2.Name = "LblInfo_Zoom2"
         Me.LblInfo_Zoom2.Text = "Cambiar color"
@@ -879,7 +879,7 @@ Partial Class frm_ProdElaborado
         '
         'lblInfo_bandera
         '
-        Me.lblInfo_bandera.Location = New System.Drawing.Point(368, 8)
+        Me.lblInfo_bandera.Location = New System.Drawing.Point(8, 8)
         Me.lblInfo_bandera.Size = New System.Drawing.Size(110, 20)
         Me.lblInfo_bandera.Name = "lblInfo_bandera"
         Me.lblInfo_bandera.Text = "Configuración regional"
@@ -888,7 +888,7 @@ Partial Class frm_ProdElaborado
         '
         'LblInfo_Zoom1
         '
-        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(248, 8)
+        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom1.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom1.Name = "LblInfo_Zoom1"
         Me.LblInfo_Zoom1.Text = "Reducir resolución"
@@ -897,7 +897,7 @@ Partial Class frm_ProdElaborado
         '
         'LblInfo_Zoom4
         '
-        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(128, 8)
+        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom4.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom4.Name = "LblInfo_Zoom4"
         Me.LblInfo_Zoom4.Text = "Lbl Info Zoom4"
@@ -915,14 +915,14 @@ Partial Class frm_ProdElaborado
         '
         'Panel8
         '
-        Me.Panel8.Location = New System.Drawing.Point(8, 306)
+        Me.Panel8.Location = New System.Drawing.Point(8, 1388)
         Me.Panel8.Size = New System.Drawing.Size(330, 16)
         Me.Panel8.Name = "Panel8"
         Me.ChildPanel.Controls.Add(Me.Panel8)
         '
         'Label30
         '
-        Me.Label30.Location = New System.Drawing.Point(698, 60)
+        Me.Label30.Location = New System.Drawing.Point(8, 566)
         Me.Label30.Size = New System.Drawing.Size(110, 20)
         Me.Label30.Name = "Label30"
         Me.Label30.Text = "Label30"
@@ -930,7 +930,7 @@ Partial Class frm_ProdElaborado
         '
         'gridIngDisponibles
         '
-        Me.gridIngDisponibles.Location = New System.Drawing.Point(128, 60)
+        Me.gridIngDisponibles.Location = New System.Drawing.Point(8, 320)
         Me.gridIngDisponibles.Size = New System.Drawing.Size(560, 240)
         Me.gridIngDisponibles.Name = "gridIngDisponibles"
         Me.gridIngDisponibles.AllowUserToAddRows = False
@@ -942,7 +942,7 @@ Partial Class frm_ProdElaborado
         '
         'lblTitIngDisponibles
         '
-        Me.lblTitIngDisponibles.Location = New System.Drawing.Point(8, 60)
+        Me.lblTitIngDisponibles.Location = New System.Drawing.Point(248, 294)
         Me.lblTitIngDisponibles.Size = New System.Drawing.Size(110, 20)
         Me.lblTitIngDisponibles.Name = "lblTitIngDisponibles"
         Me.lblTitIngDisponibles.Text = "Tit Ing Disponibles"
@@ -950,14 +950,14 @@ Partial Class frm_ProdElaborado
         '
         'frIngredientes
         '
-        Me.frIngredientes.Location = New System.Drawing.Point(728, 34)
+        Me.frIngredientes.Location = New System.Drawing.Point(8, 1366)
         Me.frIngredientes.Size = New System.Drawing.Size(330, 16)
         Me.frIngredientes.Name = "frIngredientes"
         Me.ChildPanel.Controls.Add(Me.frIngredientes)
         '
         'Label31
         '
-        Me.Label31.Location = New System.Drawing.Point(608, 34)
+        Me.Label31.Location = New System.Drawing.Point(128, 294)
         Me.Label31.Size = New System.Drawing.Size(110, 20)
         Me.Label31.Name = "Label31"
         Me.Label31.Text = "Label31"
@@ -965,7 +965,7 @@ Partial Class frm_ProdElaborado
         '
         'Label27
         '
-        Me.Label27.Location = New System.Drawing.Point(488, 34)
+        Me.Label27.Location = New System.Drawing.Point(8, 294)
         Me.Label27.Size = New System.Drawing.Size(110, 20)
         Me.Label27.Name = "Label27"
         Me.Label27.Text = "Label27"
@@ -973,7 +973,7 @@ Partial Class frm_ProdElaborado
         '
         'txtStock
         '
-        Me.txtStock.Location = New System.Drawing.Point(368, 34)
+        Me.txtStock.Location = New System.Drawing.Point(368, 268)
         Me.txtStock.Size = New System.Drawing.Size(110, 20)
         Me.txtStock.Name = "txtStock"
         Me.txtStock.Text = "Stock"
@@ -981,7 +981,7 @@ Partial Class frm_ProdElaborado
         '
         'txtSalida
         '
-        Me.txtSalida.Location = New System.Drawing.Point(248, 34)
+        Me.txtSalida.Location = New System.Drawing.Point(248, 268)
         Me.txtSalida.Size = New System.Drawing.Size(110, 20)
         Me.txtSalida.Name = "txtSalida"
         Me.txtSalida.Text = "Salida"
@@ -989,7 +989,7 @@ Partial Class frm_ProdElaborado
         '
         'txtEntrada
         '
-        Me.txtEntrada.Location = New System.Drawing.Point(128, 34)
+        Me.txtEntrada.Location = New System.Drawing.Point(128, 268)
         Me.txtEntrada.Size = New System.Drawing.Size(110, 20)
         Me.txtEntrada.Name = "txtEntrada"
         Me.txtEntrada.Text = "Entrada"
@@ -997,7 +997,7 @@ Partial Class frm_ProdElaborado
         '
         'Label32
         '
-        Me.Label32.Location = New System.Drawing.Point(8, 34)
+        Me.Label32.Location = New System.Drawing.Point(8, 268)
         Me.Label32.Size = New System.Drawing.Size(110, 20)
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "Label32"
@@ -1005,7 +1005,7 @@ Partial Class frm_ProdElaborado
         '
         'Label33
         '
-        Me.Label33.Location = New System.Drawing.Point(916, 8)
+        Me.Label33.Location = New System.Drawing.Point(368, 242)
         Me.Label33.Size = New System.Drawing.Size(110, 20)
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "Label33"
@@ -1013,7 +1013,7 @@ Partial Class frm_ProdElaborado
         '
         'Label35
         '
-        Me.Label35.Location = New System.Drawing.Point(796, 8)
+        Me.Label35.Location = New System.Drawing.Point(248, 242)
         Me.Label35.Size = New System.Drawing.Size(110, 20)
         Me.Label35.Name = "Label35"
         Me.Label35.Text = "Label35"
@@ -1021,7 +1021,7 @@ Partial Class frm_ProdElaborado
         '
         'Label34
         '
-        Me.Label34.Location = New System.Drawing.Point(676, 8)
+        Me.Label34.Location = New System.Drawing.Point(128, 242)
         Me.Label34.Size = New System.Drawing.Size(110, 20)
         Me.Label34.Name = "Label34"
         Me.Label34.Text = "Label34"
@@ -1029,7 +1029,7 @@ Partial Class frm_ProdElaborado
         '
         'Label28
         '
-        Me.Label28.Location = New System.Drawing.Point(556, 8)
+        Me.Label28.Location = New System.Drawing.Point(8, 242)
         Me.Label28.Size = New System.Drawing.Size(110, 20)
         Me.Label28.Name = "Label28"
         Me.Label28.Text = "Label28"
@@ -1037,14 +1037,14 @@ Partial Class frm_ProdElaborado
         '
         'txtBuscaNombre
         '
-        Me.txtBuscaNombre.Location = New System.Drawing.Point(396, 8)
+        Me.txtBuscaNombre.Location = New System.Drawing.Point(396, 216)
         Me.txtBuscaNombre.Size = New System.Drawing.Size(150, 20)
         Me.txtBuscaNombre.Name = "txtBuscaNombre"
         Me.ChildPanel.Controls.Add(Me.txtBuscaNombre)
         '
         'Label36
         '
-        Me.Label36.Location = New System.Drawing.Point(282, 8)
+        Me.Label36.Location = New System.Drawing.Point(282, 216)
         Me.Label36.Size = New System.Drawing.Size(110, 20)
         Me.Label36.Name = "Label36"
         Me.Label36.Text = "Busca Nombre"
@@ -1052,14 +1052,14 @@ Partial Class frm_ProdElaborado
         '
         'txtBuscaCod
         '
-        Me.txtBuscaCod.Location = New System.Drawing.Point(122, 8)
+        Me.txtBuscaCod.Location = New System.Drawing.Point(122, 216)
         Me.txtBuscaCod.Size = New System.Drawing.Size(150, 20)
         Me.txtBuscaCod.Name = "txtBuscaCod"
         Me.ChildPanel.Controls.Add(Me.txtBuscaCod)
         '
         'Label37
         '
-        Me.Label37.Location = New System.Drawing.Point(8, 8)
+        Me.Label37.Location = New System.Drawing.Point(8, 216)
         Me.Label37.Size = New System.Drawing.Size(110, 20)
         Me.Label37.Name = "Label37"
         Me.Label37.Text = "Busca Cod"

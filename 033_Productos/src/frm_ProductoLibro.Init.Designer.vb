@@ -134,7 +134,7 @@ Partial Class frm_ProductoLibro
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(608, 890)
+        Me.Label10.Location = New System.Drawing.Point(608, 788)
         Me.Label10.Size = New System.Drawing.Size(110, 20)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Label10"
@@ -142,14 +142,14 @@ Partial Class frm_ProductoLibro
         '
         'txtSalida
         '
-        Me.txtSalida.Location = New System.Drawing.Point(8, 627)
+        Me.txtSalida.Location = New System.Drawing.Point(328, 575)
         Me.txtSalida.Size = New System.Drawing.Size(150, 20)
         Me.txtSalida.Name = "txtSalida"
         Me.frHijo.Controls.Add(Me.txtSalida)
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(488, 890)
+        Me.Label6.Location = New System.Drawing.Point(488, 788)
         Me.Label6.Size = New System.Drawing.Size(110, 20)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Label6"
@@ -157,15 +157,15 @@ Partial Class frm_ProductoLibro
         '
         'txtSegundoImpuesto
         '
-        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(968, 600)
+        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(168, 575)
         Me.txtSegundoImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtSegundoImpuesto.Name = "txtSegundoImpuesto"
         Me.frHijo.Controls.Add(Me.txtSegundoImpuesto)
         '
         'Panel1
         '
-        Me.Panel1.Location = New System.Drawing.Point(328, 34)
-        Me.Panel1.Size = New System.Drawing.Size(330, 560)
+        Me.Panel1.Location = New System.Drawing.Point(8, 8)
+        Me.Panel1.Size = New System.Drawing.Size(580, 534)
         Me.Panel1.Name = "Panel1"
         Me.frHijo.Controls.Add(Me.Panel1)
         '
@@ -193,7 +193,7 @@ Partial Class frm_ProductoLibro
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(8, 532)
+        Me.Label1.Location = New System.Drawing.Point(248, 506)
         Me.Label1.Size = New System.Drawing.Size(110, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Label1"
@@ -221,7 +221,7 @@ Partial Class frm_ProductoLibro
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(368, 890)
+        Me.Label3.Location = New System.Drawing.Point(368, 788)
         Me.Label3.Size = New System.Drawing.Size(110, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Label3"
@@ -229,7 +229,7 @@ Partial Class frm_ProductoLibro
         '
         'lblPorcentajeImpuesto2
         '
-        Me.lblPorcentajeImpuesto2.Location = New System.Drawing.Point(248, 890)
+        Me.lblPorcentajeImpuesto2.Location = New System.Drawing.Point(248, 788)
         Me.lblPorcentajeImpuesto2.Size = New System.Drawing.Size(110, 20)
         Me.lblPorcentajeImpuesto2.Name = "lblPorcentajeImpuesto2"
         Me.lblPorcentajeImpuesto2.Text = "Porcentaje Impuesto2"
@@ -237,14 +237,14 @@ Partial Class frm_ProductoLibro
         '
         'txtnombre
         '
-        Me.txtnombre.Location = New System.Drawing.Point(168, 34)
+        Me.txtnombre.Location = New System.Drawing.Point(872, 8)
         Me.txtnombre.Size = New System.Drawing.Size(150, 20)
         Me.txtnombre.Name = "txtnombre"
         Me.frHijo.Controls.Add(Me.txtnombre)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(128, 890)
+        Me.Label2.Location = New System.Drawing.Point(128, 788)
         Me.Label2.Size = New System.Drawing.Size(110, 20)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Label2"
@@ -252,21 +252,21 @@ Partial Class frm_ProductoLibro
         '
         'txtcodigo
         '
-        Me.txtcodigo.Location = New System.Drawing.Point(8, 34)
+        Me.txtcodigo.Location = New System.Drawing.Point(712, 8)
         Me.txtcodigo.Size = New System.Drawing.Size(150, 20)
         Me.txtcodigo.Name = "txtcodigo"
         Me.frHijo.Controls.Add(Me.txtcodigo)
         '
         'fr_SeparacionH1
         '
-        Me.fr_SeparacionH1.Location = New System.Drawing.Point(128, 8)
-        Me.fr_SeparacionH1.Size = New System.Drawing.Size(900, 4)
+        Me.fr_SeparacionH1.Location = New System.Drawing.Point(728, 788)
+        Me.fr_SeparacionH1.Size = New System.Drawing.Size(4, 4)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
         Me.frHijo.Controls.Add(Me.fr_SeparacionH1)
         '
         'lblCodigo
         '
-        Me.lblCodigo.Location = New System.Drawing.Point(8, 8)
+        Me.lblCodigo.Location = New System.Drawing.Point(598, 8)
         Me.lblCodigo.Size = New System.Drawing.Size(110, 20)
         Me.lblCodigo.Name = "lblCodigo"
         Me.lblCodigo.Text = "Codigo"
@@ -274,7 +274,7 @@ Partial Class frm_ProductoLibro
         '
         'LblInfo_Zoom4
         '
-        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(128, 8)
+        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom4.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom4.Name = "LblInfo_Zoom4"
         Me.LblInfo_Zoom4.Text = "Lbl Info Zoom4"
@@ -283,7 +283,7 @@ Partial Class frm_ProductoLibro
         '
         'LblInfo_Zoom2
         '
-        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(488, 8)
+        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom2.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom2.Name = "LblInfo_Zoom2"
         Me.LblInfo_Zoom2.Text = "Cambiar color"
@@ -292,7 +292,7 @@ Partial Class frm_ProductoLibro
         '
         'lblInfo_bandera
         '
-        Me.lblInfo_bandera.Location = New System.Drawing.Point(368, 8)
+        Me.lblInfo_bandera.Location = New System.Drawing.Point(8, 8)
         Me.lblInfo_bandera.Size = New System.Drawing.Size(110, 20)
         Me.lblInfo_bandera.Name = "lblInfo_bandera"
         Me.lblInfo_bandera.Text = "Configuración regional"
@@ -301,7 +301,7 @@ Partial Class frm_ProductoLibro
         '
         'LblInfo_Zoom1
         '
-        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(248, 8)
+        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom1.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom1.Name = "LblInfo_Zoom1"
         Me.LblInfo_Zoom1.Text = "Reducir resolución"
@@ -327,7 +327,7 @@ Partial Class frm_ProductoLibro
         '
         'Label26
         '
-        Me.Label26.Location = New System.Drawing.Point(453, 44)
+        Me.Label26.Location = New System.Drawing.Point(113, 44)
         Me.Label26.Size = New System.Drawing.Size(110, 20)
         Me.Label26.Name = "Label26"
         Me.Label26.Text = "Label26"
@@ -335,7 +335,7 @@ Partial Class frm_ProductoLibro
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(8, 890)
+        Me.Label25.Location = New System.Drawing.Point(8, 788)
         Me.Label25.Size = New System.Drawing.Size(110, 20)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Label25"
@@ -358,7 +358,7 @@ Partial Class frm_ProductoLibro
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(1002, 863)
+        Me.Label4.Location = New System.Drawing.Point(1002, 761)
         Me.Label4.Size = New System.Drawing.Size(110, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Label4"
@@ -402,7 +402,7 @@ Partial Class frm_ProductoLibro
         '
         'Frame4
         '
-        Me.Frame4.Location = New System.Drawing.Point(113, 1158)
+        Me.Frame4.Location = New System.Drawing.Point(8, 1014)
         Me.Frame4.Size = New System.Drawing.Size(330, 162)
         Me.Frame4.Name = "Frame4"
         Me.fr_cabecera.Controls.Add(Me.Frame4)
@@ -457,13 +457,13 @@ Partial Class frm_ProductoLibro
         'fr_NuevoCodigo_2
         '
         Me.fr_NuevoCodigo_2.Location = New System.Drawing.Point(8, 8)
-        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(330, 254)
+        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(314, 254)
         Me.fr_NuevoCodigo_2.Name = "fr_NuevoCodigo_2"
         Me.fr_NuevoCodigo.Controls.Add(Me.fr_NuevoCodigo_2)
         '
         'lblTituloTextil
         '
-        Me.lblTituloTextil.Location = New System.Drawing.Point(882, 863)
+        Me.lblTituloTextil.Location = New System.Drawing.Point(882, 761)
         Me.lblTituloTextil.Size = New System.Drawing.Size(110, 20)
         Me.lblTituloTextil.Name = "lblTituloTextil"
         Me.lblTituloTextil.Text = "Titulo Textil"
@@ -471,8 +471,8 @@ Partial Class frm_ProductoLibro
         '
         'fr_NuevoCodigo
         '
-        Me.fr_NuevoCodigo.Location = New System.Drawing.Point(8, 1326)
-        Me.fr_NuevoCodigo.Size = New System.Drawing.Size(1148, 270)
+        Me.fr_NuevoCodigo.Location = New System.Drawing.Point(8, 8)
+        Me.fr_NuevoCodigo.Size = New System.Drawing.Size(330, 270)
         Me.fr_NuevoCodigo.Name = "fr_NuevoCodigo"
         Me.fr_NuevoCodigo.Visible = False
         Me.fr_cabecera.Controls.Add(Me.fr_NuevoCodigo)
@@ -480,13 +480,13 @@ Partial Class frm_ProductoLibro
         'fr_cabecera
         '
         Me.fr_cabecera.Location = New System.Drawing.Point(8, 8)
-        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 1604)
+        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 1184)
         Me.fr_cabecera.Name = "fr_cabecera"
         Me.Controls.Add(Me.fr_cabecera)
         '
         'ImagenTitulo
         '
-        Me.ImagenTitulo.Location = New System.Drawing.Point(8, 1158)
+        Me.ImagenTitulo.Location = New System.Drawing.Point(172, 8)
         Me.ImagenTitulo.Size = New System.Drawing.Size(95, 30)
         Me.ImagenTitulo.Name = "ImagenTitulo"
         Me.ImagenTitulo.Text = "Libros"
@@ -494,22 +494,22 @@ Partial Class frm_ProductoLibro
         '
         'fr_botones
         '
-        Me.fr_botones.Location = New System.Drawing.Point(8, 992)
-        Me.fr_botones.Size = New System.Drawing.Size(1148, 160)
+        Me.fr_botones.Location = New System.Drawing.Point(8, 926)
+        Me.fr_botones.Size = New System.Drawing.Size(1148, 82)
         Me.fr_botones.Name = "fr_botones"
         Me.fr_cabecera.Controls.Add(Me.fr_botones)
         '
         'fm_boton
         '
-        Me.fm_boton.Location = New System.Drawing.Point(113, 44)
-        Me.fm_boton.Size = New System.Drawing.Size(330, 108)
+        Me.fm_boton.Location = New System.Drawing.Point(8, 8)
+        Me.fm_boton.Size = New System.Drawing.Size(330, 46)
         Me.fm_boton.Name = "fm_boton"
         Me.fm_boton.Visible = False
         Me.fr_botones.Controls.Add(Me.fm_boton)
         '
         'lblInfoEliminando
         '
-        Me.lblInfoEliminando.Location = New System.Drawing.Point(128, 80)
+        Me.lblInfoEliminando.Location = New System.Drawing.Point(8, 8)
         Me.lblInfoEliminando.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoEliminando.Name = "lblInfoEliminando"
         Me.lblInfoEliminando.Text = "Eliminando"
@@ -518,7 +518,7 @@ Partial Class frm_ProductoLibro
         '
         'lblInfoModificando
         '
-        Me.lblInfoModificando.Location = New System.Drawing.Point(8, 80)
+        Me.lblInfoModificando.Location = New System.Drawing.Point(8, 8)
         Me.lblInfoModificando.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoModificando.Name = "lblInfoModificando"
         Me.lblInfoModificando.Text = "Modificando"
@@ -527,7 +527,7 @@ Partial Class frm_ProductoLibro
         '
         'lblInfoAlta
         '
-        Me.lblInfoAlta.Location = New System.Drawing.Point(113, 44)
+        Me.lblInfoAlta.Location = New System.Drawing.Point(8, 8)
         Me.lblInfoAlta.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoAlta.Name = "lblInfoAlta"
         Me.lblInfoAlta.Text = "Alta"
@@ -536,7 +536,7 @@ Partial Class frm_ProductoLibro
         '
         'chkconsumicion
         '
-        Me.chkconsumicion.Location = New System.Drawing.Point(732, 863)
+        Me.chkconsumicion.Location = New System.Drawing.Point(732, 761)
         Me.chkconsumicion.Size = New System.Drawing.Size(140, 20)
         Me.chkconsumicion.Name = "chkconsumicion"
         Me.chkconsumicion.Text = "Consumición"
@@ -544,7 +544,7 @@ Partial Class frm_ProductoLibro
         '
         'chkbaja
         '
-        Me.chkbaja.Location = New System.Drawing.Point(582, 863)
+        Me.chkbaja.Location = New System.Drawing.Point(582, 761)
         Me.chkbaja.Size = New System.Drawing.Size(140, 20)
         Me.chkbaja.Name = "chkbaja"
         Me.chkbaja.Text = "De baja"
@@ -552,7 +552,7 @@ Partial Class frm_ProductoLibro
         '
         'chkstock10
         '
-        Me.chkstock10.Location = New System.Drawing.Point(432, 863)
+        Me.chkstock10.Location = New System.Drawing.Point(432, 761)
         Me.chkstock10.Size = New System.Drawing.Size(140, 20)
         Me.chkstock10.Name = "chkstock10"
         Me.chkstock10.Text = "Stock < 10"
@@ -560,7 +560,7 @@ Partial Class frm_ProductoLibro
         '
         'chkstockA
         '
-        Me.chkstockA.Location = New System.Drawing.Point(282, 863)
+        Me.chkstockA.Location = New System.Drawing.Point(282, 761)
         Me.chkstockA.Size = New System.Drawing.Size(140, 20)
         Me.chkstockA.Name = "chkstockA"
         Me.chkstockA.Text = "Con stock"
@@ -608,7 +608,7 @@ Partial Class frm_ProductoLibro
         '
         'Bandera
         '
-        Me.Bandera.Location = New System.Drawing.Point(122, 958)
+        Me.Bandera.Location = New System.Drawing.Point(122, 8)
         Me.Bandera.Size = New System.Drawing.Size(40, 28)
         Me.Bandera.Name = "Bandera"
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -616,7 +616,7 @@ Partial Class frm_ProductoLibro
         '
         'lblTitulo
         '
-        Me.lblTitulo.Location = New System.Drawing.Point(8, 958)
+        Me.lblTitulo.Location = New System.Drawing.Point(8, 8)
         Me.lblTitulo.Size = New System.Drawing.Size(110, 20)
         Me.lblTitulo.Name = "lblTitulo"
         Me.lblTitulo.Text = "Productos / Libros"
@@ -624,21 +624,21 @@ Partial Class frm_ProductoLibro
         '
         'frHijo
         '
-        Me.frHijo.Location = New System.Drawing.Point(8, 34)
-        Me.frHijo.Size = New System.Drawing.Size(1148, 918)
+        Me.frHijo.Location = New System.Drawing.Point(8, 44)
+        Me.frHijo.Size = New System.Drawing.Size(1148, 876)
         Me.frHijo.Name = "frHijo"
         Me.fr_cabecera.Controls.Add(Me.frHijo)
         '
         'cbTemporada
         '
-        Me.cbTemporada.Location = New System.Drawing.Point(122, 863)
+        Me.cbTemporada.Location = New System.Drawing.Point(122, 761)
         Me.cbTemporada.Size = New System.Drawing.Size(150, 21)
         Me.cbTemporada.Name = "cbTemporada"
         Me.frHijo.Controls.Add(Me.cbTemporada)
         '
         'lblTemporada
         '
-        Me.lblTemporada.Location = New System.Drawing.Point(8, 863)
+        Me.lblTemporada.Location = New System.Drawing.Point(8, 761)
         Me.lblTemporada.Size = New System.Drawing.Size(110, 20)
         Me.lblTemporada.Name = "lblTemporada"
         Me.lblTemporada.Text = "Temporada"
@@ -646,14 +646,14 @@ Partial Class frm_ProductoLibro
         '
         'txtPrecio
         '
-        Me.txtPrecio.Location = New System.Drawing.Point(668, 34)
+        Me.txtPrecio.Location = New System.Drawing.Point(8, 548)
         Me.txtPrecio.Size = New System.Drawing.Size(150, 20)
         Me.txtPrecio.Name = "txtPrecio"
         Me.frHijo.Controls.Add(Me.txtPrecio)
         '
         'lblPrecio
         '
-        Me.lblPrecio.Location = New System.Drawing.Point(882, 837)
+        Me.lblPrecio.Location = New System.Drawing.Point(882, 735)
         Me.lblPrecio.Size = New System.Drawing.Size(110, 20)
         Me.lblPrecio.Name = "lblPrecio"
         Me.lblPrecio.Text = "Precio"
@@ -661,7 +661,7 @@ Partial Class frm_ProductoLibro
         '
         'lblImpuesto
         '
-        Me.lblImpuesto.Location = New System.Drawing.Point(762, 837)
+        Me.lblImpuesto.Location = New System.Drawing.Point(762, 735)
         Me.lblImpuesto.Size = New System.Drawing.Size(110, 20)
         Me.lblImpuesto.Name = "lblImpuesto"
         Me.lblImpuesto.Text = "Impuesto"
@@ -669,14 +669,14 @@ Partial Class frm_ProductoLibro
         '
         'txtImpuesto
         '
-        Me.txtImpuesto.Location = New System.Drawing.Point(828, 34)
+        Me.txtImpuesto.Location = New System.Drawing.Point(168, 548)
         Me.txtImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtImpuesto.Name = "txtImpuesto"
         Me.frHijo.Controls.Add(Me.txtImpuesto)
         '
         'lblCoste
         '
-        Me.lblCoste.Location = New System.Drawing.Point(642, 837)
+        Me.lblCoste.Location = New System.Drawing.Point(642, 735)
         Me.lblCoste.Size = New System.Drawing.Size(110, 20)
         Me.lblCoste.Name = "lblCoste"
         Me.lblCoste.Text = "Coste"
@@ -684,14 +684,14 @@ Partial Class frm_ProductoLibro
         '
         'txtCoste
         '
-        Me.txtCoste.Location = New System.Drawing.Point(988, 34)
+        Me.txtCoste.Location = New System.Drawing.Point(328, 548)
         Me.txtCoste.Size = New System.Drawing.Size(150, 20)
         Me.txtCoste.Name = "txtCoste"
         Me.frHijo.Controls.Add(Me.txtCoste)
         '
         'lblMargen
         '
-        Me.lblMargen.Location = New System.Drawing.Point(522, 837)
+        Me.lblMargen.Location = New System.Drawing.Point(522, 735)
         Me.lblMargen.Size = New System.Drawing.Size(110, 20)
         Me.lblMargen.Name = "lblMargen"
         Me.lblMargen.Text = "Margen"
@@ -699,14 +699,14 @@ Partial Class frm_ProductoLibro
         '
         'txtmargen
         '
-        Me.txtmargen.Location = New System.Drawing.Point(8, 600)
+        Me.txtmargen.Location = New System.Drawing.Point(488, 548)
         Me.txtmargen.Size = New System.Drawing.Size(150, 20)
         Me.txtmargen.Name = "txtmargen"
         Me.frHijo.Controls.Add(Me.txtmargen)
         '
         'lblEntrada
         '
-        Me.lblEntrada.Location = New System.Drawing.Point(402, 837)
+        Me.lblEntrada.Location = New System.Drawing.Point(402, 735)
         Me.lblEntrada.Size = New System.Drawing.Size(110, 20)
         Me.lblEntrada.Name = "lblEntrada"
         Me.lblEntrada.Text = "Entrada"
@@ -714,14 +714,14 @@ Partial Class frm_ProductoLibro
         '
         'txtEntrada
         '
-        Me.txtEntrada.Location = New System.Drawing.Point(168, 600)
+        Me.txtEntrada.Location = New System.Drawing.Point(648, 548)
         Me.txtEntrada.Size = New System.Drawing.Size(150, 20)
         Me.txtEntrada.Name = "txtEntrada"
         Me.frHijo.Controls.Add(Me.txtEntrada)
         '
         'lblSalida
         '
-        Me.lblSalida.Location = New System.Drawing.Point(282, 837)
+        Me.lblSalida.Location = New System.Drawing.Point(282, 735)
         Me.lblSalida.Size = New System.Drawing.Size(110, 20)
         Me.lblSalida.Name = "lblSalida"
         Me.lblSalida.Text = "Salida"
@@ -729,14 +729,14 @@ Partial Class frm_ProductoLibro
         '
         'txtCodProveedor
         '
-        Me.txtCodProveedor.Location = New System.Drawing.Point(122, 837)
+        Me.txtCodProveedor.Location = New System.Drawing.Point(122, 735)
         Me.txtCodProveedor.Size = New System.Drawing.Size(150, 20)
         Me.txtCodProveedor.Name = "txtCodProveedor"
         Me.frHijo.Controls.Add(Me.txtCodProveedor)
         '
         'lblStockMinimo
         '
-        Me.lblStockMinimo.Location = New System.Drawing.Point(8, 837)
+        Me.lblStockMinimo.Location = New System.Drawing.Point(8, 735)
         Me.lblStockMinimo.Size = New System.Drawing.Size(110, 20)
         Me.lblStockMinimo.Name = "lblStockMinimo"
         Me.lblStockMinimo.Text = "Cod Proveedor"
@@ -744,7 +744,7 @@ Partial Class frm_ProductoLibro
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(950, 767)
+        Me.Label9.Location = New System.Drawing.Point(830, 665)
         Me.Label9.Size = New System.Drawing.Size(110, 20)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Label9"
@@ -752,7 +752,7 @@ Partial Class frm_ProductoLibro
         '
         'lblStock
         '
-        Me.lblStock.Location = New System.Drawing.Point(830, 767)
+        Me.lblStock.Location = New System.Drawing.Point(710, 665)
         Me.lblStock.Size = New System.Drawing.Size(110, 20)
         Me.lblStock.Name = "lblStock"
         Me.lblStock.Text = "Stock"
@@ -760,7 +760,7 @@ Partial Class frm_ProductoLibro
         '
         'chMostrarEnCaja
         '
-        Me.chMostrarEnCaja.Location = New System.Drawing.Point(828, 627)
+        Me.chMostrarEnCaja.Location = New System.Drawing.Point(808, 575)
         Me.chMostrarEnCaja.Size = New System.Drawing.Size(140, 20)
         Me.chMostrarEnCaja.Name = "chMostrarEnCaja"
         Me.chMostrarEnCaja.Text = "Mostrar En Caja"
@@ -768,14 +768,14 @@ Partial Class frm_ProductoLibro
         '
         'txtCI
         '
-        Me.txtCI.Location = New System.Drawing.Point(328, 627)
+        Me.txtCI.Location = New System.Drawing.Point(648, 575)
         Me.txtCI.Size = New System.Drawing.Size(150, 20)
         Me.txtCI.Name = "txtCI"
         Me.frHijo.Controls.Add(Me.txtCI)
         '
         'Panel3
         '
-        Me.Panel3.Location = New System.Drawing.Point(488, 627)
+        Me.Panel3.Location = New System.Drawing.Point(742, 788)
         Me.Panel3.Size = New System.Drawing.Size(330, 80)
         Me.Panel3.Name = "Panel3"
         Me.frHijo.Controls.Add(Me.Panel3)
@@ -798,7 +798,7 @@ Partial Class frm_ProductoLibro
         '
         'picColor
         '
-        Me.picColor.Location = New System.Drawing.Point(756, 767)
+        Me.picColor.Location = New System.Drawing.Point(636, 665)
         Me.picColor.Size = New System.Drawing.Size(64, 64)
         Me.picColor.Name = "picColor"
         Me.picColor.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -806,21 +806,21 @@ Partial Class frm_ProductoLibro
         '
         'txtStock
         '
-        Me.txtStock.Location = New System.Drawing.Point(328, 600)
+        Me.txtStock.Location = New System.Drawing.Point(808, 548)
         Me.txtStock.Size = New System.Drawing.Size(150, 20)
         Me.txtStock.Name = "txtStock"
         Me.frHijo.Controls.Add(Me.txtStock)
         '
         'cbProveedor
         '
-        Me.cbProveedor.Location = New System.Drawing.Point(808, 600)
+        Me.cbProveedor.Location = New System.Drawing.Point(8, 575)
         Me.cbProveedor.Size = New System.Drawing.Size(150, 21)
         Me.cbProveedor.Name = "cbProveedor"
         Me.frHijo.Controls.Add(Me.cbProveedor)
         '
         'lblStockCI
         '
-        Me.lblStockCI.Location = New System.Drawing.Point(642, 767)
+        Me.lblStockCI.Location = New System.Drawing.Point(522, 665)
         Me.lblStockCI.Size = New System.Drawing.Size(110, 20)
         Me.lblStockCI.Name = "lblStockCI"
         Me.lblStockCI.Text = "Color"
@@ -828,14 +828,14 @@ Partial Class frm_ProductoLibro
         '
         'cbSeccion
         '
-        Me.cbSeccion.Location = New System.Drawing.Point(648, 600)
+        Me.cbSeccion.Location = New System.Drawing.Point(968, 548)
         Me.cbSeccion.Size = New System.Drawing.Size(150, 21)
         Me.cbSeccion.Name = "cbSeccion"
         Me.frHijo.Controls.Add(Me.cbSeccion)
         '
         'lblPorcentajeImpuesto
         '
-        Me.lblPorcentajeImpuesto.Location = New System.Drawing.Point(522, 767)
+        Me.lblPorcentajeImpuesto.Location = New System.Drawing.Point(402, 665)
         Me.lblPorcentajeImpuesto.Size = New System.Drawing.Size(110, 20)
         Me.lblPorcentajeImpuesto.Name = "lblPorcentajeImpuesto"
         Me.lblPorcentajeImpuesto.Text = "Porcentaje Impuesto"
@@ -843,7 +843,7 @@ Partial Class frm_ProductoLibro
         '
         'txtCodigoBarras
         '
-        Me.txtCodigoBarras.Location = New System.Drawing.Point(488, 600)
+        Me.txtCodigoBarras.Location = New System.Drawing.Point(8, 8)
         Me.txtCodigoBarras.Size = New System.Drawing.Size(150, 20)
         Me.txtCodigoBarras.Name = "txtCodigoBarras"
         Me.txtCodigoBarras.Visible = False
@@ -851,14 +851,14 @@ Partial Class frm_ProductoLibro
         '
         'txtStockMinimo
         '
-        Me.txtStockMinimo.Location = New System.Drawing.Point(168, 627)
+        Me.txtStockMinimo.Location = New System.Drawing.Point(488, 575)
         Me.txtStockMinimo.Size = New System.Drawing.Size(150, 20)
         Me.txtStockMinimo.Name = "txtStockMinimo"
         Me.frHijo.Controls.Add(Me.txtStockMinimo)
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(402, 767)
+        Me.Label5.Location = New System.Drawing.Point(8, 8)
         Me.Label5.Size = New System.Drawing.Size(110, 20)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Label5"
@@ -867,7 +867,7 @@ Partial Class frm_ProductoLibro
         '
         'lblImpuesto2
         '
-        Me.lblImpuesto2.Location = New System.Drawing.Point(282, 767)
+        Me.lblImpuesto2.Location = New System.Drawing.Point(282, 665)
         Me.lblImpuesto2.Size = New System.Drawing.Size(110, 20)
         Me.lblImpuesto2.Name = "lblImpuesto2"
         Me.lblImpuesto2.Text = "Impuesto2"
@@ -875,7 +875,7 @@ Partial Class frm_ProductoLibro
         '
         'cmdCancelar
         '
-        Me.cmdCancelar.Location = New System.Drawing.Point(8, 44)
+        Me.cmdCancelar.Location = New System.Drawing.Point(113, 8)
         Me.cmdCancelar.Size = New System.Drawing.Size(95, 30)
         Me.cmdCancelar.Name = "cmdCancelar"
         Me.cmdCancelar.Text = "Cancelar"
@@ -883,7 +883,7 @@ Partial Class frm_ProductoLibro
         '
         'cmdAceptar
         '
-        Me.cmdAceptar.Location = New System.Drawing.Point(128, 8)
+        Me.cmdAceptar.Location = New System.Drawing.Point(8, 8)
         Me.cmdAceptar.Size = New System.Drawing.Size(95, 30)
         Me.cmdAceptar.Name = "cmdAceptar"
         Me.cmdAceptar.Text = "Aceptar"
@@ -932,14 +932,14 @@ Partial Class frm_ProductoLibro
         '
         'cbEditorial
         '
-        Me.cbEditorial.Location = New System.Drawing.Point(122, 767)
+        Me.cbEditorial.Location = New System.Drawing.Point(122, 665)
         Me.cbEditorial.Size = New System.Drawing.Size(150, 21)
         Me.cbEditorial.Name = "cbEditorial"
         Me.frHijo.Controls.Add(Me.cbEditorial)
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(8, 767)
+        Me.Label15.Location = New System.Drawing.Point(8, 665)
         Me.Label15.Size = New System.Drawing.Size(110, 20)
         Me.Label15.Name = "Label15"
         Me.Label15.Text = "Editorial"
@@ -947,14 +947,14 @@ Partial Class frm_ProductoLibro
         '
         'cbGenero
         '
-        Me.cbGenero.Location = New System.Drawing.Point(944, 740)
+        Me.cbGenero.Location = New System.Drawing.Point(944, 638)
         Me.cbGenero.Size = New System.Drawing.Size(150, 21)
         Me.cbGenero.Name = "cbGenero"
         Me.frHijo.Controls.Add(Me.cbGenero)
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(830, 740)
+        Me.Label14.Location = New System.Drawing.Point(830, 638)
         Me.Label14.Size = New System.Drawing.Size(110, 20)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Genero"
@@ -962,14 +962,14 @@ Partial Class frm_ProductoLibro
         '
         'cbAutor
         '
-        Me.cbAutor.Location = New System.Drawing.Point(670, 740)
+        Me.cbAutor.Location = New System.Drawing.Point(670, 638)
         Me.cbAutor.Size = New System.Drawing.Size(150, 21)
         Me.cbAutor.Name = "cbAutor"
         Me.frHijo.Controls.Add(Me.cbAutor)
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(556, 740)
+        Me.Label13.Location = New System.Drawing.Point(556, 638)
         Me.Label13.Size = New System.Drawing.Size(110, 20)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Autor"
@@ -977,14 +977,14 @@ Partial Class frm_ProductoLibro
         '
         'txtEncuadernacion
         '
-        Me.txtEncuadernacion.Location = New System.Drawing.Point(396, 740)
+        Me.txtEncuadernacion.Location = New System.Drawing.Point(396, 638)
         Me.txtEncuadernacion.Size = New System.Drawing.Size(150, 20)
         Me.txtEncuadernacion.Name = "txtEncuadernacion"
         Me.frHijo.Controls.Add(Me.txtEncuadernacion)
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(282, 740)
+        Me.Label12.Location = New System.Drawing.Point(282, 638)
         Me.Label12.Size = New System.Drawing.Size(110, 20)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "Encuadernacion"
@@ -992,14 +992,14 @@ Partial Class frm_ProductoLibro
         '
         'txtNroPag
         '
-        Me.txtNroPag.Location = New System.Drawing.Point(122, 740)
+        Me.txtNroPag.Location = New System.Drawing.Point(122, 638)
         Me.txtNroPag.Size = New System.Drawing.Size(150, 20)
         Me.txtNroPag.Name = "txtNroPag"
         Me.frHijo.Controls.Add(Me.txtNroPag)
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(8, 740)
+        Me.Label11.Location = New System.Drawing.Point(8, 638)
         Me.Label11.Size = New System.Drawing.Size(110, 20)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Nro Pag"
@@ -1007,14 +1007,14 @@ Partial Class frm_ProductoLibro
         '
         'txtUbicacion
         '
-        Me.txtUbicacion.Location = New System.Drawing.Point(950, 713)
+        Me.txtUbicacion.Location = New System.Drawing.Point(950, 611)
         Me.txtUbicacion.Size = New System.Drawing.Size(150, 20)
         Me.txtUbicacion.Name = "txtUbicacion"
         Me.frHijo.Controls.Add(Me.txtUbicacion)
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(836, 713)
+        Me.Label8.Location = New System.Drawing.Point(836, 611)
         Me.Label8.Size = New System.Drawing.Size(110, 20)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Ubicacion"
@@ -1022,14 +1022,14 @@ Partial Class frm_ProductoLibro
         '
         'txtIsbn
         '
-        Me.txtIsbn.Location = New System.Drawing.Point(676, 713)
+        Me.txtIsbn.Location = New System.Drawing.Point(676, 611)
         Me.txtIsbn.Size = New System.Drawing.Size(150, 20)
         Me.txtIsbn.Name = "txtIsbn"
         Me.frHijo.Controls.Add(Me.txtIsbn)
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(562, 713)
+        Me.Label7.Location = New System.Drawing.Point(562, 611)
         Me.Label7.Size = New System.Drawing.Size(110, 20)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Isbn"
@@ -1037,14 +1037,14 @@ Partial Class frm_ProductoLibro
         '
         'cbLengua
         '
-        Me.cbLengua.Location = New System.Drawing.Point(402, 713)
+        Me.cbLengua.Location = New System.Drawing.Point(402, 611)
         Me.cbLengua.Size = New System.Drawing.Size(150, 21)
         Me.cbLengua.Name = "cbLengua"
         Me.frHijo.Controls.Add(Me.cbLengua)
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(288, 713)
+        Me.Label17.Location = New System.Drawing.Point(288, 611)
         Me.Label17.Size = New System.Drawing.Size(110, 20)
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "Lengua"
@@ -1052,7 +1052,7 @@ Partial Class frm_ProductoLibro
         '
         'Label18
         '
-        Me.Label18.Location = New System.Drawing.Point(168, 713)
+        Me.Label18.Location = New System.Drawing.Point(168, 611)
         Me.Label18.Size = New System.Drawing.Size(110, 20)
         Me.Label18.Name = "Label18"
         Me.Label18.Text = "Label18"
@@ -1060,14 +1060,14 @@ Partial Class frm_ProductoLibro
         '
         'txtSinopsis
         '
-        Me.txtSinopsis.Location = New System.Drawing.Point(8, 713)
+        Me.txtSinopsis.Location = New System.Drawing.Point(8, 611)
         Me.txtSinopsis.Size = New System.Drawing.Size(150, 20)
         Me.txtSinopsis.Name = "txtSinopsis"
         Me.frHijo.Controls.Add(Me.txtSinopsis)
         '
         'cmdQuitarImagen
         '
-        Me.cmdQuitarImagen.Location = New System.Drawing.Point(978, 627)
+        Me.cmdQuitarImagen.Location = New System.Drawing.Point(958, 575)
         Me.cmdQuitarImagen.Size = New System.Drawing.Size(95, 30)
         Me.cmdQuitarImagen.Name = "cmdQuitarImagen"
         Me.cmdQuitarImagen.Text = "Quitar Imagen"

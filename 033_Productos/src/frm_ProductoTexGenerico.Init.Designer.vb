@@ -115,7 +115,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'picColor
         '
-        Me.picColor.Location = New System.Drawing.Point(122, 792)
+        Me.picColor.Location = New System.Drawing.Point(962, 664)
         Me.picColor.Size = New System.Drawing.Size(64, 64)
         Me.picColor.Name = "picColor"
         Me.picColor.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -123,14 +123,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtCI
         '
-        Me.txtCI.Location = New System.Drawing.Point(328, 627)
+        Me.txtCI.Location = New System.Drawing.Point(648, 575)
         Me.txtCI.Size = New System.Drawing.Size(150, 20)
         Me.txtCI.Name = "txtCI"
         Me.frHijo.Controls.Add(Me.txtCI)
         '
         'lblStockCI
         '
-        Me.lblStockCI.Location = New System.Drawing.Point(8, 792)
+        Me.lblStockCI.Location = New System.Drawing.Point(848, 664)
         Me.lblStockCI.Size = New System.Drawing.Size(110, 20)
         Me.lblStockCI.Name = "lblStockCI"
         Me.lblStockCI.Text = "Color"
@@ -138,21 +138,21 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtStockMinimo
         '
-        Me.txtStockMinimo.Location = New System.Drawing.Point(168, 627)
+        Me.txtStockMinimo.Location = New System.Drawing.Point(488, 575)
         Me.txtStockMinimo.Size = New System.Drawing.Size(150, 20)
         Me.txtStockMinimo.Name = "txtStockMinimo"
         Me.frHijo.Controls.Add(Me.txtStockMinimo)
         '
         'txtSalida
         '
-        Me.txtSalida.Location = New System.Drawing.Point(8, 627)
+        Me.txtSalida.Location = New System.Drawing.Point(328, 575)
         Me.txtSalida.Size = New System.Drawing.Size(150, 20)
         Me.txtSalida.Name = "txtSalida"
         Me.frHijo.Controls.Add(Me.txtSalida)
         '
         'lblPorcentajeImpuesto2
         '
-        Me.lblPorcentajeImpuesto2.Location = New System.Drawing.Point(848, 766)
+        Me.lblPorcentajeImpuesto2.Location = New System.Drawing.Point(728, 664)
         Me.lblPorcentajeImpuesto2.Size = New System.Drawing.Size(110, 20)
         Me.lblPorcentajeImpuesto2.Name = "lblPorcentajeImpuesto2"
         Me.lblPorcentajeImpuesto2.Text = "Porcentaje Impuesto2"
@@ -160,14 +160,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtSegundoImpuesto
         '
-        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(968, 600)
+        Me.txtSegundoImpuesto.Location = New System.Drawing.Point(168, 575)
         Me.txtSegundoImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtSegundoImpuesto.Name = "txtSegundoImpuesto"
         Me.frHijo.Controls.Add(Me.txtSegundoImpuesto)
         '
         'lblImpuesto2
         '
-        Me.lblImpuesto2.Location = New System.Drawing.Point(728, 766)
+        Me.lblImpuesto2.Location = New System.Drawing.Point(608, 664)
         Me.lblImpuesto2.Size = New System.Drawing.Size(110, 20)
         Me.lblImpuesto2.Name = "lblImpuesto2"
         Me.lblImpuesto2.Text = "Impuesto2"
@@ -175,7 +175,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblPorcentajeImpuesto
         '
-        Me.lblPorcentajeImpuesto.Location = New System.Drawing.Point(608, 766)
+        Me.lblPorcentajeImpuesto.Location = New System.Drawing.Point(488, 664)
         Me.lblPorcentajeImpuesto.Size = New System.Drawing.Size(110, 20)
         Me.lblPorcentajeImpuesto.Name = "lblPorcentajeImpuesto"
         Me.lblPorcentajeImpuesto.Text = "Porcentaje Impuesto"
@@ -183,21 +183,21 @@ Partial Class frm_ProductoTexGenerico
         '
         'cbProveedor
         '
-        Me.cbProveedor.Location = New System.Drawing.Point(808, 600)
+        Me.cbProveedor.Location = New System.Drawing.Point(8, 575)
         Me.cbProveedor.Size = New System.Drawing.Size(150, 21)
         Me.cbProveedor.Name = "cbProveedor"
         Me.frHijo.Controls.Add(Me.cbProveedor)
         '
         'cbSeccion
         '
-        Me.cbSeccion.Location = New System.Drawing.Point(648, 600)
+        Me.cbSeccion.Location = New System.Drawing.Point(968, 548)
         Me.cbSeccion.Size = New System.Drawing.Size(150, 21)
         Me.cbSeccion.Name = "cbSeccion"
         Me.frHijo.Controls.Add(Me.cbSeccion)
         '
         'txtCodigoBarras
         '
-        Me.txtCodigoBarras.Location = New System.Drawing.Point(488, 600)
+        Me.txtCodigoBarras.Location = New System.Drawing.Point(8, 8)
         Me.txtCodigoBarras.Size = New System.Drawing.Size(150, 20)
         Me.txtCodigoBarras.Name = "txtCodigoBarras"
         Me.txtCodigoBarras.Visible = False
@@ -205,7 +205,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(488, 766)
+        Me.Label5.Location = New System.Drawing.Point(8, 8)
         Me.Label5.Size = New System.Drawing.Size(110, 20)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Label5"
@@ -214,14 +214,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtStock
         '
-        Me.txtStock.Location = New System.Drawing.Point(328, 600)
+        Me.txtStock.Location = New System.Drawing.Point(808, 548)
         Me.txtStock.Size = New System.Drawing.Size(150, 20)
         Me.txtStock.Name = "txtStock"
         Me.frHijo.Controls.Add(Me.txtStock)
         '
         'lblStock
         '
-        Me.lblStock.Location = New System.Drawing.Point(368, 766)
+        Me.lblStock.Location = New System.Drawing.Point(368, 664)
         Me.lblStock.Size = New System.Drawing.Size(110, 20)
         Me.lblStock.Name = "lblStock"
         Me.lblStock.Text = "Stock"
@@ -229,7 +229,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblStockMinimo
         '
-        Me.lblStockMinimo.Location = New System.Drawing.Point(248, 766)
+        Me.lblStockMinimo.Location = New System.Drawing.Point(248, 664)
         Me.lblStockMinimo.Size = New System.Drawing.Size(110, 20)
         Me.lblStockMinimo.Name = "lblStockMinimo"
         Me.lblStockMinimo.Text = "Stock Minimo"
@@ -237,7 +237,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblSalida
         '
-        Me.lblSalida.Location = New System.Drawing.Point(128, 766)
+        Me.lblSalida.Location = New System.Drawing.Point(128, 664)
         Me.lblSalida.Size = New System.Drawing.Size(110, 20)
         Me.lblSalida.Name = "lblSalida"
         Me.lblSalida.Text = "Salida"
@@ -245,14 +245,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtEntrada
         '
-        Me.txtEntrada.Location = New System.Drawing.Point(168, 600)
+        Me.txtEntrada.Location = New System.Drawing.Point(648, 548)
         Me.txtEntrada.Size = New System.Drawing.Size(150, 20)
         Me.txtEntrada.Name = "txtEntrada"
         Me.frHijo.Controls.Add(Me.txtEntrada)
         '
         'lblEntrada
         '
-        Me.lblEntrada.Location = New System.Drawing.Point(8, 766)
+        Me.lblEntrada.Location = New System.Drawing.Point(8, 664)
         Me.lblEntrada.Size = New System.Drawing.Size(110, 20)
         Me.lblEntrada.Name = "lblEntrada"
         Me.lblEntrada.Text = "Entrada"
@@ -260,14 +260,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtmargen
         '
-        Me.txtmargen.Location = New System.Drawing.Point(8, 600)
+        Me.txtmargen.Location = New System.Drawing.Point(488, 548)
         Me.txtmargen.Size = New System.Drawing.Size(150, 20)
         Me.txtmargen.Name = "txtmargen"
         Me.frHijo.Controls.Add(Me.txtmargen)
         '
         'lblMargen
         '
-        Me.lblMargen.Location = New System.Drawing.Point(968, 740)
+        Me.lblMargen.Location = New System.Drawing.Point(968, 638)
         Me.lblMargen.Size = New System.Drawing.Size(110, 20)
         Me.lblMargen.Name = "lblMargen"
         Me.lblMargen.Text = "Margen"
@@ -275,14 +275,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtCoste
         '
-        Me.txtCoste.Location = New System.Drawing.Point(988, 34)
+        Me.txtCoste.Location = New System.Drawing.Point(328, 548)
         Me.txtCoste.Size = New System.Drawing.Size(150, 20)
         Me.txtCoste.Name = "txtCoste"
         Me.frHijo.Controls.Add(Me.txtCoste)
         '
         'lblCoste
         '
-        Me.lblCoste.Location = New System.Drawing.Point(848, 740)
+        Me.lblCoste.Location = New System.Drawing.Point(848, 638)
         Me.lblCoste.Size = New System.Drawing.Size(110, 20)
         Me.lblCoste.Name = "lblCoste"
         Me.lblCoste.Text = "Coste"
@@ -290,14 +290,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtImpuesto
         '
-        Me.txtImpuesto.Location = New System.Drawing.Point(828, 34)
+        Me.txtImpuesto.Location = New System.Drawing.Point(168, 548)
         Me.txtImpuesto.Size = New System.Drawing.Size(150, 20)
         Me.txtImpuesto.Name = "txtImpuesto"
         Me.frHijo.Controls.Add(Me.txtImpuesto)
         '
         'lblImpuesto
         '
-        Me.lblImpuesto.Location = New System.Drawing.Point(728, 740)
+        Me.lblImpuesto.Location = New System.Drawing.Point(728, 638)
         Me.lblImpuesto.Size = New System.Drawing.Size(110, 20)
         Me.lblImpuesto.Name = "lblImpuesto"
         Me.lblImpuesto.Text = "Impuesto"
@@ -305,14 +305,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtPrecio
         '
-        Me.txtPrecio.Location = New System.Drawing.Point(668, 34)
+        Me.txtPrecio.Location = New System.Drawing.Point(8, 548)
         Me.txtPrecio.Size = New System.Drawing.Size(150, 20)
         Me.txtPrecio.Name = "txtPrecio"
         Me.frHijo.Controls.Add(Me.txtPrecio)
         '
         'lblPrecio
         '
-        Me.lblPrecio.Location = New System.Drawing.Point(608, 740)
+        Me.lblPrecio.Location = New System.Drawing.Point(608, 638)
         Me.lblPrecio.Size = New System.Drawing.Size(110, 20)
         Me.lblPrecio.Name = "lblPrecio"
         Me.lblPrecio.Text = "Precio"
@@ -320,7 +320,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(488, 740)
+        Me.Label10.Location = New System.Drawing.Point(488, 638)
         Me.Label10.Size = New System.Drawing.Size(110, 20)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Label10"
@@ -328,7 +328,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(368, 740)
+        Me.Label6.Location = New System.Drawing.Point(368, 638)
         Me.Label6.Size = New System.Drawing.Size(110, 20)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Label6"
@@ -336,8 +336,8 @@ Partial Class frm_ProductoTexGenerico
         '
         'Panel1
         '
-        Me.Panel1.Location = New System.Drawing.Point(328, 34)
-        Me.Panel1.Size = New System.Drawing.Size(330, 560)
+        Me.Panel1.Location = New System.Drawing.Point(8, 8)
+        Me.Panel1.Size = New System.Drawing.Size(580, 534)
         Me.Panel1.Name = "Panel1"
         Me.frHijo.Controls.Add(Me.Panel1)
         '
@@ -365,7 +365,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(8, 532)
+        Me.Label1.Location = New System.Drawing.Point(248, 506)
         Me.Label1.Size = New System.Drawing.Size(110, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Label1"
@@ -393,7 +393,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(248, 740)
+        Me.Label3.Location = New System.Drawing.Point(248, 638)
         Me.Label3.Size = New System.Drawing.Size(110, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Label3"
@@ -401,14 +401,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtnombre
         '
-        Me.txtnombre.Location = New System.Drawing.Point(168, 34)
+        Me.txtnombre.Location = New System.Drawing.Point(872, 8)
         Me.txtnombre.Size = New System.Drawing.Size(150, 20)
         Me.txtnombre.Name = "txtnombre"
         Me.frHijo.Controls.Add(Me.txtnombre)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(128, 740)
+        Me.Label2.Location = New System.Drawing.Point(128, 638)
         Me.Label2.Size = New System.Drawing.Size(110, 20)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Label2"
@@ -416,29 +416,29 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtcodigo
         '
-        Me.txtcodigo.Location = New System.Drawing.Point(8, 34)
+        Me.txtcodigo.Location = New System.Drawing.Point(712, 8)
         Me.txtcodigo.Size = New System.Drawing.Size(150, 20)
         Me.txtcodigo.Name = "txtcodigo"
         Me.frHijo.Controls.Add(Me.txtcodigo)
         '
         'fr_SeparacionH1
         '
-        Me.fr_SeparacionH1.Location = New System.Drawing.Point(128, 8)
-        Me.fr_SeparacionH1.Size = New System.Drawing.Size(900, 4)
+        Me.fr_SeparacionH1.Location = New System.Drawing.Point(1036, 664)
+        Me.fr_SeparacionH1.Size = New System.Drawing.Size(4, 4)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
         Me.frHijo.Controls.Add(Me.fr_SeparacionH1)
         '
         'fr_cabecera
         '
         Me.fr_cabecera.Location = New System.Drawing.Point(8, 8)
-        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 1524)
+        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 1130)
         Me.fr_cabecera.Name = "fr_cabecera"
         Me.Controls.Add(Me.fr_cabecera)
         '
         'fr_NuevoCodigo
         '
-        Me.fr_NuevoCodigo.Location = New System.Drawing.Point(8, 1246)
-        Me.fr_NuevoCodigo.Size = New System.Drawing.Size(1148, 270)
+        Me.fr_NuevoCodigo.Location = New System.Drawing.Point(8, 8)
+        Me.fr_NuevoCodigo.Size = New System.Drawing.Size(330, 270)
         Me.fr_NuevoCodigo.Name = "fr_NuevoCodigo"
         Me.fr_NuevoCodigo.Visible = False
         Me.fr_cabecera.Controls.Add(Me.fr_NuevoCodigo)
@@ -446,7 +446,7 @@ Partial Class frm_ProductoTexGenerico
         'fr_NuevoCodigo_2
         '
         Me.fr_NuevoCodigo_2.Location = New System.Drawing.Point(8, 8)
-        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(330, 254)
+        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(314, 254)
         Me.fr_NuevoCodigo_2.Name = "fr_NuevoCodigo_2"
         Me.fr_NuevoCodigo.Controls.Add(Me.fr_NuevoCodigo_2)
         '
@@ -488,7 +488,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(8, 740)
+        Me.Label25.Location = New System.Drawing.Point(8, 638)
         Me.Label25.Size = New System.Drawing.Size(110, 20)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Label25"
@@ -511,7 +511,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label16
         '
-        Me.Label16.Location = New System.Drawing.Point(950, 713)
+        Me.Label16.Location = New System.Drawing.Point(950, 611)
         Me.Label16.Size = New System.Drawing.Size(110, 20)
         Me.Label16.Name = "Label16"
         Me.Label16.Text = "Label16"
@@ -519,7 +519,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Frame4
         '
-        Me.Frame4.Location = New System.Drawing.Point(113, 1078)
+        Me.Frame4.Location = New System.Drawing.Point(8, 960)
         Me.Frame4.Size = New System.Drawing.Size(330, 162)
         Me.Frame4.Name = "Frame4"
         Me.fr_cabecera.Controls.Add(Me.Frame4)
@@ -565,7 +565,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'ImagenTitulo
         '
-        Me.ImagenTitulo.Location = New System.Drawing.Point(8, 1078)
+        Me.ImagenTitulo.Location = New System.Drawing.Point(172, 8)
         Me.ImagenTitulo.Size = New System.Drawing.Size(95, 30)
         Me.ImagenTitulo.Name = "ImagenTitulo"
         Me.ImagenTitulo.Text = "Textil"
@@ -573,22 +573,22 @@ Partial Class frm_ProductoTexGenerico
         '
         'fr_botones
         '
-        Me.fr_botones.Location = New System.Drawing.Point(8, 938)
-        Me.fr_botones.Size = New System.Drawing.Size(1148, 134)
+        Me.fr_botones.Location = New System.Drawing.Point(8, 872)
+        Me.fr_botones.Size = New System.Drawing.Size(1148, 82)
         Me.fr_botones.Name = "fr_botones"
         Me.fr_cabecera.Controls.Add(Me.fr_botones)
         '
         'fm_boton
         '
-        Me.fm_boton.Location = New System.Drawing.Point(8, 80)
-        Me.fm_boton.Size = New System.Drawing.Size(1132, 46)
+        Me.fm_boton.Location = New System.Drawing.Point(8, 8)
+        Me.fm_boton.Size = New System.Drawing.Size(330, 72)
         Me.fm_boton.Name = "fm_boton"
         Me.fm_boton.Visible = False
         Me.fr_botones.Controls.Add(Me.fm_boton)
         '
         'cmdCancelar
         '
-        Me.cmdCancelar.Location = New System.Drawing.Point(233, 8)
+        Me.cmdCancelar.Location = New System.Drawing.Point(113, 8)
         Me.cmdCancelar.Size = New System.Drawing.Size(95, 30)
         Me.cmdCancelar.Name = "cmdCancelar"
         Me.cmdCancelar.Text = "Cancelar"
@@ -596,7 +596,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'cmdAceptar
         '
-        Me.cmdAceptar.Location = New System.Drawing.Point(128, 8)
+        Me.cmdAceptar.Location = New System.Drawing.Point(8, 8)
         Me.cmdAceptar.Size = New System.Drawing.Size(95, 30)
         Me.cmdAceptar.Name = "cmdAceptar"
         Me.cmdAceptar.Text = "Aceptar"
@@ -701,7 +701,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Bandera
         '
-        Me.Bandera.Location = New System.Drawing.Point(122, 904)
+        Me.Bandera.Location = New System.Drawing.Point(122, 8)
         Me.Bandera.Size = New System.Drawing.Size(40, 28)
         Me.Bandera.Name = "Bandera"
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -709,7 +709,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblTitulo
         '
-        Me.lblTitulo.Location = New System.Drawing.Point(8, 904)
+        Me.lblTitulo.Location = New System.Drawing.Point(8, 8)
         Me.lblTitulo.Size = New System.Drawing.Size(110, 20)
         Me.lblTitulo.Name = "lblTitulo"
         Me.lblTitulo.Text = "Productos / Textil"
@@ -717,14 +717,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'frHijo
         '
-        Me.frHijo.Location = New System.Drawing.Point(8, 34)
-        Me.frHijo.Size = New System.Drawing.Size(1148, 864)
+        Me.frHijo.Location = New System.Drawing.Point(8, 44)
+        Me.frHijo.Size = New System.Drawing.Size(1148, 822)
         Me.frHijo.Name = "frHijo"
         Me.fr_cabecera.Controls.Add(Me.frHijo)
         '
         'chMostrarEnCaja
         '
-        Me.chMostrarEnCaja.Location = New System.Drawing.Point(828, 627)
+        Me.chMostrarEnCaja.Location = New System.Drawing.Point(808, 575)
         Me.chMostrarEnCaja.Size = New System.Drawing.Size(140, 20)
         Me.chMostrarEnCaja.Name = "chMostrarEnCaja"
         Me.chMostrarEnCaja.Text = "Mostrar En Caja"
@@ -732,7 +732,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Panel3
         '
-        Me.Panel3.Location = New System.Drawing.Point(488, 627)
+        Me.Panel3.Location = New System.Drawing.Point(8, 734)
         Me.Panel3.Size = New System.Drawing.Size(330, 80)
         Me.Panel3.Name = "Panel3"
         Me.frHijo.Controls.Add(Me.Panel3)
@@ -747,7 +747,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblCodigo
         '
-        Me.lblCodigo.Location = New System.Drawing.Point(8, 8)
+        Me.lblCodigo.Location = New System.Drawing.Point(598, 8)
         Me.lblCodigo.Size = New System.Drawing.Size(110, 20)
         Me.lblCodigo.Name = "lblCodigo"
         Me.lblCodigo.Text = "Codigo"
@@ -755,7 +755,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'LblInfo_Zoom2
         '
-        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(488, 8)
+        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom2.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom2.Name = "LblInfo_Zoom2"
         Me.LblInfo_Zoom2.Text = "Cambiar color"
@@ -764,7 +764,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblInfo_bandera
         '
-        Me.lblInfo_bandera.Location = New System.Drawing.Point(368, 8)
+        Me.lblInfo_bandera.Location = New System.Drawing.Point(8, 8)
         Me.lblInfo_bandera.Size = New System.Drawing.Size(110, 20)
         Me.lblInfo_bandera.Name = "lblInfo_bandera"
         Me.lblInfo_bandera.Text = "Configuración regional"
@@ -773,7 +773,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'LblInfo_Zoom1
         '
-        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(248, 8)
+        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom1.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom1.Name = "LblInfo_Zoom1"
         Me.LblInfo_Zoom1.Text = "Reducir resolución"
@@ -782,7 +782,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'LblInfo_Zoom4
         '
-        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(128, 8)
+        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom4.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom4.Name = "LblInfo_Zoom4"
         Me.LblInfo_Zoom4.Text = "Lbl Info Zoom4"
@@ -800,14 +800,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'cbMarca
         '
-        Me.cbMarca.Location = New System.Drawing.Point(790, 713)
+        Me.cbMarca.Location = New System.Drawing.Point(790, 611)
         Me.cbMarca.Size = New System.Drawing.Size(150, 21)
         Me.cbMarca.Name = "cbMarca"
         Me.frHijo.Controls.Add(Me.cbMarca)
         '
         'Label18
         '
-        Me.Label18.Location = New System.Drawing.Point(676, 713)
+        Me.Label18.Location = New System.Drawing.Point(676, 611)
         Me.Label18.Size = New System.Drawing.Size(110, 20)
         Me.Label18.Name = "Label18"
         Me.Label18.Text = "Marca"
@@ -815,14 +815,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'txtCodProveedor
         '
-        Me.txtCodProveedor.Location = New System.Drawing.Point(516, 713)
+        Me.txtCodProveedor.Location = New System.Drawing.Point(516, 611)
         Me.txtCodProveedor.Size = New System.Drawing.Size(150, 20)
         Me.txtCodProveedor.Name = "txtCodProveedor"
         Me.frHijo.Controls.Add(Me.txtCodProveedor)
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(402, 713)
+        Me.Label9.Location = New System.Drawing.Point(402, 611)
         Me.Label9.Size = New System.Drawing.Size(110, 20)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Cod Proveedor"
@@ -838,7 +838,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblTituloTextil
         '
-        Me.lblTituloTextil.Location = New System.Drawing.Point(282, 713)
+        Me.lblTituloTextil.Location = New System.Drawing.Point(282, 611)
         Me.lblTituloTextil.Size = New System.Drawing.Size(110, 20)
         Me.lblTituloTextil.Name = "lblTituloTextil"
         Me.lblTituloTextil.Text = "Titulo Textil"
@@ -846,7 +846,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblInfoEliminando
         '
-        Me.lblInfoEliminando.Location = New System.Drawing.Point(578, 8)
+        Me.lblInfoEliminando.Location = New System.Drawing.Point(8, 8)
         Me.lblInfoEliminando.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoEliminando.Name = "lblInfoEliminando"
         Me.lblInfoEliminando.Text = "Eliminando"
@@ -855,7 +855,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblInfoModificando
         '
-        Me.lblInfoModificando.Location = New System.Drawing.Point(458, 8)
+        Me.lblInfoModificando.Location = New System.Drawing.Point(8, 8)
         Me.lblInfoModificando.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoModificando.Name = "lblInfoModificando"
         Me.lblInfoModificando.Text = "Modificando"
@@ -864,7 +864,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'lblInfoAlta
         '
-        Me.lblInfoAlta.Location = New System.Drawing.Point(338, 8)
+        Me.lblInfoAlta.Location = New System.Drawing.Point(8, 8)
         Me.lblInfoAlta.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoAlta.Name = "lblInfoAlta"
         Me.lblInfoAlta.Text = "Alta"
@@ -873,7 +873,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(698, 8)
+        Me.Label4.Location = New System.Drawing.Point(8, 44)
         Me.Label4.Size = New System.Drawing.Size(110, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Label4"
@@ -881,14 +881,14 @@ Partial Class frm_ProductoTexGenerico
         '
         'cbTemporada
         '
-        Me.cbTemporada.Location = New System.Drawing.Point(122, 713)
+        Me.cbTemporada.Location = New System.Drawing.Point(122, 611)
         Me.cbTemporada.Size = New System.Drawing.Size(150, 21)
         Me.cbTemporada.Name = "cbTemporada"
         Me.frHijo.Controls.Add(Me.cbTemporada)
         '
         'lblTemporada
         '
-        Me.lblTemporada.Location = New System.Drawing.Point(8, 713)
+        Me.lblTemporada.Location = New System.Drawing.Point(8, 611)
         Me.lblTemporada.Size = New System.Drawing.Size(110, 20)
         Me.lblTemporada.Name = "lblTemporada"
         Me.lblTemporada.Text = "Temporada"
@@ -896,7 +896,7 @@ Partial Class frm_ProductoTexGenerico
         '
         'cmdQuitarImagen
         '
-        Me.cmdQuitarImagen.Location = New System.Drawing.Point(978, 627)
+        Me.cmdQuitarImagen.Location = New System.Drawing.Point(958, 575)
         Me.cmdQuitarImagen.Size = New System.Drawing.Size(95, 30)
         Me.cmdQuitarImagen.Name = "cmdQuitarImagen"
         Me.cmdQuitarImagen.Text = "Quitar Imagen"

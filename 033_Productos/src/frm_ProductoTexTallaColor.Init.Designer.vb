@@ -156,7 +156,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(282, 2292)
+        Me.Label14.Location = New System.Drawing.Point(402, 1298)
         Me.Label14.Size = New System.Drawing.Size(110, 20)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Label14"
@@ -164,14 +164,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtCodBarrasTC
         '
-        Me.txtCodBarrasTC.Location = New System.Drawing.Point(122, 2292)
+        Me.txtCodBarrasTC.Location = New System.Drawing.Point(242, 1298)
         Me.txtCodBarrasTC.Size = New System.Drawing.Size(150, 20)
         Me.txtCodBarrasTC.Name = "txtCodBarrasTC"
         Me.Controls.Add(Me.txtCodBarrasTC)
         '
         'lblColorInfo
         '
-        Me.lblColorInfo.Location = New System.Drawing.Point(8, 2292)
+        Me.lblColorInfo.Location = New System.Drawing.Point(128, 1298)
         Me.lblColorInfo.Size = New System.Drawing.Size(110, 20)
         Me.lblColorInfo.Name = "lblColorInfo"
         Me.lblColorInfo.Text = "Cod Barras TC"
@@ -179,7 +179,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblTallaInfo
         '
-        Me.lblTallaInfo.Location = New System.Drawing.Point(916, 2266)
+        Me.lblTallaInfo.Location = New System.Drawing.Point(8, 1298)
         Me.lblTallaInfo.Size = New System.Drawing.Size(110, 20)
         Me.lblTallaInfo.Name = "lblTallaInfo"
         Me.lblTallaInfo.Text = "Talla Info"
@@ -187,7 +187,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblNomProd
         '
-        Me.lblNomProd.Location = New System.Drawing.Point(796, 2266)
+        Me.lblNomProd.Location = New System.Drawing.Point(956, 1272)
         Me.lblNomProd.Size = New System.Drawing.Size(110, 20)
         Me.lblNomProd.Name = "lblNomProd"
         Me.lblNomProd.Text = "Nom Prod"
@@ -195,7 +195,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(676, 2266)
+        Me.Label11.Location = New System.Drawing.Point(836, 1272)
         Me.Label11.Size = New System.Drawing.Size(110, 20)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Label11"
@@ -203,14 +203,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtPrecioTC
         '
-        Me.txtPrecioTC.Location = New System.Drawing.Point(516, 2266)
+        Me.txtPrecioTC.Location = New System.Drawing.Point(676, 1272)
         Me.txtPrecioTC.Size = New System.Drawing.Size(150, 20)
         Me.txtPrecioTC.Name = "txtPrecioTC"
         Me.Controls.Add(Me.txtPrecioTC)
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(402, 2266)
+        Me.Label4.Location = New System.Drawing.Point(562, 1272)
         Me.Label4.Size = New System.Drawing.Size(110, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Precio TC"
@@ -218,7 +218,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(282, 2266)
+        Me.Label7.Location = New System.Drawing.Point(442, 1272)
         Me.Label7.Size = New System.Drawing.Size(110, 20)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Label7"
@@ -226,14 +226,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtCosteTC
         '
-        Me.txtCosteTC.Location = New System.Drawing.Point(122, 2266)
+        Me.txtCosteTC.Location = New System.Drawing.Point(282, 1272)
         Me.txtCosteTC.Size = New System.Drawing.Size(150, 20)
         Me.txtCosteTC.Name = "txtCosteTC"
         Me.Controls.Add(Me.txtCosteTC)
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(8, 2266)
+        Me.Label8.Location = New System.Drawing.Point(168, 1272)
         Me.Label8.Size = New System.Drawing.Size(110, 20)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Coste TC"
@@ -241,14 +241,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtImpTC
         '
-        Me.txtImpTC.Location = New System.Drawing.Point(788, 2020)
+        Me.txtImpTC.Location = New System.Drawing.Point(8, 1272)
         Me.txtImpTC.Size = New System.Drawing.Size(150, 20)
         Me.txtImpTC.Name = "txtImpTC"
         Me.Controls.Add(Me.txtImpTC)
         '
         'btMuestraPrecios
         '
-        Me.btMuestraPrecios.Location = New System.Drawing.Point(683, 2020)
+        Me.btMuestraPrecios.Location = New System.Drawing.Point(1028, 1026)
         Me.btMuestraPrecios.Size = New System.Drawing.Size(95, 30)
         Me.btMuestraPrecios.Name = "btMuestraPrecios"
         Me.btMuestraPrecios.Text = "Muestra Precios"
@@ -256,7 +256,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'btMuestraStock
         '
-        Me.btMuestraStock.Location = New System.Drawing.Point(578, 2020)
+        Me.btMuestraStock.Location = New System.Drawing.Point(923, 1026)
         Me.btMuestraStock.Size = New System.Drawing.Size(95, 30)
         Me.btMuestraStock.Name = "btMuestraStock"
         Me.btMuestraStock.Text = "Muestra Stock"
@@ -264,7 +264,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'gridPrecios
         '
-        Me.gridPrecios.Location = New System.Drawing.Point(8, 2020)
+        Me.gridPrecios.Location = New System.Drawing.Point(353, 1026)
         Me.gridPrecios.Size = New System.Drawing.Size(560, 240)
         Me.gridPrecios.Name = "gridPrecios"
         Me.gridPrecios.AllowUserToAddRows = False
@@ -276,7 +276,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label29
         '
-        Me.Label29.Location = New System.Drawing.Point(573, 1984)
+        Me.Label29.Location = New System.Drawing.Point(233, 1026)
         Me.Label29.Size = New System.Drawing.Size(110, 20)
         Me.Label29.Name = "Label29"
         Me.Label29.Text = "Label29"
@@ -284,14 +284,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'frTallas
         '
-        Me.frTallas.Location = New System.Drawing.Point(233, 1984)
+        Me.frTallas.Location = New System.Drawing.Point(8, 1762)
         Me.frTallas.Size = New System.Drawing.Size(330, 16)
         Me.frTallas.Name = "frTallas"
         Me.Controls.Add(Me.frTallas)
         '
         'lblNomProdTallaInfo
         '
-        Me.lblNomProdTallaInfo.Location = New System.Drawing.Point(113, 1984)
+        Me.lblNomProdTallaInfo.Location = New System.Drawing.Point(113, 1026)
         Me.lblNomProdTallaInfo.Size = New System.Drawing.Size(110, 20)
         Me.lblNomProdTallaInfo.Name = "lblNomProdTallaInfo"
         Me.lblNomProdTallaInfo.Text = "Nom Prod Talla Info"
@@ -299,7 +299,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'btCerrarTallas
         '
-        Me.btCerrarTallas.Location = New System.Drawing.Point(8, 1984)
+        Me.btCerrarTallas.Location = New System.Drawing.Point(8, 1026)
         Me.btCerrarTallas.Size = New System.Drawing.Size(95, 30)
         Me.btCerrarTallas.Name = "btCerrarTallas"
         Me.btCerrarTallas.Text = "Cerrar Tallas"
@@ -307,21 +307,21 @@ Partial Class frm_ProductoTexTallaColor
         '
         'panelTallas
         '
-        Me.panelTallas.Location = New System.Drawing.Point(578, 1858)
+        Me.panelTallas.Location = New System.Drawing.Point(578, 900)
         Me.panelTallas.Size = New System.Drawing.Size(560, 120)
         Me.panelTallas.Name = "panelTallas"
         Me.Controls.Add(Me.panelTallas)
         '
         'panelTallasAsignadas
         '
-        Me.panelTallasAsignadas.Location = New System.Drawing.Point(8, 1858)
+        Me.panelTallasAsignadas.Location = New System.Drawing.Point(8, 900)
         Me.panelTallasAsignadas.Size = New System.Drawing.Size(560, 120)
         Me.panelTallasAsignadas.Name = "panelTallasAsignadas"
         Me.Controls.Add(Me.panelTallasAsignadas)
         '
         'Label22
         '
-        Me.Label22.Location = New System.Drawing.Point(693, 1822)
+        Me.Label22.Location = New System.Drawing.Point(923, 774)
         Me.Label22.Size = New System.Drawing.Size(110, 20)
         Me.Label22.Name = "Label22"
         Me.Label22.Text = "Label22"
@@ -329,7 +329,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label27
         '
-        Me.Label27.Location = New System.Drawing.Point(573, 1822)
+        Me.Label27.Location = New System.Drawing.Point(803, 774)
         Me.Label27.Size = New System.Drawing.Size(110, 20)
         Me.Label27.Name = "Label27"
         Me.Label27.Text = "Label27"
@@ -337,14 +337,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'frColores
         '
-        Me.frColores.Location = New System.Drawing.Point(233, 1822)
+        Me.frColores.Location = New System.Drawing.Point(702, 1676)
         Me.frColores.Size = New System.Drawing.Size(330, 16)
         Me.frColores.Name = "frColores"
         Me.Controls.Add(Me.frColores)
         '
         'lblNomProdColorInfo
         '
-        Me.lblNomProdColorInfo.Location = New System.Drawing.Point(113, 1822)
+        Me.lblNomProdColorInfo.Location = New System.Drawing.Point(683, 774)
         Me.lblNomProdColorInfo.Size = New System.Drawing.Size(110, 20)
         Me.lblNomProdColorInfo.Name = "lblNomProdColorInfo"
         Me.lblNomProdColorInfo.Text = "Nom Prod Color Info"
@@ -352,7 +352,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'btCerrarColor
         '
-        Me.btCerrarColor.Location = New System.Drawing.Point(8, 1822)
+        Me.btCerrarColor.Location = New System.Drawing.Point(578, 774)
         Me.btCerrarColor.Size = New System.Drawing.Size(95, 30)
         Me.btCerrarColor.Name = "btCerrarColor"
         Me.btCerrarColor.Text = "Cerrar Color"
@@ -360,21 +360,21 @@ Partial Class frm_ProductoTexTallaColor
         '
         'panelColores
         '
-        Me.panelColores.Location = New System.Drawing.Point(578, 1696)
+        Me.panelColores.Location = New System.Drawing.Point(8, 774)
         Me.panelColores.Size = New System.Drawing.Size(560, 120)
         Me.panelColores.Name = "panelColores"
         Me.Controls.Add(Me.panelColores)
         '
         'panelColoresAsignados
         '
-        Me.panelColoresAsignados.Location = New System.Drawing.Point(8, 1696)
+        Me.panelColoresAsignados.Location = New System.Drawing.Point(458, 648)
         Me.panelColoresAsignados.Size = New System.Drawing.Size(560, 120)
         Me.panelColoresAsignados.Name = "panelColoresAsignados"
         Me.Controls.Add(Me.panelColoresAsignados)
         '
         'Label28
         '
-        Me.Label28.Location = New System.Drawing.Point(717, 1660)
+        Me.Label28.Location = New System.Drawing.Point(338, 648)
         Me.Label28.Size = New System.Drawing.Size(110, 20)
         Me.Label28.Name = "Label28"
         Me.Label28.Text = "Label28"
@@ -382,7 +382,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label30
         '
-        Me.Label30.Location = New System.Drawing.Point(597, 1660)
+        Me.Label30.Location = New System.Drawing.Point(218, 648)
         Me.Label30.Size = New System.Drawing.Size(110, 20)
         Me.Label30.Name = "Label30"
         Me.Label30.Text = "Label30"
@@ -390,7 +390,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'btPrecios
         '
-        Me.btPrecios.Location = New System.Drawing.Point(492, 1660)
+        Me.btPrecios.Location = New System.Drawing.Point(113, 648)
         Me.btPrecios.Size = New System.Drawing.Size(95, 30)
         Me.btPrecios.Name = "btPrecios"
         Me.btPrecios.Text = "Precios"
@@ -398,7 +398,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'btTallas
         '
-        Me.btTallas.Location = New System.Drawing.Point(387, 1660)
+        Me.btTallas.Location = New System.Drawing.Point(8, 648)
         Me.btTallas.Size = New System.Drawing.Size(95, 30)
         Me.btTallas.Name = "btTallas"
         Me.btTallas.Text = "Tallas"
@@ -406,7 +406,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'btcolores
         '
-        Me.btcolores.Location = New System.Drawing.Point(282, 1660)
+        Me.btcolores.Location = New System.Drawing.Point(1020, 578)
         Me.btcolores.Size = New System.Drawing.Size(95, 30)
         Me.btcolores.Name = "btcolores"
         Me.btcolores.Text = "Colores"
@@ -414,14 +414,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'cbMarca
         '
-        Me.cbMarca.Location = New System.Drawing.Point(122, 1660)
+        Me.cbMarca.Location = New System.Drawing.Point(860, 578)
         Me.cbMarca.Size = New System.Drawing.Size(150, 21)
         Me.cbMarca.Name = "cbMarca"
         Me.Controls.Add(Me.cbMarca)
         '
         'Label18
         '
-        Me.Label18.Location = New System.Drawing.Point(8, 1660)
+        Me.Label18.Location = New System.Drawing.Point(746, 578)
         Me.Label18.Size = New System.Drawing.Size(110, 20)
         Me.Label18.Name = "Label18"
         Me.Label18.Text = "Marca"
@@ -429,14 +429,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtCodProveedor
         '
-        Me.txtCodProveedor.Location = New System.Drawing.Point(960, 1574)
+        Me.txtCodProveedor.Location = New System.Drawing.Point(586, 578)
         Me.txtCodProveedor.Size = New System.Drawing.Size(150, 20)
         Me.txtCodProveedor.Name = "txtCodProveedor"
         Me.Controls.Add(Me.txtCodProveedor)
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(846, 1574)
+        Me.Label9.Location = New System.Drawing.Point(472, 578)
         Me.Label9.Size = New System.Drawing.Size(110, 20)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Cod Proveedor"
@@ -444,7 +444,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'chMostrarEnCaja
         '
-        Me.chMostrarEnCaja.Location = New System.Drawing.Point(696, 1574)
+        Me.chMostrarEnCaja.Location = New System.Drawing.Point(322, 578)
         Me.chMostrarEnCaja.Size = New System.Drawing.Size(140, 20)
         Me.chMostrarEnCaja.Name = "chMostrarEnCaja"
         Me.chMostrarEnCaja.Text = "Mostrar En Caja"
@@ -452,7 +452,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Panel3
         '
-        Me.Panel3.Location = New System.Drawing.Point(356, 1574)
+        Me.Panel3.Location = New System.Drawing.Point(362, 1676)
         Me.Panel3.Size = New System.Drawing.Size(330, 80)
         Me.Panel3.Name = "Panel3"
         Me.Controls.Add(Me.Panel3)
@@ -475,7 +475,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'picColor
         '
-        Me.picColor.Location = New System.Drawing.Point(282, 1574)
+        Me.picColor.Location = New System.Drawing.Point(248, 578)
         Me.picColor.Size = New System.Drawing.Size(64, 64)
         Me.picColor.Name = "picColor"
         Me.picColor.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -483,7 +483,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtCodigoBarras
         '
-        Me.txtCodigoBarras.Location = New System.Drawing.Point(122, 1574)
+        Me.txtCodigoBarras.Location = New System.Drawing.Point(8, 8)
         Me.txtCodigoBarras.Size = New System.Drawing.Size(150, 20)
         Me.txtCodigoBarras.Name = "txtCodigoBarras"
         Me.txtCodigoBarras.Visible = False
@@ -491,7 +491,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(8, 1574)
+        Me.Label5.Location = New System.Drawing.Point(8, 8)
         Me.Label5.Size = New System.Drawing.Size(110, 20)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Codigo Barras"
@@ -500,7 +500,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(1038, 1034)
+        Me.Label10.Location = New System.Drawing.Point(128, 578)
         Me.Label10.Size = New System.Drawing.Size(110, 20)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Label10"
@@ -508,7 +508,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(918, 1034)
+        Me.Label6.Location = New System.Drawing.Point(8, 578)
         Me.Label6.Size = New System.Drawing.Size(110, 20)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Label6"
@@ -516,8 +516,8 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Panel1
         '
-        Me.Panel1.Location = New System.Drawing.Point(578, 1034)
-        Me.Panel1.Size = New System.Drawing.Size(330, 534)
+        Me.Panel1.Location = New System.Drawing.Point(8, 8)
+        Me.Panel1.Size = New System.Drawing.Size(580, 534)
         Me.Panel1.Name = "Panel1"
         Me.Controls.Add(Me.Panel1)
         '
@@ -531,21 +531,21 @@ Partial Class frm_ProductoTexTallaColor
         '
         'panelSeccionesF
         '
-        Me.panelSeccionesF.Location = New System.Drawing.Point(8, 1034)
+        Me.panelSeccionesF.Location = New System.Drawing.Point(600, 452)
         Me.panelSeccionesF.Size = New System.Drawing.Size(560, 120)
         Me.panelSeccionesF.Name = "panelSeccionesF"
         Me.Controls.Add(Me.panelSeccionesF)
         '
         'panelProveedoresF
         '
-        Me.panelProveedoresF.Location = New System.Drawing.Point(522, 908)
+        Me.panelProveedoresF.Location = New System.Drawing.Point(600, 326)
         Me.panelProveedoresF.Size = New System.Drawing.Size(560, 120)
         Me.panelProveedoresF.Name = "panelProveedoresF"
         Me.Controls.Add(Me.panelProveedoresF)
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(402, 908)
+        Me.Label1.Location = New System.Drawing.Point(994, 300)
         Me.Label1.Size = New System.Drawing.Size(110, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Label1"
@@ -573,7 +573,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(282, 908)
+        Me.Label3.Location = New System.Drawing.Point(874, 300)
         Me.Label3.Size = New System.Drawing.Size(110, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Label3"
@@ -581,14 +581,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtnombre
         '
-        Me.txtnombre.Location = New System.Drawing.Point(122, 908)
+        Me.txtnombre.Location = New System.Drawing.Point(714, 300)
         Me.txtnombre.Size = New System.Drawing.Size(150, 20)
         Me.txtnombre.Name = "txtnombre"
         Me.Controls.Add(Me.txtnombre)
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(8, 908)
+        Me.Label2.Location = New System.Drawing.Point(600, 300)
         Me.Label2.Size = New System.Drawing.Size(110, 20)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Nombre"
@@ -596,21 +596,21 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtcodigo
         '
-        Me.txtcodigo.Location = New System.Drawing.Point(918, 882)
+        Me.txtcodigo.Location = New System.Drawing.Point(834, 274)
         Me.txtcodigo.Size = New System.Drawing.Size(150, 20)
         Me.txtcodigo.Name = "txtcodigo"
         Me.Controls.Add(Me.txtcodigo)
         '
         'fr_SeparacionH1
         '
-        Me.fr_SeparacionH1.Location = New System.Drawing.Point(8, 882)
-        Me.fr_SeparacionH1.Size = New System.Drawing.Size(900, 4)
+        Me.fr_SeparacionH1.Location = New System.Drawing.Point(348, 1676)
+        Me.fr_SeparacionH1.Size = New System.Drawing.Size(4, 4)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
         Me.Controls.Add(Me.fr_SeparacionH1)
         '
         'lblCodigo
         '
-        Me.lblCodigo.Location = New System.Drawing.Point(833, 846)
+        Me.lblCodigo.Location = New System.Drawing.Point(720, 274)
         Me.lblCodigo.Size = New System.Drawing.Size(110, 20)
         Me.lblCodigo.Name = "lblCodigo"
         Me.lblCodigo.Text = "Codigo"
@@ -618,7 +618,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'LblInfo_Zoom2
         '
-        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(488, 8)
+        Me.LblInfo_Zoom2.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom2.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom2.Name = "LblInfo_Zoom2"
         Me.LblInfo_Zoom2.Text = "Cambiar color"
@@ -627,7 +627,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblInfo_bandera
         '
-        Me.lblInfo_bandera.Location = New System.Drawing.Point(368, 8)
+        Me.lblInfo_bandera.Location = New System.Drawing.Point(8, 8)
         Me.lblInfo_bandera.Size = New System.Drawing.Size(110, 20)
         Me.lblInfo_bandera.Name = "lblInfo_bandera"
         Me.lblInfo_bandera.Text = "Configuración regional"
@@ -636,7 +636,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'LblInfo_Zoom1
         '
-        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(248, 8)
+        Me.LblInfo_Zoom1.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom1.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom1.Name = "LblInfo_Zoom1"
         Me.LblInfo_Zoom1.Text = "Reducir resolución"
@@ -645,7 +645,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'LblInfo_Zoom4
         '
-        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(128, 8)
+        Me.LblInfo_Zoom4.Location = New System.Drawing.Point(8, 8)
         Me.LblInfo_Zoom4.Size = New System.Drawing.Size(110, 20)
         Me.LblInfo_Zoom4.Name = "LblInfo_Zoom4"
         Me.LblInfo_Zoom4.Text = "Lbl Info Zoom4"
@@ -663,7 +663,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblNomSeccion
         '
-        Me.lblNomSeccion.Location = New System.Drawing.Point(713, 846)
+        Me.lblNomSeccion.Location = New System.Drawing.Point(600, 274)
         Me.lblNomSeccion.Size = New System.Drawing.Size(110, 20)
         Me.lblNomSeccion.Name = "lblNomSeccion"
         Me.lblNomSeccion.Text = "Nom Seccion"
@@ -671,7 +671,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblNomProveedor
         '
-        Me.lblNomProveedor.Location = New System.Drawing.Point(593, 846)
+        Me.lblNomProveedor.Location = New System.Drawing.Point(960, 248)
         Me.lblNomProveedor.Size = New System.Drawing.Size(110, 20)
         Me.lblNomProveedor.Name = "lblNomProveedor"
         Me.lblNomProveedor.Text = "Nom Proveedor"
@@ -679,7 +679,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label31
         '
-        Me.Label31.Location = New System.Drawing.Point(473, 846)
+        Me.Label31.Location = New System.Drawing.Point(840, 248)
         Me.Label31.Size = New System.Drawing.Size(110, 20)
         Me.Label31.Name = "Label31"
         Me.Label31.Text = "Label31"
@@ -687,7 +687,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label21
         '
-        Me.Label21.Location = New System.Drawing.Point(353, 846)
+        Me.Label21.Location = New System.Drawing.Point(720, 248)
         Me.Label21.Size = New System.Drawing.Size(110, 20)
         Me.Label21.Name = "Label21"
         Me.Label21.Text = "Label21"
@@ -695,7 +695,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label20
         '
-        Me.Label20.Location = New System.Drawing.Point(233, 846)
+        Me.Label20.Location = New System.Drawing.Point(600, 248)
         Me.Label20.Size = New System.Drawing.Size(110, 20)
         Me.Label20.Name = "Label20"
         Me.Label20.Text = "Label20"
@@ -703,7 +703,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label19
         '
-        Me.Label19.Location = New System.Drawing.Point(113, 846)
+        Me.Label19.Location = New System.Drawing.Point(945, 212)
         Me.Label19.Size = New System.Drawing.Size(110, 20)
         Me.Label19.Name = "Label19"
         Me.Label19.Text = "Label19"
@@ -711,7 +711,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'btDatosProducto
         '
-        Me.btDatosProducto.Location = New System.Drawing.Point(8, 846)
+        Me.btDatosProducto.Location = New System.Drawing.Point(840, 212)
         Me.btDatosProducto.Size = New System.Drawing.Size(95, 30)
         Me.btDatosProducto.Name = "btDatosProducto"
         Me.btDatosProducto.Text = "Datos Producto"
@@ -719,7 +719,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Panel2
         '
-        Me.Panel2.Location = New System.Drawing.Point(828, 820)
+        Me.Panel2.Location = New System.Drawing.Point(8, 1676)
         Me.Panel2.Size = New System.Drawing.Size(330, 16)
         Me.Panel2.Name = "Panel2"
         Me.Controls.Add(Me.Panel2)
@@ -733,7 +733,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Panel4
         '
-        Me.Panel4.Location = New System.Drawing.Point(488, 820)
+        Me.Panel4.Location = New System.Drawing.Point(688, 1654)
         Me.Panel4.Size = New System.Drawing.Size(330, 16)
         Me.Panel4.Name = "Panel4"
         Me.Controls.Add(Me.Panel4)
@@ -747,7 +747,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblInfoEliminacion
         '
-        Me.lblInfoEliminacion.Location = New System.Drawing.Point(368, 820)
+        Me.lblInfoEliminacion.Location = New System.Drawing.Point(720, 212)
         Me.lblInfoEliminacion.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoEliminacion.Name = "lblInfoEliminacion"
         Me.lblInfoEliminacion.Text = "Info Eliminacion"
@@ -755,7 +755,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblInfoModificacion
         '
-        Me.lblInfoModificacion.Location = New System.Drawing.Point(248, 820)
+        Me.lblInfoModificacion.Location = New System.Drawing.Point(600, 212)
         Me.lblInfoModificacion.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoModificacion.Name = "lblInfoModificacion"
         Me.lblInfoModificacion.Text = "Info Modificacion"
@@ -763,7 +763,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblInfoNuevo
         '
-        Me.lblInfoNuevo.Location = New System.Drawing.Point(128, 820)
+        Me.lblInfoNuevo.Location = New System.Drawing.Point(960, 186)
         Me.lblInfoNuevo.Size = New System.Drawing.Size(110, 20)
         Me.lblInfoNuevo.Name = "lblInfoNuevo"
         Me.lblInfoNuevo.Text = "Info Nuevo"
@@ -771,7 +771,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label32
         '
-        Me.Label32.Location = New System.Drawing.Point(8, 820)
+        Me.Label32.Location = New System.Drawing.Point(840, 186)
         Me.Label32.Size = New System.Drawing.Size(110, 20)
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "Label32"
@@ -779,7 +779,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label33
         '
-        Me.Label33.Location = New System.Drawing.Point(1007, 784)
+        Me.Label33.Location = New System.Drawing.Point(720, 186)
         Me.Label33.Size = New System.Drawing.Size(110, 20)
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "Label33"
@@ -787,7 +787,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'lblMargen
         '
-        Me.lblMargen.Location = New System.Drawing.Point(887, 784)
+        Me.lblMargen.Location = New System.Drawing.Point(600, 186)
         Me.lblMargen.Size = New System.Drawing.Size(110, 20)
         Me.lblMargen.Name = "lblMargen"
         Me.lblMargen.Text = "Margen"
@@ -795,21 +795,21 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtmargen
         '
-        Me.txtmargen.Location = New System.Drawing.Point(727, 784)
+        Me.txtmargen.Location = New System.Drawing.Point(979, 150)
         Me.txtmargen.Size = New System.Drawing.Size(150, 20)
         Me.txtmargen.Name = "txtmargen"
         Me.Controls.Add(Me.txtmargen)
         '
         'cbTemporada
         '
-        Me.cbTemporada.Location = New System.Drawing.Point(567, 784)
+        Me.cbTemporada.Location = New System.Drawing.Point(819, 150)
         Me.cbTemporada.Size = New System.Drawing.Size(150, 21)
         Me.cbTemporada.Name = "cbTemporada"
         Me.Controls.Add(Me.cbTemporada)
         '
         'lblTemporada
         '
-        Me.lblTemporada.Location = New System.Drawing.Point(453, 784)
+        Me.lblTemporada.Location = New System.Drawing.Point(705, 150)
         Me.lblTemporada.Size = New System.Drawing.Size(110, 20)
         Me.lblTemporada.Name = "lblTemporada"
         Me.lblTemporada.Text = "Temporada"
@@ -817,7 +817,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'cmdQuitarImagen
         '
-        Me.cmdQuitarImagen.Location = New System.Drawing.Point(348, 784)
+        Me.cmdQuitarImagen.Location = New System.Drawing.Point(600, 150)
         Me.cmdQuitarImagen.Size = New System.Drawing.Size(95, 30)
         Me.cmdQuitarImagen.Name = "cmdQuitarImagen"
         Me.cmdQuitarImagen.Text = "Quitar Imagen"
@@ -825,14 +825,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Panel5
         '
-        Me.Panel5.Location = New System.Drawing.Point(8, 784)
+        Me.Panel5.Location = New System.Drawing.Point(348, 1654)
         Me.Panel5.Size = New System.Drawing.Size(330, 16)
         Me.Panel5.Name = "Panel5"
         Me.Controls.Add(Me.Panel5)
         '
         'PictureBox2
         '
-        Me.PictureBox2.Location = New System.Drawing.Point(976, 714)
+        Me.PictureBox2.Location = New System.Drawing.Point(1108, 80)
         Me.PictureBox2.Size = New System.Drawing.Size(64, 64)
         Me.PictureBox2.Name = "PictureBox2"
         Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -840,21 +840,21 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtBuscaNomSeccion
         '
-        Me.txtBuscaNomSeccion.Location = New System.Drawing.Point(816, 714)
+        Me.txtBuscaNomSeccion.Location = New System.Drawing.Point(948, 80)
         Me.txtBuscaNomSeccion.Size = New System.Drawing.Size(150, 20)
         Me.txtBuscaNomSeccion.Name = "txtBuscaNomSeccion"
         Me.Controls.Add(Me.txtBuscaNomSeccion)
         '
         'Panel9
         '
-        Me.Panel9.Location = New System.Drawing.Point(476, 714)
+        Me.Panel9.Location = New System.Drawing.Point(8, 1654)
         Me.Panel9.Size = New System.Drawing.Size(330, 16)
         Me.Panel9.Name = "Panel9"
         Me.Controls.Add(Me.Panel9)
         '
         'PictureBox1
         '
-        Me.PictureBox1.Location = New System.Drawing.Point(402, 714)
+        Me.PictureBox1.Location = New System.Drawing.Point(874, 80)
         Me.PictureBox1.Size = New System.Drawing.Size(64, 64)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -862,7 +862,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtBuscaNombreProv
         '
-        Me.txtBuscaNombreProv.Location = New System.Drawing.Point(242, 714)
+        Me.txtBuscaNombreProv.Location = New System.Drawing.Point(714, 80)
         Me.txtBuscaNombreProv.Size = New System.Drawing.Size(150, 20)
         Me.txtBuscaNombreProv.Name = "txtBuscaNombreProv"
         Me.Controls.Add(Me.txtBuscaNombreProv)
@@ -877,14 +877,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'fr_cabecera
         '
-        Me.fr_cabecera.Location = New System.Drawing.Point(8, 8)
-        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 628)
+        Me.fr_cabecera.Location = New System.Drawing.Point(8, 1324)
+        Me.fr_cabecera.Size = New System.Drawing.Size(1164, 302)
         Me.fr_cabecera.Name = "fr_cabecera"
         Me.Controls.Add(Me.fr_cabecera)
         '
         'lblTitulo
         '
-        Me.lblTitulo.Location = New System.Drawing.Point(608, 8)
+        Me.lblTitulo.Location = New System.Drawing.Point(8, 8)
         Me.lblTitulo.Size = New System.Drawing.Size(110, 20)
         Me.lblTitulo.Name = "lblTitulo"
         Me.lblTitulo.Text = "Productos / Textil talla y color"
@@ -892,8 +892,8 @@ Partial Class frm_ProductoTexTallaColor
         '
         'fr_NuevoCodigo
         '
-        Me.fr_NuevoCodigo.Location = New System.Drawing.Point(8, 350)
-        Me.fr_NuevoCodigo.Size = New System.Drawing.Size(1148, 270)
+        Me.fr_NuevoCodigo.Location = New System.Drawing.Point(8, 8)
+        Me.fr_NuevoCodigo.Size = New System.Drawing.Size(330, 270)
         Me.fr_NuevoCodigo.Name = "fr_NuevoCodigo"
         Me.fr_NuevoCodigo.Visible = False
         Me.fr_cabecera.Controls.Add(Me.fr_NuevoCodigo)
@@ -901,7 +901,7 @@ Partial Class frm_ProductoTexTallaColor
         'fr_NuevoCodigo_2
         '
         Me.fr_NuevoCodigo_2.Location = New System.Drawing.Point(8, 8)
-        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(330, 254)
+        Me.fr_NuevoCodigo_2.Size = New System.Drawing.Size(314, 254)
         Me.fr_NuevoCodigo_2.Name = "fr_NuevoCodigo_2"
         Me.fr_NuevoCodigo.Controls.Add(Me.fr_NuevoCodigo_2)
         '
@@ -943,7 +943,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(128, 714)
+        Me.Label25.Location = New System.Drawing.Point(600, 80)
         Me.Label25.Size = New System.Drawing.Size(110, 20)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Busca Nombre Prov"
@@ -966,7 +966,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label16
         '
-        Me.Label16.Location = New System.Drawing.Point(8, 714)
+        Me.Label16.Location = New System.Drawing.Point(1050, 44)
         Me.Label16.Size = New System.Drawing.Size(110, 20)
         Me.Label16.Name = "Label16"
         Me.Label16.Text = "Label16"
@@ -974,7 +974,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Frame4
         '
-        Me.Frame4.Location = New System.Drawing.Point(113, 182)
+        Me.Frame4.Location = New System.Drawing.Point(8, 132)
         Me.Frame4.Size = New System.Drawing.Size(330, 162)
         Me.Frame4.Name = "Frame4"
         Me.fr_cabecera.Controls.Add(Me.Frame4)
@@ -1020,7 +1020,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'ImagenTitulo
         '
-        Me.ImagenTitulo.Location = New System.Drawing.Point(8, 182)
+        Me.ImagenTitulo.Location = New System.Drawing.Point(172, 8)
         Me.ImagenTitulo.Size = New System.Drawing.Size(95, 30)
         Me.ImagenTitulo.Name = "ImagenTitulo"
         Me.ImagenTitulo.Text = "Textil"
@@ -1028,22 +1028,22 @@ Partial Class frm_ProductoTexTallaColor
         '
         'fr_botones
         '
-        Me.fr_botones.Location = New System.Drawing.Point(8, 42)
-        Me.fr_botones.Size = New System.Drawing.Size(1148, 134)
+        Me.fr_botones.Location = New System.Drawing.Point(8, 44)
+        Me.fr_botones.Size = New System.Drawing.Size(1148, 82)
         Me.fr_botones.Name = "fr_botones"
         Me.fr_cabecera.Controls.Add(Me.fr_botones)
         '
         'fm_boton
         '
-        Me.fm_boton.Location = New System.Drawing.Point(218, 44)
-        Me.fm_boton.Size = New System.Drawing.Size(330, 82)
+        Me.fm_boton.Location = New System.Drawing.Point(8, 8)
+        Me.fm_boton.Size = New System.Drawing.Size(330, 46)
         Me.fm_boton.Name = "fm_boton"
         Me.fm_boton.Visible = False
         Me.fr_botones.Controls.Add(Me.fm_boton)
         '
         'cmdCancelar
         '
-        Me.cmdCancelar.Location = New System.Drawing.Point(8, 44)
+        Me.cmdCancelar.Location = New System.Drawing.Point(113, 8)
         Me.cmdCancelar.Size = New System.Drawing.Size(95, 30)
         Me.cmdCancelar.Name = "cmdCancelar"
         Me.cmdCancelar.Text = "Cancelar"
@@ -1051,7 +1051,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'cmdAceptar
         '
-        Me.cmdAceptar.Location = New System.Drawing.Point(128, 8)
+        Me.cmdAceptar.Location = New System.Drawing.Point(8, 8)
         Me.cmdAceptar.Size = New System.Drawing.Size(95, 30)
         Me.cmdAceptar.Name = "cmdAceptar"
         Me.cmdAceptar.Text = "Aceptar"
@@ -1156,7 +1156,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Bandera
         '
-        Me.Bandera.Location = New System.Drawing.Point(722, 8)
+        Me.Bandera.Location = New System.Drawing.Point(122, 8)
         Me.Bandera.Size = New System.Drawing.Size(40, 28)
         Me.Bandera.Name = "Bandera"
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -1164,21 +1164,21 @@ Partial Class frm_ProductoTexTallaColor
         '
         'PanelChild
         '
-        Me.PanelChild.Location = New System.Drawing.Point(793, 678)
+        Me.PanelChild.Location = New System.Drawing.Point(688, 1632)
         Me.PanelChild.Size = New System.Drawing.Size(330, 16)
         Me.PanelChild.Name = "PanelChild"
         Me.Controls.Add(Me.PanelChild)
         '
         'frPrecios
         '
-        Me.frPrecios.Location = New System.Drawing.Point(453, 678)
+        Me.frPrecios.Location = New System.Drawing.Point(348, 1632)
         Me.frPrecios.Size = New System.Drawing.Size(330, 16)
         Me.frPrecios.Name = "frPrecios"
         Me.Controls.Add(Me.frPrecios)
         '
         'btCerrarPrecios
         '
-        Me.btCerrarPrecios.Location = New System.Drawing.Point(348, 678)
+        Me.btCerrarPrecios.Location = New System.Drawing.Point(945, 44)
         Me.btCerrarPrecios.Size = New System.Drawing.Size(95, 30)
         Me.btCerrarPrecios.Name = "btCerrarPrecios"
         Me.btCerrarPrecios.Text = "Cerrar Precios"
@@ -1186,14 +1186,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'frProductoTC
         '
-        Me.frProductoTC.Location = New System.Drawing.Point(8, 678)
+        Me.frProductoTC.Location = New System.Drawing.Point(8, 1632)
         Me.frProductoTC.Size = New System.Drawing.Size(330, 16)
         Me.frProductoTC.Name = "frProductoTC"
         Me.Controls.Add(Me.frProductoTC)
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(732, 642)
+        Me.Label12.Location = New System.Drawing.Point(825, 44)
         Me.Label12.Size = New System.Drawing.Size(110, 20)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "Label12"
@@ -1201,7 +1201,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(612, 642)
+        Me.Label13.Location = New System.Drawing.Point(705, 44)
         Me.Label13.Size = New System.Drawing.Size(110, 20)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Label13"
@@ -1209,7 +1209,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'cmdCancelarPrecio
         '
-        Me.cmdCancelarPrecio.Location = New System.Drawing.Point(507, 642)
+        Me.cmdCancelarPrecio.Location = New System.Drawing.Point(600, 44)
         Me.cmdCancelarPrecio.Size = New System.Drawing.Size(95, 30)
         Me.cmdCancelarPrecio.Name = "cmdCancelarPrecio"
         Me.cmdCancelarPrecio.Text = "Cancelar Precio"
@@ -1217,7 +1217,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'cmdAceptarPrecio
         '
-        Me.cmdAceptarPrecio.Location = New System.Drawing.Point(402, 642)
+        Me.cmdAceptarPrecio.Location = New System.Drawing.Point(994, 8)
         Me.cmdAceptarPrecio.Size = New System.Drawing.Size(95, 30)
         Me.cmdAceptarPrecio.Name = "cmdAceptarPrecio"
         Me.cmdAceptarPrecio.Text = "Aceptar Precio"
@@ -1225,7 +1225,7 @@ Partial Class frm_ProductoTexTallaColor
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(282, 642)
+        Me.Label17.Location = New System.Drawing.Point(874, 8)
         Me.Label17.Size = New System.Drawing.Size(110, 20)
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "Label17"
@@ -1233,14 +1233,14 @@ Partial Class frm_ProductoTexTallaColor
         '
         'txtStockTC
         '
-        Me.txtStockTC.Location = New System.Drawing.Point(122, 642)
+        Me.txtStockTC.Location = New System.Drawing.Point(714, 8)
         Me.txtStockTC.Size = New System.Drawing.Size(150, 20)
         Me.txtStockTC.Name = "txtStockTC"
         Me.Controls.Add(Me.txtStockTC)
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(8, 642)
+        Me.Label15.Location = New System.Drawing.Point(600, 8)
         Me.Label15.Size = New System.Drawing.Size(110, 20)
         Me.Label15.Name = "Label15"
         Me.Label15.Text = "Stock TC"
