@@ -1,5 +1,5 @@
 ' Stand-in for the MS Access database engine: where a connection string's data lives and how a new data file is made.
-' Jet/ACE: the Data Source path (backslashes, |DataDirectory|, any letter case) is a SQLite file; a drive letter or a
+' Jet/ACE: the Data Source path (backslashes, |DataDirectory|, any letter case) is a SQLite file; a drive letter, \x or a
 ' \\server\share path is taken under the folder of OleDb.dll (drives/C/..., unc/server/...), so nothing leaves this machine.
 ' SQLNCLI11: the server name is looked up in the environment variable OLEDB_SQLSERVER (one file for every server) or in
 ' OleDb.ini beside OleDb.dll (lines "server=file"); else it is the file datos/<server>.sqlite beside OleDb.dll.
@@ -9,7 +9,7 @@ Imports Mono.Data.Sqlite
 
 Namespace System.Data.OleDb
     Friend Module DataFiles
-        Friend ReadOnly Home As String = Path.GetDirectoryName(New Uri(GetType(DataFiles).Assembly.CodeBase).LocalPath)
+        Friend ReadOnly Home As String = Path.GetDirectoryName(New Uri(GetType(DataFiles).Assembly.CodeBase).LocalPath) ' CodeBase: the folder it was loaded from, also when a test runner shadow-copies it
 
         Friend Function Setting(connectionString As String, key As String) As String
             For Each part In If(connectionString, "").Split(";"c)
@@ -29,7 +29,9 @@ Namespace System.Data.OleDb
             If isTSql Then Return ServerFile(source)
             If source = "" Then Throw New OleDbException("No Data Source in the connection string.", Nothing)
             Dim dataDir = TryCast(AppDomain.CurrentDomain.GetData("DataDirectory"), String)
-            source = source.Replace("|DataDirectory|", If(dataDir, AppDomain.CurrentDomain.BaseDirectory)).Replace("\"c, "/"c)
+            source = source.Replace("|DataDirectory|", If(dataDir, AppDomain.CurrentDomain.BaseDirectory))
+            If source.StartsWith("\") AndAlso Not source.StartsWith("\\") Then source = "C:" & source ' the root of the current drive
+            source = source.Replace("\"c, "/"c)
             If source.StartsWith("//") Then
                 source = Path.Combine(Home, "unc", source.TrimStart("/"c))
             ElseIf Regex.IsMatch(source, "^[A-Za-z]:") Then
@@ -65,26 +67,69 @@ Namespace System.Data.OleDb
             Return current
         End Function
 
-        ' A data file that does not exist yet is made with every part's schema (schema/*.sql beside OleDb.dll).
+        ' A data file that does not exist yet is made with every part's schema (schema/*.sql beside OleDb.dll); a file made
+        ' before a schema changed gets the tables and columns it lacks (the schema's hash is kept in PRAGMA user_version).
+        Private _statements As List(Of String)
+        Private _version As Integer
+        Private ReadOnly _seen As New HashSet(Of String) ' the files looked at in this run
         Friend Sub EnsureCreated(file As String)
-            If IO.File.Exists(file) Then Return
+            If _statements Is Nothing Then
+                Dim dir As String = Path.Combine(Home, "schema"), all As String = ""
+                If Directory.Exists(dir) Then
+                    For Each f In Directory.GetFiles(dir, "*.sql").OrderBy(Function(x) x)
+                        all &= Regex.Replace(IO.File.ReadAllText(f), "--[^\n]*", "") & vbLf
+                    Next
+                End If
+                _statements = Regex.Split(all, ";\s*(?:\r?\n|$|(?=(?:CREATE|INSERT)\b))", RegexOptions.IgnoreCase).Where(Function(x) x.Trim() <> "").ToList()
+                _version = all.GetHashCode() Or 1
+            End If
+            If IO.File.Exists(file) Then
+                If Not _seen.Add(file) Then Return
+                Using c As New SqliteConnection("Data Source=" & file & ";Version=3")
+                    c.Open()
+                    Using cmd = c.CreateCommand()
+                        cmd.CommandText = "PRAGMA user_version"
+                        If CInt(cmd.ExecuteScalar()) <> _version Then ApplySchema(c, existing:=True)
+                    End Using
+                End Using
+                Return
+            End If
             Directory.CreateDirectory(Path.GetDirectoryName(file))
-            SqliteConnection.CreateFile(file)
-            Dim dir As String = Path.Combine(Home, "schema")
-            If Not Directory.Exists(dir) Then Return
-            Using c As New SqliteConnection("Data Source=" & file & ";Version=3")
+            Dim made As String = file & ".new" ' made aside and moved in whole, so a failure leaves no half-made file
+            IO.File.Delete(made)
+            SqliteConnection.CreateFile(made)
+            Using c As New SqliteConnection("Data Source=" & made & ";Version=3")
                 c.Open()
                 Run(c, "PRAGMA journal_mode=WAL") ' readers and a writer on other connections do not lock each other out, as in Access
-                Using t = c.BeginTransaction()
-                    For Each f In Directory.GetFiles(dir, "*.sql").OrderBy(Function(x) x)
-                        For Each stmt In Regex.Split(IO.File.ReadAllText(f), ";\s*(?:\r?\n|$)")
-                            If stmt.Trim() <> "" Then Apply(c, stmt)
-                        Next
-                    Next
-                    AddNormalizingTriggers(c)
-                    t.Commit()
-                End Using
+                ApplySchema(c, existing:=False)
             End Using
+            IO.File.Move(made, file)
+            _seen.Add(file)
+        End Sub
+
+        Private Sub ApplySchema(c As SqliteConnection, existing As Boolean)
+            ' An existing file keeps its rows: only the CREATE statements are run on it.
+            Dim pending As List(Of String) = _statements.Where(Function(x) Not existing OrElse x.TrimStart().StartsWith("CREATE", StringComparison.OrdinalIgnoreCase)).ToList()
+            Dim errors As New List(Of String)
+            Using t = c.BeginTransaction()
+                ' A statement that fails (a view over a table of a later file...) is tried again after the others.
+                Do
+                    Dim count As Integer = pending.Count
+                    errors.Clear()
+                    For Each stmt In pending.ToList()
+                        Try
+                            Apply(c, stmt) : pending.Remove(stmt)
+                        Catch ex As SqliteException
+                            errors.Add(ex.Message.Replace(vbLf, " ") & ": " & stmt.Trim())
+                        End Try
+                    Next
+                    If pending.Count = 0 OrElse pending.Count = count Then Exit Do
+                Loop
+                AddNormalizingTriggers(c)
+                Run(c, "PRAGMA user_version = " & _version)
+                t.Commit()
+            End Using
+            For Each e In errors.Where(Function(x) Not x.Contains("already exists")) : Console.Error.WriteLine("OleDb stand-in, schema: " & e) : Next
         End Sub
 
         Private Function Run(c As SqliteConnection, sql As String) As Integer
@@ -150,7 +195,7 @@ Namespace System.Data.OleDb
                 If norms.Count = 0 Then Continue For
                 Dim sets As String = String.Join(", ", norms)
                 For Each ev In {"INSERT", "UPDATE"}
-                    Run(c, "CREATE TRIGGER [acc_norm_" & ev & "_" & table & "] AFTER " & ev & " ON [" & table & "] BEGIN UPDATE [" & table &
+                    Run(c, "CREATE TRIGGER IF NOT EXISTS [acc_norm_" & ev & "_" & table & "] AFTER " & ev & " ON [" & table & "] BEGIN UPDATE [" & table &
                         "] SET " & sets & " WHERE rowid = NEW.rowid; END")
                 Next
             Next
