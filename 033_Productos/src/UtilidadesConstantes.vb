@@ -1,5 +1,5 @@
 ' Utilidades.Constantes: values 033_Productos reads and nobody held.
-Namespace Utilidades
+Namespace Global.Utilidades
     Public Class Constantes
         Public Const bytes2KB As Integer = 1024
         Public Const tamMaxImagenKB As Integer = 200
