@@ -23,20 +23,20 @@ Partial Public Class frmCobro
             listaObser.Add(lecl("Observ"))
         End While
 
-        SharedState.Database.Update_BD_Local("Deudas", "Observ=''", , , "IdLinea=6")
+        SharedState.Database.Update_BD_Local("Deudas", "Observ=''", SharedState.Notes, SharedState.ShowDetails, "IdLinea=6")
 
         SharedState.Database.Update_BD_Local("Deudas", "Observ='" & "Cancela la Deuda. $" & FormatNumber(_debt, SharedState.MaxRows,
-                                                                                TriState.True, TriState.True, TriState.True) & "'", , , "IdLinea=7")
+                                                                                TriState.True, TriState.True, TriState.True) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=7")
 
         ' Debt before this charge. For example, 500 owed with a total of 100 shows 400.
         SharedState.Database.Update_BD_Local("Deudas", "Observ='" & "Deuda Anterior: " & "$" & FormatNumber(_debt - CDbl(txtTotal.Text), SharedState.MaxRows,
-                                                                                TriState.True, TriState.True, TriState.True) & "'", , , "IdLinea=8")
+                                                                                TriState.True, TriState.True, TriState.True) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=8")
 
         SharedState.Database.Update_BD_Local("Deudas", "Observ='" & "Efectivo Total De Pagos: " & "$" & FormatNumber(entrega, SharedState.MaxRows,
-                                                                                TriState.True, TriState.True, TriState.True) & "'", , , "IdLinea=9")
+                                                                                TriState.True, TriState.True, TriState.True) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=9")
 
         SharedState.Database.Update_BD_Local("Deudas", "Observ='" & "Restan por Pagar: " & "$" & FormatNumber(lblimporeentrege, SharedState.MaxRows,
-                                                                                TriState.True, TriState.True, TriState.True) & "'", , , "IdLinea=10")
+                                                                                TriState.True, TriState.True, TriState.True) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=10")
 
         Return listaObser
 
@@ -47,11 +47,11 @@ Partial Public Class frmCobro
     ''' IdLinea.
     ''' </summary>
     Public Sub RestaurarObservFinTicket(cadena As List(Of String))
-        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(6)) & "'", , , "IdLinea=6")
-        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(7)) & "'", , , "IdLinea=7")
-        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(8)) & "'", , , "IdLinea=8")
-        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(9)) & "'", , , "IdLinea=9")
-        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(10)) & "'", , , "IdLinea=10")
+        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(6)) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=6")
+        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(7)) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=7")
+        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(8)) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=8")
+        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(9)) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=9")
+        SharedState.Database.Update_BD_Local("Deudas", "Observ='" & LiteralSql(cadena(10)) & "'", SharedState.Notes, SharedState.ShowDetails, "IdLinea=10")
     End Sub
 
     ''' <summary>
