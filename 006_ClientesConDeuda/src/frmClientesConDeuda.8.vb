@@ -86,7 +86,7 @@ Partial Public Class frmClientesConDeuda
                     DeletePaymentRow(gridPagos.Rows(e.RowIndex))
                 Case gridPagos.Columns("Modificar").Index
                     ModifyPaymentRow(gridPagos.Rows(e.RowIndex))
-                Case gridPagos.Columns("Imprimir").Index
+                Case gridPagos.Columns("Reimprimir").Index
                     PrintDebtTicket(gridPagos.Rows(e.RowIndex))
             End Select
         End If
