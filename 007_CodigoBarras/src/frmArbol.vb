@@ -21,72 +21,6 @@ Partial Public Class frmArbol
     Dim _diskProcessor As String
     Dim _components As System.ComponentModel.IContainer
 
-    Friend WithEvents _secondPanel As Panel
-    Friend WithEvents _exitButton As Button
-    Friend WithEvents _firstPanel As Panel
-    Friend WithEvents _horizontalSeparator As Panel
-    Friend WithEvents _titleImageButton As Button
-    Friend WithEvents _titleLabel As Label
-    Friend WithEvents _thirdPanel As Panel
-    Friend WithEvents _questionLabel As Label
-    Friend WithEvents _answerTextBox As TextBox
-    Friend WithEvents _helpLabel As Label
-    Friend WithEvents _linksTree As TreeView
-    Friend WithEvents _searchButton As Button
-    Friend WithEvents _searchTextBox As TextBox
-    Friend WithEvents _keyButton1 As Button
-    Friend WithEvents _keyButton2 As Button
-    Friend WithEvents _firstLabel As Label
-    Friend WithEvents _clientAnswerTextBox As TextBox
-    Friend WithEvents _notFoundLabel As Label
-    Friend WithEvents _thirdLabel As Label
-    Friend WithEvents _keyButton3 As Button
-    Friend WithEvents _miniSpeechText As LocucionVoz.LocucionVozMiniTexto
-    Friend WithEvents _searchProgressBar As ProgressBar
-    Friend WithEvents _barTimer As Timer
-    Friend WithEvents _readingTimer As Timer
-    Friend WithEvents _readingSpeech As LocucionVoz.LocucionVozTexto
-    Friend WithEvents _keyButton4 As Button
-    Friend WithEvents _highlightTimer As Timer
-    Friend WithEvents _speedValueLabel As Label
-    Friend WithEvents _secondLabel As Label
-    Friend WithEvents _speedTrackBar As TrackBar
-    Friend WithEvents _keyboardPanel As Panel
-    Friend WithEvents _keyButton24 As Button
-    Friend WithEvents _keyButton25 As Button
-    Friend WithEvents _keyButton26 As Button
-    Friend WithEvents _keyButton27 As Button
-    Friend WithEvents _keyButton28 As Button
-    Friend WithEvents _keyButton32 As Button
-    Friend WithEvents _keyButton33 As Button
-    Friend WithEvents _keyButton11 As Button
-    Friend WithEvents _keyButton13 As Button
-    Friend WithEvents _keyButton10 As Button
-    Friend WithEvents _keyButton14 As Button
-    Friend WithEvents _keyButton9 As Button
-    Friend WithEvents _keyButton15 As Button
-    Friend WithEvents _keyButton16 As Button
-    Friend WithEvents _button17 As Button
-    Friend WithEvents _button21 As Button
-    Friend WithEvents _button22 As Button
-    Friend WithEvents _button34 As Button
-    Friend WithEvents _button35 As Button
-    Friend WithEvents _button36 As Button
-    Friend WithEvents _button23 As Button
-    Friend WithEvents _button29 As Button
-    Friend WithEvents _button30 As Button
-    Friend WithEvents _button31 As Button
-    Friend WithEvents _button12 As Button
-    Friend WithEvents _button8 As Button
-    Friend WithEvents _button7 As Button
-    Friend WithEvents _button19 As Button
-    Friend WithEvents _button20 As Button
-    Friend WithEvents _button37 As Button
-    Friend WithEvents _keyboardButton As Button
-    Friend WithEvents _button5 As Button
-    Friend WithEvents _button6 As Button
-    Friend WithEvents _button18 As Button
-
     Dim _dataSet As DataSet
     Dim _dataTable As DataTable
     Public lstCategoria As List(Of Categoria)
@@ -95,6 +29,10 @@ Partial Public Class frmArbol
     Dim _messageOne As String = ""
     Dim _answerColumn As String = ""
     Dim _messageThree As String = ""
+    ''' <summary>
+    ''' Working table the search fills with the matching tree rows before it is shown.
+    ''' </summary>
+    Dim hverArbol_Nueva As String = "verArbol_Nueva"
     ''' <summary>
     ''' Starts at -1, meaning nothing is selected yet.
     ''' </summary>
