@@ -42,7 +42,7 @@ Partial Public Class frm_Precios
 	''' </summary>
 	Private Sub OnCancelarClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click, cmd_Salir.Click
 		' Set before Close so the value is already in place while the closing events run.
-		_instance = 9
+		_instance = Nothing
 		Me.Close()
 	End Sub
 

@@ -89,10 +89,10 @@ Partial Public Class frm_Precios
     ''' <summary>
     ''' sender is late-bound here, so these handlers rely on being wired only to text boxes.
     ''' </summary>
-    Private Sub ApplyFocusColor(sender As Object, e As EventArgs) Handles txtCoste.GotFocus, txtMargen.GotFocus, txtPrecio.GotFocus
+    Private Sub ApplyFocusColor(sender As Object, e As EventArgs) Handles txtCoste.GotFocus, txtMargen.GotFocus, txtPrecio.GotFocus, txtNuevo.GotFocus
         sender.BackColor = _colorer.ObtenerColor_Foco
     End Sub
-    Private Sub ApplyTextBoxColor(sender As Object, e As EventArgs) Handles txtCoste.LostFocus, txtMargen.LostFocus, txtPrecio.LostFocus
+    Private Sub ApplyTextBoxColor(sender As Object, e As EventArgs) Handles txtCoste.LostFocus, txtMargen.LostFocus, txtPrecio.LostFocus, txtNuevo.LostFocus
         sender.BackColor = _colorer.ObtenercolorTextBox
     End Sub
 
@@ -193,7 +193,7 @@ Partial Public Class frm_Precios
         Dim lista As New List(Of Object)()
         Dim rdoCargarProv As DataTableReader
 
-        rdoCargarProv = _database.ConsultaBD_DataTableReader("SELECT Nombre, C_Collate,IdProveedor FROM mt_Proveedores ORDER BY C_Collate;")
+        rdoCargarProv = _database.ConsultaBD_DataTableReader("SELECT Nombre, C_Collate,IdProveedor, fondo, fondoletra FROM mt_Proveedores ORDER BY C_Collate;")
         While rdoCargarProv.Read
             objpanel_Prov = New ObjetoPanel()
             objpanel_Prov.VisibleLabel = True

@@ -22,7 +22,7 @@ Partial Public Class frm_Precios
         'Insertamos todos los impuestos disponibles
         While rs.Read
 
-            gridImpuestos.Rows.Add(New Object() {rs("Delegado"), rs("impuesto_articulo")})
+            gridImpuestos.Rows.Add(New Object() {rs("porcen_impuesto"), rs("impuesto_articulo")})
 
         End While
 
@@ -217,7 +217,7 @@ Partial Public Class frm_Precios
         'Actualizamos todos los impuestos
         Dim contador As Integer
 
-        contador = _database.GrabacionBD("UPDATE articulos_impuestos SET porcen_impuesto = " & valorNuevo & " WHERE porcen_impuesto " & valorAnt)
+        contador = _database.GrabacionBD("UPDATE articulos_impuestos SET porcen_impuesto = " & valorNuevo & " WHERE porcen_impuesto = " & valorAnt)
         BarraCambio.Value = 1
 
         'Actualizamos la tabla articulos
@@ -225,22 +225,22 @@ Partial Public Class frm_Precios
           _databaseName = "ORACLE" Or _databaseName = "" Or _databaseName = "ODBC" Then
 
             'Campo Iva
-            contador += _database.GrabacionBD("UPDATE Articulos SET Iva = " & valorNuevo & " WHERE porcen_impuesto " & valorAnt)
+            contador += _database.GrabacionBD("UPDATE Articulos SET Iva = " & valorNuevo & " WHERE porcen_impuesto = " & valorAnt)
             BarraCambio.Value = 2
 
             'Campo Recargo
-            contador += _database.GrabacionBD("UPDATE Articulos SET Recargo = " & valorNuevo & " WHERE porcen_impuesto " & valorAnt)
-            contador += _database.GrabacionBD("UPDATE articulos_impuestos SET porcen_impuesto = " & valorNuevo & " WHERE porcen_impuesto " & valorAnt)
+            contador += _database.GrabacionBD("UPDATE Articulos SET Recargo = " & valorNuevo & " WHERE porcen_impuesto = " & valorAnt)
+            contador += _database.GrabacionBD("UPDATE articulos_impuestos SET porcen_impuesto = " & valorNuevo & " WHERE porcen_impuesto = " & valorAnt)
             BarraCambio.Value = 3
 
         ElseIf _databaseName.Contains("ACE") Or _databaseName.Contains("Jet") Then
 
             'Campo Iva
-            contador += _database.GrabacionBD("UPDATE [Articulos] SET [Iva] = " & valorNuevo & " WHERE [Iva]" & valorAnt)
+            contador += _database.GrabacionBD("UPDATE [Articulos] SET [Iva] = " & valorNuevo & " WHERE [Iva] = " & valorAnt)
             BarraCambio.Value = 2
 
             'Campo Recargo
-            contador += _database.GrabacionBD("UPDATE [Articulos] SET [Recargo] = " & valorNuevo & " WHERE [Iva]" & valorAnt)
+            contador += _database.GrabacionBD("UPDATE [Articulos] SET [Recargo] = " & valorNuevo & " WHERE [Iva] = " & valorAnt)
             BarraCambio.Value = 3
         Else
 

@@ -259,7 +259,7 @@ Partial Class frm_Precios
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         Me.tipo.DefaultCellStyle = DataGridViewCellStyle2
         resources.ApplyResources(Me.tipo, "tipo")
-        Me.tipo.Name = "tipo"
+        Me.tipo.Name = "Delegado"
         Me.tipo.ReadOnly = True
         '
         'numero
@@ -268,7 +268,7 @@ Partial Class frm_Precios
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         Me.numero.DefaultCellStyle = DataGridViewCellStyle4
         resources.ApplyResources(Me.numero, "numero")
-        Me.numero.Name = "numero"
+        Me.numero.Name = "impuesto_articulo"
         Me.numero.ReadOnly = True
         '
         'Label17
