@@ -17,11 +17,11 @@ Partial Public Class frmAltaTarifa
     Public Sub lanzarPrincipal()
         InitializeComponent()
 
-        oColores = New Colorear(cnConexion, swNombrePrograma, [GetType]().ToString())
-        oColores.ColorearFormulario(Me)
+        gControlColore = New Colorear(gConexion, gDisco_Duro, gProcesador, [GetType]().ToString())
+        gControlColore.ColorearFormulario(Me)
 
-        oDimensiones.ObtenerDimensiones(tlTamañoInicialWidth, tlTamañoInicialHeight)
-        oDimensiones.CambiarTamaño(Me, Me.Width, Me.Height, tlTamañoInicialWidth, tlTamañoInicialHeight, (Conf.Default.Cambiar.ToString <> "0"))
+        g_tamañoT.ObtenerDimensiones(tlTamañoInicialWidth, tlTamañoInicialHeight)
+        g_tamañoT.CambiarTamaño(Me, Me.Width, Me.Height, tlTamañoInicialWidth, tlTamañoInicialHeight, True)
 
         ' Replace the values given to CambiarTamaño with the size reached after scaling.
         tlTamañoInicialWidth = Me.Width
@@ -34,9 +34,9 @@ Partial Public Class frmAltaTarifa
     End Sub
 
     Private Sub crearBarraHerramientas()
-        If CInt(swIdioma) > 0 Then
-            oImagen = New Idiomas
-            oImagen.TraducirFormulario(cnConexion, Me)
+        If Not gIdiomas = "Español" Then
+            g_traducirFormulario = New Idiomas
+            g_traducirFormulario.TraducirFormulario(gConexion, Me)
         End If
     End Sub
 

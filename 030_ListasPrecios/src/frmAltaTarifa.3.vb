@@ -46,8 +46,7 @@ Partial Public Class frmAltaTarifa
     mThreadCarga = New Threading.Thread(AddressOf Me.CargarProductosGrid)
     mThreadCarga.Start()
 
-    frmE = New frmEspera(" ··· Espere mientras se cargan los productos ··· ",
-                         pos, t, True, ScrollBars.None, RightToLeft.No)
+    frmE = New frmEspera(gConexion, pos, t, gControlColore, g_tamañoT, gIdiomas, True)
     frmE.Show()
 
     ' Polls the loader thread while DoEvents keeps the UI pumping, so the wait notice paints and
@@ -64,7 +63,7 @@ Partial Public Class frmAltaTarifa
 
   End Sub
 
-  Private Sub frmAltaTarifa_Shown()
+  Private Sub frmAltaTarifa_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
     dtpDesde.Value = Date.Now
     ' The default validity runs from today to 18 days later, and the auxiliary pickers start with
@@ -75,7 +74,7 @@ Partial Public Class frmAltaTarifa
     frNuevoProducto.Top = Label14.Top
     frNuevoProducto.Left = gridSeleccionados.Left
 
-    Dim dr = ConsultaBD_DataTableReader(Comunes.sqlInsertFiltro)
+    Dim dr = gConexionBD.ConsultaBD_DataTableReader(Comunes.sqlInsertFiltro)
 
     If dr.Read Then
       ' A null TipoFiltro counts as 0, which skips hiding columns. If no row is read, TipoFiltro
@@ -104,7 +103,7 @@ Partial Public Class frmAltaTarifa
 
     CargarCategorias()
     CargarVariantes()
-    frmListasPrecios.AplicarTema(Frame4)
+    Zoom(Frame4)
 
   End Sub
 
