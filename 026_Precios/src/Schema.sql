@@ -45,5 +45,6 @@ CREATE TABLE Articulos (
   IdImpuesto INTEGER,
   Iva REAL,
   Recargo REAL,
-  Retencion REAL
+  Retencion REAL,
+  porcen_impuesto REAL
 );
