@@ -96,7 +96,7 @@ Partial Public Class frmCobrar
     Dim CodTarjetaRegalo As String
     Dim EmailCliente As String
     Dim ComentarioTicket As String
-    Dim EnviarEmail As Boolean
+    Dim EnviarEmailTicket As Boolean
     ''' <summary>
     ''' NumCopias starts at 0 until assigned. Any loop run from 1 to NumCopias runs zero times at
     ''' that value.
