@@ -3,7 +3,7 @@
 ' that hand on to the one the till opens, so every caller works on the same object.
 Imports System.Data.OleDb
 
-Public Module Globales
+Partial Public Module Globales
 
     ' The till's data connection, as frm_Caja's constructors set it.
     Public _conexion As OleDbConnection
@@ -53,7 +53,6 @@ Public Module Globales
     Public CadenaConexion_LocaloDATA As String = ""
     Public CajaImporte As Double
     Public CambiarNombreImpresoras As String = ""
-    Public CargarSelClienteFacturaXCodigo As String = ""
     Public CodEmpleadoCambio As Integer
     Public CodEmpleadoLogado As Integer
     Public CodTrabajadorNuevo As Integer
@@ -123,7 +122,6 @@ Public Module Globales
     Public IdUsuario As Integer
     Public Id_Usuario_Accion As Integer
     Public Idioma_App As String = ""
-    Public ImprimeAlbaran As String = ""
     Public InterlineadoNuevoProducto As Integer
     Public ReadOnly Property NumeroEmpresa As OleDb.OleDbConnection
         Get
@@ -164,7 +162,7 @@ Public Module Globales
     Public NoGridCabeceraEuros As Boolean
     Public NombreTerminal As String = ""
     Public NombreTienda As String = ""
-    Public NuevoCliente As String = ""
+    Public NuevoCliente As Cliente
     Public NumCopiasImprimir As Integer
     Public NumPartesCabecera As Integer
 
@@ -321,7 +319,7 @@ Public Module Globales
     End Property
     Public gColorBase As String = ""
     Public gColorConfig As String = ""
-    Public gColorFondo As String = ""
+    Public gColorFondo As Color
     Public ReadOnly Property gConOleDb As OleDb.OleDbConnection
         Get
             Return _conexion
@@ -395,7 +393,7 @@ Public Module Globales
     Public g_Empresa As Integer
     Public g_EstableceTamaño As Boolean
     Public g_Idioma As Integer
-    Public g_LineaTicket As String = ""
+    Public g_LineaTicket As Long
     Public g_conn4 As String = ""
     Public g_conn5 As String = ""
     Public ReadOnly Property g_conn6 As OleDb.OleDbConnection
@@ -422,7 +420,7 @@ Public Module Globales
     Public gc_Idioma As String = ""
     Public gc_ImagenNoVisible As String = ""
     Public gc_SeguridadBD As String = ""
-    Public gc_TarifaCajaPC As String = ""
+    Public gc_TarifaCajaPC As objetoTarifa
     Public gc_TipoBotonCaja As String = ""
     Public gc_blnSumarImporteDisponible As Boolean
     Public gc_strClave As String = ""
@@ -542,3 +540,36 @@ Public Module Globales
     End Sub
 
 End Module
+
+Partial Public Module Globales
+
+    ''' <summary>A touch-panel button holding a value (an employee, a tariff, a payment method).</summary>
+    Public Function CrearObjetoPanel(ByVal valor As Object, ByVal texto As String, ByVal imagen As Object, ByVal puesto As Object, ByVal aplicacion As Object, ByVal color As Color, ByVal etiqueta As String, ByVal mostrarEtiqueta As Boolean) As PanelTactil.ObjetoPanel
+        Dim boton As New PanelTactil.ObjetoPanel
+        boton.Valor = valor
+        boton.TextoBoton = texto
+        boton.ColorBoton = color
+        boton.TextoLabel = etiqueta
+        boton.MostrarImagen = mostrarEtiqueta
+        Return boton
+    End Function
+
+End Module
+
+Namespace Global.Clientes
+    ''' <summary>The till's default customer for a new sale.</summary>
+    Public Module ClientesCaja
+        ''' <summary>The customer marked as default for the till (clientes.PorDefecto), or an empty one.</summary>
+        Public Function LlenarNuevoClienteDeBD(ByVal ejercicio As Integer) As Global.Caja_TPV.Cliente
+            Dim cliente As New Global.Caja_TPV.Cliente
+            Dim dt As DataTable = Global.Caja_TPV._ConexionBD.ConsultaBD_DataTable("SELECT codigo, nombre, apellidos, idTarifa FROM clientes WHERE PorDefecto")
+            If dt.Rows.Count > 0 Then
+                cliente._unicoCodigo = CLng(dt.Rows(0)("codigo"))
+                cliente._nombre = dt.Rows(0)("nombre").ToString()
+                cliente._apellido1 = dt.Rows(0)("apellidos").ToString()
+                cliente.idTarifa = If(IsDBNull(dt.Rows(0)("idTarifa")), 0, CLng(dt.Rows(0)("idTarifa")))
+            End If
+            Return cliente
+        End Function
+    End Module
+End Namespace

@@ -204,10 +204,10 @@ Public NotInheritable Class ConstantesDB
     Public Const DescVendedorNull As String = "NULL"
 End Class
 
-''' <summary>Column names of the return grids.</summary>
+''' <summary>Columns of the return window's grids (sale, return) and of TbProductos.</summary>
 Public NotInheritable Class Cte
-    Public Const TDD_CAprod As String = "gc_Codigo_Det"
-    Public Const TD_CAprod As String = "gc_Codigo_Det"
+    Public Const TDD_CAprod As String = "DataGridViewTextBoxColumn21"
+    Public Const TD_CAprod As String = "Cod_Prod"
     Public Const TB_Es_Peso As String = "EsPeso"
 End Class
 
@@ -410,7 +410,7 @@ Namespace modGeneral
 
     Public Module Colores
         Public NumColoresPredef As Integer = 20
-        Public ColorPredefDefecto As Color = Color.SteelBlue
+        Public ColorPredefDefecto As String = ""
     End Module
 End Namespace
 
@@ -519,10 +519,62 @@ Namespace MI1
 End Namespace
 
 Namespace Datos2
+    ''' <summary>A voucher applied to the sale being paid.</summary>
     Public Class clsVale
-        Public NumVale As String = ""
+        Public NumVale As Long
+        Public Importe As Double
+        Public Sobrante As Double
+        Public Valor As Double
+        Public ImportePagado As Double
+
+        Public Sub New(ByVal numVale As Long, ByVal importe As Double, ByVal sobrante As Double, ByVal valor As Double, ByVal importePagado As Double)
+            Me.NumVale = numVale
+            Me.Importe = importe
+            Me.Sobrante = sobrante
+            Me.Valor = valor
+            Me.ImportePagado = importePagado
+        End Sub
     End Class
+    ''' <summary>The customer an invoice is made out to.</summary>
     Public Class ClienteFacturador
-        Public DatosFacturacion As Object
+        Public DatosFacturacion As Object()
+
+        Public Sub New(ByVal cadenaConexion As String, ByVal bd As ConexionBD, ByVal idCliente As Object, ByVal razonSocial As Object, ByVal nombre As Object, ByVal cifNif As Object, ByVal potencial As Object, ByVal tipoIva As Object)
+            DatosFacturacion = New Object() {idCliente, razonSocial, nombre, cifNif, potencial, tipoIva}
+        End Sub
     End Class
 End Namespace
+
+''' <summary>The electronic document of the sale being paid: whether it is on, its type and whether it is a receipt.</summary>
+Public Class DocumentoElectronico
+    Public Activo As Boolean
+    Public TipoFactura As String = ""
+    Public esBoleta As Boolean
+
+    Public Shared Operator Or(ByVal d As DocumentoElectronico, ByVal otro As Boolean) As Boolean
+        Return d.Activo Or otro
+    End Operator
+End Class
+
+Partial Public Module Globales
+    Public FacturacionElectronica As New DocumentoElectronico
+End Module
+
+Public NotInheritable Class FacturaElectronicaPV
+    Public Shared Function EsBoleta() As Boolean
+        Return FacturacionElectronica.esBoleta
+    End Function
+End Class
+
+''' <summary>Sets the customer and the general discount of the open ticket's header (Factura_Temp).</summary>
+Public NotInheritable Class CF_ArregloTicket
+    Public Shared Sub AsignarClienteCabeceraFactura(ByVal bd As ConexionBD, ByVal numFactura As Long, ByVal datosCliente As Object())
+        bd.GrabacionBD("UPDATE Factura_Temp SET cliente = " & CLng(datosCliente(0)) & " WHERE numFactura = " & numFactura)
+    End Sub
+
+    Public Shared Sub ActualizarClienteCabeceraFacturaDescuentoGeneral(ByVal bd As ConexionBD, ByVal numFactura As Long, ByVal porcentaje As Double, ByVal cajaTotal As TextBox)
+        bd.GrabacionBD("UPDATE Factura_Temp SET descuento = " & Estado.NumeroBD(porcentaje) & " WHERE numFactura = " & numFactura)
+        Dim total As Double = cl_Ventas.ObtenerCajaTotal(bd, Constantes.USUARIO)
+        cajaTotal.Text = FormatNumber(total - total * porcentaje / 100, MONEDA_DECIMALES)
+    End Sub
+End Class

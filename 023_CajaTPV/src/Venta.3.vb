@@ -41,7 +41,7 @@ Partial Public Class Venta
             Anular = Anular & SEPARADOR & "'" & TextoLiteralSQL(dr(17)) & "'"
             Anular = Anular & SEPARADOR & dr(18)
             Anular = Anular & ")"
-            bd.Insert_BD_Local(Anular, identificador)
+            bd.GrabacionBD(Anular)
             Dim numFacturayaCerrada As Long = 0
             ' The cancellation is logged before this check, so it is recorded even when the sale
             ' was already closed.

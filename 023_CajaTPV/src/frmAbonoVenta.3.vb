@@ -537,7 +537,7 @@ Partial Public Class frmAbonoVenta
         Me.codigo_item.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.codigo_item.DataPropertyName = "codigo_item"
         Me.codigo_item.HeaderText = "codigo_item"
-        Me.codigo_item.Name = "codigo_item"
+        Me.codigo_item.Name = "cod_Barras"
         Me.codigo_item.ReadOnly = True
         Me.codigo_item.Visible = False
         '
@@ -560,7 +560,7 @@ Partial Public Class frmAbonoVenta
         Me.precio_unit_item.DefaultCellStyle = DataGridViewCellStyle11
         Me.precio_unit_item.FillWeight = 134.0!
         Me.precio_unit_item.HeaderText = "Precio"
-        Me.precio_unit_item.Name = "precio_unit_item"
+        Me.precio_unit_item.Name = "Importe"
         Me.precio_unit_item.ReadOnly = True
         '
         'descuento_item
@@ -571,7 +571,7 @@ Partial Public Class frmAbonoVenta
         Me.descuento_item.DefaultCellStyle = DataGridViewCellStyle12
         Me.descuento_item.FillWeight = 120.0!
         Me.descuento_item.HeaderText = "Desc."
-        Me.descuento_item.Name = "descuento_item"
+        Me.descuento_item.Name = "Dto_Lin"
         Me.descuento_item.ReadOnly = True
         '
         'nomempleado_item
@@ -591,7 +591,7 @@ Partial Public Class frmAbonoVenta
         Me.unidades_item.DefaultCellStyle = DataGridViewCellStyle13
         Me.unidades_item.FillWeight = 85.0!
         Me.unidades_item.HeaderText = "Uds."
-        Me.unidades_item.Name = "unidades_item"
+        Me.unidades_item.Name = "Unidades_dev"
         Me.unidades_item.ReadOnly = True
         '
         'Precio
@@ -604,7 +604,7 @@ Partial Public Class frmAbonoVenta
         Me.Precio.DefaultCellStyle = DataGridViewCellStyle14
         Me.Precio.FillWeight = 133.0!
         Me.Precio.HeaderText = "Total"
-        Me.Precio.Name = "Precio"
+        Me.Precio.Name = "Total_linea"
         Me.Precio.ReadOnly = True
         '
         'Num_Factura
@@ -621,7 +621,7 @@ Partial Public Class frmAbonoVenta
         Me.recargo_item.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.recargo_item.DataPropertyName = "recargo_item"
         Me.recargo_item.HeaderText = "recargo_item"
-        Me.recargo_item.Name = "recargo_item"
+        Me.recargo_item.Name = "Importe_Dto"
         Me.recargo_item.ReadOnly = True
         Me.recargo_item.Visible = False
         '
@@ -666,7 +666,7 @@ Partial Public Class frmAbonoVenta
         Me.impuesto_item.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.impuesto_item.DataPropertyName = "impuesto_item"
         Me.impuesto_item.HeaderText = "impuesto_item"
-        Me.impuesto_item.Name = "impuesto_item"
+        Me.impuesto_item.Name = "Importe_IVA"
         Me.impuesto_item.ReadOnly = True
         Me.impuesto_item.Visible = False
         '
@@ -729,7 +729,7 @@ Partial Public Class frmAbonoVenta
         Me.impuesto_2_item.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.impuesto_2_item.DataPropertyName = "impuesto_2_item"
         Me.impuesto_2_item.HeaderText = "impuesto_2_item"
-        Me.impuesto_2_item.Name = "impuesto_2_item"
+        Me.impuesto_2_item.Name = "Base_Imponible"
         Me.impuesto_2_item.ReadOnly = True
         Me.impuesto_2_item.Visible = False
         '
@@ -775,7 +775,7 @@ Partial Public Class frmAbonoVenta
         Me.CodProducto.DefaultCellStyle = DataGridViewCellStyle15
         Me.CodProducto.FillWeight = 200.0!
         Me.CodProducto.HeaderText = "Stock Ud."
-        Me.CodProducto.Name = "CodProducto"
+        Me.CodProducto.Name = "Cod_Prod"
         Me.CodProducto.ReadOnly = True
         '
         'Coste_item

@@ -164,3 +164,51 @@ Public Class frmBonoDenda
         CancelButton = cancelar
     End Sub
 End Class
+
+''' <summary>The electronic ticket of a closed sale as a page (FacturasEntregadas + FacturasDetalle), printed through
+''' System.Drawing.Printing; with a file path the page goes to that file. ImprimirFacturaVF_T is the VeriFactu one.</summary>
+Public Class ImprimirFactura_T
+    Private ReadOnly conexion As ConexionNet
+    Private ReadOnly ruta As String
+    Private ReadOnly lineas As New List(Of String)
+
+    Public Sub New(ByVal conexionEmpresa As OleDbConnection, ByVal conexionTicket As OleDbConnection, ByVal posicion As Point, ByVal tamaño As Size, ByVal colorear As ColorearNet, ByVal redimensionar As RedimensionarNet, ByVal rutaInforme As String, ByVal ruta As String)
+        conexion = New ConexionNet(conexionTicket)
+        Me.ruta = ruta
+    End Sub
+
+    Public Sub CrearTicket(ByVal numVenta As Long)
+        lineas.Clear()
+        Dim cab As DataTable = conexion.ConsultaBD_DataTable("SELECT numFactura, fecha, total FROM FacturasEntregadas WHERE numVenta = " & numVenta)
+        If cab.Rows.Count = 0 Then Return
+        lineas.Add("Factura " & cab.Rows(0)("numFactura").ToString() & "   " & cab.Rows(0)("fecha").ToString())
+        For Each r As DataRow In conexion.ConsultaBD_DataTable("SELECT Descripcion, Cantidad, Total FROM FacturasDetalle WHERE numFactura = " & CLng(cab.Rows(0)("numFactura")) & " ORDER BY linea").Rows
+            lineas.Add(String.Format("{0,-24} {1,6} {2,10:N2}", r("Descripcion"), r("Cantidad"), r("Total")))
+        Next
+        lineas.Add(String.Format("{0,-31} {1,10:N2}", "TOTAL", cab.Rows(0)("total")))
+        Using doc As New Printing.PrintDocument
+            If ruta <> "" Then
+                doc.PrinterSettings.PrintToFile = True
+                doc.PrinterSettings.PrintFileName = ruta
+            End If
+            AddHandler doc.PrintPage, Sub(s, e)
+                                          Using fuente As New Font(FontFamily.GenericMonospace, 9)
+                                              Dim y As Single = e.MarginBounds.Top
+                                              For Each l In lineas
+                                                  e.Graphics.DrawString(l, fuente, Brushes.Black, e.MarginBounds.Left, y)
+                                                  y += fuente.GetHeight(e.Graphics)
+                                              Next
+                                          End Using
+                                      End Sub
+            doc.Print()
+        End Using
+    End Sub
+End Class
+
+Public Class ImprimirFacturaVF_T
+    Inherits ImprimirFactura_T
+
+    Public Sub New(ByVal conexionEmpresa As OleDbConnection, ByVal conexionTicket As OleDbConnection, ByVal posicion As Point, ByVal tamaño As Size, ByVal colorear As ColorearNet, ByVal redimensionar As RedimensionarNet, ByVal rutaInforme As String, ByVal ruta As String)
+        MyBase.New(conexionEmpresa, conexionTicket, posicion, tamaño, colorear, redimensionar, rutaInforme, ruta)
+    End Sub
+End Class

@@ -1,0 +1,6 @@
+' frmCajaInicial: the till's language, which its translation step compares (from its caller).
+Partial Public Class frmCajaInicial
+
+    Private Idioma As String = _idiomaTrad
+
+End Class
