@@ -573,3 +573,23 @@ Namespace Global.Clientes
         End Function
     End Module
 End Namespace
+
+Partial Public Module Globales
+    ''' <summary>The connection the till's reports read.</summary>
+    Public ConexionInformes As OleDbConnection
+End Module
+
+''' <summary>The cash drawer: opened with the ESC/POS pulse sent raw to the ticket printer (the system's default one).</summary>
+Public NotInheritable Class Cajon
+    Public Shared Sub Abrir()
+        Using doc As New Printing.PrintDocument
+            Dim impresora As String = doc.PrinterSettings.PrinterName
+            Dim pulso() As Byte = {27, 112, 0, 25, 250}
+            Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "cajon.bin")
+            IO.File.WriteAllBytes(ruta, pulso)
+            If impresora <> "" AndAlso IO.File.Exists("/usr/bin/lp") Then
+                Process.Start("/usr/bin/lp", "-d """ & impresora & """ -o raw """ & ruta & """")
+            End If
+        End Using
+    End Sub
+End Class

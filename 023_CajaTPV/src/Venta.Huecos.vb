@@ -42,6 +42,20 @@ Partial Public Class Venta
         End Using
     End Function
 
+    ''' <summary>The columns a sale line has on the sale grid (the ones VentaItem writes), added where missing.</summary>
+    Public Shared Sub DefinirColumnasVenta(ByVal grid As DataGridView)
+        For Each nombre In New String() {"gc_Codigo_Det", "gc_ProductoDesc_Det", "gc_Unidades_Det", "gc_Precio_Det", "gc_Total_Det", "gcCodigoAdicional",
+                                         "gc_CosteUnidad_Det", "gc_PVP_Det", "gc_PrecioSIva_Det", "gcId_Producto_Det", "gcSiImprimirProduccion", "gcTipoCobro",
+                                         "gcEnOferta", "gcPorcPC", "gcTipoImpuesto", "gcTipoImpuestoVenta", "gcIdPack", "gcIdTemp", "gcPrecioIva", "gcRE",
+                                         "gcPrecioRE", "gcImpuesto", "gcFijarDescuento", "gcIdArticulo", "gcNumFacturaConsumoPack", "gcPrecioSinPromocion",
+                                         "gcIdCategoria", "gcCodClienteProducto"}
+            If Not grid.Columns.Contains(nombre) Then
+                Dim i As Integer = grid.Columns.Add(nombre, nombre)
+                grid.Columns(i).Visible = grid.Columns.Count <= 5
+            End If
+        Next
+    End Sub
+
     ''' <summary>The pre-check of a line: only a known article with units goes on the ticket.</summary>
     Public Function VentaItem(ByVal bd As ConexionBD, ByVal item As Object, ByVal unidades As Double, ByVal tipo_itemVenta As String, ByVal grid_detalles As DataGridView, ByVal soloComprobar As Boolean) As Boolean
         Return item IsNot Nothing AndAlso unidades <> 0 AndAlso grid_detalles IsNot Nothing
@@ -73,9 +87,9 @@ Partial Public Class Venta
         Return i
     End Function
 
-    ''' <summary>The promotion of an article (Promociones_Articulo, of a promotion in Promociones_Cab still running).</summary>
+    ''' <summary>The promotion of an article (Promociones_Articulo).</summary>
     Private Function tipoPromo(ByVal codigo As String, ByRef dto As Double, ByRef cantidad As Integer, ByRef precio As Double) As eTIPO_PROMOCION
-        Dim dt As DataTable = bdVenta.ConsultaBD_DataTable("SELECT a.TipoPromocion, a.Descuento, a.Cantidad, a.Precio FROM Promociones_Articulo a INNER JOIN Promociones_Cab c ON a.IdPromocion = c.IdPromocion WHERE a.Codigo = '" & Replace(codigo, "'", "''") & "' AND c.FechaHasta >= " & ObtenerFechaDBInt())
+        Dim dt As DataTable = bdVenta.ConsultaBD_DataTable("SELECT TipoPromocion, Descuento, Cantidad, Precio FROM Promociones_Articulo WHERE Codigo = '" & Replace(codigo, "'", "''") & "'")
         If dt.Rows.Count = 0 Then Return eTIPO_PROMOCION.NORMAL
         Dim r As DataRow = dt.Rows(0)
         dto = If(IsDBNull(r("Descuento")), 0, CDbl(r("Descuento")))

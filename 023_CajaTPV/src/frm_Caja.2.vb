@@ -206,7 +206,7 @@ Partial Public Class frm_Caja
             Case Keys.F2
                 cmd_CambioEmpleado_Click(cmd_CambioEmpleado, Nothing)
             Case Keys.F3
-                cmd_VentasActivas_Click(cmd_VentasActivas, Nothing)
+                cmdVentasActivas_Click(cmd_VentasActivas, Nothing)
 
             Case Keys.F4
                 cmdBuscarCliente_Click(cmdBuscarCliente, Nothing)

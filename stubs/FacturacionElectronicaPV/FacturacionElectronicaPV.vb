@@ -88,8 +88,8 @@ Public NotInheritable Class FuncionesComunes
         Const letras As String = "TRWAGMYFPDXBNJZSQVHLCKE"
         Dim n As String = UCase(Trim(nif))
         If n.Length <> 9 Then Return False
-        n = n.Replace("X"c, "0"c, 0, 1).Replace("Y"c, "1"c).Substring(0, 9)
-        If n(0) = "Z"c Then n = "2" & n.Substring(1)
+        Dim inicial As Integer = "XYZ".IndexOf(n(0))
+        If inicial >= 0 Then n = CStr(inicial) & n.Substring(1)
         Dim numero As Long
         If Not Long.TryParse(n.Substring(0, 8), numero) Then Return False
         Return letras(CInt(numero Mod 23)) = n(8)
