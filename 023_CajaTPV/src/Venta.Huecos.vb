@@ -266,7 +266,8 @@ Partial Public Class Venta
     Public UltimaVentaCerrada As Long
 
     ''' <summary>Closes the open ticket: a new invoice number in FacturasEntregadas with its payment, the lines to
-    ''' FacturasDetalle, the sale to Ventas, the debt when part is unpaid; the temporary rows go.</summary>
+    ''' FacturasDetalle, the sale to Ventas, the invoice header (Cabecera_Facturas / Cabecera_Boleta), the debt when
+    ''' part is unpaid; the temporary rows go.</summary>
     Public Function CerrarVenta(ByVal bd As ConexionBD, ByVal formaPago As String, ByVal efectivo As Double, ByVal tarjeta As Double, ByVal esBoleta As Boolean, ByVal cliente As Long, ByVal deuda As Double) As Long
         Dim total As Double = ObtenerCajaTotal(bd, Constantes.USUARIO)
         Dim numVenta As Long = NumVentaTemporal
@@ -277,6 +278,8 @@ Partial Public Class Venta
         Ejecutar(bd, "INSERT INTO FacturasDetalle (numFactura, esBoleta, linea, cod_art, Descripcion, Cantidad, Precio_Unitario, IVA, PrecioIva, Total, tipo_item, CodEmpresa) " &
                  "SELECT ?, ?, linea, cod_art, Descripcion, Cantidad, Precio_Unitario, IVA, PrecioIva, Total, tipo_item, CodEmpresa FROM Detalle_Factura_Temp WHERE Id_Usuario_Accion = ?", numFactura, esBoleta, Constantes.USUARIO)
         Ejecutar(bd, "INSERT INTO Ventas (numVenta, numFacturaQueCierraVenta, esBoleta) VALUES (?,?,?)", numVenta, numFactura, esBoleta)
+        Ejecutar(bd, "INSERT INTO " & If(esBoleta, "Cabecera_Boleta", "Cabecera_Facturas") & " (numFactura, importeFacturaSinIva, importeFacturaConIva, cliente, codEmp) VALUES (?,?,?,?,?)",
+                 numFactura, total - ObtenerCajaIva(bd, Constantes.USUARIO), total, cliente, CLng(Val(Constantes.USUARIO)))
         If deuda > 0 Then GenerarDeuda(bd, numFactura, deuda, esBoleta)
         Ejecutar(bd, "DELETE FROM Detalle_Factura_Temp WHERE Id_Usuario_Accion = ?", Constantes.USUARIO)
         Ejecutar(bd, "DELETE FROM Factura_Temp WHERE Id_Usuario_Accion = ?", Constantes.USUARIO)
