@@ -439,7 +439,12 @@ Partial Public Module Globales
         End Get
     End Property
     Public miTraductor As Utilidades.Idiomas
-    Public nCodCliente As Integer
+    ' The search of the invoice's customer (002's Buscar.Clientes) is handed the till's connection under this name.
+    Public ReadOnly Property nCodCliente As OleDbConnection
+        Get
+            Return _conexion
+        End Get
+    End Property
     Public nNumAlbaran As Integer
     Public nNumFactura As Integer
     Public nNumSerie As Integer

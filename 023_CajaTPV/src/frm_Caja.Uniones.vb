@@ -3,10 +3,9 @@
 Partial Public Class frm_Caja
 
     Private Sub cmdBuscarCliente_Click(sender As Object, e As EventArgs) Handles cmdBuscarCliente.Click
-        Dim resultado As String = ""
-        Dim buscar As New Buscar.frm_Principal(_conexion, "Clientes", resultado)
+        Dim buscar As New Buscar.frm_Principal(_conexion, "Clientes")
         If buscar.ShowDialog() = DialogResult.OK Then
-            Dim dt As DataTable = _ConexionBD.ConsultaBD_DataTable("SELECT codigo, nombre, apellidos FROM clientes WHERE codigo = " & CLng(Val(buscar.Tag)))
+            Dim dt As DataTable = _ConexionBD.ConsultaBD_DataTable("SELECT codigo, nombre, apellidos FROM clientes WHERE codigo = " & CLng(Val(buscar.MyResultado)))
             If dt.Rows.Count > 0 Then
                 clienteVenta = New Cliente With {._unicoCodigo = CLng(dt.Rows(0)("codigo")), ._nombre = dt.Rows(0)("nombre").ToString(), ._apellido1 = dt.Rows(0)("apellidos").ToString()}
                 txtnomCliente.Text = (clienteVenta._nombre & " " & clienteVenta._apellido1).Trim()
@@ -18,10 +17,9 @@ Partial Public Class frm_Caja
     End Sub
 
     Private Sub cmdBuscarProducto_Click(sender As Object, e As EventArgs) Handles cmdBuscarProducto.Click
-        Dim resultado As String = ""
-        Dim buscar As New Buscar.frm_Principal(_conexion, "Productos", resultado)
-        If buscar.ShowDialog() = DialogResult.OK AndAlso CStr(buscar.Tag) <> "" Then
-            txtCod.Text = CStr(buscar.Tag)
+        Dim buscar As New Buscar.frm_Principal(_conexion, "Productos")
+        If buscar.ShowDialog() = DialogResult.OK AndAlso buscar.MyResultado <> "" Then
+            txtCod.Text = buscar.MyResultado
             VenderCodigo(txtCod)
         End If
         FocoCodigo()

@@ -138,7 +138,7 @@ End Class
 Public Class frmAvisoClienteIncompleto
     Inherits Form
 
-    Public Sub New(ByVal codCliente As Long, ByVal serie As Object, ByVal factura As Object, ByVal usuario As Object, ByVal posicion As Point, ByVal tamaño As Size, ByVal cliente As Long)
+    Public Sub New(ByVal codCliente As Object, ByVal serie As Object, ByVal factura As Object, ByVal usuario As Object, ByVal posicion As Point, ByVal tamaño As Size, ByVal cliente As Long)
         Text = "Cliente incompleto"
         StartPosition = FormStartPosition.Manual
         Location = posicion

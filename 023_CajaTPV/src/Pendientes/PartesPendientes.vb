@@ -1,5 +1,5 @@
-' TEMPORARY until these parts compile on main: the types 023 uses from 001 (ServicioCorreos), 002 (Buscar),
-' 005 (Clientes), 006 (ClientesConDeuda), 010 (ConteoCierreCaja) and 012 (ControlGastos), shaped as 023 calls them.
+' TEMPORARY until these parts compile on main: the types 023 uses from 001 (ServicioCorreos),
+' 005 (Clientes), 006 (ClientesConDeuda) and 010 (ConteoCierreCaja), shaped as 023 calls them.
 ' Delete this file and add the parts' ProjectReferences (see notes/023_CajaTPV.md).
 Namespace Global.Clientes
     Public Class frmAltaClientesCaja
@@ -7,18 +7,6 @@ Namespace Global.Clientes
         Sub New(a As Object, b As Object, c As Object, d As Object, e As Object, f As Object, g As Object, h As Object, i As Object)
         End Sub
         Public Valor As Long
-    End Class
-End Namespace
-Namespace Global.Buscar
-    Public Class Clientes
-        Function Buscar(a As Object) As Object
-            Return Nothing
-        End Function
-    End Class
-    Public Class frm_Principal
-        Inherits Form
-        Sub New(c As OleDb.OleDbConnection, q As String, ByRef r As String)
-        End Sub
     End Class
 End Namespace
 Namespace Global.ServicioCorreos
@@ -46,11 +34,6 @@ Namespace Global.ConteoCierreCaja
         Inherits Form
         Sub New(conexion As OleDb.OleDbConnection, disco As String, proc As String, tamaño As Utilidades.Redimensionar, idiomaTrad As String)
         End Sub
-    End Class
-End Namespace
-Namespace Global.ControlGastos
-    Public Class frmPrincipal
-        Inherits Form
     End Class
 End Namespace
 Namespace Global.Clientes
