@@ -1,6 +1,7 @@
 ' Globals of the till that its files use and no file of the repository declares, written from their callers.
-' Several names stand for one thing (the data connection, the resizer, the sale object): they are properties
-' that hand on to the one the till opens, so every caller works on the same object.
+' Several names stand for one thing (the data connection, the resizer, the sale object, this machine's disk and
+' processor codes that Colorear keys its settings on): they are properties that hand on to the one the till
+' holds, so every caller works on the same value.
 Imports System.Data.OleDb
 
 Partial Public Module Globales
@@ -48,7 +49,11 @@ Partial Public Module Globales
     Public CE_ImprimirTicket As Boolean
     Public CONFIG_PVERSION_PRINCI As String = ""
     Public CONST_ninguno As Integer
-    Public CP_Tienda As String = ""
+    Public ReadOnly Property CP_Tienda As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public CadenaConexionConPwd As String = ""
     Public CadenaConexion_LocaloDATA As String = ""
     Public CajaImporte As Double
@@ -68,14 +73,18 @@ Partial Public Module Globales
     Public ColorPest_MouseOver As Color
     Public ColorPest_PorEncima As Color
     Public ColorPestana As Color
-    Public ColumnaFacturasEntregadasDia As String = ""
-    Public ColumnaVentasNumFacturaQueCierraVenta As String = ""
+    Public ColumnaFacturasEntregadasDia As String = "dia"
+    Public ColumnaVentasNumFacturaQueCierraVenta As String = "numFacturaQueCierraVenta"
     Public ReadOnly Property ConSettings As Utilidades.Redimensionar
         Get
             Return _redimensionar
         End Get
     End Property
-    Public ConSettingsPos As String = ""
+    Public ReadOnly Property ConSettingsPos As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public ReadOnly Property Conexion As ConexionBD
         Get
             Return _ConexionBD
@@ -93,7 +102,7 @@ Partial Public Module Globales
             Return _ConexionBD
         End Get
     End Property
-    Public DEFAULT_DECIMALNUMBER As Integer
+    Public DEFAULT_DECIMALNUMBER As Integer = 2
     Public DIMENSION_HORIZ_AUTOMATICO As Boolean
     Public DTP_Enabled As Boolean
     Public DecimalesCantidades As Integer
@@ -112,14 +121,26 @@ Partial Public Module Globales
     Public FechaConfiguracion As Boolean
     Public Folio_Doble_Proveedor_Partida As Boolean
     Public FormasPagoEstaActivado As Boolean
-    Public GParam As String = ""
+    Public ReadOnly Property GParam As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public GRAVEDAD_INCIDENCIA_NO_CRITICA As Integer
     Public GTraducciones As Utilidades.Idiomas
     Public GridCabeceraEuros As Boolean
     Public ID_DESCONOCIDO As Integer
-    Public IdEmpresa As Integer
+    Public ReadOnly Property IdEmpresa As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public IdTerminal As Integer
-    Public IdUsuario As Integer
+    Public ReadOnly Property IdUsuario As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public Id_Usuario_Accion As Integer
     Public Idioma_App As String = ""
     Public InterlineadoNuevoProducto As Integer
@@ -138,7 +159,7 @@ Partial Public Module Globales
             Return _redimensionar
         End Get
     End Property
-    Public MONEDA_DECIMALES As Integer
+    Public MONEDA_DECIMALES As Integer = 2
     Public MSG0045 As String = ""
     Public MSG0095 As String = ""
     Public MSG0139 As String = ""
@@ -154,14 +175,18 @@ Partial Public Module Globales
     Public ModuloCajaRapida As Integer
     Public Mostrar_lblTotalTarifa2 As Boolean
     Public NCaja As Integer
-    Public NDecimales As Integer
+    Public NDecimales As Integer = 2
     Public NO_Utilizada As Boolean
     Public NRepartidor As Integer
     Public NULL_VALUE As String = ""
     Public NULO As Integer
     Public NoGridCabeceraEuros As Boolean
     Public NombreTerminal As String = ""
-    Public NombreTienda As String = ""
+    Public ReadOnly Property NombreTienda As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public NuevoCliente As Cliente
     Public NumCopiasImprimir As Integer
     Public NumPartesCabecera As Integer
@@ -222,12 +247,20 @@ Partial Public Module Globales
     Public _traductor As Utilidades.Idiomas
     Public a_FPagoVal As String = ""
     Public annoEjercicio As Integer
-    Public appTPV As String = ""
+    Public ReadOnly Property appTPV As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public bDatosTicketBaiObligatorio As Boolean
     Public bDatosVeriFactuObligatorio As Boolean
     Public bFueDeuda As Boolean
     Public c43eaf6be8e833062c6cc0ac74d442551 As String = ""
-    Public cArchivoRegistro As String = ""
+    Public ReadOnly Property cArchivoRegistro As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public cCampoFechaCadVale As String = ""
     Public cCaracterComa As String = ""
     Public cClienteConIva As String = ""
@@ -236,7 +269,11 @@ Partial Public Module Globales
             Return _conexion
         End Get
     End Property
-    Public cFicheroConfiguracion As String = ""
+    Public ReadOnly Property cFicheroConfiguracion As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public cFormatoFechaCadVale As String = ""
     Public cIdioma As String = ""
     Public cIdiomas As Utilidades.Idiomas
@@ -295,7 +332,11 @@ Partial Public Module Globales
     Public dblAnchoAnterior As Double
     Public dblTotalFac As Double
     Public dtInicioResalto As Date
-    Public enlacebase As String = ""
+    Public ReadOnly Property enlacebase As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public ReadOnly Property enlacebasepos As OleDb.OleDbConnection
         Get
             Return _conexion
@@ -330,7 +371,7 @@ Partial Public Module Globales
             Return _conexion
         End Get
     End Property
-    Public gDecimales As Integer
+    Public gDecimales As Integer = 2
     Public gDeudaYa As Boolean
     Public gEstaEnRed As Boolean
     Public gFPagoEfectivo As Integer
@@ -348,8 +389,16 @@ Partial Public Module Globales
             Return _conexion
         End Get
     End Property
-    Public gIdConexionGestionAlb As String = ""
-    Public gIdConexionTpv As String = ""
+    Public ReadOnly Property gIdConexionGestionAlb As String
+        Get
+            Return _procconex
+        End Get
+    End Property
+    Public ReadOnly Property gIdConexionTpv As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public gIdDispensador As Integer
     Public gIdioma As String = ""
     Public gIdiomas As Utilidades.Idiomas
@@ -357,7 +406,7 @@ Partial Public Module Globales
     Public gModulosCaducados As String = ""
     Public gNombreTienda As String = ""
     Public gNumAplicacion As Integer
-    Public gNumDecimales As Integer
+    Public gNumDecimales As Integer = 2
     Public gNumTicket As Integer
     Public gPass As String = ""
     Public gPuertoCentral As String = ""
@@ -394,8 +443,16 @@ Partial Public Module Globales
     Public g_EstableceTamaño As Boolean
     Public g_Idioma As Integer
     Public g_LineaTicket As Long
-    Public g_conn4 As String = ""
-    Public g_conn5 As String = ""
+    Public ReadOnly Property g_conn4 As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
+    Public ReadOnly Property g_conn5 As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public ReadOnly Property g_conn6 As OleDb.OleDbConnection
         Get
             Return _conexion
@@ -405,7 +462,11 @@ Partial Public Module Globales
     Public gb_SecuenciaConexionBD As Integer
     Public gb_SerieEquipo As String = ""
     Public gb_idTarifa As Integer
-    Public gc_AplicarSeguridadBD As Boolean
+    Public ReadOnly Property gc_AplicarSeguridadBD As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public gc_Clientes As String = ""
     Public ReadOnly Property gc_Conexion As OleDb.OleDbConnection
         Get
@@ -419,7 +480,11 @@ Partial Public Module Globales
     End Property
     Public gc_Idioma As String = ""
     Public gc_ImagenNoVisible As String = ""
-    Public gc_SeguridadBD As String = ""
+    Public ReadOnly Property gc_SeguridadBD As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public gc_TarifaCajaPC As objetoTarifa
     Public gc_TipoBotonCaja As String = ""
     Public gc_blnSumarImporteDisponible As Boolean

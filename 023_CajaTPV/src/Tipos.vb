@@ -312,7 +312,11 @@ End Class
 
 ''' <summary>Shared settings the dialogs read (connection, language, resizer, decimal separator).</summary>
 Public NotInheritable Class Tactil
-    Public Shared Login As String = ""
+    Public Shared ReadOnly Property Login As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public Shared separadorDecimal As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
     Public Shared traducirFormulario As New Utilidades.Idiomas
 
@@ -409,8 +413,17 @@ Namespace modGeneral
     End Class
 
     Public Module Colores
-        Public NumColoresPredef As Integer = 20
-        Public ColorPredefDefecto As String = ""
+        Public ReadOnly Property NumColoresPredef As String
+            Get
+                Return _discoconex
+            End Get
+        End Property
+
+        Public ReadOnly Property ColorPredefDefecto As String
+            Get
+                Return _procconex
+            End Get
+        End Property
     End Module
 End Namespace
 
@@ -423,8 +436,17 @@ Namespace MG
 
     ''' <summary>What the delivery dialog shares with the till: connection, language, employees.</summary>
     Public Module DatosReparto
-        Public DeterminarColorFormularios As String = ""
-        Public SkinActiva As String = ""
+        Public ReadOnly Property DeterminarColorFormularios As String
+            Get
+                Return _discoconex
+            End Get
+        End Property
+
+        Public ReadOnly Property SkinActiva As String
+            Get
+                Return _procconex
+            End Get
+        End Property
         Public Idioma_BDActivo As String = "ESP"
         Public Idiomas As Utilidades.Idiomas
         Public mostrarimagen As Boolean

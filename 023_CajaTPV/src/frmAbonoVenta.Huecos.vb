@@ -47,7 +47,8 @@ Partial Public Class frmAbonoVenta
         Dim signo As Integer = If(esAbono, -1, 1)
         Dim unidades As Double = CDbl(fila.Cells(grid_Detalles.Columns("Unidades_dev").Index).Value)
         Dim total As Double = CDbl(fila.Cells(grid_Detalles.Columns("Total_linea").Index).Value)
-        Dim linea As Long = CLng(If(BD.ConsultaBD_DataTable("SELECT MAX(linea) AS m FROM Detalle_Factura_Temp").Rows(0)("m"), 0)) + 1
+        Dim ultima As Object = BD.ConsultaBD_DataTable("SELECT MAX(linea) AS m FROM Detalle_Factura_Temp").Rows(0)("m")
+        Dim linea As Long = If(IsDBNull(ultima), 0, CLng(ultima)) + 1
         BD.GrabacionBD("INSERT INTO Detalle_Factura_Temp (Id_Detalle_Factura, linea, cod_art, Descripcion, Cantidad, Precio_Unitario, IVA, PrecioIva, Total, tipo_item, CodEmpresa, Id_Usuario_Accion) VALUES (" &
                        mi_idVenta & ", " & linea & ", '" & Replace(CStr(fila.Cells(0).Value), "'", "''") & "', '" & Replace(CStr(fila.Cells(1).Value), "'", "''") & "', " &
                        Estado.NumeroBD(signo * unidades) & ", " & Estado.NumeroBD(CDbl(fila.Cells(2).Value)) & ", 0, " & Estado.NumeroBD(signo * CDbl(fila.Cells(grid_Detalles.Columns("Importe_IVA").Index).Value)) & ", " &

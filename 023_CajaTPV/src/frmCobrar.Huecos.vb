@@ -305,11 +305,11 @@ Partial Public Class frmCobrar
     End Function
 
     Private Function ComprobarBonosVale() As Boolean
-        Return CLng(If(_ConexionBD.ConsultaBD_DataTable("SELECT COUNT(*) AS n FROM ValesDescuento").Rows(0)("n"), 0)) > 0
+        Return CLng(_ConexionBD.ConsultaBD_DataTable("SELECT COUNT(*) AS n FROM ValesDescuento").Rows(0)("n")) > 0
     End Function
 
     Private Function ComprobarTarjetasRegalo() As Boolean
-        Return CLng(If(_ConexionBD.ConsultaBD_DataTable("SELECT COUNT(*) AS n FROM TarjetasRegalo").Rows(0)("n"), 0)) > 0
+        Return CLng(_ConexionBD.ConsultaBD_DataTable("SELECT COUNT(*) AS n FROM TarjetasRegalo").Rows(0)("n")) > 0
     End Function
 
     ''' <summary>A closed sale chosen as invoice: the invoice customer is asked for (same as ticking Factura).</summary>

@@ -1,11 +1,12 @@
-' frm_Caja's handlers that open other parts' windows: 002 Buscar (customer and product search), 005 Clientes
+' frm_Caja's handlers that open other parts' windows: 002 Buscar (customer and product search; it answers
+' "postcode-code" for a customer and "code-name" for a product), 005 Clientes
 ' (new customer) and 006 ClientesConDeuda (customers with debt).
 Partial Public Class frm_Caja
 
     Private Sub cmdBuscarCliente_Click(sender As Object, e As EventArgs) Handles cmdBuscarCliente.Click
         Dim buscar As New Buscar.frm_Principal(_conexion, "Clientes")
         If buscar.ShowDialog() = DialogResult.OK Then
-            Dim dt As DataTable = _ConexionBD.ConsultaBD_DataTable("SELECT codigo, nombre, apellidos FROM clientes WHERE codigo = " & CLng(Val(buscar.MyResultado)))
+            Dim dt As DataTable = _ConexionBD.ConsultaBD_DataTable("SELECT codigo, nombre, apellidos FROM clientes WHERE codigo = " & CLng(Val(Split(buscar.MyResultado, "-").Last())))
             If dt.Rows.Count > 0 Then
                 clienteVenta = New Cliente With {._unicoCodigo = CLng(dt.Rows(0)("codigo")), ._nombre = dt.Rows(0)("nombre").ToString(), ._apellido1 = dt.Rows(0)("apellidos").ToString()}
                 txtnomCliente.Text = (clienteVenta._nombre & " " & clienteVenta._apellido1).Trim()
@@ -19,7 +20,7 @@ Partial Public Class frm_Caja
     Private Sub cmdBuscarProducto_Click(sender As Object, e As EventArgs) Handles cmdBuscarProducto.Click
         Dim buscar As New Buscar.frm_Principal(_conexion, "Productos")
         If buscar.ShowDialog() = DialogResult.OK AndAlso buscar.MyResultado <> "" Then
-            txtCod.Text = buscar.MyResultado
+            txtCod.Text = Split(buscar.MyResultado, "-")(0)
             VenderCodigo(txtCod)
         End If
         FocoCodigo()
