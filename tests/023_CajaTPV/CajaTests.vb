@@ -116,6 +116,16 @@ Public Class CajaTests
     End Sub
 
     <Fact>
+    Public Sub El_ticket_de_la_venta_cerrada_se_imprime_al_fichero_pedido()
+        Vender(Tuple.Create("101", 2.0), Tuple.Create("102", 1.0))
+        cl_Ventas.CerrarVenta(_ConexionBD, "2", 5, 0, False, 0, 0)
+        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "ticket_" & Guid.NewGuid.ToString("N") & ".pdf")
+        Dim ft As New Ticket.ImprimirFactura(con, con, Point.Empty, Size.Empty, Nothing, Nothing, "", ruta)
+        ft.CrearTicket(cl_Ventas.UltimaVentaCerrada)
+        Assert.True(New IO.FileInfo(ruta).Length > 0)
+    End Sub
+
+    <Fact>
     Public Sub La_tarjeta_regalo_elegida_da_su_codigo_y_saldo()
         Ejecutar("INSERT INTO tpv_tarjetasregalo (codigo, importe, fcaduc, numfactura) VALUES (77, 30, '2005-01-01', 5)")
         Dim sel As New frmSelTarjetaRegalo(Point.Empty, New Size(600, 400))
