@@ -6,14 +6,8 @@ Imports System.Data.OleDb
 
 Partial Public Module Globales
 
-    ' The till's data connection, as frm_Caja's constructors set it.
-    Public _conexion As OleDbConnection
-    Public _ConexionBD As ConexionBD
-    Public _redimensionar As Utilidades.Redimensionar
     Public cl_Ventas As Venta
     Public objColorear As Utilidades.Colorear
-    Public _discoconex As String = ""
-    Public _procconex As String = ""
     Public _NombreBDTrabajo As String = ""
     Public _idiomaTrad As String = ""
     Public _ventanaidioma As String = ""
@@ -97,22 +91,12 @@ Partial Public Module Globales
         End Get
     End Property
     Public ConfigFPagosMostrarIcono As Boolean
-    Public ReadOnly Property Consultas As ConexionBD
-        Get
-            Return _ConexionBD
-        End Get
-    End Property
     Public DEFAULT_DECIMALNUMBER As Integer = 2
     Public DIMENSION_HORIZ_AUTOMATICO As Boolean
     Public DTP_Enabled As Boolean
     Public DecimalesCantidades As Integer
     Public DiasDuracionTarjeta As Double
     Public DiasVentaDia As Integer
-    Public ReadOnly Property DimensionVentana As Utilidades.Redimensionar
-        Get
-            Return _redimensionar
-        End Get
-    End Property
     Public EsFe As Boolean
     Public EsVt As Boolean
     Public FECHAHORA_SQL As String = ""
@@ -121,13 +105,7 @@ Partial Public Module Globales
     Public FechaConfiguracion As Boolean
     Public Folio_Doble_Proveedor_Partida As Boolean
     Public FormasPagoEstaActivado As Boolean
-    Public ReadOnly Property GParam As String
-        Get
-            Return _procconex
-        End Get
-    End Property
     Public GRAVEDAD_INCIDENCIA_NO_CRITICA As Integer
-    Public GTraducciones As Utilidades.Idiomas
     Public GridCabeceraEuros As Boolean
     Public ID_DESCONOCIDO As Integer
     Public ReadOnly Property IdEmpresa As String
@@ -142,7 +120,6 @@ Partial Public Module Globales
         End Get
     End Property
     Public Id_Usuario_Accion As Integer
-    Public Idioma_App As String = ""
     Public InterlineadoNuevoProducto As Integer
     Public ReadOnly Property NumeroEmpresa As OleDb.OleDbConnection
         Get
@@ -247,11 +224,6 @@ Partial Public Module Globales
     Public _traductor As Utilidades.Idiomas
     Public a_FPagoVal As String = ""
     Public annoEjercicio As Integer
-    Public ReadOnly Property appTPV As String
-        Get
-            Return _discoconex
-        End Get
-    End Property
     Public bDatosTicketBaiObligatorio As Boolean
     Public bDatosVeriFactuObligatorio As Boolean
     Public bFueDeuda As Boolean
@@ -294,15 +266,9 @@ Partial Public Module Globales
     Public cSQLVusarValeNum As String = ""
     Public cTituloPasarVale As String = ""
     Public cValeNoEfectivoCobro As String = ""
-    Public cVersion As String = ""
     Public c_idEmp_Lansatix As Integer
     Public cltClientesSeleccionado As Boolean
     Public ReadOnly Property cn As OleDb.OleDbConnection
-        Get
-            Return _conexion
-        End Get
-    End Property
-    Public ReadOnly Property conTPV As OleDb.OleDbConnection
         Get
             Return _conexion
         End Get

@@ -13,12 +13,12 @@ Public Class CajaTests
         Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "caja_" & Guid.NewGuid.ToString("N") & ".mdb")
         con = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta)
         con.Open()
-        Globales._conexion = con
-        Globales._discoconex = "1"
-        Globales._procconex = "1"
-        Globales._ConexionBD = New Utilidades.ConexionBD(con)
-        Globales._redimensionar = New Utilidades.Redimensionar(con, "", "")
-        Globales.cl_Ventas = New Venta(Globales._ConexionBD)
+        GlobalesComunes._conexion = con
+        GlobalesComunes._discoconex = "1"
+        GlobalesComunes._procconex = "1"
+        GlobalesComunes._ConexionBD = New Utilidades.ConexionBD(con)
+        GlobalesComunes._redimensionar = New Utilidades.Redimensionar(con, "", "")
+        Globales.cl_Ventas = New Venta(GlobalesComunes._ConexionBD)
         Ejecutar("INSERT INTO articulos (codigo, codigoBarras, descripcion, precio, iva) VALUES ('101', '8400000000011', 'Pan', 1.5, 10)",
                  "INSERT INTO articulos (codigo, codigoBarras, descripcion, precio, iva) VALUES ('102', '8400000000028', 'Leche', 2, 10)")
     End Sub
