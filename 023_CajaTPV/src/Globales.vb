@@ -190,7 +190,7 @@ Partial Public Module Globales
     Public TIPO_INCIDENCIA_ERROR As Integer
     Public TipoPedido As String = ""
     Public TipoTicketVenta As Integer
-    Public Traductor As Utilidades.Idiomas
+    Public Traductor As New Utilidades.Idiomas
     Public UsarConexionDATA_Local As Boolean
     Public Usuario As String = ""
     Public UsuarioBD As String = ""
@@ -221,7 +221,7 @@ Partial Public Module Globales
     End Property
     Public _ticketBai As Boolean
     Public _tipoLectorCodigo As Integer
-    Public _traductor As Utilidades.Idiomas
+    Public _traductor As New Utilidades.Idiomas
     Public a_FPagoVal As String = ""
     Public annoEjercicio As Integer
     Public bDatosTicketBaiObligatorio As Boolean
@@ -248,7 +248,7 @@ Partial Public Module Globales
     End Property
     Public cFormatoFechaCadVale As String = ""
     Public cIdioma As String = ""
-    Public cIdiomas As Utilidades.Idiomas
+    Public cIdiomas As New Utilidades.Idiomas
     Public cLongObserVenta As Integer
     Public cMsgCaducoEl As String = ""
     Public cMsgCaducoFin As String = ""
@@ -367,7 +367,7 @@ Partial Public Module Globales
     End Property
     Public gIdDispensador As Integer
     Public gIdioma As String = ""
-    Public gIdiomas As Utilidades.Idiomas
+    Public gIdiomas As New Utilidades.Idiomas
     Public gModoTrabajo As Integer
     Public gModulosCaducados As String = ""
     Public gNombreTienda As String = ""
@@ -393,7 +393,7 @@ Partial Public Module Globales
     Public gTemporalVenta As String = ""
     Public gTipoFPagoVenta As String = ""
     Public gTipoHOSTALIA As Integer
-    Public gTraduccion As Utilidades.Idiomas
+    Public gTraduccion As New Utilidades.Idiomas
     Public gVenta As Integer
     Public ReadOnly Property gVentas As Venta
         Get
@@ -456,7 +456,7 @@ Partial Public Module Globales
     Public gc_blnSumarImporteDisponible As Boolean
     Public gc_strClave As String = ""
     Public gc_strProveedor As String = ""
-    Public gi_Idioma As Utilidades.Idiomas
+    Public gi_Idioma As New Utilidades.Idiomas
     Public ReadOnly Property gsBaseCentralizada As ConexionBD
         Get
             Return _ConexionBD
@@ -469,7 +469,7 @@ Partial Public Module Globales
             Return _redimensionar
         End Get
     End Property
-    Public miTraductor As Utilidades.Idiomas
+    Public miTraductor As New Utilidades.Idiomas
     ' The search of the invoice's customer (002's Buscar.Clientes) is handed the till's connection under this name.
     Public ReadOnly Property nCodCliente As OleDbConnection
         Get
@@ -495,7 +495,7 @@ Partial Public Module Globales
             Return cl_Ventas
         End Get
     End Property
-    Public objIdiomas As Utilidades.Idiomas
+    Public objIdiomas As New Utilidades.Idiomas
     Public ReadOnly Property objRedimensionar As Utilidades.Redimensionar
         Get
             Return _redimensionar

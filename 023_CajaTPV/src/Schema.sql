@@ -37,6 +37,7 @@ CREATE TABLE mpersonal (
   nombre TEXT COLLATE NOCASE,
   apellidos TEXT COLLATE NOCASE,
   pw TEXT COLLATE NOCASE,
+  categoria TEXT COLLATE NOCASE,
   Activo INTEGER,
   idiomas TEXT COLLATE NOCASE
 );

@@ -32,11 +32,22 @@ Public Class cEmpleado
     Public Apellidos As String = ""
 End Class
 
+''' <summary>An employee of mpersonal as the opening-cash window shows it.</summary>
 Public Class Empleado
     Public Codigo As Long
     Public id_emp As Long
     Public nombre As String = ""
     Public Categoria As String = ""
+
+    Public Shared Function DeMpersonal(ByVal codigo As Long) As Empleado
+        Dim emp As New Empleado With {.Codigo = codigo, .id_emp = codigo}
+        Dim dt As DataTable = _ConexionBD.ConsultaBD_DataTable("SELECT nombre, categoria FROM mpersonal WHERE codigo = " & codigo)
+        If dt.Rows.Count > 0 Then
+            emp.nombre = dt.Rows(0)("nombre").ToString()
+            emp.Categoria = dt.Rows(0)("categoria").ToString()
+        End If
+        Return emp
+    End Function
 End Class
 
 Public Class Trabajador
@@ -342,9 +353,17 @@ End Class
 ''' <summary>Program-wide objects the debt and deposit dialogs use.</summary>
 Public Class DatosGlobales
     Public UsuarioTPV As String = ""
-    Public LanguageSystem As String = ""
+    Public ReadOnly Property LanguageSystem As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public LanguageForm As New Utilidades.Idiomas
-    Public ImpresoraPredeterminada As String = ""
+    Public ReadOnly Property ImpresoraPredeterminada As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public LlamadasWS As New LlamadasWS.ClienteWS
 
     Public ReadOnly Property NDecimalesImportes As Integer

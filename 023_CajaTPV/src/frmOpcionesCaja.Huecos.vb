@@ -82,7 +82,7 @@ Partial Public Class frmOpcionesCaja
     End Sub
 
     Private Sub cmdCajaInicial_Click(sender As Object, e As EventArgs) Handles cmdCajaInicial.Click
-        Dim caja As New frmCajaInicial(Me.Location, Me.Size, xCodTrabajador)
+        Dim caja As New frmCajaInicial(Me.Location, Me.Size, Empleado.DeMpersonal(xCodTrabajador))
         caja.ShowDialog()
     End Sub
 
