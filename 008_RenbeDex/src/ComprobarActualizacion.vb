@@ -37,18 +37,18 @@ Public Class ComprobarActualizacion
             If version = 90 Then
                 If reintentosAct < 3 Then
                     instrucAct = "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_ReintentosAct & "=" & reintentosAct + 1 & ";"
-                    Dim res = conexionN.Update_BD_Local(cs_Comprobar_Actualizacion, instrucAct, "", False, , False, "", "", "", -1L)
+                    Dim res = conexionN.GrabacionBD(instrucAct)
                     resultado = True 'Hay que actualizar
                 Else
                     instrucAct = "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_VersionActual & "=" & 1 & ";"
                     instrucAct = instrucAct & "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_FechaSigActualiacion & "='" & Date.Now.AddDays(1).ToString(cs_FormatoFecha) & "';"
                     instrucAct = instrucAct & "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_ReintentosAct & "=" & 0 & ";"
-                    conexionN.Update_BD_Local(cs_Comprobar_Actualizacion, instrucAct, "", False, , False, "", "", "", -1L)
+                    conexionN.GrabacionBD(instrucAct)
                 End If
             ElseIf fechaSig = fechaHoyString Then
                 instrucAct = "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_VersionActual & "=" & version + 1 & ";"
                 instrucAct = instrucAct & "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_FechaSigActualiacion & "='" & Date.Now.AddDays(1).ToString(cs_FormatoFecha) & "';"
-                Dim res = conexionN.Update_BD_Local(cs_Comprobar_Actualizacion, instrucAct, "", False, , False, "", "", "", -1L)
+                Dim res = conexionN.GrabacionBD(instrucAct)
             End If
         Else
             ' With no row, one is created with version 1 and tomorrow's date, and False is

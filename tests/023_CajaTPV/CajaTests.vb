@@ -139,6 +139,15 @@ Public Class CajaTests
         Assert.Equal(30.0, sel.saldoTarjReg)
     End Sub
 
+    <Fact>
+    Public Sub El_recordatorio_de_actualizacion_sale_tres_veces_en_la_version_90()
+        Ejecutar("INSERT INTO Comprobar_Actualizacion (version_actual, fecha_sig_actualiacion, reintentos_act) VALUES (90, '01/01/2000', 0)")
+        Dim recordatorio As New RenbeDex.ComprobarActualizacion(con, "1", "1")
+        Assert.True(recordatorio.EsDiaDeActualizacion())
+        Assert.Equal(1L, CLng(Valor("SELECT reintentos_act FROM Comprobar_Actualizacion")))
+        Assert.False(New RenbeDex.ComprobarPromocion(con, "1", "1", "").HayPromocionActiva())
+    End Sub
+
     ''' <summary>Shows the window modally and, once it is up, runs accion on it.</summary>
     Private Shared Sub EnDialogo(ventana As Form, accion As Action(Of Form))
         Dim fallo As Exception = Nothing
