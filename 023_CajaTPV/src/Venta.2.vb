@@ -159,8 +159,7 @@ Partial Public Class Venta
             sql += "'" & DateTime.Now.ToShortTimeString() & "',"
 
             Dim Nota As String = CStr(IIf(IsDBNull(reader("codigo")), "", reader("codigo")))
-            ' Subtotal is always written as 0. The line's codigo goes into Anulacion and is also
-            ' passed to Insert_BD_Local.
+            ' Subtotal is always written as 0. The line's codigo goes into Anulacion.
             sql += "0,'" & Replace(Nota, "'", "''") & "'"
 
             If venta_ya_cerrada Then
@@ -168,7 +167,7 @@ Partial Public Class Venta
             Else
                 sql += ")"
             End If
-            bd.Insert_BD_Local("Elevate_Detalle_Facturas", sql, Nota, False, "")
+            bd.GrabacionBD(sql)
 
             ' Only Articulos and Combos are unlocked. Lines of any other type are copied but left
             ' as they are.
