@@ -113,7 +113,11 @@ Partial Public Module Globales
             Return _discoconex
         End Get
     End Property
-    Public IdTerminal As Integer
+    Public ReadOnly Property IdTerminal As String
+        Get
+            Return _procconex
+        End Get
+    End Property
     Public ReadOnly Property IdUsuario As String
         Get
             Return _procconex

@@ -37,7 +37,7 @@ Partial Public Class frmCobrar
 
     Private Sub lblDisponibles_Click(sender As System.Object, e As System.EventArgs) Handles lblDisponibles.Click
         If correoPendiente = True Then
-            Dim frmCorreo As New ServicioCorreos.frmPrincipal(_ConexionBD, IdEmpresa, IdTerminal, UsuarioBD)
+            Dim frmCorreo As New ServicioCorreos.frmPrincipal(_conexion, IdEmpresa, IdTerminal, UsuarioBD)
             Dim resultado As DialogResult = frmCorreo.ShowDialog()
             ' Reloads the mail data whatever result the dialog returns.
             CargarDatosCorreo()

@@ -11,14 +11,15 @@ Namespace Global.Clientes
 End Namespace
 Namespace Global.ServicioCorreos
     Public Class EnviarCorreo
-        Sub New(a As Object, b As Object, c As Object, d As Object, e As Object, f As Object, g As Object, h As Object)
+        Sub New(bd As Utilidades.ConexionBD, remitente As String, asunto As String, cuerpo As String, destinatario As String, adjuntos As List(Of String), copia As String, cuenta As String)
         End Sub
-        Sub EnviarTicket()
-        End Sub
+        Function EnviarTicket() As Boolean
+            Return False
+        End Function
     End Class
     Public Class frmPrincipal
         Inherits Form
-        Sub New(a As Object, b As Object, c As Object, d As Object)
+        Sub New(conexion As OleDb.OleDbConnection, disco As String, proc As String, idioma As String)
         End Sub
     End Class
 End Namespace
