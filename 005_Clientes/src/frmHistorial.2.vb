@@ -12,18 +12,7 @@ Partial Public Class frmHistorial
     'Para el redimensionamiento del formulario
 
     'Para las variables iniciales
-    Dim _initialValues As New VariablesIniciales()
-    Dim _allowEdit As Boolean = IntConstants.ResolveInt(6624) <> 0
-    Dim _empleadoId As Long = IntConstants.ResolveInt(6628)
-    Dim _dateFormat As String = StringTable.ResolveString(20932)
-    Dim _optionEnabled As Boolean = IntConstants.ResolveInt(6632) <> 0
-    Public numCaracteresImp As Integer = IntConstants.ResolveInt(6636)
-    Public imprimirticket As Boolean = IntConstants.ResolveInt(6640) <> 0
-    Public abrirCajetin As Boolean = IntConstants.ResolveInt(6644) <> 0
-    Public NumDecimales As Integer = IntConstants.ResolveInt(6648)
-    Dim _autoPrintEnabled As Boolean = IntConstants.ResolveInt(6652) <> 0
-    Dim _autoRefresh As Boolean = IntConstants.ResolveInt(6656) <> 0
-    Dim _defaultText As String = StringTable.ResolveString(36230)
+    ' (The fields initialised here repeated those of frmHistorial.vb, the fuller copy, which is built.)
 
 
 #Region "Initialize Form"

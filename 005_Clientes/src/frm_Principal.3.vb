@@ -107,7 +107,7 @@ Partial Public Class frm_Principal
     End Sub
 
 
-    Private Sub OnNuevoClick(sender As Object, e As EventArgs) Handles cmdNuevo.Click
+    Private Sub OnNuevoClick(sender As Object, e As EventArgs) Handles NewClientButton.Click
         ' False means the licence is still under its client limit.
         If _licencia.ComprobarLimiteItems("LIMITE_CLIENTES") = False Then
             ' Editing is enabled here regardless of the stored permission. It is restored after a
