@@ -35,6 +35,12 @@ Public Class Envio
             ' SmtpClient only speaks STARTTLS, so EnableSsl pairs with the submission port 587.
             client.Port = 587
             client.EnableSsl = True
+            ' On this machine a setting points the server at the local SMTP stand-in (plain SMTP).
+            If My.Settings.ServidorSmtpLocal <> "" Then
+                client.Host = My.Settings.ServidorSmtpLocal
+                client.Port = My.Settings.PuertoSmtpLocal
+                client.EnableSsl = False
+            End If
 
             ' Several addresses may be given comma-separated; blind copy keeps them hidden from
             ' each other.

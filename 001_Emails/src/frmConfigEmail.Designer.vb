@@ -70,10 +70,10 @@ Partial Class frmConfigEmail
         Me.Panel2.Controls.Add(Me.lblInfoGuardado)
         Me.Panel2.Controls.Add(Me.Button1)
         Me.Panel2.Controls.Add(Me.cmdAyudaHtml)
-        Me.Panel2.Location = New System.Drawing.Point(56, 60)
+        Me.Panel2.Location = New System.Drawing.Point(10, 528)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(64, 68)
-        Me.Panel2.TabIndex = 72
+        Me.Panel2.Size = New System.Drawing.Size(380, 116)
+        Me.Panel2.TabIndex = 1
         '
         'cmdSalir
         '
@@ -84,10 +84,10 @@ Partial Class frmConfigEmail
         Me.cmdSalir.ForeColor = System.Drawing.Color.Black
         Me.cmdSalir.Image = CType(resources.GetObject("cmdSalir.Image"), System.Drawing.Image)
         Me.cmdSalir.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.cmdSalir.Location = New System.Drawing.Point(100, 104)
+        Me.cmdSalir.Location = New System.Drawing.Point(10, 10)
         Me.cmdSalir.Name = "cmdSalir"
-        Me.cmdSalir.Size = New System.Drawing.Size(108, 112)
-        Me.cmdSalir.TabIndex = 116
+        Me.cmdSalir.Size = New System.Drawing.Size(110, 32)
+        Me.cmdSalir.TabIndex = 0
         Me.cmdSalir.Text = "Salir"
         Me.cmdSalir.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdSalir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -101,10 +101,10 @@ Partial Class frmConfigEmail
         Me.cmdAyuda.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdAyuda.ForeColor = System.Drawing.Color.Black
         Me.cmdAyuda.Image = CType(resources.GetObject("cmdAyuda.Image"), System.Drawing.Image)
-        Me.cmdAyuda.Location = New System.Drawing.Point(152, 156)
+        Me.cmdAyuda.Location = New System.Drawing.Point(126, 10)
         Me.cmdAyuda.Name = "cmdAyuda"
-        Me.cmdAyuda.Size = New System.Drawing.Size(160, 164)
-        Me.cmdAyuda.TabIndex = 168
+        Me.cmdAyuda.Size = New System.Drawing.Size(110, 32)
+        Me.cmdAyuda.TabIndex = 1
         Me.cmdAyuda.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.cmdAyuda.UseVisualStyleBackColor = False
         Me.cmdAyuda.Visible = False
@@ -113,10 +113,10 @@ Partial Class frmConfigEmail
         '
         Me.lblInfoGuardado.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblInfoGuardado.ForeColor = System.Drawing.Color.FromArgb(CType(CType(249, Byte), Integer), CType(CType(218, Byte), Integer), CType(CType(28, Byte), Integer))
-        Me.lblInfoGuardado.Location = New System.Drawing.Point(212, 216)
+        Me.lblInfoGuardado.Location = New System.Drawing.Point(10, 48)
         Me.lblInfoGuardado.Name = "lblInfoGuardado"
-        Me.lblInfoGuardado.Size = New System.Drawing.Size(220, 224)
-        Me.lblInfoGuardado.TabIndex = 228
+        Me.lblInfoGuardado.Size = New System.Drawing.Size(360, 20)
+        Me.lblInfoGuardado.TabIndex = 2
         Me.lblInfoGuardado.Text = "Datos guardados." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "La grabación se realizó con éxito."
         Me.lblInfoGuardado.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.lblInfoGuardado.Visible = False
@@ -130,10 +130,10 @@ Partial Class frmConfigEmail
         Me.Button1.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button1.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.Button1.Location = New System.Drawing.Point(268, 272)
+        Me.Button1.Location = New System.Drawing.Point(10, 74)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(276, 280)
-        Me.Button1.TabIndex = 284
+        Me.Button1.Size = New System.Drawing.Size(110, 32)
+        Me.Button1.TabIndex = 3
         Me.Button1.Text = "Guardar"
         Me.Button1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.Button1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -146,10 +146,10 @@ Partial Class frmConfigEmail
         Me.cmdAyudaHtml.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdAyudaHtml.Image = CType(resources.GetObject("cmdAyudaHtml.Image"), System.Drawing.Image)
         Me.cmdAyudaHtml.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.cmdAyudaHtml.Location = New System.Drawing.Point(336, 340)
+        Me.cmdAyudaHtml.Location = New System.Drawing.Point(126, 74)
         Me.cmdAyudaHtml.Name = "cmdAyudaHtml"
-        Me.cmdAyudaHtml.Size = New System.Drawing.Size(344, 348)
-        Me.cmdAyudaHtml.TabIndex = 352
+        Me.cmdAyudaHtml.Size = New System.Drawing.Size(110, 32)
+        Me.cmdAyudaHtml.TabIndex = 4
         Me.cmdAyudaHtml.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.cmdAyudaHtml.UseVisualStyleBackColor = False
         Me.cmdAyudaHtml.Visible = False
@@ -159,20 +159,20 @@ Partial Class frmConfigEmail
         Me.Panel1.BackColor = System.Drawing.Color.FromArgb(CType(CType(219, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(230, Byte), Integer))
         Me.Panel1.Controls.Add(Me.Bandera)
         Me.Panel1.Controls.Add(Me.Label1)
-        Me.Panel1.Location = New System.Drawing.Point(380, 384)
+        Me.Panel1.Location = New System.Drawing.Point(10, 650)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(388, 392)
-        Me.Panel1.TabIndex = 396
+        Me.Panel1.Size = New System.Drawing.Size(380, 78)
+        Me.Panel1.TabIndex = 2
         '
         'Bandera
         '
         Me.Bandera.Image = CType(resources.GetObject("Bandera.Image"), System.Drawing.Image)
         Me.Bandera.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.Bandera.Location = New System.Drawing.Point(404, 408)
+        Me.Bandera.Location = New System.Drawing.Point(10, 10)
         Me.Bandera.Name = "Bandera"
-        Me.Bandera.Size = New System.Drawing.Size(412, 416)
+        Me.Bandera.Size = New System.Drawing.Size(32, 32)
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.Bandera.TabIndex = 424
+        Me.Bandera.TabIndex = 0
         Me.Bandera.TabStop = False
         '
         'Label1
@@ -180,10 +180,10 @@ Partial Class frmConfigEmail
         Me.Label1.AutoSize = True
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(97, Byte), Integer), CType(CType(157, Byte), Integer), CType(CType(189, Byte), Integer))
-        Me.Label1.Location = New System.Drawing.Point(464, 468)
+        Me.Label1.Location = New System.Drawing.Point(10, 48)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(472, 476)
-        Me.Label1.TabIndex = 480
+        Me.Label1.Size = New System.Drawing.Size(360, 20)
+        Me.Label1.TabIndex = 1
         Me.Label1.Text = "Configuración correo"
         '
         'frPedirUsuario
@@ -197,10 +197,10 @@ Partial Class frmConfigEmail
         Me.frPedirUsuario.Controls.Add(Me.Label4)
         Me.frPedirUsuario.Controls.Add(Me.Panel3)
         Me.frPedirUsuario.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.frPedirUsuario.Location = New System.Drawing.Point(512, 516)
+        Me.frPedirUsuario.Location = New System.Drawing.Point(10, 10)
         Me.frPedirUsuario.Name = "frPedirUsuario"
-        Me.frPedirUsuario.Size = New System.Drawing.Size(520, 524)
-        Me.frPedirUsuario.TabIndex = 528
+        Me.frPedirUsuario.Size = New System.Drawing.Size(400, 512)
+        Me.frPedirUsuario.TabIndex = 0
         '
         'frAdvertencias
         '
@@ -214,19 +214,19 @@ Partial Class frmConfigEmail
         Me.frAdvertencias.Controls.Add(Me.Label17)
         Me.frAdvertencias.Controls.Add(Me.Label16)
         Me.frAdvertencias.Controls.Add(Me.Label15)
-        Me.frAdvertencias.Location = New System.Drawing.Point(544, 548)
+        Me.frAdvertencias.Location = New System.Drawing.Point(10, 10)
         Me.frAdvertencias.Name = "frAdvertencias"
-        Me.frAdvertencias.Size = New System.Drawing.Size(552, 556)
-        Me.frAdvertencias.TabIndex = 560
+        Me.frAdvertencias.Size = New System.Drawing.Size(380, 250)
+        Me.frAdvertencias.TabIndex = 0
         Me.frAdvertencias.Visible = False
         '
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(572, 576)
+        Me.Label13.Location = New System.Drawing.Point(10, 10)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(580, 584)
-        Me.Label13.TabIndex = 588
+        Me.Label13.Size = New System.Drawing.Size(360, 20)
+        Me.Label13.TabIndex = 0
         Me.Label13.Text = "Label13"
         Me.Label13.Visible = False
         '
@@ -234,10 +234,10 @@ Partial Class frmConfigEmail
         '
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular)
         Me.Label2.ForeColor = System.Drawing.Color.Black
-        Me.Label2.Location = New System.Drawing.Point(604, 608)
+        Me.Label2.Location = New System.Drawing.Point(10, 36)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(612, 616)
-        Me.Label2.TabIndex = 620
+        Me.Label2.Size = New System.Drawing.Size(360, 20)
+        Me.Label2.TabIndex = 1
         Me.Label2.Text = "L.O.P.D :"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -245,49 +245,49 @@ Partial Class frmConfigEmail
         '
         Me.chkCondiciones.AutoSize = True
         Me.chkCondiciones.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.chkCondiciones.Location = New System.Drawing.Point(648, 652)
+        Me.chkCondiciones.Location = New System.Drawing.Point(10, 62)
         Me.chkCondiciones.Name = "chkCondiciones"
-        Me.chkCondiciones.Size = New System.Drawing.Size(656, 660)
-        Me.chkCondiciones.TabIndex = 664
+        Me.chkCondiciones.Size = New System.Drawing.Size(360, 22)
+        Me.chkCondiciones.TabIndex = 2
         Me.chkCondiciones.Text = "Acepto copiar en el fichero correspondiente los datos aquí proporcionados."
         Me.chkCondiciones.UseVisualStyleBackColor = True
         '
         'Label12
         '
         Me.Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label12.Location = New System.Drawing.Point(688, 692)
+        Me.Label12.Location = New System.Drawing.Point(10, 90)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(696, 700)
-        Me.Label12.TabIndex = 704
+        Me.Label12.Size = New System.Drawing.Size(360, 20)
+        Me.Label12.TabIndex = 3
         Me.Label12.Text = "Grabe correctamente los datos :"
         '
         'lblCorreo
         '
         Me.lblCorreo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblCorreo.Location = New System.Drawing.Point(724, 728)
+        Me.lblCorreo.Location = New System.Drawing.Point(10, 116)
         Me.lblCorreo.Name = "lblCorreo"
-        Me.lblCorreo.Size = New System.Drawing.Size(732, 736)
-        Me.lblCorreo.TabIndex = 740
+        Me.lblCorreo.Size = New System.Drawing.Size(360, 20)
+        Me.lblCorreo.TabIndex = 4
         Me.lblCorreo.Text = "Label9"
         Me.lblCorreo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Label18
         '
         Me.Label18.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label18.Location = New System.Drawing.Point(764, 768)
+        Me.Label18.Location = New System.Drawing.Point(10, 142)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(772, 776)
-        Me.Label18.TabIndex = 780
+        Me.Label18.Size = New System.Drawing.Size(360, 20)
+        Me.Label18.TabIndex = 5
         Me.Label18.Text = "Cerciórese antes de empezar a trabajar con el programa de tener configurado porpi" &
     "amente su cliente de correo."
         '
         'Label17
         '
         Me.Label17.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label17.Location = New System.Drawing.Point(800, 804)
+        Me.Label17.Location = New System.Drawing.Point(10, 168)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(808, 812)
-        Me.Label17.TabIndex = 816
+        Me.Label17.Size = New System.Drawing.Size(360, 20)
+        Me.Label17.TabIndex = 6
         Me.Label17.Text = "Acepto que el presente programa gestione automáticamente y de manera interna y si" &
     "n depender de ninguna configuración externa cuentas de correo electrónico, en ad" &
     "elante cuenta, cliente de correo ó email."
@@ -295,20 +295,20 @@ Partial Class frmConfigEmail
         'Label16
         '
         Me.Label16.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label16.Location = New System.Drawing.Point(836, 840)
+        Me.Label16.Location = New System.Drawing.Point(10, 194)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(844, 848)
-        Me.Label16.TabIndex = 852
+        Me.Label16.Size = New System.Drawing.Size(360, 20)
+        Me.Label16.TabIndex = 7
         Me.Label16.Text = "Las condiciones del presente programa, confirman contra cualquier posible reclama" &
     "ción."
         '
         'Label15
         '
         Me.Label15.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label15.Location = New System.Drawing.Point(872, 876)
+        Me.Label15.Location = New System.Drawing.Point(10, 220)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(880, 884)
-        Me.Label15.TabIndex = 888
+        Me.Label15.Size = New System.Drawing.Size(360, 20)
+        Me.Label15.TabIndex = 8
         Me.Label15.Text = "La presente aplicación gestiona un registro que tiene la posibilidad de almacenar" &
     " una cierta cantidad de información por cada cuenta de email ó cliente de correo" &
     "."
@@ -317,20 +317,20 @@ Partial Class frmConfigEmail
         '
         Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label11.Location = New System.Drawing.Point(912, 916)
+        Me.Label11.Location = New System.Drawing.Point(10, 10)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(920, 924)
-        Me.Label11.TabIndex = 928
+        Me.Label11.Size = New System.Drawing.Size(360, 20)
+        Me.Label11.TabIndex = 1
         Me.Label11.Text = "- Tipos de Clientes:"
         '
         'Panel5
         '
         Me.Panel5.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(227, Byte), Integer), CType(CType(232, Byte), Integer))
         Me.Panel5.Controls.Add(Me.Button2)
-        Me.Panel5.Location = New System.Drawing.Point(944, 948)
+        Me.Panel5.Location = New System.Drawing.Point(10, 36)
         Me.Panel5.Name = "Panel5"
-        Me.Panel5.Size = New System.Drawing.Size(952, 956)
-        Me.Panel5.TabIndex = 960
+        Me.Panel5.Size = New System.Drawing.Size(130, 52)
+        Me.Panel5.TabIndex = 2
         '
         'Button2
         '
@@ -340,10 +340,10 @@ Partial Class frmConfigEmail
         Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button2.Image = CType(resources.GetObject("Button2.Image"), System.Drawing.Image)
         Me.Button2.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.Button2.Location = New System.Drawing.Point(988, 992)
+        Me.Button2.Location = New System.Drawing.Point(10, 10)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(996, 1000)
-        Me.Button2.TabIndex = 1004
+        Me.Button2.Size = New System.Drawing.Size(110, 32)
+        Me.Button2.TabIndex = 0
         Me.Button2.Text = "Aceptar"
         Me.Button2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
         Me.Button2.UseVisualStyleBackColor = False
@@ -352,10 +352,10 @@ Partial Class frmConfigEmail
         '
         Me.Label7.AutoSize = True
         Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label7.Location = New System.Drawing.Point(1036, 1040)
+        Me.Label7.Location = New System.Drawing.Point(10, 94)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(1044, 1048)
-        Me.Label7.TabIndex = 1052
+        Me.Label7.Size = New System.Drawing.Size(360, 20)
+        Me.Label7.TabIndex = 3
         Me.Label7.Text = "Nombre cuenta"
         '
         'Panel4
@@ -364,29 +364,29 @@ Partial Class frmConfigEmail
         Me.Panel4.Controls.Add(Me.optPrivado)
         Me.Panel4.Controls.Add(Me.Label9)
         Me.Panel4.Controls.Add(Me.optPublico)
-        Me.Panel4.Location = New System.Drawing.Point(1068, 1072)
+        Me.Panel4.Location = New System.Drawing.Point(10, 120)
         Me.Panel4.Name = "Panel4"
-        Me.Panel4.Size = New System.Drawing.Size(1076, 1080)
-        Me.Panel4.TabIndex = 1084
+        Me.Panel4.Size = New System.Drawing.Size(380, 96)
+        Me.Panel4.TabIndex = 4
         '
         'optPrivado
         '
         Me.optPrivado.AutoSize = True
         Me.optPrivado.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.optPrivado.Location = New System.Drawing.Point(1108, 1112)
+        Me.optPrivado.Location = New System.Drawing.Point(10, 10)
         Me.optPrivado.Name = "optPrivado"
-        Me.optPrivado.Size = New System.Drawing.Size(1116, 1120)
-        Me.optPrivado.TabIndex = 1124
+        Me.optPrivado.Size = New System.Drawing.Size(180, 22)
+        Me.optPrivado.TabIndex = 0
         Me.optPrivado.Text = "Privado (Personal)"
         Me.optPrivado.UseVisualStyleBackColor = True
         '
         'Label9
         '
         Me.Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label9.Location = New System.Drawing.Point(1148, 1152)
+        Me.Label9.Location = New System.Drawing.Point(10, 38)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(1156, 1160)
-        Me.Label9.TabIndex = 1164
+        Me.Label9.Size = New System.Drawing.Size(360, 20)
+        Me.Label9.TabIndex = 1
         Me.Label9.Text = "Privado, para utilizar en la red del propio cliente."
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -395,10 +395,10 @@ Partial Class frmConfigEmail
         Me.optPublico.AutoSize = True
         Me.optPublico.Checked = True
         Me.optPublico.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.optPublico.Location = New System.Drawing.Point(1196, 1200)
+        Me.optPublico.Location = New System.Drawing.Point(10, 64)
         Me.optPublico.Name = "optPublico"
-        Me.optPublico.Size = New System.Drawing.Size(1204, 1208)
-        Me.optPublico.TabIndex = 1212
+        Me.optPublico.Size = New System.Drawing.Size(180, 22)
+        Me.optPublico.TabIndex = 2
         Me.optPublico.TabStop = True
         Me.optPublico.Text = "Público"
         Me.optPublico.UseVisualStyleBackColor = True
@@ -407,10 +407,10 @@ Partial Class frmConfigEmail
         '
         Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label4.Location = New System.Drawing.Point(1244, 1248)
+        Me.Label4.Location = New System.Drawing.Point(10, 222)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(1252, 1256)
-        Me.Label4.TabIndex = 1260
+        Me.Label4.Size = New System.Drawing.Size(360, 20)
+        Me.Label4.TabIndex = 5
         Me.Label4.Text = "Tipo de cuenta"
         '
         'Panel3
@@ -425,17 +425,17 @@ Partial Class frmConfigEmail
         Me.Panel3.Controls.Add(Me.Label6)
         Me.Panel3.Controls.Add(Me.txtUsuario)
         Me.Panel3.Controls.Add(Me.Label5)
-        Me.Panel3.Location = New System.Drawing.Point(1276, 1280)
+        Me.Panel3.Location = New System.Drawing.Point(10, 248)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(1284, 1288)
-        Me.Panel3.TabIndex = 1292
+        Me.Panel3.Size = New System.Drawing.Size(380, 254)
+        Me.Panel3.TabIndex = 6
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(1296, 1300)
+        Me.Label10.Location = New System.Drawing.Point(10, 10)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(1304, 1308)
-        Me.Label10.TabIndex = 1312
+        Me.Label10.Size = New System.Drawing.Size(360, 20)
+        Me.Label10.TabIndex = 0
         Me.Label10.Text = "Se supone que seremos mas seguros si no tenemos activada la opción de grabar ést" &
     "a clave."
         Me.Label10.Visible = False
@@ -444,38 +444,38 @@ Partial Class frmConfigEmail
         '
         Me.txtServidor.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtServidor.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtServidor.Location = New System.Drawing.Point(1340, 1344)
+        Me.txtServidor.Location = New System.Drawing.Point(10, 36)
         Me.txtServidor.Name = "txtServidor"
-        Me.txtServidor.Size = New System.Drawing.Size(1348, 1352)
-        Me.txtServidor.TabIndex = 1356
+        Me.txtServidor.Size = New System.Drawing.Size(360, 22)
+        Me.txtServidor.TabIndex = 1
         Me.txtServidor.Visible = False
         '
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(1368, 1372)
+        Me.Label3.Location = New System.Drawing.Point(10, 64)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(1376, 1380)
-        Me.Label3.TabIndex = 1384
+        Me.Label3.Size = New System.Drawing.Size(360, 20)
+        Me.Label3.TabIndex = 2
         Me.Label3.Text = "Servidor :"
         Me.Label3.Visible = False
         '
         'Label19
         '
         Me.Label19.AutoSize = True
-        Me.Label19.Location = New System.Drawing.Point(1396, 1400)
+        Me.Label19.Location = New System.Drawing.Point(10, 90)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(1404, 1408)
-        Me.Label19.TabIndex = 1412
+        Me.Label19.Size = New System.Drawing.Size(360, 20)
+        Me.Label19.TabIndex = 3
         Me.Label19.Text = "Datos usuario correo:"
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(1420, 1424)
+        Me.Label8.Location = New System.Drawing.Point(10, 116)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(1428, 1432)
-        Me.Label8.TabIndex = 1436
+        Me.Label8.Size = New System.Drawing.Size(360, 20)
+        Me.Label8.TabIndex = 4
         Me.Label8.Text = "Contraseña :"
         Me.Label8.Visible = False
         '
@@ -483,37 +483,37 @@ Partial Class frmConfigEmail
         '
         Me.txtContraseña.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtContraseña.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtContraseña.Location = New System.Drawing.Point(1464, 1468)
+        Me.txtContraseña.Location = New System.Drawing.Point(10, 142)
         Me.txtContraseña.Name = "txtContraseña"
         Me.txtContraseña.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.txtContraseña.Size = New System.Drawing.Size(1476, 1480)
-        Me.txtContraseña.TabIndex = 1484
+        Me.txtContraseña.Size = New System.Drawing.Size(360, 22)
+        Me.txtContraseña.TabIndex = 5
         '
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(1492, 1496)
+        Me.Label6.Location = New System.Drawing.Point(10, 170)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(1500, 1504)
-        Me.Label6.TabIndex = 1508
+        Me.Label6.Size = New System.Drawing.Size(360, 20)
+        Me.Label6.TabIndex = 6
         Me.Label6.Text = "Usuario :"
         '
         'txtUsuario
         '
         Me.txtUsuario.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtUsuario.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtUsuario.Location = New System.Drawing.Point(1532, 1536)
+        Me.txtUsuario.Location = New System.Drawing.Point(10, 196)
         Me.txtUsuario.Name = "txtUsuario"
-        Me.txtUsuario.Size = New System.Drawing.Size(1540, 1544)
-        Me.txtUsuario.TabIndex = 1548
+        Me.txtUsuario.Size = New System.Drawing.Size(360, 22)
+        Me.txtUsuario.TabIndex = 7
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(1556, 1560)
+        Me.Label5.Location = New System.Drawing.Point(10, 224)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(1564, 1568)
-        Me.Label5.TabIndex = 1572
+        Me.Label5.Size = New System.Drawing.Size(360, 20)
+        Me.Label5.TabIndex = 8
         Me.Label5.Text = "Dirección de correo :"
         '
         'tmrInfoGuardado
@@ -522,15 +522,15 @@ Partial Class frmConfigEmail
         '
         'frmConfigEmail
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(1580.0!, 1584.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(1592, 1596)
+        Me.ClientSize = New System.Drawing.Size(420, 738)
         Me.Controls.Add(Me.frPedirUsuario)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.MinimumSize = New System.Drawing.Size(1600, 1604)
+        Me.MinimumSize = New System.Drawing.Size(320, 240)
         Me.Name = "frmConfigEmail"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Configuración Cuentas Email"

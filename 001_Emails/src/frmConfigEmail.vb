@@ -15,6 +15,10 @@ Public Class frmConfigEmail
     Friend _savedPassword As String
     Friend _savedServer As String
 
+    Friend WithEvents txtUsuario As System.Windows.Forms.TextBox
+    Friend WithEvents txtContraseña As System.Windows.Forms.TextBox
+    Friend WithEvents txtServidor As System.Windows.Forms.TextBox
+
     Public Sub New(ByVal conexion As System.Data.OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String _
                    , ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String, Optional ByVal _cuadroDialogo As Boolean = False)
         MyBase.New()
@@ -108,6 +112,22 @@ Public Class frmConfigEmail
 
     Private Sub chkCondiciones_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCondiciones.CheckedChanged
         If chkCondiciones.Checked Then Button1.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows the stored sender account, as frmEnvio.LoadSenderSettings reads it.
+    ''' </summary>
+    Private Sub frmConfigEmail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim BD As System.Data.OleDb.OleDbDataReader = ConexBD.ConsultaBD(sSQL_EmailEnvios)
+        If BD.Read Then
+            txtUsuario.Text = IIf(IsDBNull(BD.Item("usuario")), "", BD.Item("usuario"))
+            txtContraseña.Text = IIf(IsDBNull(BD.Item("password")), "", BD.Item("password"))
+        End If
+        BD.Close()
+    End Sub
+
+    Private Sub txtUsuario_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        lblCorreo.Text = txtUsuario.Text
     End Sub
 
     Private Sub tmrInfoGuardado_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrInfoGuardado.Tick

@@ -23,7 +23,7 @@ Partial Public Class frmEnvio
 #End Region
 
 #Region " Métodos de la clase "
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DatabaseConnection = New Utilidades.ConexionBD(gFullFileNameBD)
         ' When no usable account is stored, the account dialog is shown, and cancelling it closes
         ' this form during load.
@@ -142,7 +142,7 @@ Partial Public Class frmEnvio
         sender.BackColor = ColorPalette.ObtenercolorTextBox
     End Sub
 
-    Private Sub FocusSubject(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FocusSubject(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         txtAsunto.Focus()
     End Sub
 

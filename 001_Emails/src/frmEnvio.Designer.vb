@@ -93,10 +93,10 @@ Partial Class frmEnvio
         Me.fr_cabecera.Controls.Add(Me.Bandera)
         Me.fr_cabecera.Controls.Add(Me.lblTitulo)
         Me.fr_cabecera.Controls.Add(Me._childPanel)
-        Me.fr_cabecera.Location = New System.Drawing.Point(1856, 1860)
+        Me.fr_cabecera.Location = New System.Drawing.Point(10, 10)
         Me.fr_cabecera.Name = "fr_cabecera"
-        Me.fr_cabecera.Size = New System.Drawing.Size(1864, 1868)
-        Me.fr_cabecera.TabIndex = 1872
+        Me.fr_cabecera.Size = New System.Drawing.Size(498, 886)
+        Me.fr_cabecera.TabIndex = 0
         '
         'frConfirmacionEnvio
         '
@@ -112,10 +112,10 @@ Partial Class frmEnvio
         Me.frConfirmacionEnvio.Controls.Add(Me.Label14)
         Me.frConfirmacionEnvio.Controls.Add(Me.fr_SeparacionH12)
         Me.frConfirmacionEnvio.Controls.Add(Me.frEspera)
-        Me.frConfirmacionEnvio.Location = New System.Drawing.Point(1888, 1892)
+        Me.frConfirmacionEnvio.Location = New System.Drawing.Point(10, 10)
         Me.frConfirmacionEnvio.Name = "frConfirmacionEnvio"
-        Me.frConfirmacionEnvio.Size = New System.Drawing.Size(1896, 1900)
-        Me.frConfirmacionEnvio.TabIndex = 1904
+        Me.frConfirmacionEnvio.Size = New System.Drawing.Size(400, 458)
+        Me.frConfirmacionEnvio.TabIndex = 0
         Me.frConfirmacionEnvio.Visible = False
         '
         'lblFin
@@ -123,10 +123,10 @@ Partial Class frmEnvio
         Me.lblFin.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.lblFin.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblFin.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblFin.Location = New System.Drawing.Point(1932, 1936)
+        Me.lblFin.Location = New System.Drawing.Point(10, 10)
         Me.lblFin.Name = "lblFin"
-        Me.lblFin.Size = New System.Drawing.Size(1940, 1944)
-        Me.lblFin.TabIndex = 1948
+        Me.lblFin.Size = New System.Drawing.Size(360, 20)
+        Me.lblFin.TabIndex = 0
         Me.lblFin.Text = "¡Entrega finalizada con exitos!"
         Me.lblFin.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.lblFin.Visible = False
@@ -138,10 +138,10 @@ Partial Class frmEnvio
         Me.cmdConfirmar.Image = CType(resources.GetObject("cmdConfirmar.Image"), System.Drawing.Image)
         Me.cmdConfirmar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdConfirmar.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdConfirmar.Location = New System.Drawing.Point(1972, 1976)
+        Me.cmdConfirmar.Location = New System.Drawing.Point(10, 36)
         Me.cmdConfirmar.Name = "cmdConfirmar"
-        Me.cmdConfirmar.Size = New System.Drawing.Size(1980, 1984)
-        Me.cmdConfirmar.TabIndex = 1988
+        Me.cmdConfirmar.Size = New System.Drawing.Size(110, 32)
+        Me.cmdConfirmar.TabIndex = 1
         Me.cmdConfirmar.Text = "CONFIRMAR Y ENVIAR"
         Me.cmdConfirmar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdConfirmar.UseVisualStyleBackColor = False
@@ -153,10 +153,10 @@ Partial Class frmEnvio
         Me.Button3.Image = CType(resources.GetObject("Button3.Image"), System.Drawing.Image)
         Me.Button3.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button3.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Button3.Location = New System.Drawing.Point(2024, 2028)
+        Me.Button3.Location = New System.Drawing.Point(126, 36)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(2032, 2036)
-        Me.Button3.TabIndex = 2040
+        Me.Button3.Size = New System.Drawing.Size(110, 32)
+        Me.Button3.TabIndex = 2
         Me.Button3.Text = "Regresar"
         Me.Button3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.Button3.UseVisualStyleBackColor = False
@@ -171,76 +171,76 @@ Partial Class frmEnvio
         Me.frAdvertencias.Controls.Add(Me.Label17)
         Me.frAdvertencias.Controls.Add(Me.Label16)
         Me.frAdvertencias.Controls.Add(Me.Label15)
-        Me.frAdvertencias.Location = New System.Drawing.Point(2064, 2068)
+        Me.frAdvertencias.Location = New System.Drawing.Point(10, 74)
         Me.frAdvertencias.Name = "frAdvertencias"
-        Me.frAdvertencias.Size = New System.Drawing.Size(2072, 2076)
-        Me.frAdvertencias.TabIndex = 2080
+        Me.frAdvertencias.Size = New System.Drawing.Size(380, 198)
+        Me.frAdvertencias.TabIndex = 3
         '
         'chkCondiciones
         '
         Me.chkCondiciones.AutoSize = True
         Me.chkCondiciones.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.chkCondiciones.Location = New System.Drawing.Point(2104, 2108)
+        Me.chkCondiciones.Location = New System.Drawing.Point(10, 10)
         Me.chkCondiciones.Name = "chkCondiciones"
-        Me.chkCondiciones.Size = New System.Drawing.Size(2112, 2116)
-        Me.chkCondiciones.TabIndex = 2120
+        Me.chkCondiciones.Size = New System.Drawing.Size(360, 22)
+        Me.chkCondiciones.TabIndex = 0
         Me.chkCondiciones.Text = "Acepto y confirmo estar de acuerdo con lo especificado."
         Me.chkCondiciones.UseVisualStyleBackColor = True
         '
         'Label12
         '
         Me.Label12.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label12.Location = New System.Drawing.Point(2144, 2148)
+        Me.Label12.Location = New System.Drawing.Point(10, 38)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(2152, 2156)
-        Me.Label12.TabIndex = 2160
+        Me.Label12.Size = New System.Drawing.Size(360, 20)
+        Me.Label12.TabIndex = 1
         Me.Label12.Text = "Una vez enviados los correos, estos serán marcados como ENVIADOS en el Sistema de" & _
     " Envíos, por lo que no serán internados nuevamente, TAMPOCO reversible."
         '
         'lblCorreo
         '
         Me.lblCorreo.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.lblCorreo.Location = New System.Drawing.Point(2180, 2184)
+        Me.lblCorreo.Location = New System.Drawing.Point(10, 64)
         Me.lblCorreo.Name = "lblCorreo"
-        Me.lblCorreo.Size = New System.Drawing.Size(2188, 2192)
-        Me.lblCorreo.TabIndex = 2196
+        Me.lblCorreo.Size = New System.Drawing.Size(360, 20)
+        Me.lblCorreo.TabIndex = 2
         Me.lblCorreo.Text = "19mil200 correos"
         Me.lblCorreo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label18
         '
         Me.Label18.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label18.Location = New System.Drawing.Point(2220, 2224)
+        Me.Label18.Location = New System.Drawing.Point(10, 90)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(2228, 2232)
-        Me.Label18.TabIndex = 2236
+        Me.Label18.Size = New System.Drawing.Size(360, 20)
+        Me.Label18.TabIndex = 3
         Me.Label18.Text = "Tipo envío:"
         '
         'Label17
         '
         Me.Label17.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label17.Location = New System.Drawing.Point(2256, 2260)
+        Me.Label17.Location = New System.Drawing.Point(10, 116)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(2264, 2268)
-        Me.Label17.TabIndex = 2272
+        Me.Label17.Size = New System.Drawing.Size(360, 20)
+        Me.Label17.TabIndex = 4
         Me.Label17.Text = "Enviar hoy"
         '
         'Label16
         '
         Me.Label16.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label16.Location = New System.Drawing.Point(2292, 2296)
+        Me.Label16.Location = New System.Drawing.Point(10, 142)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(2300, 2304)
-        Me.Label16.TabIndex = 2308
+        Me.Label16.Size = New System.Drawing.Size(360, 20)
+        Me.Label16.TabIndex = 5
         Me.Label16.Text = "Sin enviar"
         '
         'Label15
         '
         Me.Label15.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label15.Location = New System.Drawing.Point(2328, 2332)
+        Me.Label15.Location = New System.Drawing.Point(10, 168)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(2336, 2340)
-        Me.Label15.TabIndex = 2344
+        Me.Label15.Size = New System.Drawing.Size(360, 20)
+        Me.Label15.TabIndex = 6
         Me.Label15.Text = "Imprimir"
         '
         'lblTiempoEspera
@@ -248,10 +248,10 @@ Partial Class frmEnvio
         Me.lblTiempoEspera.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.lblTiempoEspera.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblTiempoEspera.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblTiempoEspera.Location = New System.Drawing.Point(2368, 2372)
+        Me.lblTiempoEspera.Location = New System.Drawing.Point(10, 278)
         Me.lblTiempoEspera.Name = "lblTiempoEspera"
-        Me.lblTiempoEspera.Size = New System.Drawing.Size(2376, 2380)
-        Me.lblTiempoEspera.TabIndex = 2384
+        Me.lblTiempoEspera.Size = New System.Drawing.Size(360, 20)
+        Me.lblTiempoEspera.TabIndex = 4
         Me.lblTiempoEspera.Text = "00:00:00"
         Me.lblTiempoEspera.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -260,10 +260,10 @@ Partial Class frmEnvio
         Me.Label13.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.Label13.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label13.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Label13.Location = New System.Drawing.Point(2404, 2408)
+        Me.Label13.Location = New System.Drawing.Point(10, 304)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(2412, 2416)
-        Me.Label13.TabIndex = 2420
+        Me.Label13.Size = New System.Drawing.Size(360, 20)
+        Me.Label13.TabIndex = 5
         Me.Label13.Text = "Tiempo restante:"
         Me.Label13.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -272,10 +272,10 @@ Partial Class frmEnvio
         Me.lblNumEnvios.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.lblNumEnvios.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblNumEnvios.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblNumEnvios.Location = New System.Drawing.Point(2448, 2452)
+        Me.lblNumEnvios.Location = New System.Drawing.Point(10, 330)
         Me.lblNumEnvios.Name = "lblNumEnvios"
-        Me.lblNumEnvios.Size = New System.Drawing.Size(2456, 2460)
-        Me.lblNumEnvios.TabIndex = 2464
+        Me.lblNumEnvios.Size = New System.Drawing.Size(360, 20)
+        Me.lblNumEnvios.TabIndex = 6
         Me.lblNumEnvios.Text = "De 100 enviados."
         Me.lblNumEnvios.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -284,10 +284,10 @@ Partial Class frmEnvio
         Me.Label10.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.Label10.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label10.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Label10.Location = New System.Drawing.Point(2484, 2488)
+        Me.Label10.Location = New System.Drawing.Point(10, 356)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(2492, 2496)
-        Me.Label10.TabIndex = 2500
+        Me.Label10.Size = New System.Drawing.Size(360, 20)
+        Me.Label10.TabIndex = 7
         Me.Label10.Text = "Enviando..."
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -296,20 +296,20 @@ Partial Class frmEnvio
         Me.Label14.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.Label14.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label14.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Label14.Location = New System.Drawing.Point(2520, 2524)
+        Me.Label14.Location = New System.Drawing.Point(10, 382)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(2528, 2532)
-        Me.Label14.TabIndex = 2536
+        Me.Label14.Size = New System.Drawing.Size(360, 20)
+        Me.Label14.TabIndex = 8
         Me.Label14.Text = "Bienvenido"
         Me.Label14.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'fr_SeparacionH12
         '
         Me.fr_SeparacionH12.BackColor = System.Drawing.Color.WhiteSmoke
-        Me.fr_SeparacionH12.Location = New System.Drawing.Point(2544, 2548)
+        Me.fr_SeparacionH12.Location = New System.Drawing.Point(10, 408)
         Me.fr_SeparacionH12.Name = "fr_SeparacionH12"
-        Me.fr_SeparacionH12.Size = New System.Drawing.Size(2552, 2556)
-        Me.fr_SeparacionH12.TabIndex = 2560
+        Me.fr_SeparacionH12.Size = New System.Drawing.Size(120, 40)
+        Me.fr_SeparacionH12.TabIndex = 9
         '
         'frEspera
         '
@@ -317,10 +317,10 @@ Partial Class frmEnvio
         Me.frEspera.Controls.Add(Me.lblCuentaEnvios)
         Me.frEspera.Controls.Add(Me.Label9)
         Me.frEspera.Controls.Add(Me.progreso)
-        Me.frEspera.Location = New System.Drawing.Point(2576, 2580)
+        Me.frEspera.Location = New System.Drawing.Point(10, 10)
         Me.frEspera.Name = "frEspera"
-        Me.frEspera.Size = New System.Drawing.Size(2584, 2588)
-        Me.frEspera.TabIndex = 2592
+        Me.frEspera.Size = New System.Drawing.Size(380, 92)
+        Me.frEspera.TabIndex = 10
         Me.frEspera.Visible = False
         '
         'lblCuentaEnvios
@@ -329,10 +329,10 @@ Partial Class frmEnvio
         Me.lblCuentaEnvios.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.lblCuentaEnvios.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblCuentaEnvios.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblCuentaEnvios.Location = New System.Drawing.Point(2616, 2620)
+        Me.lblCuentaEnvios.Location = New System.Drawing.Point(10, 10)
         Me.lblCuentaEnvios.Name = "lblCuentaEnvios"
-        Me.lblCuentaEnvios.Size = New System.Drawing.Size(2624, 2628)
-        Me.lblCuentaEnvios.TabIndex = 2632
+        Me.lblCuentaEnvios.Size = New System.Drawing.Size(360, 20)
+        Me.lblCuentaEnvios.TabIndex = 0
         Me.lblCuentaEnvios.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label9
@@ -340,19 +340,19 @@ Partial Class frmEnvio
         Me.Label9.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.Label9.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label9.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Label9.Location = New System.Drawing.Point(2652, 2656)
+        Me.Label9.Location = New System.Drawing.Point(10, 36)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(2660, 2664)
-        Me.Label9.TabIndex = 2668
+        Me.Label9.Size = New System.Drawing.Size(360, 20)
+        Me.Label9.TabIndex = 1
         Me.Label9.Text = "Enviando:"
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'progreso
         '
-        Me.progreso.Location = New System.Drawing.Point(2676, 2680)
+        Me.progreso.Location = New System.Drawing.Point(10, 62)
         Me.progreso.Name = "progreso"
-        Me.progreso.Size = New System.Drawing.Size(2684, 2688)
-        Me.progreso.TabIndex = 2692
+        Me.progreso.Size = New System.Drawing.Size(360, 20)
+        Me.progreso.TabIndex = 2
         '
         'ImagenTitulo
         '
@@ -360,10 +360,10 @@ Partial Class frmEnvio
         Me.ImagenTitulo.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ImagenTitulo.Image = CType(resources.GetObject("ImagenTitulo.Image"), System.Drawing.Image)
         Me.ImagenTitulo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.ImagenTitulo.Location = New System.Drawing.Point(2704, 2708)
+        Me.ImagenTitulo.Location = New System.Drawing.Point(10, 10)
         Me.ImagenTitulo.Name = "ImagenTitulo"
-        Me.ImagenTitulo.Size = New System.Drawing.Size(2712, 2716)
-        Me.ImagenTitulo.TabIndex = 2720
+        Me.ImagenTitulo.Size = New System.Drawing.Size(110, 32)
+        Me.ImagenTitulo.TabIndex = 1
         Me.ImagenTitulo.UseVisualStyleBackColor = False
         '
         'fr_botones
@@ -373,10 +373,10 @@ Partial Class frmEnvio
         Me.fr_botones.Controls.Add(Me.cmd_Ayuda)
         Me.fr_botones.Controls.Add(Me.cmd_Salir)
         Me.fr_botones.Controls.Add(Me.cmdAyudaHtml)
-        Me.fr_botones.Location = New System.Drawing.Point(2740, 2744)
+        Me.fr_botones.Location = New System.Drawing.Point(10, 48)
         Me.fr_botones.Name = "fr_botones"
-        Me.fr_botones.Size = New System.Drawing.Size(2748, 2752)
-        Me.fr_botones.TabIndex = 2756
+        Me.fr_botones.Size = New System.Drawing.Size(478, 52)
+        Me.fr_botones.TabIndex = 2
         '
         'cmdEnviar
         '
@@ -386,10 +386,10 @@ Partial Class frmEnvio
         Me.cmdEnviar.Image = CType(resources.GetObject("cmdEnviar.Image"), System.Drawing.Image)
         Me.cmdEnviar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdEnviar.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdEnviar.Location = New System.Drawing.Point(2788, 2792)
+        Me.cmdEnviar.Location = New System.Drawing.Point(10, 10)
         Me.cmdEnviar.Name = "cmdEnviar"
-        Me.cmdEnviar.Size = New System.Drawing.Size(2796, 2800)
-        Me.cmdEnviar.TabIndex = 2804
+        Me.cmdEnviar.Size = New System.Drawing.Size(110, 32)
+        Me.cmdEnviar.TabIndex = 0
         Me.cmdEnviar.Text = "CONFIRMAR Y ENVIAR"
         Me.cmdEnviar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdEnviar.UseVisualStyleBackColor = False
@@ -401,10 +401,10 @@ Partial Class frmEnvio
         Me.cmd_Ayuda.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cmd_Ayuda.Image = CType(resources.GetObject("cmd_Ayuda.Image"), System.Drawing.Image)
         Me.cmd_Ayuda.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmd_Ayuda.Location = New System.Drawing.Point(2840, 2844)
+        Me.cmd_Ayuda.Location = New System.Drawing.Point(126, 10)
         Me.cmd_Ayuda.Name = "cmd_Ayuda"
-        Me.cmd_Ayuda.Size = New System.Drawing.Size(2848, 2852)
-        Me.cmd_Ayuda.TabIndex = 2856
+        Me.cmd_Ayuda.Size = New System.Drawing.Size(110, 32)
+        Me.cmd_Ayuda.TabIndex = 1
         Me.cmd_Ayuda.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmd_Ayuda.UseVisualStyleBackColor = False
         Me.cmd_Ayuda.Visible = False
@@ -417,10 +417,10 @@ Partial Class frmEnvio
         Me.cmd_Salir.Image = CType(resources.GetObject("cmd_Salir.Image"), System.Drawing.Image)
         Me.cmd_Salir.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmd_Salir.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmd_Salir.Location = New System.Drawing.Point(2912, 2916)
+        Me.cmd_Salir.Location = New System.Drawing.Point(242, 10)
         Me.cmd_Salir.Name = "cmd_Salir"
-        Me.cmd_Salir.Size = New System.Drawing.Size(2920, 2924)
-        Me.cmd_Salir.TabIndex = 2928
+        Me.cmd_Salir.Size = New System.Drawing.Size(110, 32)
+        Me.cmd_Salir.TabIndex = 2
         Me.cmd_Salir.Text = "Regresar"
         Me.cmd_Salir.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmd_Salir.UseVisualStyleBackColor = False
@@ -431,10 +431,10 @@ Partial Class frmEnvio
         Me.cmdAyudaHtml.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cmdAyudaHtml.Image = CType(resources.GetObject("cmdAyudaHtml.Image"), System.Drawing.Image)
         Me.cmdAyudaHtml.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdAyudaHtml.Location = New System.Drawing.Point(2960, 2964)
+        Me.cmdAyudaHtml.Location = New System.Drawing.Point(358, 10)
         Me.cmdAyudaHtml.Name = "cmdAyudaHtml"
-        Me.cmdAyudaHtml.Size = New System.Drawing.Size(2968, 2972)
-        Me.cmdAyudaHtml.TabIndex = 2976
+        Me.cmdAyudaHtml.Size = New System.Drawing.Size(110, 32)
+        Me.cmdAyudaHtml.TabIndex = 3
         Me.cmdAyudaHtml.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdAyudaHtml.UseVisualStyleBackColor = False
         Me.cmdAyudaHtml.Visible = False
@@ -443,11 +443,11 @@ Partial Class frmEnvio
         '
         Me.Bandera.Image = CType(resources.GetObject("Bandera.Image"), System.Drawing.Image)
         Me.Bandera.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Bandera.Location = New System.Drawing.Point(2996, 3000)
+        Me.Bandera.Location = New System.Drawing.Point(10, 106)
         Me.Bandera.Name = "Bandera"
-        Me.Bandera.Size = New System.Drawing.Size(3004, 3008)
+        Me.Bandera.Size = New System.Drawing.Size(32, 32)
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
-        Me.Bandera.TabIndex = 3016
+        Me.Bandera.TabIndex = 3
         Me.Bandera.TabStop = False
         '
         'lblTitulo
@@ -456,10 +456,10 @@ Partial Class frmEnvio
         Me.lblTitulo.Font = New System.Drawing.Font("Calibri", 24.0!, System.Drawing.FontStyle.Bold)
         Me.lblTitulo.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblTitulo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblTitulo.Location = New System.Drawing.Point(3040, 3044)
+        Me.lblTitulo.Location = New System.Drawing.Point(10, 144)
         Me.lblTitulo.Name = "lblTitulo"
-        Me.lblTitulo.Size = New System.Drawing.Size(3048, 3052)
-        Me.lblTitulo.TabIndex = 3056
+        Me.lblTitulo.Size = New System.Drawing.Size(360, 20)
+        Me.lblTitulo.TabIndex = 4
         Me.lblTitulo.Text = "ENVÍO DE EMAILS"
         '
         '_childPanel
@@ -469,10 +469,10 @@ Partial Class frmEnvio
         Me._childPanel.Controls.Add(Me.Panel2)
         Me._childPanel.Controls.Add(Me.Panel1)
         Me._childPanel.Controls.Add(Me.fr_SeparacionH1)
-        Me._childPanel.Location = New System.Drawing.Point(3072, 3076)
+        Me._childPanel.Location = New System.Drawing.Point(10, 170)
         Me._childPanel.Name = "frHijo"
-        Me._childPanel.Size = New System.Drawing.Size(3080, 3084)
-        Me._childPanel.TabIndex = 3088
+        Me._childPanel.Size = New System.Drawing.Size(420, 706)
+        Me._childPanel.TabIndex = 5
         '
         'frPedirUsuario
         '
@@ -486,28 +486,28 @@ Partial Class frmEnvio
         Me.frPedirUsuario.Controls.Add(Me.txtUsuario)
         Me.frPedirUsuario.Controls.Add(Me.Label5)
         Me.frPedirUsuario.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.frPedirUsuario.Location = New System.Drawing.Point(3120, 3124)
+        Me.frPedirUsuario.Location = New System.Drawing.Point(10, 10)
         Me.frPedirUsuario.Name = "frPedirUsuario"
-        Me.frPedirUsuario.Size = New System.Drawing.Size(3128, 3132)
-        Me.frPedirUsuario.TabIndex = 3136
+        Me.frPedirUsuario.Size = New System.Drawing.Size(380, 238)
+        Me.frPedirUsuario.TabIndex = 0
         Me.frPedirUsuario.Visible = False
         '
         'Label19
         '
         Me.Label19.AutoSize = True
-        Me.Label19.Location = New System.Drawing.Point(3148, 3152)
+        Me.Label19.Location = New System.Drawing.Point(10, 10)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(3156, 3160)
-        Me.Label19.TabIndex = 3164
+        Me.Label19.Size = New System.Drawing.Size(360, 20)
+        Me.Label19.TabIndex = 0
         Me.Label19.Text = "@empresa.example"
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(3172, 3176)
+        Me.Label8.Location = New System.Drawing.Point(10, 36)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(3180, 3184)
-        Me.Label8.TabIndex = 3188
+        Me.Label8.Size = New System.Drawing.Size(360, 20)
+        Me.Label8.TabIndex = 1
         Me.Label8.Text = "Su contraseña será guardada de forma encriptada en nuestro sistema y solo el serv" & _
     "idor podrá acceder a ella."
         '
@@ -518,10 +518,10 @@ Partial Class frmEnvio
         Me.cmdGuardar.Image = CType(resources.GetObject("cmdGuardar.Image"), System.Drawing.Image)
         Me.cmdGuardar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdGuardar.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdGuardar.Location = New System.Drawing.Point(3204, 3208)
+        Me.cmdGuardar.Location = New System.Drawing.Point(10, 62)
         Me.cmdGuardar.Name = "cmdGuardar"
-        Me.cmdGuardar.Size = New System.Drawing.Size(3212, 3216)
-        Me.cmdGuardar.TabIndex = 3220
+        Me.cmdGuardar.Size = New System.Drawing.Size(110, 32)
+        Me.cmdGuardar.TabIndex = 2
         Me.cmdGuardar.Text = "Guardar datos "
         Me.cmdGuardar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdGuardar.UseVisualStyleBackColor = False
@@ -529,10 +529,10 @@ Partial Class frmEnvio
         'Label7
         '
         Me.Label7.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label7.Location = New System.Drawing.Point(3248, 3252)
+        Me.Label7.Location = New System.Drawing.Point(10, 100)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(3256, 3260)
-        Me.Label7.TabIndex = 3264
+        Me.Label7.Size = New System.Drawing.Size(360, 20)
+        Me.Label7.TabIndex = 3
         Me.Label7.Text = "Contraseña correo"
         Me.Label7.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -540,37 +540,37 @@ Partial Class frmEnvio
         '
         Me.txtContraseña.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtContraseña.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtContraseña.Location = New System.Drawing.Point(3292, 3296)
+        Me.txtContraseña.Location = New System.Drawing.Point(10, 126)
         Me.txtContraseña.Name = "txtContraseña"
         Me.txtContraseña.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.txtContraseña.Size = New System.Drawing.Size(3304, 3308)
-        Me.txtContraseña.TabIndex = 3312
+        Me.txtContraseña.Size = New System.Drawing.Size(360, 22)
+        Me.txtContraseña.TabIndex = 4
         '
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(3320, 3324)
+        Me.Label6.Location = New System.Drawing.Point(10, 154)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(3328, 3332)
-        Me.Label6.TabIndex = 3336
+        Me.Label6.Size = New System.Drawing.Size(360, 20)
+        Me.Label6.TabIndex = 5
         Me.Label6.Text = "Correo electronico"
         '
         'txtUsuario
         '
         Me.txtUsuario.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtUsuario.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtUsuario.Location = New System.Drawing.Point(3360, 3364)
+        Me.txtUsuario.Location = New System.Drawing.Point(10, 180)
         Me.txtUsuario.Name = "txtUsuario"
-        Me.txtUsuario.Size = New System.Drawing.Size(3368, 3372)
-        Me.txtUsuario.TabIndex = 3376
+        Me.txtUsuario.Size = New System.Drawing.Size(360, 22)
+        Me.txtUsuario.TabIndex = 6
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(3384, 3388)
+        Me.Label5.Location = New System.Drawing.Point(10, 208)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(3392, 3396)
-        Me.Label5.TabIndex = 3400
+        Me.Label5.Size = New System.Drawing.Size(360, 20)
+        Me.Label5.TabIndex = 7
         Me.Label5.Text = "Usuario clave "
         '
         'Panel2
@@ -580,10 +580,10 @@ Partial Class frmEnvio
         Me.Panel2.Controls.Add(Me.Label3)
         Me.Panel2.Controls.Add(Me.txtAsunto)
         Me.Panel2.Controls.Add(Me.Label4)
-        Me.Panel2.Location = New System.Drawing.Point(3416, 3420)
+        Me.Panel2.Location = New System.Drawing.Point(10, 10)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(3424, 3428)
-        Me.Panel2.TabIndex = 3432
+        Me.Panel2.Size = New System.Drawing.Size(400, 332)
+        Me.Panel2.TabIndex = 1
         '
         'Panel3
         '
@@ -591,10 +591,10 @@ Partial Class frmEnvio
         Me.Panel3.Controls.Add(Me.txtMensaje)
         Me.Panel3.Controls.Add(Me.lblNomAdjuntos)
         Me.Panel3.Controls.Add(Me.cmdAdjuntarArchivo)
-        Me.Panel3.Location = New System.Drawing.Point(3436, 3440)
+        Me.Panel3.Location = New System.Drawing.Point(10, 10)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(3444, 3448)
-        Me.Panel3.TabIndex = 3452
+        Me.Panel3.Size = New System.Drawing.Size(380, 232)
+        Me.Panel3.TabIndex = 0
         '
         'cmdBorrarArchivo
         '
@@ -603,10 +603,10 @@ Partial Class frmEnvio
         Me.cmdBorrarArchivo.Image = CType(resources.GetObject("cmdBorrarArchivo.Image"), System.Drawing.Image)
         Me.cmdBorrarArchivo.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdBorrarArchivo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdBorrarArchivo.Location = New System.Drawing.Point(3468, 3472)
+        Me.cmdBorrarArchivo.Location = New System.Drawing.Point(10, 10)
         Me.cmdBorrarArchivo.Name = "cmdBorrarArchivo"
-        Me.cmdBorrarArchivo.Size = New System.Drawing.Size(3476, 3480)
-        Me.cmdBorrarArchivo.TabIndex = 3484
+        Me.cmdBorrarArchivo.Size = New System.Drawing.Size(110, 32)
+        Me.cmdBorrarArchivo.TabIndex = 0
         Me.cmdBorrarArchivo.Text = "Limpiar"
         Me.cmdBorrarArchivo.UseVisualStyleBackColor = False
         Me.cmdBorrarArchivo.Visible = False
@@ -614,19 +614,19 @@ Partial Class frmEnvio
         'txtMensaje
         '
         Me.txtMensaje.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.txtMensaje.Location = New System.Drawing.Point(3500, 3504)
+        Me.txtMensaje.Location = New System.Drawing.Point(10, 48)
         Me.txtMensaje.Multiline = True
         Me.txtMensaje.Name = "txtMensaje"
-        Me.txtMensaje.Size = New System.Drawing.Size(3512, 3516)
-        Me.txtMensaje.TabIndex = 3520
+        Me.txtMensaje.Size = New System.Drawing.Size(360, 110)
+        Me.txtMensaje.TabIndex = 1
         '
         'lblNomAdjuntos
         '
         Me.lblNomAdjuntos.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.lblNomAdjuntos.Location = New System.Drawing.Point(3540, 3544)
+        Me.lblNomAdjuntos.Location = New System.Drawing.Point(10, 164)
         Me.lblNomAdjuntos.Name = "lblNomAdjuntos"
-        Me.lblNomAdjuntos.Size = New System.Drawing.Size(3548, 3552)
-        Me.lblNomAdjuntos.TabIndex = 3556
+        Me.lblNomAdjuntos.Size = New System.Drawing.Size(360, 20)
+        Me.lblNomAdjuntos.TabIndex = 2
         '
         'cmdAdjuntarArchivo
         '
@@ -635,10 +635,10 @@ Partial Class frmEnvio
         Me.cmdAdjuntarArchivo.Image = CType(resources.GetObject("cmdAdjuntarArchivo.Image"), System.Drawing.Image)
         Me.cmdAdjuntarArchivo.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdAdjuntarArchivo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdAdjuntarArchivo.Location = New System.Drawing.Point(3572, 3576)
+        Me.cmdAdjuntarArchivo.Location = New System.Drawing.Point(10, 190)
         Me.cmdAdjuntarArchivo.Name = "cmdAdjuntarArchivo"
-        Me.cmdAdjuntarArchivo.Size = New System.Drawing.Size(3580, 3584)
-        Me.cmdAdjuntarArchivo.TabIndex = 3588
+        Me.cmdAdjuntarArchivo.Size = New System.Drawing.Size(110, 32)
+        Me.cmdAdjuntarArchivo.TabIndex = 3
         Me.cmdAdjuntarArchivo.Text = "Añadir archivo "
         Me.cmdAdjuntarArchivo.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdAdjuntarArchivo.UseVisualStyleBackColor = False
@@ -647,29 +647,29 @@ Partial Class frmEnvio
         '
         Me.Label3.AutoSize = True
         Me.Label3.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label3.Location = New System.Drawing.Point(3620, 3624)
+        Me.Label3.Location = New System.Drawing.Point(10, 248)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(3628, 3632)
-        Me.Label3.TabIndex = 3636
+        Me.Label3.Size = New System.Drawing.Size(360, 20)
+        Me.Label3.TabIndex = 1
         Me.Label3.Text = "Mensaje"
         '
         'txtAsunto
         '
         Me.txtAsunto.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtAsunto.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtAsunto.Location = New System.Drawing.Point(3660, 3664)
+        Me.txtAsunto.Location = New System.Drawing.Point(10, 274)
         Me.txtAsunto.Name = "txtAsunto"
-        Me.txtAsunto.Size = New System.Drawing.Size(3668, 3672)
-        Me.txtAsunto.TabIndex = 3676
+        Me.txtAsunto.Size = New System.Drawing.Size(360, 22)
+        Me.txtAsunto.TabIndex = 2
         '
         'Label4
         '
         Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label4.Location = New System.Drawing.Point(3700, 3704)
+        Me.Label4.Location = New System.Drawing.Point(10, 302)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(3708, 3712)
-        Me.Label4.TabIndex = 3716
+        Me.Label4.Size = New System.Drawing.Size(360, 20)
+        Me.Label4.TabIndex = 3
         Me.Label4.Text = "Asunto "
         '
         'Panel1
@@ -682,49 +682,49 @@ Partial Class frmEnvio
         Me.Panel1.Controls.Add(Me.Button1)
         Me.Panel1.Controls.Add(Me.txtRemitente)
         Me.Panel1.Controls.Add(Me.Label1)
-        Me.Panel1.Location = New System.Drawing.Point(3732, 3736)
+        Me.Panel1.Location = New System.Drawing.Point(10, 348)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(3740, 3744)
-        Me.Panel1.TabIndex = 3748
+        Me.Panel1.Size = New System.Drawing.Size(380, 302)
+        Me.Panel1.TabIndex = 2
         '
         'txtNomRemitente
         '
         Me.txtNomRemitente.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtNomRemitente.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtNomRemitente.Location = New System.Drawing.Point(3772, 3776)
+        Me.txtNomRemitente.Location = New System.Drawing.Point(10, 10)
         Me.txtNomRemitente.Name = "txtNomRemitente"
-        Me.txtNomRemitente.Size = New System.Drawing.Size(3780, 3784)
-        Me.txtNomRemitente.TabIndex = 3788
+        Me.txtNomRemitente.Size = New System.Drawing.Size(360, 22)
+        Me.txtNomRemitente.TabIndex = 0
         '
         'Label11
         '
         Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label11.Location = New System.Drawing.Point(3812, 3816)
+        Me.Label11.Location = New System.Drawing.Point(10, 38)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(3820, 3824)
-        Me.Label11.TabIndex = 3828
+        Me.Label11.Size = New System.Drawing.Size(360, 20)
+        Me.Label11.TabIndex = 1
         Me.Label11.Text = "Nombre Remitente"
         '
         'txtDirecciones
         '
         Me.txtDirecciones.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtDirecciones.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtDirecciones.Location = New System.Drawing.Point(3852, 3856)
+        Me.txtDirecciones.Location = New System.Drawing.Point(10, 64)
         Me.txtDirecciones.Multiline = True
         Me.txtDirecciones.Name = "txtDirecciones"
         Me.txtDirecciones.ReadOnly = True
-        Me.txtDirecciones.Size = New System.Drawing.Size(3868, 3872)
-        Me.txtDirecciones.TabIndex = 3876
+        Me.txtDirecciones.Size = New System.Drawing.Size(360, 110)
+        Me.txtDirecciones.TabIndex = 2
         '
         'Label2
         '
         Me.Label2.AutoSize = True
         Me.Label2.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(3900, 3904)
+        Me.Label2.Location = New System.Drawing.Point(10, 180)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(3908, 3912)
-        Me.Label2.TabIndex = 3916
+        Me.Label2.Size = New System.Drawing.Size(360, 20)
+        Me.Label2.TabIndex = 3
         Me.Label2.Text = "Direcciones "
         '
         'Button1
@@ -734,10 +734,10 @@ Partial Class frmEnvio
         Me.Button1.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button1.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Button1.Location = New System.Drawing.Point(3932, 3936)
+        Me.Button1.Location = New System.Drawing.Point(10, 206)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(3940, 3944)
-        Me.Button1.TabIndex = 3948
+        Me.Button1.Size = New System.Drawing.Size(110, 32)
+        Me.Button1.TabIndex = 4
         Me.Button1.Text = "Detener"
         Me.Button1.UseVisualStyleBackColor = False
         '
@@ -745,29 +745,29 @@ Partial Class frmEnvio
         '
         Me.txtRemitente.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtRemitente.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtRemitente.Location = New System.Drawing.Point(3976, 3980)
+        Me.txtRemitente.Location = New System.Drawing.Point(10, 244)
         Me.txtRemitente.Name = "txtRemitente"
         Me.txtRemitente.ReadOnly = True
-        Me.txtRemitente.Size = New System.Drawing.Size(3988, 3992)
-        Me.txtRemitente.TabIndex = 3996
+        Me.txtRemitente.Size = New System.Drawing.Size(360, 22)
+        Me.txtRemitente.TabIndex = 5
         '
         'Label1
         '
         Me.Label1.AutoSize = True
         Me.Label1.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(4020, 4024)
+        Me.Label1.Location = New System.Drawing.Point(10, 272)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(4028, 4032)
-        Me.Label1.TabIndex = 4036
+        Me.Label1.Size = New System.Drawing.Size(360, 20)
+        Me.Label1.TabIndex = 6
         Me.Label1.Text = "Remitente "
         '
         'fr_SeparacionH1
         '
         Me.fr_SeparacionH1.BackColor = System.Drawing.Color.WhiteSmoke
-        Me.fr_SeparacionH1.Location = New System.Drawing.Point(4040, 4044)
+        Me.fr_SeparacionH1.Location = New System.Drawing.Point(10, 656)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
-        Me.fr_SeparacionH1.Size = New System.Drawing.Size(4048, 4052)
-        Me.fr_SeparacionH1.TabIndex = 4056
+        Me.fr_SeparacionH1.Size = New System.Drawing.Size(120, 40)
+        Me.fr_SeparacionH1.TabIndex = 3
         '
         'OpenFileDialog1
         '
@@ -788,12 +788,12 @@ Partial Class frmEnvio
         '
         'frmEnvio
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(4076.0!, 4080.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(4088, 4092)
+        Me.ClientSize = New System.Drawing.Size(518, 906)
         Me.Controls.Add(Me.fr_cabecera)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.MinimumSize = New System.Drawing.Size(4096, 4100)
+        Me.MinimumSize = New System.Drawing.Size(320, 240)
         Me.Name = "frmEnvio"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Envio Emails"

@@ -72,7 +72,7 @@ Partial Public Class frmEnvio
         ' These shared values are overwritten every time this form is constructed. They are read
         ' after colouring and translation have been applied.
         Theme.gColorLetrasBotones = Theme.ColorPalette.Obtenercolorletra
-        Theme.gColorBorde = ExitButton.FlatAppearance.BorderColor
+        Theme.gColorBorde = cmd_Salir.FlatAppearance.BorderColor
 
         ' Keeps the caller's list itself, not a copy, so later changes by the caller are seen by
         ' this form.
@@ -82,7 +82,7 @@ Partial Public Class frmEnvio
             ' Builds "a@x;b@y" from {"a@x", "b@y"}, with no leading separator. If the box already
             ' holds text, the first address is joined to it with ";". An empty list leaves the box
             ' as it is. A null list throws here.
-            AddressesTextBox.Text = IIf(AddressesTextBox.Text.Length > 0, AddressesTextBox.Text & ";", "") & email
+            txtDirecciones.Text = IIf(txtDirecciones.Text.Length > 0, txtDirecciones.Text & ";", "") & email
         Next
 
 
@@ -105,69 +105,6 @@ Partial Public Class frmEnvio
     'Requerido por el Diseñador de Windows Forms
     Private _components As System.ComponentModel.IContainer
 
-    Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
-    Friend WithEvents TitleImageButton As System.Windows.Forms.Button
-    Friend WithEvents ButtonsPanel As System.Windows.Forms.Panel
-    Friend WithEvents SendButton As System.Windows.Forms.Button
-    Friend WithEvents HelpButton As System.Windows.Forms.Button
-    Friend WithEvents ExitButton As System.Windows.Forms.Button
-    Friend WithEvents FlagPictureBox As System.Windows.Forms.PictureBox
-    Friend WithEvents TitleLabel As System.Windows.Forms.Label
-    Friend WithEvents ChildPanel As System.Windows.Forms.Panel
-    Friend WithEvents SecondPanel As System.Windows.Forms.Panel
-    Friend WithEvents AttachFileButton As System.Windows.Forms.Button
-    Friend WithEvents ThirdLabel As System.Windows.Forms.Label
-    Friend WithEvents SubjectTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents FourthLabel As System.Windows.Forms.Label
-    Friend WithEvents FirstPanel As System.Windows.Forms.Panel
-    Friend WithEvents AddressesTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents SecondLabel As System.Windows.Forms.Label
-    Friend WithEvents FirstButton As System.Windows.Forms.Button
-    Friend WithEvents SenderTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents FirstLabel As System.Windows.Forms.Label
-    Friend WithEvents SeparatorPanel1 As System.Windows.Forms.Panel
-    Friend WithEvents ThirdPanel As System.Windows.Forms.Panel
-    Friend WithEvents UserRequestPanel As System.Windows.Forms.Panel
-    Friend WithEvents SaveButton As System.Windows.Forms.Button
-    Friend WithEvents SeventhLabel As System.Windows.Forms.Label
-    Friend WithEvents PasswordTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents SixthLabel As System.Windows.Forms.Label
-    Friend WithEvents UserTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents FifthLabel As System.Windows.Forms.Label
-    Friend WithEvents EighthLabel As System.Windows.Forms.Label
-    Friend WithEvents AttachmentDialog As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents AttachmentNamesLabel As System.Windows.Forms.Label
-    Friend WithEvents MessageTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents WaitPanel As System.Windows.Forms.Panel
-    Friend WithEvents NinthLabel As System.Windows.Forms.Label
-    Friend WithEvents SendProgressBar As System.Windows.Forms.ProgressBar
-    Friend WithEvents WaitTimer As System.Windows.Forms.Timer
-    Friend WithEvents SendTimer As System.Windows.Forms.Timer
-    Friend WithEvents SendWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents ConfirmationPanel As System.Windows.Forms.Panel
-    Friend WithEvents WarningsPanel As System.Windows.Forms.Panel
-    Friend WithEvents EighteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents SeventeenthLabel As System.Windows.Forms.Label
-    Friend WithEvents SixteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents FifteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents WaitTimeLabel As System.Windows.Forms.Label
-    Friend WithEvents ThirteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents SendCountLabel As System.Windows.Forms.Label
-    Friend WithEvents TenthLabel As System.Windows.Forms.Label
-    Friend WithEvents FourteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents SeparatorPanel2 As System.Windows.Forms.Panel
-    Friend WithEvents ConfirmButton As System.Windows.Forms.Button
-    Friend WithEvents ThirdButton As System.Windows.Forms.Button
-    Friend WithEvents WarningsTimer As System.Windows.Forms.Timer
-    Friend WithEvents EndLabel As System.Windows.Forms.Label
-    Friend WithEvents SentTotalLabel As System.Windows.Forms.Label
-    Friend WithEvents TwelfthLabel As System.Windows.Forms.Label
-    Friend WithEvents EmailLabel As System.Windows.Forms.Label
-    Friend WithEvents SenderNameTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents EleventhLabel As System.Windows.Forms.Label
-    Friend WithEvents NineteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents TermsCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents DeleteAttachmentButton As System.Windows.Forms.Button
-    Friend WithEvents HelpHtmlButton As System.Windows.Forms.Button
+    ' (The controls' English-named repeat of frmEnvio.2.Designer.vb stood here; the designer builds the Spanish names.)
 
 End Class

@@ -64,6 +64,39 @@ Namespace My
                 Return CType(Me("InformesConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")>  _
+        Public ReadOnly Property Maximo_Archivos() As Integer
+            Get
+                Return CType(Me("Maximo_Archivos"),Integer)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("50")>  _
+        Public ReadOnly Property Maximo_Envios() As Integer
+            Get
+                Return CType(Me("Maximo_Envios"),Integer)
+            End Get
+        End Property
+        
+        ' Local SMTP stand-in (stubs/Smtp): when set, mail goes to this host and port, plain SMTP.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property ServidorSmtpLocal() As String
+            Get
+                Return CType(Me("ServidorSmtpLocal"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("2525")>  _
+        Public ReadOnly Property PuertoSmtpLocal() As Integer
+            Get
+                Return CType(Me("PuertoSmtpLocal"),Integer)
+            End Get
+        End Property
     End Class
 End Namespace
 

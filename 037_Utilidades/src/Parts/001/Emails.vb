@@ -1,0 +1,21 @@
+' Hidden readers that part 001 (Emails) calls and no part holds: they hand on to the existing readers
+' (EmbeddedData.StringPool, EmbeddedData.EmbeddedIntReader) and decode nothing themselves; with the resource absent they throw.
+Namespace Global.Emails
+
+    Public NotInheritable Class StringConstants
+        Public Shared Function GetString(ByVal offset As Integer) As String
+            Return EmbeddedData.StringPool.ReadString(offset)
+        End Function
+    End Class
+
+    Public NotInheritable Class IntConstants
+        Public Shared Function GetInt32(ByVal offset As Integer) As Integer
+            Return EmbeddedData.EmbeddedIntReader.ReadInt32(offset)
+        End Function
+
+        Public Shared Function GetSingle(ByVal offset As Integer) As Single
+            Return EmbeddedData.EmbeddedIntReader.ReadSingle(offset)
+        End Function
+    End Class
+
+End Namespace
