@@ -72,7 +72,7 @@ Namespace Global.ServicioCorreos
             End If
             lector.Close()
             If usuario.Length = 0 Then Return False
-            Dim envio As New Emails.Envio(_remitente, usuario, password, Emails.Envio.ServidorDe(usuario), _asunto, _cuerpo, If(destinatario, usuario), _adjuntos)
+            Dim envio As New Emails.Envio(_remitente, usuario, password, "", _asunto, _cuerpo, If(destinatario, usuario), _adjuntos)
             Return Not envio.Enviar()
         End Function
     End Class

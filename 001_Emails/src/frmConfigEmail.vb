@@ -15,10 +15,6 @@ Public Class frmConfigEmail
     Friend _savedPassword As String
     Friend _savedServer As String
 
-    Friend WithEvents txtUsuario As System.Windows.Forms.TextBox
-    Friend WithEvents txtContraseña As System.Windows.Forms.TextBox
-    Friend WithEvents txtServidor As System.Windows.Forms.TextBox
-
     Public Sub New(ByVal conexion As System.Data.OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String _
                    , ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String, Optional ByVal _cuadroDialogo As Boolean = False)
         MyBase.New()

@@ -18,6 +18,8 @@ Public Class frmEmpleados
     Dim dcAltoBotones As Double
     Private btnConColor As Boolean
     Friend WithEvents objPanel_Empleado As PanelTactil.ObjetoPanel
+    ' Language the form is designed in (frm_Principal's default, "esp").
+    Private Const cIdiomaDefecto As String = "esp"
 
     Public Sub New(ByVal conexion As OleDb.OleDbConnection,
                    ByVal posicion As System.Drawing.Point,

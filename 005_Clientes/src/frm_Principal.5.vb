@@ -44,7 +44,7 @@ Partial Public Class frm_Principal
         sql_update = Replace(cadena, Chr(13), "_")
         sql_update = Replace(sql_update, Chr(10), "_")
 
-        If Len(cadena) > 180 Then
+        If Len(cadena) > 0 Then
 
             ' Row count is the length divided by 180, rounded up. For example, 400 characters give
             ' 400 \ 180 + 1 = 3 rows.
@@ -57,7 +57,7 @@ Partial Public Class frm_Principal
             Dim NumPaq As Integer = n_paq - 1
             For i = 0 To NumPaq
 
-                sql_insert = "INSERT INTO OBSERVACIONES (CODCLIENTE, FECHA, EMPLEADO, Nº, OBSERVACION) VALUES ('" & Replace(codCliente, "'", "''") & "',"
+                sql_insert = "INSERT INTO OBSERVACIONES (CODCLIENTE, FECHA, EMPLEADO, OBSERVACION, Nº, Nº_OBS) VALUES ('" & Replace(codCliente, "'", "''") & "',"
                 ' ToShortDateString formats the date with the current culture's short date
                 ' pattern.
                 sql_insert = sql_insert & "'" & FECHA.ToShortDateString & "',"
@@ -96,10 +96,10 @@ Partial Public Class frm_Principal
         Dim lector As DataTableReader = _dbConnection.ConsultaBD_DataTableReader("SELECT MAX(Nº_OBS) FROM NumObs WHERE codCliente=" & codigo.ToString(Globalization.CultureInfo.InvariantCulture))
 
         If lector.Read Then
-            If IsDBNull(lector("Nº_OBS")) Then
+            If IsDBNull(lector(0)) Then
                 num = 0
             Else
-                num += lector("Nº_OBS") + 1
+                num += lector(0) + 1
             End If
         End If
 

@@ -18,4 +18,9 @@ Namespace Global.Emails
         End Function
     End Class
 
+    ''' <summary>Shared object slot (the grid's empty-cell value); it stays Nothing until something assigns it.</summary>
+    Public NotInheritable Class ValueConstants
+        Public Shared NullCellValue As Object
+    End Class
+
 End Namespace
