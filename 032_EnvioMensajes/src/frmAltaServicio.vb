@@ -223,12 +223,15 @@ Public Class frmAltaServicio
         Dim nuevoServicio As Integer = _conexion.GrabacionBD("INSERT INTO Servicios " &
                                                       "(nom_serv, valor, tiempo) " &
                                                "VALUES(-1, 0, 0)")
+        ' GrabacionBD gives the rows written, not the new row's id: that is the highest id_servicios.
+        Dim nuevo As DataTableReader = _conexion.ConsultaBD_DataTableReader("SELECT MAX(id_servicios) FROM Servicios")
+        If nuevo.Read Then nuevoServicio = nuevo(0)
 
 
         ' Single quotes in the name are doubled so the text stays inside the SQL string literal.
         _conexion.GrabacionBD("UPDATE SERVICIOS " &
                           "SET nom_serv ='" & Replace(txtNombre.Text, "'", "''") &
-                          "' where id_servicios=")
+                          "' where id_servicios=" & nuevoServicio)
 
         ' Setting DialogResult closes a form shown with ShowDialog; CargarDatos still runs
         ' afterwards in the Aceptar handler.
