@@ -31,20 +31,20 @@ Public Class Envio
         Dim client As New SmtpClient() ' servidor smtp
         Try
             client.Credentials = New System.Net.NetworkCredential(Me.usuario, Me.password)
+            If My.Settings.ServidorSmtpLocal <> "" Then Me.servidor = My.Settings.ServidorSmtpLocal
             client.Host = Me.servidor
             ' SmtpClient only speaks STARTTLS, so EnableSsl pairs with the submission port 587.
             client.Port = 587
             client.EnableSsl = True
             ' On this machine a setting points the server at the local SMTP stand-in (plain SMTP).
             If My.Settings.ServidorSmtpLocal <> "" Then
-                client.Host = My.Settings.ServidorSmtpLocal
                 client.Port = My.Settings.PuertoSmtpLocal
                 client.EnableSsl = False
             End If
 
-            ' Several addresses may be given comma-separated; blind copy keeps them hidden from
-            ' each other.
-            Mail.Bcc.Add(Me.destinatarios)
+            ' Several addresses may be given separated by ";" (as frmEnvio joins them) or ","; blind
+            ' copy keeps them hidden from each other.
+            Mail.Bcc.Add(Replace(Me.destinatarios, ";", ","))
 
             Mail.From = New MailAddress(Me.usuario, Me.nomRemitente, System.Text.Encoding.UTF8)
             Mail.Subject = Me.asunto

@@ -8,8 +8,8 @@ Partial Public Class frm_Principal
     Private Const SqlConfSMSEmpresa As String = "SELECT * FROM ConfSMSEmpresa"
 
     ''' <summary>Columns of Clientes that the form edits, in the order of the values GuardarDatosCampos gives.</summary>
-    Private Shared ReadOnly CamposCliente() As String = {"Codigo", "Nombre", "Apellidos", "TlfMovil", "Email", "Direccion", "Numero", "Piso", "Puerta",
-        "Poblacion", "Provincia", "CP", "TlfFijo", "NIF", "RecomendadoPor", "Descuento", "AtendidoPor", "Tarjeta", "FechaNacimiento", "FechaAlta",
+    Private Shared ReadOnly CamposCliente() As String = {"Codigo", "Nombre", "Apellidos", "Movil", "Email", "Direccion", "Numero", "Piso", "Puerta",
+        "Poblacion", "Provincia", "CodPostal", "Telefono", "DNI", "RecomendadoPor", "Descuento", "AtendidoPor", "Tarjeta", "FecNac", "FechaAlta",
         "Sexo", "Etiquetas", "SMS", "WhatsApp", "Extranjero", "Foto"}
 
     ''' <summary>
@@ -25,7 +25,7 @@ Partial Public Class frm_Principal
             txtcodigo.Text = Celda(fila, "Codigo")
             txtnombre.Text = Celda(fila, "Nombre")
             txtapellidos.Text = Celda(fila, "Apellidos")
-            txtTlfMovil.Text = Celda(fila, "TlfMovil")
+            txtTlfMovil.Text = Celda(fila, "Movil")
             txtEmail.Text = Celda(fila, "Email")
             txtDireccion.Text = Celda(fila, "Direccion")
             txtNumero.Text = Celda(fila, "Numero")
@@ -33,15 +33,15 @@ Partial Public Class frm_Principal
             txtPuerta.Text = Celda(fila, "Puerta")
             txtPoblacion.Text = Celda(fila, "Poblacion")
             txtProvincia.Text = Celda(fila, "Provincia")
-            txtCP.Text = Celda(fila, "CP")
-            txtTlfFijo.Text = Celda(fila, "TlfFijo")
-            txtNIF.Text = Celda(fila, "NIF")
+            txtCP.Text = Celda(fila, "CodPostal")
+            txtTlfFijo.Text = Celda(fila, "Telefono")
+            txtNIF.Text = Celda(fila, "DNI")
             txtRecomendadoPor.Text = Celda(fila, "RecomendadoPor")
             txtDescuento.Text = Celda(fila, "Descuento")
             txtAtendidoPor.Text = Celda(fila, "AtendidoPor")
             txtTarjeta.Text = Celda(fila, "Tarjeta")
             txtUltimaVisita.Text = Celda(fila, "UltimaVisita")
-            If IsDate(Celda(fila, "FechaNacimiento")) Then dpCumpleaños.Value = CDate(Celda(fila, "FechaNacimiento"))
+            If IsDate(Celda(fila, "FecNac")) Then dpCumpleaños.Value = CDate(Celda(fila, "FecNac"))
             If IsDate(Celda(fila, "FechaAlta")) Then dpFechaAlta.Value = CDate(Celda(fila, "FechaAlta"))
             cbSexo.Text = Celda(fila, "Sexo")
             ch_Etiquetas.Checked = Celda(fila, "Etiquetas") = "True"

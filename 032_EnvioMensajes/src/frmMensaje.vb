@@ -60,13 +60,13 @@ Public Class frmMensaje
 
     Private Sub frmMensaje_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If codigo <= 0 Then Exit Sub
-        Using cmd As New OleDb.OleDbCommand("SELECT Nombre, Apellidos, TlfMovil FROM Clientes WHERE CodCliente=?", conexion)
+        Using cmd As New OleDb.OleDbCommand("SELECT Nombre, Apellidos, Movil FROM Clientes WHERE CodCliente=?", conexion)
             cmd.Parameters.AddWithValue("?", codigo)
             If conexion.State <> ConnectionState.Open Then conexion.Open()
             Using lector As OleDb.OleDbDataReader = cmd.ExecuteReader()
                 If lector.Read Then
                     txtNombre.Text = Trim(lector("Nombre").ToString & " " & lector("Apellidos").ToString)
-                    txtTelefono.Text = lector("TlfMovil").ToString
+                    txtTelefono.Text = lector("Movil").ToString
                 End If
             End Using
         End Using

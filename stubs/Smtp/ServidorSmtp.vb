@@ -1,5 +1,5 @@
 ' STAND-IN: the mail server (SMTP) that 001_Emails sends through. It listens on this machine only (127.0.0.1, port
-' 2525 unless given) and stores every message it receives as a .eml file in the folder Correo\ beside it (or the folder
+' 2587 unless given, as Emails' setting PuertoSmtpLocal) and stores every message it receives as a .eml file in the folder Correo\ beside it (or the folder
 ' given), so a run sends real mail to this machine only. It speaks plain SMTP: EHLO/HELO, MAIL, RCPT, DATA, RSET,
 ' NOOP, QUIT.
 Imports System.Net
@@ -95,7 +95,7 @@ End Class
 Module Programa
     ''' <summary>Smtp.exe [puerto] [carpeta]: serves until Enter is pressed (for ever when there is no console input).</summary>
     Sub Main(ByVal args As String())
-        Dim puerto As Integer = If(args.Length > 0, CInt(args(0)), 2525)
+        Dim puerto As Integer = If(args.Length > 0, CInt(args(0)), 2587)
         Dim carpeta As String = If(args.Length > 1, args(1), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Correo"))
         Dim servidor As New ServidorSmtp(puerto, carpeta)
         servidor.Iniciar()

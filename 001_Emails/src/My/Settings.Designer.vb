@@ -91,7 +91,7 @@ Namespace My
         End Property
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("2525")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("2587")>  _
         Public ReadOnly Property PuertoSmtpLocal() As Integer
             Get
                 Return CType(Me("PuertoSmtpLocal"),Integer)
