@@ -14,17 +14,17 @@ Public Class frmMensaje
     Private ReadOnly codigo As Integer
     Private color As Utilidades.Colorear
 
-    Friend WithEvents lblNombre As New Label With {.Text = "Destinatario", .Location = New Point(10, 14), .AutoSize = True}
-    Friend WithEvents txtNombre As New TextBox With {.Location = New Point(110, 10), .Size = New Size(360, 22)}
-    Friend WithEvents lblTelefono As New Label With {.Text = "Teléfono", .Location = New Point(10, 44), .AutoSize = True}
-    Friend WithEvents txtTelefono As New TextBox With {.Location = New Point(110, 40), .Size = New Size(200, 22)}
-    Friend WithEvents lblMensaje As New Label With {.Text = "Mensaje", .Location = New Point(10, 74), .AutoSize = True}
-    Friend WithEvents txtMensaje As New TextBox With {.Location = New Point(110, 70), .Size = New Size(360, 140), .Multiline = True}
-    Friend WithEvents cmdPlantilla As New Button With {.Text = "Plantilla", .Location = New Point(110, 220), .Size = New Size(110, 32)}
-    Friend WithEvents cmdServicio As New Button With {.Text = "Servicio", .Location = New Point(226, 220), .Size = New Size(110, 32)}
-    Friend WithEvents cmdWhatsApp As New Button With {.Text = "WhatsApp", .Location = New Point(110, 260), .Size = New Size(110, 32)}
-    Friend WithEvents cmdSMS As New Button With {.Text = "SMS", .Location = New Point(226, 260), .Size = New Size(110, 32)}
-    Friend WithEvents cmd_Salir As New Button With {.Text = "Salir", .Location = New Point(360, 260), .Size = New Size(110, 32)}
+    Friend WithEvents lblNombre As New Label With {.Name = "lblNombre", .Text = "Destinatario", .Location = New Point(10, 14), .AutoSize = True}
+    Friend WithEvents txtNombre As New TextBox With {.Name = "txtNombre", .Location = New Point(110, 10), .Size = New Size(360, 22)}
+    Friend WithEvents lblTelefono As New Label With {.Name = "lblTelefono", .Text = "Teléfono", .Location = New Point(10, 44), .AutoSize = True}
+    Friend WithEvents txtTelefono As New TextBox With {.Name = "txtTelefono", .Location = New Point(110, 40), .Size = New Size(200, 22)}
+    Friend WithEvents lblMensaje As New Label With {.Name = "lblMensaje", .Text = "Mensaje", .Location = New Point(10, 74), .AutoSize = True}
+    Friend WithEvents txtMensaje As New TextBox With {.Name = "txtMensaje", .Location = New Point(110, 70), .Size = New Size(360, 140), .Multiline = True}
+    Friend WithEvents cmdPlantilla As New Button With {.Name = "cmdPlantilla", .Text = "Plantilla", .Location = New Point(110, 220), .Size = New Size(110, 32)}
+    Friend WithEvents cmdServicio As New Button With {.Name = "cmdServicio", .Text = "Servicio", .Location = New Point(226, 220), .Size = New Size(110, 32)}
+    Friend WithEvents cmdWhatsApp As New Button With {.Name = "cmdWhatsApp", .Text = "WhatsApp", .Location = New Point(110, 260), .Size = New Size(110, 32)}
+    Friend WithEvents cmdSMS As New Button With {.Name = "cmdSMS", .Text = "SMS", .Location = New Point(226, 260), .Size = New Size(110, 32)}
+    Friend WithEvents cmd_Salir As New Button With {.Name = "cmd_Salir", .Text = "Salir", .Location = New Point(360, 260), .Size = New Size(110, 32)}
 
     ''' <summary>Message to the customer (or document) with this code; its name and mobile come from Clientes.</summary>
     Public Sub New(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tam As Utilidades.Redimensionar, ByVal idioma As String, ByVal codigo As Integer, ByVal texto As String)

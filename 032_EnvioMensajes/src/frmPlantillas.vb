@@ -6,18 +6,18 @@ Public Class frmPlantillas
     Inherits System.Windows.Forms.Form
 
     Private ReadOnly conexion As OleDb.OleDbConnection
-    Friend plantillaElegidaRuta As String = ""
+    Public plantillaElegidaRuta As String = ""
 
-    Friend WithEvents gridPlantillas As New DataGridView With {.Location = New Point(10, 10), .Size = New Size(560, 220), .ReadOnly = True,
+    Friend WithEvents gridPlantillas As New DataGridView With {.Name = "gridPlantillas", .Location = New Point(10, 10), .Size = New Size(560, 220), .ReadOnly = True,
         .AllowUserToAddRows = False, .RowHeadersVisible = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect,
         .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
-    Friend WithEvents lblNombre As New Label With {.Text = "Título", .Location = New Point(10, 240), .AutoSize = True}
-    Friend WithEvents txtNombre As New TextBox With {.Location = New Point(80, 238), .Size = New Size(490, 22)}
-    Friend WithEvents lblTexto As New Label With {.Text = "Texto", .Location = New Point(10, 270), .AutoSize = True}
-    Friend WithEvents txtTexto As New TextBox With {.Location = New Point(80, 268), .Size = New Size(490, 80), .Multiline = True}
-    Friend WithEvents cmdGuardar As New Button With {.Text = "Guardar", .Location = New Point(80, 356), .Size = New Size(110, 32)}
-    Friend WithEvents cmdElegir As New Button With {.Text = "Elegir", .Location = New Point(196, 356), .Size = New Size(110, 32)}
-    Friend WithEvents cmd_Salir As New Button With {.Text = "Salir", .Location = New Point(460, 356), .Size = New Size(110, 32)}
+    Friend WithEvents lblNombre As New Label With {.Name = "lblNombre", .Text = "Título", .Location = New Point(10, 240), .AutoSize = True}
+    Friend WithEvents txtNombre As New TextBox With {.Name = "txtNombre", .Location = New Point(80, 238), .Size = New Size(490, 22)}
+    Friend WithEvents lblTexto As New Label With {.Name = "lblTexto", .Text = "Texto", .Location = New Point(10, 270), .AutoSize = True}
+    Friend WithEvents txtTexto As New TextBox With {.Name = "txtTexto", .Location = New Point(80, 268), .Size = New Size(490, 80), .Multiline = True}
+    Friend WithEvents cmdGuardar As New Button With {.Name = "cmdGuardar", .Text = "Guardar", .Location = New Point(80, 356), .Size = New Size(110, 32)}
+    Friend WithEvents cmdElegir As New Button With {.Name = "cmdElegir", .Text = "Elegir", .Location = New Point(196, 356), .Size = New Size(110, 32)}
+    Friend WithEvents cmd_Salir As New Button With {.Name = "cmd_Salir", .Text = "Salir", .Location = New Point(460, 356), .Size = New Size(110, 32)}
 
     Public Sub New(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tam As Utilidades.Redimensionar, ByVal idioma As String, ByVal dialogo As Boolean)
         Me.conexion = conexion
