@@ -70,9 +70,9 @@ Partial Class frmConfigEmail
         Me.Panel2.Controls.Add(Me.lblInfoGuardado)
         Me.Panel2.Controls.Add(Me.Button1)
         Me.Panel2.Controls.Add(Me.cmdAyudaHtml)
-        Me.Panel2.Location = New System.Drawing.Point(10, 528)
+        Me.Panel2.Location = New System.Drawing.Point(10, 102)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(380, 116)
+        Me.Panel2.Size = New System.Drawing.Size(380, 132)
         Me.Panel2.TabIndex = 1
         '
         'cmdSalir
@@ -84,10 +84,10 @@ Partial Class frmConfigEmail
         Me.cmdSalir.ForeColor = System.Drawing.Color.Black
         Me.cmdSalir.Image = CType(resources.GetObject("cmdSalir.Image"), System.Drawing.Image)
         Me.cmdSalir.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.cmdSalir.Location = New System.Drawing.Point(10, 10)
+        Me.cmdSalir.Location = New System.Drawing.Point(136, 86)
         Me.cmdSalir.Name = "cmdSalir"
-        Me.cmdSalir.Size = New System.Drawing.Size(110, 32)
-        Me.cmdSalir.TabIndex = 0
+        Me.cmdSalir.Size = New System.Drawing.Size(120, 36)
+        Me.cmdSalir.TabIndex = 4
         Me.cmdSalir.Text = "Salir"
         Me.cmdSalir.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdSalir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -101,10 +101,10 @@ Partial Class frmConfigEmail
         Me.cmdAyuda.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdAyuda.ForeColor = System.Drawing.Color.Black
         Me.cmdAyuda.Image = CType(resources.GetObject("cmdAyuda.Image"), System.Drawing.Image)
-        Me.cmdAyuda.Location = New System.Drawing.Point(126, 10)
+        Me.cmdAyuda.Location = New System.Drawing.Point(10, 86)
         Me.cmdAyuda.Name = "cmdAyuda"
-        Me.cmdAyuda.Size = New System.Drawing.Size(110, 32)
-        Me.cmdAyuda.TabIndex = 1
+        Me.cmdAyuda.Size = New System.Drawing.Size(120, 36)
+        Me.cmdAyuda.TabIndex = 3
         Me.cmdAyuda.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.cmdAyuda.UseVisualStyleBackColor = False
         Me.cmdAyuda.Visible = False
@@ -113,9 +113,9 @@ Partial Class frmConfigEmail
         '
         Me.lblInfoGuardado.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblInfoGuardado.ForeColor = System.Drawing.Color.FromArgb(CType(CType(249, Byte), Integer), CType(CType(218, Byte), Integer), CType(CType(28, Byte), Integer))
-        Me.lblInfoGuardado.Location = New System.Drawing.Point(10, 48)
+        Me.lblInfoGuardado.Location = New System.Drawing.Point(10, 52)
         Me.lblInfoGuardado.Name = "lblInfoGuardado"
-        Me.lblInfoGuardado.Size = New System.Drawing.Size(360, 20)
+        Me.lblInfoGuardado.Size = New System.Drawing.Size(360, 28)
         Me.lblInfoGuardado.TabIndex = 2
         Me.lblInfoGuardado.Text = "Datos guardados." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "La grabación se realizó con éxito."
         Me.lblInfoGuardado.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -130,10 +130,10 @@ Partial Class frmConfigEmail
         Me.Button1.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button1.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.Button1.Location = New System.Drawing.Point(10, 74)
+        Me.Button1.Location = New System.Drawing.Point(136, 10)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(110, 32)
-        Me.Button1.TabIndex = 3
+        Me.Button1.Size = New System.Drawing.Size(120, 36)
+        Me.Button1.TabIndex = 1
         Me.Button1.Text = "Guardar"
         Me.Button1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.Button1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -146,10 +146,10 @@ Partial Class frmConfigEmail
         Me.cmdAyudaHtml.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdAyudaHtml.Image = CType(resources.GetObject("cmdAyudaHtml.Image"), System.Drawing.Image)
         Me.cmdAyudaHtml.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.cmdAyudaHtml.Location = New System.Drawing.Point(126, 74)
+        Me.cmdAyudaHtml.Location = New System.Drawing.Point(10, 10)
         Me.cmdAyudaHtml.Name = "cmdAyudaHtml"
-        Me.cmdAyudaHtml.Size = New System.Drawing.Size(110, 32)
-        Me.cmdAyudaHtml.TabIndex = 4
+        Me.cmdAyudaHtml.Size = New System.Drawing.Size(120, 36)
+        Me.cmdAyudaHtml.TabIndex = 0
         Me.cmdAyudaHtml.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.cmdAyudaHtml.UseVisualStyleBackColor = False
         Me.cmdAyudaHtml.Visible = False
@@ -159,20 +159,20 @@ Partial Class frmConfigEmail
         Me.Panel1.BackColor = System.Drawing.Color.FromArgb(CType(CType(219, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(230, Byte), Integer))
         Me.Panel1.Controls.Add(Me.Bandera)
         Me.Panel1.Controls.Add(Me.Label1)
-        Me.Panel1.Location = New System.Drawing.Point(10, 650)
+        Me.Panel1.Location = New System.Drawing.Point(10, 10)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(380, 78)
-        Me.Panel1.TabIndex = 2
+        Me.Panel1.Size = New System.Drawing.Size(380, 86)
+        Me.Panel1.TabIndex = 0
         '
         'Bandera
         '
         Me.Bandera.Image = CType(resources.GetObject("Bandera.Image"), System.Drawing.Image)
         Me.Bandera.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.Bandera.Location = New System.Drawing.Point(10, 10)
+        Me.Bandera.Location = New System.Drawing.Point(10, 44)
         Me.Bandera.Name = "Bandera"
         Me.Bandera.Size = New System.Drawing.Size(32, 32)
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.Bandera.TabIndex = 0
+        Me.Bandera.TabIndex = 1
         Me.Bandera.TabStop = False
         '
         'Label1
@@ -180,10 +180,10 @@ Partial Class frmConfigEmail
         Me.Label1.AutoSize = True
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(97, Byte), Integer), CType(CType(157, Byte), Integer), CType(CType(189, Byte), Integer))
-        Me.Label1.Location = New System.Drawing.Point(10, 48)
+        Me.Label1.Location = New System.Drawing.Point(10, 10)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(360, 20)
-        Me.Label1.TabIndex = 1
+        Me.Label1.Size = New System.Drawing.Size(360, 28)
+        Me.Label1.TabIndex = 0
         Me.Label1.Text = "Configuración correo"
         '
         'frPedirUsuario
@@ -197,10 +197,10 @@ Partial Class frmConfigEmail
         Me.frPedirUsuario.Controls.Add(Me.Label4)
         Me.frPedirUsuario.Controls.Add(Me.Panel3)
         Me.frPedirUsuario.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.frPedirUsuario.Location = New System.Drawing.Point(10, 10)
+        Me.frPedirUsuario.Location = New System.Drawing.Point(10, 240)
         Me.frPedirUsuario.Name = "frPedirUsuario"
-        Me.frPedirUsuario.Size = New System.Drawing.Size(400, 512)
-        Me.frPedirUsuario.TabIndex = 0
+        Me.frPedirUsuario.Size = New System.Drawing.Size(400, 620)
+        Me.frPedirUsuario.TabIndex = 2
         '
         'frAdvertencias
         '
@@ -216,17 +216,17 @@ Partial Class frmConfigEmail
         Me.frAdvertencias.Controls.Add(Me.Label15)
         Me.frAdvertencias.Location = New System.Drawing.Point(10, 10)
         Me.frAdvertencias.Name = "frAdvertencias"
-        Me.frAdvertencias.Size = New System.Drawing.Size(380, 250)
-        Me.frAdvertencias.TabIndex = 0
+        Me.frAdvertencias.Size = New System.Drawing.Size(380, 314)
+        Me.frAdvertencias.TabIndex = 6
         Me.frAdvertencias.Visible = False
         '
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(10, 10)
+        Me.Label13.Location = New System.Drawing.Point(10, 276)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(360, 20)
-        Me.Label13.TabIndex = 0
+        Me.Label13.Size = New System.Drawing.Size(360, 28)
+        Me.Label13.TabIndex = 8
         Me.Label13.Text = "Label13"
         Me.Label13.Visible = False
         '
@@ -234,10 +234,10 @@ Partial Class frmConfigEmail
         '
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular)
         Me.Label2.ForeColor = System.Drawing.Color.Black
-        Me.Label2.Location = New System.Drawing.Point(10, 36)
+        Me.Label2.Location = New System.Drawing.Point(10, 242)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(360, 20)
-        Me.Label2.TabIndex = 1
+        Me.Label2.Size = New System.Drawing.Size(360, 28)
+        Me.Label2.TabIndex = 7
         Me.Label2.Text = "L.O.P.D :"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -245,28 +245,28 @@ Partial Class frmConfigEmail
         '
         Me.chkCondiciones.AutoSize = True
         Me.chkCondiciones.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.chkCondiciones.Location = New System.Drawing.Point(10, 62)
+        Me.chkCondiciones.Location = New System.Drawing.Point(10, 214)
         Me.chkCondiciones.Name = "chkCondiciones"
         Me.chkCondiciones.Size = New System.Drawing.Size(360, 22)
-        Me.chkCondiciones.TabIndex = 2
+        Me.chkCondiciones.TabIndex = 6
         Me.chkCondiciones.Text = "Acepto copiar en el fichero correspondiente los datos aquí proporcionados."
         Me.chkCondiciones.UseVisualStyleBackColor = True
         '
         'Label12
         '
         Me.Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label12.Location = New System.Drawing.Point(10, 90)
+        Me.Label12.Location = New System.Drawing.Point(10, 180)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(360, 20)
-        Me.Label12.TabIndex = 3
+        Me.Label12.Size = New System.Drawing.Size(360, 28)
+        Me.Label12.TabIndex = 5
         Me.Label12.Text = "Grabe correctamente los datos :"
         '
         'lblCorreo
         '
         Me.lblCorreo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblCorreo.Location = New System.Drawing.Point(10, 116)
+        Me.lblCorreo.Location = New System.Drawing.Point(10, 146)
         Me.lblCorreo.Name = "lblCorreo"
-        Me.lblCorreo.Size = New System.Drawing.Size(360, 20)
+        Me.lblCorreo.Size = New System.Drawing.Size(360, 28)
         Me.lblCorreo.TabIndex = 4
         Me.lblCorreo.Text = "Label9"
         Me.lblCorreo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -274,20 +274,20 @@ Partial Class frmConfigEmail
         'Label18
         '
         Me.Label18.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label18.Location = New System.Drawing.Point(10, 142)
+        Me.Label18.Location = New System.Drawing.Point(10, 112)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(360, 20)
-        Me.Label18.TabIndex = 5
+        Me.Label18.Size = New System.Drawing.Size(360, 28)
+        Me.Label18.TabIndex = 3
         Me.Label18.Text = "Cerciórese antes de empezar a trabajar con el programa de tener configurado porpi" &
     "amente su cliente de correo."
         '
         'Label17
         '
         Me.Label17.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label17.Location = New System.Drawing.Point(10, 168)
+        Me.Label17.Location = New System.Drawing.Point(10, 78)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(360, 20)
-        Me.Label17.TabIndex = 6
+        Me.Label17.Size = New System.Drawing.Size(360, 28)
+        Me.Label17.TabIndex = 2
         Me.Label17.Text = "Acepto que el presente programa gestione automáticamente y de manera interna y si" &
     "n depender de ninguna configuración externa cuentas de correo electrónico, en ad" &
     "elante cuenta, cliente de correo ó email."
@@ -295,20 +295,20 @@ Partial Class frmConfigEmail
         'Label16
         '
         Me.Label16.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label16.Location = New System.Drawing.Point(10, 194)
+        Me.Label16.Location = New System.Drawing.Point(10, 44)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(360, 20)
-        Me.Label16.TabIndex = 7
+        Me.Label16.Size = New System.Drawing.Size(360, 28)
+        Me.Label16.TabIndex = 1
         Me.Label16.Text = "Las condiciones del presente programa, confirman contra cualquier posible reclama" &
     "ción."
         '
         'Label15
         '
         Me.Label15.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label15.Location = New System.Drawing.Point(10, 220)
+        Me.Label15.Location = New System.Drawing.Point(10, 10)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(360, 20)
-        Me.Label15.TabIndex = 8
+        Me.Label15.Size = New System.Drawing.Size(360, 28)
+        Me.Label15.TabIndex = 0
         Me.Label15.Text = "La presente aplicación gestiona un registro que tiene la posibilidad de almacenar" &
     " una cierta cantidad de información por cada cuenta de email ó cliente de correo" &
     "."
@@ -317,20 +317,20 @@ Partial Class frmConfigEmail
         '
         Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label11.Location = New System.Drawing.Point(10, 10)
+        Me.Label11.Location = New System.Drawing.Point(10, 582)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(360, 20)
-        Me.Label11.TabIndex = 1
+        Me.Label11.Size = New System.Drawing.Size(360, 28)
+        Me.Label11.TabIndex = 5
         Me.Label11.Text = "- Tipos de Clientes:"
         '
         'Panel5
         '
         Me.Panel5.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(227, Byte), Integer), CType(CType(232, Byte), Integer))
         Me.Panel5.Controls.Add(Me.Button2)
-        Me.Panel5.Location = New System.Drawing.Point(10, 36)
+        Me.Panel5.Location = New System.Drawing.Point(10, 520)
         Me.Panel5.Name = "Panel5"
-        Me.Panel5.Size = New System.Drawing.Size(130, 52)
-        Me.Panel5.TabIndex = 2
+        Me.Panel5.Size = New System.Drawing.Size(140, 56)
+        Me.Panel5.TabIndex = 4
         '
         'Button2
         '
@@ -342,7 +342,7 @@ Partial Class frmConfigEmail
         Me.Button2.ImeMode = System.Windows.Forms.ImeMode.[On]
         Me.Button2.Location = New System.Drawing.Point(10, 10)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(110, 32)
+        Me.Button2.Size = New System.Drawing.Size(120, 36)
         Me.Button2.TabIndex = 0
         Me.Button2.Text = "Aceptar"
         Me.Button2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -352,9 +352,9 @@ Partial Class frmConfigEmail
         '
         Me.Label7.AutoSize = True
         Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label7.Location = New System.Drawing.Point(10, 94)
+        Me.Label7.Location = New System.Drawing.Point(10, 486)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(360, 20)
+        Me.Label7.Size = New System.Drawing.Size(360, 28)
         Me.Label7.TabIndex = 3
         Me.Label7.Text = "Nombre cuenta"
         '
@@ -364,19 +364,19 @@ Partial Class frmConfigEmail
         Me.Panel4.Controls.Add(Me.optPrivado)
         Me.Panel4.Controls.Add(Me.Label9)
         Me.Panel4.Controls.Add(Me.optPublico)
-        Me.Panel4.Location = New System.Drawing.Point(10, 120)
+        Me.Panel4.Location = New System.Drawing.Point(10, 376)
         Me.Panel4.Name = "Panel4"
-        Me.Panel4.Size = New System.Drawing.Size(380, 96)
-        Me.Panel4.TabIndex = 4
+        Me.Panel4.Size = New System.Drawing.Size(380, 104)
+        Me.Panel4.TabIndex = 2
         '
         'optPrivado
         '
         Me.optPrivado.AutoSize = True
         Me.optPrivado.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.optPrivado.Location = New System.Drawing.Point(10, 10)
+        Me.optPrivado.Location = New System.Drawing.Point(10, 72)
         Me.optPrivado.Name = "optPrivado"
         Me.optPrivado.Size = New System.Drawing.Size(180, 22)
-        Me.optPrivado.TabIndex = 0
+        Me.optPrivado.TabIndex = 2
         Me.optPrivado.Text = "Privado (Personal)"
         Me.optPrivado.UseVisualStyleBackColor = True
         '
@@ -385,7 +385,7 @@ Partial Class frmConfigEmail
         Me.Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label9.Location = New System.Drawing.Point(10, 38)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(360, 20)
+        Me.Label9.Size = New System.Drawing.Size(360, 28)
         Me.Label9.TabIndex = 1
         Me.Label9.Text = "Privado, para utilizar en la red del propio cliente."
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -395,10 +395,10 @@ Partial Class frmConfigEmail
         Me.optPublico.AutoSize = True
         Me.optPublico.Checked = True
         Me.optPublico.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.optPublico.Location = New System.Drawing.Point(10, 64)
+        Me.optPublico.Location = New System.Drawing.Point(10, 10)
         Me.optPublico.Name = "optPublico"
         Me.optPublico.Size = New System.Drawing.Size(180, 22)
-        Me.optPublico.TabIndex = 2
+        Me.optPublico.TabIndex = 0
         Me.optPublico.TabStop = True
         Me.optPublico.Text = "Público"
         Me.optPublico.UseVisualStyleBackColor = True
@@ -407,10 +407,10 @@ Partial Class frmConfigEmail
         '
         Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label4.Location = New System.Drawing.Point(10, 222)
+        Me.Label4.Location = New System.Drawing.Point(10, 342)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(360, 20)
-        Me.Label4.TabIndex = 5
+        Me.Label4.Size = New System.Drawing.Size(360, 28)
+        Me.Label4.TabIndex = 1
         Me.Label4.Text = "Tipo de cuenta"
         '
         'Panel3
@@ -425,17 +425,17 @@ Partial Class frmConfigEmail
         Me.Panel3.Controls.Add(Me.Label6)
         Me.Panel3.Controls.Add(Me.txtUsuario)
         Me.Panel3.Controls.Add(Me.Label5)
-        Me.Panel3.Location = New System.Drawing.Point(10, 248)
+        Me.Panel3.Location = New System.Drawing.Point(10, 10)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(380, 254)
-        Me.Panel3.TabIndex = 6
+        Me.Panel3.Size = New System.Drawing.Size(380, 326)
+        Me.Panel3.TabIndex = 0
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(10, 10)
+        Me.Label10.Location = New System.Drawing.Point(10, 288)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(360, 20)
-        Me.Label10.TabIndex = 0
+        Me.Label10.Size = New System.Drawing.Size(360, 28)
+        Me.Label10.TabIndex = 8
         Me.Label10.Text = "Se supone que seremos mas seguros si no tenemos activada la opción de grabar ést" &
     "a clave."
         Me.Label10.Visible = False
@@ -444,37 +444,37 @@ Partial Class frmConfigEmail
         '
         Me.txtServidor.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtServidor.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtServidor.Location = New System.Drawing.Point(10, 36)
+        Me.txtServidor.Location = New System.Drawing.Point(10, 252)
         Me.txtServidor.Name = "txtServidor"
-        Me.txtServidor.Size = New System.Drawing.Size(360, 22)
-        Me.txtServidor.TabIndex = 1
+        Me.txtServidor.Size = New System.Drawing.Size(360, 30)
+        Me.txtServidor.TabIndex = 7
         Me.txtServidor.Visible = False
         '
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(10, 64)
+        Me.Label3.Location = New System.Drawing.Point(10, 218)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(360, 20)
-        Me.Label3.TabIndex = 2
+        Me.Label3.Size = New System.Drawing.Size(360, 28)
+        Me.Label3.TabIndex = 6
         Me.Label3.Text = "Servidor :"
         Me.Label3.Visible = False
         '
         'Label19
         '
         Me.Label19.AutoSize = True
-        Me.Label19.Location = New System.Drawing.Point(10, 90)
+        Me.Label19.Location = New System.Drawing.Point(10, 184)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(360, 20)
-        Me.Label19.TabIndex = 3
+        Me.Label19.Size = New System.Drawing.Size(360, 28)
+        Me.Label19.TabIndex = 5
         Me.Label19.Text = "Datos usuario correo:"
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(10, 116)
+        Me.Label8.Location = New System.Drawing.Point(10, 150)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(360, 20)
+        Me.Label8.Size = New System.Drawing.Size(360, 28)
         Me.Label8.TabIndex = 4
         Me.Label8.Text = "Contraseña :"
         Me.Label8.Visible = False
@@ -483,37 +483,37 @@ Partial Class frmConfigEmail
         '
         Me.txtContraseña.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtContraseña.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtContraseña.Location = New System.Drawing.Point(10, 142)
+        Me.txtContraseña.Location = New System.Drawing.Point(10, 114)
         Me.txtContraseña.Name = "txtContraseña"
         Me.txtContraseña.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.txtContraseña.Size = New System.Drawing.Size(360, 22)
-        Me.txtContraseña.TabIndex = 5
+        Me.txtContraseña.Size = New System.Drawing.Size(360, 30)
+        Me.txtContraseña.TabIndex = 3
         '
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(10, 170)
+        Me.Label6.Location = New System.Drawing.Point(10, 80)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(360, 20)
-        Me.Label6.TabIndex = 6
+        Me.Label6.Size = New System.Drawing.Size(360, 28)
+        Me.Label6.TabIndex = 2
         Me.Label6.Text = "Usuario :"
         '
         'txtUsuario
         '
         Me.txtUsuario.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtUsuario.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtUsuario.Location = New System.Drawing.Point(10, 196)
+        Me.txtUsuario.Location = New System.Drawing.Point(10, 44)
         Me.txtUsuario.Name = "txtUsuario"
-        Me.txtUsuario.Size = New System.Drawing.Size(360, 22)
-        Me.txtUsuario.TabIndex = 7
+        Me.txtUsuario.Size = New System.Drawing.Size(360, 30)
+        Me.txtUsuario.TabIndex = 1
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(10, 224)
+        Me.Label5.Location = New System.Drawing.Point(10, 10)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(360, 20)
-        Me.Label5.TabIndex = 8
+        Me.Label5.Size = New System.Drawing.Size(360, 28)
+        Me.Label5.TabIndex = 0
         Me.Label5.Text = "Dirección de correo :"
         '
         'tmrInfoGuardado
@@ -525,7 +525,7 @@ Partial Class frmConfigEmail
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(420, 738)
+        Me.ClientSize = New System.Drawing.Size(420, 870)
         Me.Controls.Add(Me.frPedirUsuario)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)

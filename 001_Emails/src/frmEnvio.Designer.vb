@@ -95,7 +95,7 @@ Partial Class frmEnvio
         Me.fr_cabecera.Controls.Add(Me._childPanel)
         Me.fr_cabecera.Location = New System.Drawing.Point(10, 10)
         Me.fr_cabecera.Name = "fr_cabecera"
-        Me.fr_cabecera.Size = New System.Drawing.Size(498, 886)
+        Me.fr_cabecera.Size = New System.Drawing.Size(538, 986)
         Me.fr_cabecera.TabIndex = 0
         '
         'frConfirmacionEnvio
@@ -114,8 +114,8 @@ Partial Class frmEnvio
         Me.frConfirmacionEnvio.Controls.Add(Me.frEspera)
         Me.frConfirmacionEnvio.Location = New System.Drawing.Point(10, 10)
         Me.frConfirmacionEnvio.Name = "frConfirmacionEnvio"
-        Me.frConfirmacionEnvio.Size = New System.Drawing.Size(400, 458)
-        Me.frConfirmacionEnvio.TabIndex = 0
+        Me.frConfirmacionEnvio.Size = New System.Drawing.Size(400, 558)
+        Me.frConfirmacionEnvio.TabIndex = 5
         Me.frConfirmacionEnvio.Visible = False
         '
         'lblFin
@@ -123,10 +123,10 @@ Partial Class frmEnvio
         Me.lblFin.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.lblFin.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblFin.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblFin.Location = New System.Drawing.Point(10, 10)
+        Me.lblFin.Location = New System.Drawing.Point(10, 520)
         Me.lblFin.Name = "lblFin"
-        Me.lblFin.Size = New System.Drawing.Size(360, 20)
-        Me.lblFin.TabIndex = 0
+        Me.lblFin.Size = New System.Drawing.Size(360, 28)
+        Me.lblFin.TabIndex = 10
         Me.lblFin.Text = "¡Entrega finalizada con exitos!"
         Me.lblFin.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.lblFin.Visible = False
@@ -138,10 +138,10 @@ Partial Class frmEnvio
         Me.cmdConfirmar.Image = CType(resources.GetObject("cmdConfirmar.Image"), System.Drawing.Image)
         Me.cmdConfirmar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdConfirmar.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdConfirmar.Location = New System.Drawing.Point(10, 36)
+        Me.cmdConfirmar.Location = New System.Drawing.Point(136, 478)
         Me.cmdConfirmar.Name = "cmdConfirmar"
-        Me.cmdConfirmar.Size = New System.Drawing.Size(110, 32)
-        Me.cmdConfirmar.TabIndex = 1
+        Me.cmdConfirmar.Size = New System.Drawing.Size(120, 36)
+        Me.cmdConfirmar.TabIndex = 9
         Me.cmdConfirmar.Text = "CONFIRMAR Y ENVIAR"
         Me.cmdConfirmar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdConfirmar.UseVisualStyleBackColor = False
@@ -153,10 +153,10 @@ Partial Class frmEnvio
         Me.Button3.Image = CType(resources.GetObject("Button3.Image"), System.Drawing.Image)
         Me.Button3.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button3.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Button3.Location = New System.Drawing.Point(126, 36)
+        Me.Button3.Location = New System.Drawing.Point(10, 478)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(110, 32)
-        Me.Button3.TabIndex = 2
+        Me.Button3.Size = New System.Drawing.Size(120, 36)
+        Me.Button3.TabIndex = 8
         Me.Button3.Text = "Regresar"
         Me.Button3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.Button3.UseVisualStyleBackColor = False
@@ -171,76 +171,76 @@ Partial Class frmEnvio
         Me.frAdvertencias.Controls.Add(Me.Label17)
         Me.frAdvertencias.Controls.Add(Me.Label16)
         Me.frAdvertencias.Controls.Add(Me.Label15)
-        Me.frAdvertencias.Location = New System.Drawing.Point(10, 74)
+        Me.frAdvertencias.Location = New System.Drawing.Point(10, 226)
         Me.frAdvertencias.Name = "frAdvertencias"
-        Me.frAdvertencias.Size = New System.Drawing.Size(380, 198)
-        Me.frAdvertencias.TabIndex = 3
+        Me.frAdvertencias.Size = New System.Drawing.Size(380, 246)
+        Me.frAdvertencias.TabIndex = 7
         '
         'chkCondiciones
         '
         Me.chkCondiciones.AutoSize = True
         Me.chkCondiciones.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.chkCondiciones.Location = New System.Drawing.Point(10, 10)
+        Me.chkCondiciones.Location = New System.Drawing.Point(10, 214)
         Me.chkCondiciones.Name = "chkCondiciones"
         Me.chkCondiciones.Size = New System.Drawing.Size(360, 22)
-        Me.chkCondiciones.TabIndex = 0
+        Me.chkCondiciones.TabIndex = 6
         Me.chkCondiciones.Text = "Acepto y confirmo estar de acuerdo con lo especificado."
         Me.chkCondiciones.UseVisualStyleBackColor = True
         '
         'Label12
         '
         Me.Label12.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label12.Location = New System.Drawing.Point(10, 38)
+        Me.Label12.Location = New System.Drawing.Point(10, 180)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(360, 20)
-        Me.Label12.TabIndex = 1
+        Me.Label12.Size = New System.Drawing.Size(360, 28)
+        Me.Label12.TabIndex = 5
         Me.Label12.Text = "Una vez enviados los correos, estos serán marcados como ENVIADOS en el Sistema de" & _
     " Envíos, por lo que no serán internados nuevamente, TAMPOCO reversible."
         '
         'lblCorreo
         '
         Me.lblCorreo.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.lblCorreo.Location = New System.Drawing.Point(10, 64)
+        Me.lblCorreo.Location = New System.Drawing.Point(10, 146)
         Me.lblCorreo.Name = "lblCorreo"
-        Me.lblCorreo.Size = New System.Drawing.Size(360, 20)
-        Me.lblCorreo.TabIndex = 2
+        Me.lblCorreo.Size = New System.Drawing.Size(360, 28)
+        Me.lblCorreo.TabIndex = 4
         Me.lblCorreo.Text = "19mil200 correos"
         Me.lblCorreo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label18
         '
         Me.Label18.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label18.Location = New System.Drawing.Point(10, 90)
+        Me.Label18.Location = New System.Drawing.Point(10, 112)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(360, 20)
+        Me.Label18.Size = New System.Drawing.Size(360, 28)
         Me.Label18.TabIndex = 3
         Me.Label18.Text = "Tipo envío:"
         '
         'Label17
         '
         Me.Label17.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label17.Location = New System.Drawing.Point(10, 116)
+        Me.Label17.Location = New System.Drawing.Point(10, 78)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(360, 20)
-        Me.Label17.TabIndex = 4
+        Me.Label17.Size = New System.Drawing.Size(360, 28)
+        Me.Label17.TabIndex = 2
         Me.Label17.Text = "Enviar hoy"
         '
         'Label16
         '
         Me.Label16.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label16.Location = New System.Drawing.Point(10, 142)
+        Me.Label16.Location = New System.Drawing.Point(10, 44)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(360, 20)
-        Me.Label16.TabIndex = 5
+        Me.Label16.Size = New System.Drawing.Size(360, 28)
+        Me.Label16.TabIndex = 1
         Me.Label16.Text = "Sin enviar"
         '
         'Label15
         '
         Me.Label15.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label15.Location = New System.Drawing.Point(10, 168)
+        Me.Label15.Location = New System.Drawing.Point(10, 10)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(360, 20)
-        Me.Label15.TabIndex = 6
+        Me.Label15.Size = New System.Drawing.Size(360, 28)
+        Me.Label15.TabIndex = 0
         Me.Label15.Text = "Imprimir"
         '
         'lblTiempoEspera
@@ -248,10 +248,10 @@ Partial Class frmEnvio
         Me.lblTiempoEspera.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.lblTiempoEspera.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblTiempoEspera.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblTiempoEspera.Location = New System.Drawing.Point(10, 278)
+        Me.lblTiempoEspera.Location = New System.Drawing.Point(10, 192)
         Me.lblTiempoEspera.Name = "lblTiempoEspera"
-        Me.lblTiempoEspera.Size = New System.Drawing.Size(360, 20)
-        Me.lblTiempoEspera.TabIndex = 4
+        Me.lblTiempoEspera.Size = New System.Drawing.Size(360, 28)
+        Me.lblTiempoEspera.TabIndex = 6
         Me.lblTiempoEspera.Text = "00:00:00"
         Me.lblTiempoEspera.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -260,9 +260,9 @@ Partial Class frmEnvio
         Me.Label13.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.Label13.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label13.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Label13.Location = New System.Drawing.Point(10, 304)
+        Me.Label13.Location = New System.Drawing.Point(10, 158)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(360, 20)
+        Me.Label13.Size = New System.Drawing.Size(360, 28)
         Me.Label13.TabIndex = 5
         Me.Label13.Text = "Tiempo restante:"
         Me.Label13.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -272,10 +272,10 @@ Partial Class frmEnvio
         Me.lblNumEnvios.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.lblNumEnvios.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblNumEnvios.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblNumEnvios.Location = New System.Drawing.Point(10, 330)
+        Me.lblNumEnvios.Location = New System.Drawing.Point(10, 124)
         Me.lblNumEnvios.Name = "lblNumEnvios"
-        Me.lblNumEnvios.Size = New System.Drawing.Size(360, 20)
-        Me.lblNumEnvios.TabIndex = 6
+        Me.lblNumEnvios.Size = New System.Drawing.Size(360, 28)
+        Me.lblNumEnvios.TabIndex = 4
         Me.lblNumEnvios.Text = "De 100 enviados."
         Me.lblNumEnvios.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -284,10 +284,10 @@ Partial Class frmEnvio
         Me.Label10.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.Label10.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label10.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Label10.Location = New System.Drawing.Point(10, 356)
+        Me.Label10.Location = New System.Drawing.Point(10, 90)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(360, 20)
-        Me.Label10.TabIndex = 7
+        Me.Label10.Size = New System.Drawing.Size(360, 28)
+        Me.Label10.TabIndex = 3
         Me.Label10.Text = "Enviando..."
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -296,20 +296,20 @@ Partial Class frmEnvio
         Me.Label14.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.Label14.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label14.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Label14.Location = New System.Drawing.Point(10, 382)
+        Me.Label14.Location = New System.Drawing.Point(10, 56)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(360, 20)
-        Me.Label14.TabIndex = 8
+        Me.Label14.Size = New System.Drawing.Size(360, 28)
+        Me.Label14.TabIndex = 2
         Me.Label14.Text = "Bienvenido"
         Me.Label14.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'fr_SeparacionH12
         '
         Me.fr_SeparacionH12.BackColor = System.Drawing.Color.WhiteSmoke
-        Me.fr_SeparacionH12.Location = New System.Drawing.Point(10, 408)
+        Me.fr_SeparacionH12.Location = New System.Drawing.Point(10, 10)
         Me.fr_SeparacionH12.Name = "fr_SeparacionH12"
         Me.fr_SeparacionH12.Size = New System.Drawing.Size(120, 40)
-        Me.fr_SeparacionH12.TabIndex = 9
+        Me.fr_SeparacionH12.TabIndex = 1
         '
         'frEspera
         '
@@ -319,8 +319,8 @@ Partial Class frmEnvio
         Me.frEspera.Controls.Add(Me.progreso)
         Me.frEspera.Location = New System.Drawing.Point(10, 10)
         Me.frEspera.Name = "frEspera"
-        Me.frEspera.Size = New System.Drawing.Size(380, 92)
-        Me.frEspera.TabIndex = 10
+        Me.frEspera.Size = New System.Drawing.Size(380, 108)
+        Me.frEspera.TabIndex = 0
         Me.frEspera.Visible = False
         '
         'lblCuentaEnvios
@@ -329,10 +329,10 @@ Partial Class frmEnvio
         Me.lblCuentaEnvios.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold)
         Me.lblCuentaEnvios.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblCuentaEnvios.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblCuentaEnvios.Location = New System.Drawing.Point(10, 10)
+        Me.lblCuentaEnvios.Location = New System.Drawing.Point(10, 70)
         Me.lblCuentaEnvios.Name = "lblCuentaEnvios"
-        Me.lblCuentaEnvios.Size = New System.Drawing.Size(360, 20)
-        Me.lblCuentaEnvios.TabIndex = 0
+        Me.lblCuentaEnvios.Size = New System.Drawing.Size(360, 28)
+        Me.lblCuentaEnvios.TabIndex = 2
         Me.lblCuentaEnvios.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label9
@@ -342,17 +342,17 @@ Partial Class frmEnvio
         Me.Label9.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.Label9.Location = New System.Drawing.Point(10, 36)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(360, 20)
+        Me.Label9.Size = New System.Drawing.Size(360, 28)
         Me.Label9.TabIndex = 1
         Me.Label9.Text = "Enviando:"
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'progreso
         '
-        Me.progreso.Location = New System.Drawing.Point(10, 62)
+        Me.progreso.Location = New System.Drawing.Point(10, 10)
         Me.progreso.Name = "progreso"
         Me.progreso.Size = New System.Drawing.Size(360, 20)
-        Me.progreso.TabIndex = 2
+        Me.progreso.TabIndex = 0
         '
         'ImagenTitulo
         '
@@ -360,10 +360,10 @@ Partial Class frmEnvio
         Me.ImagenTitulo.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ImagenTitulo.Image = CType(resources.GetObject("ImagenTitulo.Image"), System.Drawing.Image)
         Me.ImagenTitulo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.ImagenTitulo.Location = New System.Drawing.Point(10, 10)
+        Me.ImagenTitulo.Location = New System.Drawing.Point(10, 940)
         Me.ImagenTitulo.Name = "ImagenTitulo"
-        Me.ImagenTitulo.Size = New System.Drawing.Size(110, 32)
-        Me.ImagenTitulo.TabIndex = 1
+        Me.ImagenTitulo.Size = New System.Drawing.Size(120, 36)
+        Me.ImagenTitulo.TabIndex = 4
         Me.ImagenTitulo.UseVisualStyleBackColor = False
         '
         'fr_botones
@@ -373,10 +373,10 @@ Partial Class frmEnvio
         Me.fr_botones.Controls.Add(Me.cmd_Ayuda)
         Me.fr_botones.Controls.Add(Me.cmd_Salir)
         Me.fr_botones.Controls.Add(Me.cmdAyudaHtml)
-        Me.fr_botones.Location = New System.Drawing.Point(10, 48)
+        Me.fr_botones.Location = New System.Drawing.Point(10, 878)
         Me.fr_botones.Name = "fr_botones"
-        Me.fr_botones.Size = New System.Drawing.Size(478, 52)
-        Me.fr_botones.TabIndex = 2
+        Me.fr_botones.Size = New System.Drawing.Size(518, 56)
+        Me.fr_botones.TabIndex = 3
         '
         'cmdEnviar
         '
@@ -386,10 +386,10 @@ Partial Class frmEnvio
         Me.cmdEnviar.Image = CType(resources.GetObject("cmdEnviar.Image"), System.Drawing.Image)
         Me.cmdEnviar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdEnviar.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdEnviar.Location = New System.Drawing.Point(10, 10)
+        Me.cmdEnviar.Location = New System.Drawing.Point(388, 10)
         Me.cmdEnviar.Name = "cmdEnviar"
-        Me.cmdEnviar.Size = New System.Drawing.Size(110, 32)
-        Me.cmdEnviar.TabIndex = 0
+        Me.cmdEnviar.Size = New System.Drawing.Size(120, 36)
+        Me.cmdEnviar.TabIndex = 3
         Me.cmdEnviar.Text = "CONFIRMAR Y ENVIAR"
         Me.cmdEnviar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdEnviar.UseVisualStyleBackColor = False
@@ -401,10 +401,10 @@ Partial Class frmEnvio
         Me.cmd_Ayuda.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cmd_Ayuda.Image = CType(resources.GetObject("cmd_Ayuda.Image"), System.Drawing.Image)
         Me.cmd_Ayuda.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmd_Ayuda.Location = New System.Drawing.Point(126, 10)
+        Me.cmd_Ayuda.Location = New System.Drawing.Point(262, 10)
         Me.cmd_Ayuda.Name = "cmd_Ayuda"
-        Me.cmd_Ayuda.Size = New System.Drawing.Size(110, 32)
-        Me.cmd_Ayuda.TabIndex = 1
+        Me.cmd_Ayuda.Size = New System.Drawing.Size(120, 36)
+        Me.cmd_Ayuda.TabIndex = 2
         Me.cmd_Ayuda.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmd_Ayuda.UseVisualStyleBackColor = False
         Me.cmd_Ayuda.Visible = False
@@ -417,10 +417,10 @@ Partial Class frmEnvio
         Me.cmd_Salir.Image = CType(resources.GetObject("cmd_Salir.Image"), System.Drawing.Image)
         Me.cmd_Salir.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmd_Salir.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmd_Salir.Location = New System.Drawing.Point(242, 10)
+        Me.cmd_Salir.Location = New System.Drawing.Point(136, 10)
         Me.cmd_Salir.Name = "cmd_Salir"
-        Me.cmd_Salir.Size = New System.Drawing.Size(110, 32)
-        Me.cmd_Salir.TabIndex = 2
+        Me.cmd_Salir.Size = New System.Drawing.Size(120, 36)
+        Me.cmd_Salir.TabIndex = 1
         Me.cmd_Salir.Text = "Regresar"
         Me.cmd_Salir.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmd_Salir.UseVisualStyleBackColor = False
@@ -431,10 +431,10 @@ Partial Class frmEnvio
         Me.cmdAyudaHtml.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cmdAyudaHtml.Image = CType(resources.GetObject("cmdAyudaHtml.Image"), System.Drawing.Image)
         Me.cmdAyudaHtml.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdAyudaHtml.Location = New System.Drawing.Point(358, 10)
+        Me.cmdAyudaHtml.Location = New System.Drawing.Point(10, 10)
         Me.cmdAyudaHtml.Name = "cmdAyudaHtml"
-        Me.cmdAyudaHtml.Size = New System.Drawing.Size(110, 32)
-        Me.cmdAyudaHtml.TabIndex = 3
+        Me.cmdAyudaHtml.Size = New System.Drawing.Size(120, 36)
+        Me.cmdAyudaHtml.TabIndex = 0
         Me.cmdAyudaHtml.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdAyudaHtml.UseVisualStyleBackColor = False
         Me.cmdAyudaHtml.Visible = False
@@ -443,11 +443,11 @@ Partial Class frmEnvio
         '
         Me.Bandera.Image = CType(resources.GetObject("Bandera.Image"), System.Drawing.Image)
         Me.Bandera.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Bandera.Location = New System.Drawing.Point(10, 106)
+        Me.Bandera.Location = New System.Drawing.Point(10, 840)
         Me.Bandera.Name = "Bandera"
         Me.Bandera.Size = New System.Drawing.Size(32, 32)
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
-        Me.Bandera.TabIndex = 3
+        Me.Bandera.TabIndex = 2
         Me.Bandera.TabStop = False
         '
         'lblTitulo
@@ -456,10 +456,10 @@ Partial Class frmEnvio
         Me.lblTitulo.Font = New System.Drawing.Font("Calibri", 24.0!, System.Drawing.FontStyle.Bold)
         Me.lblTitulo.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblTitulo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.lblTitulo.Location = New System.Drawing.Point(10, 144)
+        Me.lblTitulo.Location = New System.Drawing.Point(10, 806)
         Me.lblTitulo.Name = "lblTitulo"
-        Me.lblTitulo.Size = New System.Drawing.Size(360, 20)
-        Me.lblTitulo.TabIndex = 4
+        Me.lblTitulo.Size = New System.Drawing.Size(360, 28)
+        Me.lblTitulo.TabIndex = 1
         Me.lblTitulo.Text = "ENVÍO DE EMAILS"
         '
         '_childPanel
@@ -469,10 +469,10 @@ Partial Class frmEnvio
         Me._childPanel.Controls.Add(Me.Panel2)
         Me._childPanel.Controls.Add(Me.Panel1)
         Me._childPanel.Controls.Add(Me.fr_SeparacionH1)
-        Me._childPanel.Location = New System.Drawing.Point(10, 170)
+        Me._childPanel.Location = New System.Drawing.Point(10, 10)
         Me._childPanel.Name = "frHijo"
-        Me._childPanel.Size = New System.Drawing.Size(420, 706)
-        Me._childPanel.TabIndex = 5
+        Me._childPanel.Size = New System.Drawing.Size(420, 790)
+        Me._childPanel.TabIndex = 0
         '
         'frPedirUsuario
         '
@@ -488,26 +488,26 @@ Partial Class frmEnvio
         Me.frPedirUsuario.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
         Me.frPedirUsuario.Location = New System.Drawing.Point(10, 10)
         Me.frPedirUsuario.Name = "frPedirUsuario"
-        Me.frPedirUsuario.Size = New System.Drawing.Size(380, 238)
-        Me.frPedirUsuario.TabIndex = 0
+        Me.frPedirUsuario.Size = New System.Drawing.Size(380, 298)
+        Me.frPedirUsuario.TabIndex = 3
         Me.frPedirUsuario.Visible = False
         '
         'Label19
         '
         Me.Label19.AutoSize = True
-        Me.Label19.Location = New System.Drawing.Point(10, 10)
+        Me.Label19.Location = New System.Drawing.Point(10, 260)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(360, 20)
-        Me.Label19.TabIndex = 0
+        Me.Label19.Size = New System.Drawing.Size(360, 28)
+        Me.Label19.TabIndex = 7
         Me.Label19.Text = "@empresa.example"
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(10, 36)
+        Me.Label8.Location = New System.Drawing.Point(10, 226)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(360, 20)
-        Me.Label8.TabIndex = 1
+        Me.Label8.Size = New System.Drawing.Size(360, 28)
+        Me.Label8.TabIndex = 6
         Me.Label8.Text = "Su contraseña será guardada de forma encriptada en nuestro sistema y solo el serv" & _
     "idor podrá acceder a ella."
         '
@@ -518,10 +518,10 @@ Partial Class frmEnvio
         Me.cmdGuardar.Image = CType(resources.GetObject("cmdGuardar.Image"), System.Drawing.Image)
         Me.cmdGuardar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdGuardar.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdGuardar.Location = New System.Drawing.Point(10, 62)
+        Me.cmdGuardar.Location = New System.Drawing.Point(10, 184)
         Me.cmdGuardar.Name = "cmdGuardar"
-        Me.cmdGuardar.Size = New System.Drawing.Size(110, 32)
-        Me.cmdGuardar.TabIndex = 2
+        Me.cmdGuardar.Size = New System.Drawing.Size(120, 36)
+        Me.cmdGuardar.TabIndex = 5
         Me.cmdGuardar.Text = "Guardar datos "
         Me.cmdGuardar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdGuardar.UseVisualStyleBackColor = False
@@ -529,10 +529,10 @@ Partial Class frmEnvio
         'Label7
         '
         Me.Label7.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label7.Location = New System.Drawing.Point(10, 100)
+        Me.Label7.Location = New System.Drawing.Point(10, 150)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(360, 20)
-        Me.Label7.TabIndex = 3
+        Me.Label7.Size = New System.Drawing.Size(360, 28)
+        Me.Label7.TabIndex = 4
         Me.Label7.Text = "Contraseña correo"
         Me.Label7.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -540,37 +540,37 @@ Partial Class frmEnvio
         '
         Me.txtContraseña.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtContraseña.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtContraseña.Location = New System.Drawing.Point(10, 126)
+        Me.txtContraseña.Location = New System.Drawing.Point(10, 114)
         Me.txtContraseña.Name = "txtContraseña"
         Me.txtContraseña.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.txtContraseña.Size = New System.Drawing.Size(360, 22)
-        Me.txtContraseña.TabIndex = 4
+        Me.txtContraseña.Size = New System.Drawing.Size(360, 30)
+        Me.txtContraseña.TabIndex = 3
         '
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(10, 154)
+        Me.Label6.Location = New System.Drawing.Point(10, 80)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(360, 20)
-        Me.Label6.TabIndex = 5
+        Me.Label6.Size = New System.Drawing.Size(360, 28)
+        Me.Label6.TabIndex = 2
         Me.Label6.Text = "Correo electronico"
         '
         'txtUsuario
         '
         Me.txtUsuario.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtUsuario.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtUsuario.Location = New System.Drawing.Point(10, 180)
+        Me.txtUsuario.Location = New System.Drawing.Point(10, 44)
         Me.txtUsuario.Name = "txtUsuario"
-        Me.txtUsuario.Size = New System.Drawing.Size(360, 22)
-        Me.txtUsuario.TabIndex = 6
+        Me.txtUsuario.Size = New System.Drawing.Size(360, 30)
+        Me.txtUsuario.TabIndex = 1
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(10, 208)
+        Me.Label5.Location = New System.Drawing.Point(10, 10)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(360, 20)
-        Me.Label5.TabIndex = 7
+        Me.Label5.Size = New System.Drawing.Size(360, 28)
+        Me.Label5.TabIndex = 0
         Me.Label5.Text = "Usuario clave "
         '
         'Panel2
@@ -580,10 +580,10 @@ Partial Class frmEnvio
         Me.Panel2.Controls.Add(Me.Label3)
         Me.Panel2.Controls.Add(Me.txtAsunto)
         Me.Panel2.Controls.Add(Me.Label4)
-        Me.Panel2.Location = New System.Drawing.Point(10, 10)
+        Me.Panel2.Location = New System.Drawing.Point(10, 408)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(400, 332)
-        Me.Panel2.TabIndex = 1
+        Me.Panel2.Size = New System.Drawing.Size(400, 372)
+        Me.Panel2.TabIndex = 2
         '
         'Panel3
         '
@@ -591,10 +591,10 @@ Partial Class frmEnvio
         Me.Panel3.Controls.Add(Me.txtMensaje)
         Me.Panel3.Controls.Add(Me.lblNomAdjuntos)
         Me.Panel3.Controls.Add(Me.cmdAdjuntarArchivo)
-        Me.Panel3.Location = New System.Drawing.Point(10, 10)
+        Me.Panel3.Location = New System.Drawing.Point(10, 114)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(380, 232)
-        Me.Panel3.TabIndex = 0
+        Me.Panel3.Size = New System.Drawing.Size(380, 248)
+        Me.Panel3.TabIndex = 3
         '
         'cmdBorrarArchivo
         '
@@ -603,10 +603,10 @@ Partial Class frmEnvio
         Me.cmdBorrarArchivo.Image = CType(resources.GetObject("cmdBorrarArchivo.Image"), System.Drawing.Image)
         Me.cmdBorrarArchivo.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdBorrarArchivo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdBorrarArchivo.Location = New System.Drawing.Point(10, 10)
+        Me.cmdBorrarArchivo.Location = New System.Drawing.Point(10, 202)
         Me.cmdBorrarArchivo.Name = "cmdBorrarArchivo"
-        Me.cmdBorrarArchivo.Size = New System.Drawing.Size(110, 32)
-        Me.cmdBorrarArchivo.TabIndex = 0
+        Me.cmdBorrarArchivo.Size = New System.Drawing.Size(120, 36)
+        Me.cmdBorrarArchivo.TabIndex = 3
         Me.cmdBorrarArchivo.Text = "Limpiar"
         Me.cmdBorrarArchivo.UseVisualStyleBackColor = False
         Me.cmdBorrarArchivo.Visible = False
@@ -614,19 +614,19 @@ Partial Class frmEnvio
         'txtMensaje
         '
         Me.txtMensaje.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.txtMensaje.Location = New System.Drawing.Point(10, 48)
+        Me.txtMensaje.Location = New System.Drawing.Point(10, 86)
         Me.txtMensaje.Multiline = True
         Me.txtMensaje.Name = "txtMensaje"
         Me.txtMensaje.Size = New System.Drawing.Size(360, 110)
-        Me.txtMensaje.TabIndex = 1
+        Me.txtMensaje.TabIndex = 2
         '
         'lblNomAdjuntos
         '
         Me.lblNomAdjuntos.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.lblNomAdjuntos.Location = New System.Drawing.Point(10, 164)
+        Me.lblNomAdjuntos.Location = New System.Drawing.Point(10, 52)
         Me.lblNomAdjuntos.Name = "lblNomAdjuntos"
-        Me.lblNomAdjuntos.Size = New System.Drawing.Size(360, 20)
-        Me.lblNomAdjuntos.TabIndex = 2
+        Me.lblNomAdjuntos.Size = New System.Drawing.Size(360, 28)
+        Me.lblNomAdjuntos.TabIndex = 1
         '
         'cmdAdjuntarArchivo
         '
@@ -635,10 +635,10 @@ Partial Class frmEnvio
         Me.cmdAdjuntarArchivo.Image = CType(resources.GetObject("cmdAdjuntarArchivo.Image"), System.Drawing.Image)
         Me.cmdAdjuntarArchivo.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdAdjuntarArchivo.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmdAdjuntarArchivo.Location = New System.Drawing.Point(10, 190)
+        Me.cmdAdjuntarArchivo.Location = New System.Drawing.Point(10, 10)
         Me.cmdAdjuntarArchivo.Name = "cmdAdjuntarArchivo"
-        Me.cmdAdjuntarArchivo.Size = New System.Drawing.Size(110, 32)
-        Me.cmdAdjuntarArchivo.TabIndex = 3
+        Me.cmdAdjuntarArchivo.Size = New System.Drawing.Size(120, 36)
+        Me.cmdAdjuntarArchivo.TabIndex = 0
         Me.cmdAdjuntarArchivo.Text = "Añadir archivo "
         Me.cmdAdjuntarArchivo.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdAdjuntarArchivo.UseVisualStyleBackColor = False
@@ -647,29 +647,29 @@ Partial Class frmEnvio
         '
         Me.Label3.AutoSize = True
         Me.Label3.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label3.Location = New System.Drawing.Point(10, 248)
+        Me.Label3.Location = New System.Drawing.Point(10, 80)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(360, 20)
-        Me.Label3.TabIndex = 1
+        Me.Label3.Size = New System.Drawing.Size(360, 28)
+        Me.Label3.TabIndex = 2
         Me.Label3.Text = "Mensaje"
         '
         'txtAsunto
         '
         Me.txtAsunto.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtAsunto.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtAsunto.Location = New System.Drawing.Point(10, 274)
+        Me.txtAsunto.Location = New System.Drawing.Point(10, 44)
         Me.txtAsunto.Name = "txtAsunto"
-        Me.txtAsunto.Size = New System.Drawing.Size(360, 22)
-        Me.txtAsunto.TabIndex = 2
+        Me.txtAsunto.Size = New System.Drawing.Size(360, 30)
+        Me.txtAsunto.TabIndex = 1
         '
         'Label4
         '
         Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label4.Location = New System.Drawing.Point(10, 302)
+        Me.Label4.Location = New System.Drawing.Point(10, 10)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(360, 20)
-        Me.Label4.TabIndex = 3
+        Me.Label4.Size = New System.Drawing.Size(360, 28)
+        Me.Label4.TabIndex = 0
         Me.Label4.Text = "Asunto "
         '
         'Panel1
@@ -682,48 +682,48 @@ Partial Class frmEnvio
         Me.Panel1.Controls.Add(Me.Button1)
         Me.Panel1.Controls.Add(Me.txtRemitente)
         Me.Panel1.Controls.Add(Me.Label1)
-        Me.Panel1.Location = New System.Drawing.Point(10, 348)
+        Me.Panel1.Location = New System.Drawing.Point(10, 56)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(380, 302)
-        Me.Panel1.TabIndex = 2
+        Me.Panel1.Size = New System.Drawing.Size(380, 346)
+        Me.Panel1.TabIndex = 1
         '
         'txtNomRemitente
         '
         Me.txtNomRemitente.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtNomRemitente.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtNomRemitente.Location = New System.Drawing.Point(10, 10)
+        Me.txtNomRemitente.Location = New System.Drawing.Point(10, 306)
         Me.txtNomRemitente.Name = "txtNomRemitente"
-        Me.txtNomRemitente.Size = New System.Drawing.Size(360, 22)
-        Me.txtNomRemitente.TabIndex = 0
+        Me.txtNomRemitente.Size = New System.Drawing.Size(360, 30)
+        Me.txtNomRemitente.TabIndex = 6
         '
         'Label11
         '
         Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label11.Location = New System.Drawing.Point(10, 38)
+        Me.Label11.Location = New System.Drawing.Point(10, 272)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(360, 20)
-        Me.Label11.TabIndex = 1
+        Me.Label11.Size = New System.Drawing.Size(360, 28)
+        Me.Label11.TabIndex = 5
         Me.Label11.Text = "Nombre Remitente"
         '
         'txtDirecciones
         '
         Me.txtDirecciones.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtDirecciones.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtDirecciones.Location = New System.Drawing.Point(10, 64)
+        Me.txtDirecciones.Location = New System.Drawing.Point(10, 156)
         Me.txtDirecciones.Multiline = True
         Me.txtDirecciones.Name = "txtDirecciones"
         Me.txtDirecciones.ReadOnly = True
         Me.txtDirecciones.Size = New System.Drawing.Size(360, 110)
-        Me.txtDirecciones.TabIndex = 2
+        Me.txtDirecciones.TabIndex = 4
         '
         'Label2
         '
         Me.Label2.AutoSize = True
         Me.Label2.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(10, 180)
+        Me.Label2.Location = New System.Drawing.Point(10, 122)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(360, 20)
+        Me.Label2.Size = New System.Drawing.Size(360, 28)
         Me.Label2.TabIndex = 3
         Me.Label2.Text = "Direcciones "
         '
@@ -734,10 +734,10 @@ Partial Class frmEnvio
         Me.Button1.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Button1.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Button1.Location = New System.Drawing.Point(10, 206)
+        Me.Button1.Location = New System.Drawing.Point(10, 80)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(110, 32)
-        Me.Button1.TabIndex = 4
+        Me.Button1.Size = New System.Drawing.Size(120, 36)
+        Me.Button1.TabIndex = 2
         Me.Button1.Text = "Detener"
         Me.Button1.UseVisualStyleBackColor = False
         '
@@ -745,29 +745,29 @@ Partial Class frmEnvio
         '
         Me.txtRemitente.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.txtRemitente.Font = New System.Drawing.Font("Calibri", 20.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.txtRemitente.Location = New System.Drawing.Point(10, 244)
+        Me.txtRemitente.Location = New System.Drawing.Point(10, 44)
         Me.txtRemitente.Name = "txtRemitente"
         Me.txtRemitente.ReadOnly = True
-        Me.txtRemitente.Size = New System.Drawing.Size(360, 22)
-        Me.txtRemitente.TabIndex = 5
+        Me.txtRemitente.Size = New System.Drawing.Size(360, 30)
+        Me.txtRemitente.TabIndex = 1
         '
         'Label1
         '
         Me.Label1.AutoSize = True
         Me.Label1.Font = New System.Drawing.Font("Calibri", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(10, 272)
+        Me.Label1.Location = New System.Drawing.Point(10, 10)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(360, 20)
-        Me.Label1.TabIndex = 6
+        Me.Label1.Size = New System.Drawing.Size(360, 28)
+        Me.Label1.TabIndex = 0
         Me.Label1.Text = "Remitente "
         '
         'fr_SeparacionH1
         '
         Me.fr_SeparacionH1.BackColor = System.Drawing.Color.WhiteSmoke
-        Me.fr_SeparacionH1.Location = New System.Drawing.Point(10, 656)
+        Me.fr_SeparacionH1.Location = New System.Drawing.Point(10, 10)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
         Me.fr_SeparacionH1.Size = New System.Drawing.Size(120, 40)
-        Me.fr_SeparacionH1.TabIndex = 3
+        Me.fr_SeparacionH1.TabIndex = 0
         '
         'OpenFileDialog1
         '
@@ -790,7 +790,7 @@ Partial Class frmEnvio
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(518, 906)
+        Me.ClientSize = New System.Drawing.Size(558, 1006)
         Me.Controls.Add(Me.fr_cabecera)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MinimumSize = New System.Drawing.Size(320, 240)

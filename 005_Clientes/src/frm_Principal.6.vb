@@ -48,7 +48,7 @@ Partial Public Class frm_Principal
 
     Private Sub CheckExpiredLicense(sender As Object, e As EventArgs) Handles Me.Shown
         ' The expiry notice is modal, so this form closes only after the user dismisses it.
-        If IsLicenseValid() = 1 Then
+        If IsLicenseValid() Then
             Dim frmCaducado As New Avisos.frmModCaducado(_accessConnection, _connectionString2, _appDirectory, _resizer, _codigoEmpresa)
             Dim dlgresul As DialogResult
             dlgresul = frmCaducado.ShowDialog
