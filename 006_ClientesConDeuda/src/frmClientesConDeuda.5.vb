@@ -76,10 +76,8 @@ Partial Public Class frmClientesConDeuda
 
                 Dim texto_mensaje As String = nomCliente & StringTable.GetString(6826) & importeTotal
 
-#If ENVIO_MENSAJES Then
                 Dim f As New EnvioMensajes.frmMensaje(SharedState.DatabaseConnection, SharedState.DefaultLanguageCode, SharedState.ImageFolder, SharedState.Resizer, SharedState.ReportPath, num_factura, texto_mensaje)
                 cmd = f.ShowDialog()
-#End If
             Else
                 _debtCount = grid_Deudas.Rows(e.RowIndex).Cells(StringTable.GetString(2974)).Value
                 _interestRate = grid_Deudas.Rows(e.RowIndex).Cells(StringTable.GetString(2013)).Value
