@@ -474,15 +474,28 @@ Partial Public Module Globales
         End Get
     End Property
     Public miTraductor As New Utilidades.Idiomas
-    ' The search of the invoice's customer (002's Buscar.Clientes) is handed the till's connection under this name.
+    ' The invoice customer's search (002's Buscar.Clientes) and registration (005's frmAltaClientesCaja) are handed
+    ' the till's connection, disk and processor codes and language under these names.
     Public ReadOnly Property nCodCliente As OleDbConnection
         Get
             Return _conexion
         End Get
     End Property
-    Public nNumAlbaran As Integer
-    Public nNumFactura As Integer
-    Public nNumSerie As Integer
+    Public ReadOnly Property nNumAlbaran As String
+        Get
+            Return _idiomaTrad
+        End Get
+    End Property
+    Public ReadOnly Property nNumFactura As String
+        Get
+            Return _procconex
+        End Get
+    End Property
+    Public ReadOnly Property nNumSerie As String
+        Get
+            Return _discoconex
+        End Get
+    End Property
     Public numFac_Boleta As Integer
     Public ReadOnly Property oBD_Local As ConexionBD
         Get

@@ -120,7 +120,7 @@ Public Class CajaTests
         Vender(Tuple.Create("101", 2.0), Tuple.Create("102", 1.0))
         cl_Ventas.CerrarVenta(_ConexionBD, "2", 5, 0, False, 0, 0)
         Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "ticket_" & Guid.NewGuid.ToString("N") & ".pdf")
-        Dim ft As New Ticket.ImprimirFactura(con, con, Point.Empty, Size.Empty, Nothing, Nothing, "", ruta)
+        Dim ft As New Caja_TPV.Ticket.ImprimirFactura(con, con, Point.Empty, Size.Empty, Nothing, Nothing, "", ruta)
         ft.CrearTicket(cl_Ventas.UltimaVentaCerrada)
         Assert.True(New IO.FileInfo(ruta).Length > 0)
     End Sub
