@@ -59,7 +59,6 @@ Partial Public Class frm_Principal
 
     Private Sub iniciacionObjetos()
         objCon = New ConexionBD(conexion)
-        objGestion = New Utilidades.Utilidades1(objCon, strClave1, strClave2, strbdadmitida, Application.StartupPath)
         CargarSecciones()
         Mostrar(0)
     End Sub

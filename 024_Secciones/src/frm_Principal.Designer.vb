@@ -63,12 +63,17 @@ Partial Public Class frm_Principal
         Colocar(Panel1, frHijo, 20, 120, 760, 24) : Colocar(Label24, Panel1, 0, 2, 300, 20, "Secciones")
         Colocar(Panel4, frHijo, 20, 148, 760, 310)
         Colocar(panelSecciones, Panel4, 0, 0, 760, 310) : panelSecciones.Dock = DockStyle.Fill
+        panelSecciones.NumFilasPanelInterno = 3 : panelSecciones.NumColumnasPanelInterno = 5
         Colocar(fr_Separacion1, frHijo, 20, 460, 2, 2) : Colocar(fr_Separacion2, frHijo, 24, 460, 2, 2)
 
         Me.AutoScaleMode = AutoScaleMode.None
         Me.ClientSize = New Size(800, 600)
         Me.Controls.SetChildIndex(frHijo, 0)
         Me.Name = "frm_Principal"
+        ' Each control is named after its field, as a designer names them (WithEvents fields are kept as _Name).
+        For Each campo In GetType(frm_Principal).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If TypeOf campo.GetValue(Me) Is Control AndAlso campo.Name.StartsWith("_") Then CType(campo.GetValue(Me), Control).Name = campo.Name.Substring(1)
+        Next
         Me.Text = "Secciones"
         Me.StartPosition = FormStartPosition.CenterScreen
         Me.ResumeLayout(False)
