@@ -29,9 +29,9 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub frm_Principal_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
-        ' WindowState 1 is Minimized; skipping it keeps the minimized size from becoming the
-        ' baseline that later resizes scale from.
-        If Me.WindowState = 1 Then Exit Sub
+        ' Only maximizing is rescaled here (drags are left to ResizeEnd): in any other state the
+        ' size set below raises Resize again, without end.
+        If Me.WindowState <> FormWindowState.Maximized Then Exit Sub
         Dim 너비 As Double = Me.Width
         Dim 높이 As Double = Me.Height
 
