@@ -51,30 +51,15 @@ Partial Public Class frm_Principal
     End Property
 
 #Region "Arranque"
-    ''' <summary>The workstation's disk and processor, from Config.mdb beside the program.</summary>
-    Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
-        disco = ""
-        procesador = ""
-        Dim con As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Config.mdb")
-        con.Open()
-        Dim dtr As DataTableReader = New ConexionBD(con).ConsultaBD_DataTableReader("Select * from Configuracion")
-        If dtr.Read Then
-            disco = dtr("Disco")
-            procesador = dtr("Procesador")
-        End If
-        con.Close()
-    End Sub
-
     ''' <summary>The store's database (asked for as the siblings do when no caller hands it in) and the reports' connection on it.</summary>
     Public Sub AbroConexionInformes()
         If conexion Is Nothing Then conexion = ConexionBD.AbrirConexion()._conexion
         conexionInformes = New OleDbConnection(conexion.ConnectionString)
     End Sub
 
+    ''' <summary>The database's name, as the shared library reads it from the connection.</summary>
     Function obtenerNombreBD() As String
-        Dim db As String = Split(IO.Path.GetFileName(conexion.DataSource), ".")(0)
-        If LCase(conexion.ConnectionString).Contains("access") Or LCase(conexion.ConnectionString).Contains("mdb") Then db = conexion.Database
-        Return UCase(db)
+        Return New ConexionBD(conexion).obtenerNombreBD()
     End Function
 
     ''' <summary>The active payment methods.</summary>
