@@ -198,8 +198,8 @@ Partial Public Class frm_Principal
         If cadena <> "CANCEL" AndAlso cadena.Length > 0 Then
             ' Reload the grid first so the restored record is in it before the search runs.
             cargarGridProveedores()
-            Dim cod As String = Split(cadena, "||")(0)
-            Dim nom As String = Split(cadena, "||")(1)
+            Dim cod As String = Split(cadena, " - ")(0)
+            Dim nom As String = Split(cadena, " - ")(1)
             BuscarEnGrid(cod, nom, "Codigo", "Empresa", grid_Proveedores)
             MostrarEmpleado()
         End If
