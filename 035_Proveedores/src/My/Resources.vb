@@ -8,8 +8,8 @@ Namespace My.Resources
         Friend Const BD1 As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=Informes.mdb"
         ' Between the program's name and the form's type in the key of its stored colours.
         Friend Const ColoresColumnas As String = "."
-        ' The database name is the data file's name up to this separator.
-        Friend Const nulo As String = "."
+        ' The database name is the part of the data file's name after this separator (USR_TIENDA_A gives TIENDA).
+        Friend Const nulo As String = "_"
         ' Connection strings (lower case) whose database name is the connection's own.
         Friend Const ConMC As String = "access"
         Friend Const ConSV As String = "mdb"
