@@ -111,7 +111,8 @@ Partial Public Class frm_Principal
     ''' <summary>A blank section with the next free code.</summary>
     Public Sub Nuevo()
         cargando = True
-        lonCodigoMaximo = CLng(If(IsDBNull(objCon.ConsultaBD_DataTable("SELECT MAX(Codigo) AS M FROM Secciones").Rows(0)("M")), 0, objCon.ConsultaBD_DataTable("SELECT MAX(Codigo) AS M FROM Secciones").Rows(0)("M")))
+        Dim maximo As Object = objCon.ConsultaBD_DataTable("SELECT MAX(Codigo) AS M FROM Secciones").Rows(0)("M")
+        lonCodigoMaximo = If(IsDBNull(maximo), 0, CLng(maximo))
         txtcodigo.Text = lonCodigoMaximo + 1
         txtnombre.Text = "" : lblPos.Text = "0"
         colorElegido = Color.Empty : cmdColor.BackColor = SystemColors.Control
