@@ -11,7 +11,7 @@ Namespace Embedded
                 Dim nameBytes As Byte() = System.Convert.FromBase64String(resourceName)
                 resourceName = System.Text.Encoding.UTF8.GetString(nameBytes, 0, nameBytes.Length)
                 Dim resourceStream As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(resourceName)
-                _embeddedBytes = ResourceDecryptor.DecompressResource(97L, resourceStream)
+                _embeddedBytes = ResourceDecoder.DecodeWithFallback(97L, resourceStream)
             End If
         End Sub
 

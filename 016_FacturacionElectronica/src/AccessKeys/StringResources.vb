@@ -8,7 +8,7 @@ Namespace AccessKeys
                 Dim nameBytes As Byte() = System.Convert.FromBase64String(resourceName)
                 resourceName = System.Text.Encoding.UTF8.GetString(nameBytes, 0, nameBytes.Length)
                 Dim stream As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(resourceName)
-                _resourceBytes = ResourceDecoder.Decode(97L, stream)
+                _resourceBytes = ResourceDecoder.DecodeWithFallback(97L, stream)
             End If
         End Sub
 

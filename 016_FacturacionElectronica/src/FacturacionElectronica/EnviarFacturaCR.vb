@@ -104,10 +104,10 @@ Public Class EnviarFacturaCR
             Dim Receptor As ReceptorCR = ObtenerReceptor()
             Dim EncabezadoFactura As DataSet = CrearEncabezadoFactura()
 
-            consecutivo = CreaClave(StringResources.ReadString(4886), StringResources.ReadString(4886), StringResources.ReadString(7237), numeroFactura)
+            consecutivo = CheckCodeBuilder.BuildTwentyDigitCode(StringResources.ReadString(4886), StringResources.ReadString(4886), StringResources.ReadString(7237), numeroFactura)
 
-            codigoSeguridad = CrearSeguridad(telefonoEmisor, correoEmisor, StringResources.ReadString(4886), fechaFactura, numeroFactura)
-            clave = CreaIdFichero(StringResources.ReadString(7300), fechaFactura.ToString(StringResources.ReadString(7307)), fechaFactura.ToString(StringResources.ReadString(7312)), fechaFactura.ToString(StringResources.ReadString(7317)), cedula, consecutivo, StringResources.ReadString(4886), codigoSeguridad)
+            codigoSeguridad = CheckCodeBuilder.BuildThirtyFourDigitCode(telefonoEmisor, correoEmisor, StringResources.ReadString(4886), fechaFactura, numeroFactura)
+            clave = CheckCodeBuilder.BuildFiftyDigitCode(StringResources.ReadString(7300), fechaFactura.ToString(StringResources.ReadString(7307)), fechaFactura.ToString(StringResources.ReadString(7312)), fechaFactura.ToString(StringResources.ReadString(7317)), cedula, consecutivo, StringResources.ReadString(4886), codigoSeguridad)
             Dim facturaElectronica As FacturaElectronicaCR = New FacturaElectronicaCR(consecutivo, clave, Emisor, Receptor, condicionVenta, plazoCredito, tipoFactura, EncabezadoFactura, StringResources.ReadString(7252), CDec(StringResources.ReadString(7259)),
                                                                                       totalServGravados, totalServExentos, totalMercanciasGravadas, totalMercanciasExentas, totalGravado, totalExento, totalVenta, totalDescuentos, totalVentaNeta, totalImpuesto, totalComprobante,
                                                                                       StringResources.ReadString(9588), StringResources.ReadString(9615))
@@ -128,10 +128,10 @@ Public Class EnviarFacturaCR
             Dim Emisor As EmisorCR = ObtenerEmisor()
             Dim EncabezadoFactura As DataSet = CrearEncabezadoFactura()
 
-            consecutivo = CreaClave(StringResources.ReadString(4886), StringResources.ReadString(4886), StringResources.ReadString(7295), numeroFactura)
+            consecutivo = CheckCodeBuilder.BuildTwentyDigitCode(StringResources.ReadString(4886), StringResources.ReadString(4886), StringResources.ReadString(7295), numeroFactura)
 
-            codigoSeguridad = CrearSeguridad(telefonoEmisor, correoEmisor, StringResources.ReadString(4886), fechaFactura, numeroFactura)
-            clave = CreaIdFichero(StringResources.ReadString(7300), fechaFactura.ToString(StringResources.ReadString(7307)), fechaFactura.ToString(StringResources.ReadString(7312)), fechaFactura.ToString(StringResources.ReadString(7317)), cedula, consecutivo, StringResources.ReadString(4886), codigoSeguridad)
+            codigoSeguridad = CheckCodeBuilder.BuildThirtyFourDigitCode(telefonoEmisor, correoEmisor, StringResources.ReadString(4886), fechaFactura, numeroFactura)
+            clave = CheckCodeBuilder.BuildFiftyDigitCode(StringResources.ReadString(7300), fechaFactura.ToString(StringResources.ReadString(7307)), fechaFactura.ToString(StringResources.ReadString(7312)), fechaFactura.ToString(StringResources.ReadString(7317)), cedula, consecutivo, StringResources.ReadString(4886), codigoSeguridad)
             Dim Ticket = New TiqueteElectronicoCR(consecutivo, clave, Emisor, condicionVenta, plazoCredito, tipoFactura, EncabezadoFactura, StringResources.ReadString(7252), CDec(StringResources.ReadString(7259)),
                                                   totalServGravados, totalServExentos, totalMercanciasGravadas, totalMercanciasExentas, totalGravado, totalExento, totalVenta, totalDescuentos, totalVentaNeta, totalImpuesto, totalComprobante,
                                                   StringResources.ReadString(9588), StringResources.ReadString(9615))
