@@ -1,6 +1,7 @@
 ' Stand-in for the XAdES signing library FirmaXadesNet (not to be had from a registry): only the
 ' members the e-invoicing code calls. It signs for real with System.Security.Cryptography.Xml
-' (RSA-SHA256) and adds the XAdES qualifying properties (signing time, certificate, policy).
+' (RSA-SHA256) and adds the XAdES qualifying properties (signing time, certificate, policy) as an
+' object of the signature; the framework's SignedXml can't reference them, so they are not signed.
 Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Security.Cryptography.X509Certificates
@@ -17,6 +18,7 @@ Namespace FirmaXadesNet
         Public Function Sign(input As Stream, parameters As SignatureParameters) As SignatureDocument
             Dim original As New XmlDocument With {.PreserveWhitespace = True}
             original.Load(input)
+            input.Close()   ' The caller writes the signed document over the file it read.
             Dim cert As X509Certificate2 = parameters.Signer.Certificate
             Dim id As String = "Signature-" & Guid.NewGuid().ToString("N")
 

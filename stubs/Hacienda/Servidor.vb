@@ -101,6 +101,8 @@ Public Class Servidor
                 Dim firmado As String = operacion.InnerText
                 Dim semilla As XmlNode = Cargar(firmado).SelectSingleNode("//Semilla")
                 Dim valido As Boolean = semilla IsNot Nothing AndAlso semillas.Contains(semilla.InnerText) AndAlso FirmaValida(firmado)
+                ' A seed traded with a valid signature also stands as the sender's credential.
+                If valido Then SyncLock credenciales : credenciales.Add(semilla.InnerText) : End SyncLock
                 resultado = "<getTokenReturn>" & Escapar(If(valido, "<RESPUESTA><TOKEN>" & Nueva(credenciales) & "</TOKEN><ESTADO>00</ESTADO></RESPUESTA>",
                                                                  "<RESPUESTA><ESTADO>10</ESTADO><GLOSA>Semilla o firma no valida</GLOSA></RESPUESTA>")) & "</getTokenReturn>"
             Case "validarComprobante"
