@@ -179,7 +179,8 @@ Module Programa
         Dim s As New Servidor(If(args.Length > 0, args(0), "http://127.0.0.1:8085/"))
         s.Iniciar()
         Console.WriteLine("Hacienda (stand-in) listening; Enter ends it.")
-        Console.ReadLine()
+        ' Without a console (input closed) it serves until the process is ended.
+        If Console.ReadLine() Is Nothing Then Threading.Thread.Sleep(Threading.Timeout.Infinite)
         s.Detener()
     End Sub
 End Module

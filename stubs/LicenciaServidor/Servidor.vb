@@ -67,7 +67,8 @@ Module Programa
         Dim s As New Servidor(If(args.Length > 0, args(0), "http://127.0.0.1:8086/Service1.svc/"))
         s.Iniciar()
         Console.WriteLine("Licence service (stand-in, refuses every licence) listening; Enter ends it.")
-        Console.ReadLine()
+        ' Without a console (input closed) it serves until the process is ended.
+        If Console.ReadLine() Is Nothing Then Threading.Thread.Sleep(Threading.Timeout.Infinite)
         s.Detener()
     End Sub
 End Module
