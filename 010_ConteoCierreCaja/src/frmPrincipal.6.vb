@@ -114,7 +114,9 @@ Partial Public Class frmPrincipal
         ' Places the listing window just inside the button panel, in screen coordinates.
         Dim CP As New Point(Me.Left + fr_botones.Left + 20, Me.Top + fr_cabecera.Top + fr_botones.Top + 50)
         Dim tamaño As Size = fr_botones.Size
-        Dim lis_cajadiaria As New Listados_Caja_Ventas.Listados_Caja(ConexionAccessCentral, ConexionAccessAplicacion, CP, tamaño, Coloreador, Redimensionador, cod_tienda, cod_usuario, sincro_OK)
+#If LISTADOS_CAJA Then
+        Dim lis_cajadiaria As New Listados_Caja_Ventas_Tpv.Listados_Caja(ConexionAccessCentral, ConexionAccessAplicacion, CP, tamaño, Coloreador, Redimensionador, cod_tienda, cod_usuario, sincro_OK)
+#End If
         Dim fechaFin As DateTime
 
         fechaFin = Now
@@ -123,7 +125,9 @@ Partial Public Class frmPrincipal
             fechaFin = Now.AddDays(1)
         End If
 
+#If LISTADOS_CAJA Then
         lis_cajadiaria.CrearListadoCajaDiariaGeneralFormatoTicket(fechaFin, Now, False, usuario_logeado, codigoEmp, CInt(cod_empresa), chkTotalizado.Checked, IgnorarImporteEnvases, calc_importe_envases)
+#End If
 
     End Sub
 
@@ -182,7 +186,7 @@ Partial Public Class frmPrincipal
             Dim sentenciasql As String = "CIN_FECHA=#" & Date.Now.Date & "#"
             sentenciasql = sentenciasql & " AND LOC_NOMBRE='" & Replace(cod_empresa, "'", "''") & "'"
             'UPDATE DE LA CENTRAL
-            BD_Central.Update_BD_Local("CAJA_INICIAL", valores, usuario_logeado, sincro_OK, sentenciasql, False, "", "", "", 0)
+            BD_Central.GrabacionBD("UPDATE CAJA_INICIAL SET " & valores & " WHERE " & sentenciasql)
         Else
             ' Values are positional: date, time, company code, amount, then local name.
             Dim valores As String = " VALUES (#" & Date.Now.Date & "#"
@@ -192,7 +196,7 @@ Partial Public Class frmPrincipal
             valores = valores & ",'" & Replace(cod_empresa, "'", "''") & "'"
 
             'GRABAR EN BD_Central_BD_Local
-            BD_Central.Insert_BD_Local("CAJA_INICIAL", valores, usuario_logeado, sincro_OK, "")
+            BD_Central.GrabacionBD("INSERT INTO CAJA_INICIAL" & valores)
         End If
     End Sub
 

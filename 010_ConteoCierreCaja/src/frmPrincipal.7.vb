@@ -85,29 +85,29 @@ Partial Public Class frmPrincipal
         sInsertCC &= My.Resources.cierre_caja_valuesNull & suma_canon & My.Resources.char_comilla_simple
         ' The migration flag and owning cashier from CargarDatosMigracion go with the insert, so
         ' that method must run first.
-        bd.Insert_BD_Local(My.Resources.cierre_caja, sInsertCC, sCajeroFactura, migrado, "")
+        bd.GrabacionBD("INSERT INTO " & My.Resources.cierre_caja & sInsertCC & ")")
         'MODIFICAMOS SALDO2000
         Dim campos As String = My.Resources.set_recuento & lCierreCaja & My.Resources.char_comilla_simple
         ' Each balance update matches this user's rows dated the previous day, formatted with
         ' sFormato.
         Dim condicion As String = My.Resources.igual_space & sUsuario & My.Resources.igual_grado & Format(Date.Now.AddDays(-1), sFormato) & My.Resources.coma
-        bd.Update_BD_Local(My.Resources.saldo2000, campos, "", True, condicion, False, "", "", "", 0)
+        bd.GrabacionBD("UPDATE " & My.Resources.saldo2000 & " SET " & campos & " WHERE " & condicion)
         campos = My.Resources.set_recuento & lCierreCaja & My.Resources.char_comilla_simple
         condicion = My.Resources.igual_space & sUsuario & My.Resources.igual_grado & Format(Date.Now.AddDays(-1), sFormato) & My.Resources.coma
-        bd.Update_BD_Local(My.Resources.saldo1000, campos, "", True, condicion, False, "", "", "", 0)
+        bd.GrabacionBD("UPDATE " & My.Resources.saldo1000 & " SET " & campos & " WHERE " & condicion)
         campos = My.Resources.set_recuento & lCierreCaja & My.Resources.char_comilla_simple
         condicion = My.Resources.igual_space & sUsuario & My.Resources.igual_grado & Format(Date.Now.AddDays(-1), sFormato) & My.Resources.coma
-        bd.Update_BD_Local(My.Resources.saldo0500, campos, "", True, condicion, False, "", "", "", 0)
+        bd.GrabacionBD("UPDATE " & My.Resources.saldo0500 & " SET " & campos & " WHERE " & condicion)
         campos = My.Resources.set_recuento & lCierreCaja & My.Resources.char_comilla_simple
         condicion = My.Resources.igual_space & sUsuario & My.Resources.igual_grado & Format(Date.Now.AddDays(-1), sFormato) & My.Resources.coma
-        bd.Update_BD_Local(My.Resources.saldo0200, campos, "", True, condicion, False, "", "", "", 0)
+        bd.GrabacionBD("UPDATE " & My.Resources.saldo0200 & " SET " & campos & " WHERE " & condicion)
         campos = My.Resources.set_recuento & lCierreCaja & My.Resources.char_comilla_simple
         ' The 0100 and 0050 tables use igual_grado2 in the condition instead of igual_grado.
         condicion = My.Resources.igual_space & sUsuario & My.Resources.igual_grado2 & Format(Date.Now.AddDays(-1), sFormato) & My.Resources.coma
-        bd.Update_BD_Local(My.Resources.saldo0100, campos, "", True, condicion, False, "", "", "", 0)
+        bd.GrabacionBD("UPDATE " & My.Resources.saldo0100 & " SET " & campos & " WHERE " & condicion)
         campos = My.Resources.set_recuento & lCierreCaja & My.Resources.char_comilla_simple
         condicion = My.Resources.igual_space & sUsuario & My.Resources.igual_grado2 & Format(Date.Now.AddDays(-1), sFormato) & My.Resources.coma
-        bd.Update_BD_Local(My.Resources.saldo0050, campos, "", True, condicion, False, "", "", "", 0)
+        bd.GrabacionBD("UPDATE " & My.Resources.saldo0050 & " SET " & campos & " WHERE " & condicion)
         Return lCierreCaja
     End Function
 

@@ -121,6 +121,7 @@ Partial Public Class frmPrincipal
         cadenaConexion = disco_procesador & proc_admin
         AbroConexionInformes()
 
+        cnConsultar = conRS : _con = con
         NombreBD = obtenerNombreBD()
 
         lanzarPrincipal()
@@ -156,6 +157,7 @@ Partial Public Class frmPrincipal
         cadenaConexion = disco_procesador & proc_admin
         AbroConexionInformes()
 
+        cnConsultar = conRS : _con = con
         NombreBD = obtenerNombreBD()
         ' "esp" stays as the language when no row is marked principal or when Nombre is null.
         idiomaTraducido = "esp"
