@@ -196,7 +196,7 @@ Partial Public Class frmPrincipal
             valores = valores & ",'" & Replace(cod_empresa, "'", "''") & "'"
 
             'GRABAR EN BD_Central_BD_Local
-            BD_Central.GrabacionBD("INSERT INTO CAJA_INICIAL" & valores)
+            BD_Central.GrabacionBD("INSERT INTO CAJA_INICIAL" & valores & ")")
         End If
     End Sub
 

@@ -1,0 +1,75 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports Xunit
+
+Public Class ConteoCierreCajaTests
+    Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
+        Return DirectCast(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    Private Shared Function Valor(cn As OleDbConnection, sql As String) As Object
+        Return New OleDbCommand(sql, cn).ExecuteScalar()
+    End Function
+
+    ''' <summary>User 7 counts in notes of 50, 20 and coins of 1; today's card takings are 30 and the float 100.</summary>
+    Private Shared Function Abrir(ByRef cn As OleDbConnection, Optional conteo As String = "") As ConteoCierreCaja.frmPrincipal
+        cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Path.GetTempPath(), "cc_" & Guid.NewGuid().ToString("N") & ".mdb"))
+        cn.Open()
+        Dim hoy As String = Format(Date.Today, "yyyy-MM-dd")
+        For Each consulta As String In {"INSERT INTO Usuarios (idUsuario, Decimales) VALUES (7, 2)",
+                         "INSERT INTO Empresa (Codigo, co_almacen, conteoCierre) VALUES (3, 'A1', '" & conteo & "')",
+                         "INSERT INTO TIPOS_PAGOS (id_tipo_pago, letra) VALUES (1, '50'), (2, '20'), (3, '1')",
+                         "INSERT INTO TIPOS_PAGOS_USUARIOS (fk_id_usuario, fk_id_tipo_pago) VALUES (7, 1), (7, 2), (7, 3)",
+                         "INSERT INTO ConFac_ConteoCierreCaja (Fac_NumFacturaEmpresa, SaldoIni) VALUES ('7', 100)",
+                         "INSERT INTO cabecera_ventas (id_cab_vta, id_tp_doc_vta, num_doc_vta, NumServicioMesa, cod_forma_pago, Fecha, StatusCobro, total_neto) VALUES (1, 'T', 1, '0', '5', '" & hoy & "', 'C', 30)",
+                         "INSERT INTO CONCil_CierreCaja (CamCod_Fecha, Tmv_Codigo, usu_CodigoIngreso, CamCav_ValorCaja, Id_Fondo) VALUES ('" & hoy & "', '9', '7', 100, '+')"}
+            Call New OleDbCommand(consulta, cn).ExecuteNonQuery()
+        Next
+        ConteoCierreCaja.Parametros.id_usuario_conectado = 7
+        Return New ConteoCierreCaja.frmPrincipal(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "esp")
+    End Function
+
+    <Fact>
+    Public Sub CuentaPorTipoDePago()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            f.Show()
+            Ctl(Of TextBox)(f, "txt_aux0").Text = "2"
+            Ctl(Of TextBox)(f, "txt_aux1").Text = "3"
+            Ctl(Of TextBox)(f, "txt_aux2").Text = "4"
+            Assert.Equal("164.00", Ctl(Of TextBox)(f, "txt_total").Text)
+            Assert.Equal("100", Ctl(Of TextBox)(f, "ct_inicial").Text)
+            Assert.Equal("164.00", Ctl(Of TextBox)(f, "txtInicialEfectivo").Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Closing the till asks to confirm, records close number 1 with the counted cash, gives the
+    ''' balances since yesterday its number and keeps the opening cash entered for the next day.
+    ''' </summary>
+    <Fact>
+    Public Sub CierraLaCaja()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            Call New OleDbCommand("INSERT INTO SALDO_2000 (Usuario, Fecha) VALUES ('7', '" & Format(Date.Today, "yyyy-MM-dd") & "')", cn).ExecuteNonQuery()
+            f.Show()
+            Ctl(Of TextBox)(f, "txt_aux0").Text = "3"
+            Ctl(Of Button)(f, "cmdCerrarCaja").PerformClick()
+            Assert.True(Ctl(Of Panel)(f, "fm_boton").Visible)
+            Dim reloj As New Timer With {.Interval = 200}
+            AddHandler reloj.Tick, Sub()
+                                       Dim caja = Application.OpenForms.OfType(Of ConteoCierreCaja.frmCajaInicial)().FirstOrDefault()
+                                       If caja Is Nothing Then Return
+                                       reloj.Stop()
+                                       Ctl(Of TextBox)(caja, "txtCajaInicial").Text = "50"
+                                       Ctl(Of Button)(caja, "cmd_Aceptar").PerformClick()
+                                   End Sub
+            reloj.Start()
+            Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+            Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
+        End Using
+        Assert.Equal("1|150.0|7", CStr(Valor(cn, "SELECT NumCierre || '|' || TotalEfectivo || '|' || Usuario FROM CIERRE_CAJA")))
+        Assert.Equal(1L, Valor(cn, "SELECT Recuento FROM SALDO_2000"))
+        Assert.Equal(50.0, Valor(cn, "SELECT CIN_TOTAL FROM CAJA_INICIAL WHERE CIN_EMP_CODIGO = '7' AND LOC_NOMBRE = '3'"))
+    End Sub
+End Class
