@@ -97,7 +97,7 @@ Partial Public Class frmPrincipal
     Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         ' The shared reference is cleared before closing so it no longer points at a form that is
         ' being closed.
-        opcionMenuPrincipal = Nothing
+        _selectedInstance = Nothing
         Me.Close()
     End Sub
 

@@ -72,4 +72,55 @@ Public Class ConteoCierreCajaTests
         Assert.Equal(1L, Valor(cn, "SELECT Recuento FROM SALDO_2000"))
         Assert.Equal(50.0, Valor(cn, "SELECT CIN_TOTAL FROM CAJA_INICIAL WHERE CIN_EMP_CODIGO = '7' AND LOC_NOMBRE = '3'"))
     End Sub
+
+    ''' <summary>The coin and note values are saved in order; an empty one saves none; clearing empties them.</summary>
+    <Fact>
+    Public Sub GuardaYBorraLosValoresDeMonedas()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            f.Show()
+            Ctl(Of TextBox)(f, "txtNumMonedas").Text = "2"
+            Ctl(Of TextBox)(f, "txt_valor0").Text = "0.50"
+            Ctl(Of TextBox)(f, "txt_valor1").Text = "20"
+            Ctl(Of Button)(f, "Button4").PerformClick()
+            Assert.Equal("0.50,20", CStr(Valor(cn, "SELECT group_concat(camval_valorCaja) FROM CONCil_CierreCaja_Resumen")))
+            Ctl(Of Button)(f, "Button1").PerformClick()
+            Assert.Equal(0L, Valor(cn, "SELECT COUNT(*) FROM CONCil_CierreCaja_Resumen"))
+            Ctl(Of TextBox)(f, "txtNumMonedas").Text = "1"
+            Assert.Equal(1, f.Controls.Find("txt_valor0", True).Length + f.Controls.Find("txt_valor1", True).Length)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Today's collected card takings add up and the refunds (code 55) are taken off; a receipt with an incident
+    ''' and an unpaid one do not count.
+    ''' </summary>
+    <Fact>
+    Public Sub SumaLasTarjetasDelDia()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            Dim hoy As String = Format(Date.Today, "yyyy-MM-dd")
+            For Each fila In {"2, 'T', 2, '0', '11', '" & hoy & "', 'C', 12.5", "3, 'T', 3, '0', '55', '" & hoy & "', 'C', 2.5",
+                             "4, 'T', 4, '0', '5', '" & hoy & "', 'P', 99", "5, 'T', 5, '0', '5', '" & hoy & "', 'C', 7"}
+                Call New OleDbCommand("INSERT INTO cabecera_ventas (id_cab_vta, id_tp_doc_vta, num_doc_vta, NumServicioMesa, cod_forma_pago, Fecha, StatusCobro, total_neto) VALUES (" & fila & ")", cn).ExecuteNonQuery()
+            Next
+            Call New OleDbCommand("INSERT INTO Incidencia_Tipo_Docto (ref1, ref2, ref3, Fecha) VALUES (5, 'T', 5, '" & hoy & "')", cn).ExecuteNonQuery()
+            f.Show()
+            f.CargarTotalTarjetas()
+            Assert.Equal("40.00", Ctl(Of TextBox)(f, "ct_tarjeta").Text)
+        End Using
+    End Sub
+
+    ''' <summary>The till opens the count once: a second call brings the same window forward; after leaving, a new one.</summary>
+    <Fact>
+    Public Sub LaCajaAbreUnaSolaVentana()
+        Dim cn As OleDbConnection = Nothing
+        Abrir(cn).Dispose()
+        Dim r As New Utilidades.Redimensionar(cn, "1", "2")
+        Dim f = ConteoCierreCaja.frmPrincipal.Instance(cn, "1", "2", r, "esp")
+        f.Show()
+        Assert.Same(f, ConteoCierreCaja.frmPrincipal.Instance(cn, "1", "2", r, "esp"))
+        Ctl(Of Button)(f, "cmd_Salir").PerformClick()
+        Assert.NotSame(f, ConteoCierreCaja.frmPrincipal.Instance(cn, "1", "2", r, "esp"))
+    End Sub
 End Class
