@@ -110,6 +110,22 @@ Public Class frmConfigEmail
         If chkCondiciones.Checked Then Button1.Visible = True
     End Sub
 
+    ''' <summary>
+    ''' Shows the stored sender account, as frmEnvio.LoadSenderSettings reads it.
+    ''' </summary>
+    Private Sub frmConfigEmail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim BD As System.Data.OleDb.OleDbDataReader = ConexBD.ConsultaBD(sSQL_EmailEnvios)
+        If BD.Read Then
+            txtUsuario.Text = IIf(IsDBNull(BD.Item("usuario")), "", BD.Item("usuario"))
+            txtContraseña.Text = IIf(IsDBNull(BD.Item("password")), "", BD.Item("password"))
+        End If
+        BD.Close()
+    End Sub
+
+    Private Sub txtUsuario_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        lblCorreo.Text = txtUsuario.Text
+    End Sub
+
     Private Sub tmrInfoGuardado_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrInfoGuardado.Tick
         lblInfoGuardado.Visible = False
     End Sub
