@@ -114,9 +114,7 @@ Partial Public Class frmPrincipal
         ' Places the listing window just inside the button panel, in screen coordinates.
         Dim CP As New Point(Me.Left + fr_botones.Left + 20, Me.Top + fr_cabecera.Top + fr_botones.Top + 50)
         Dim tamaño As Size = fr_botones.Size
-#If LISTADOS_CAJA Then
         Dim lis_cajadiaria As New Listados_Caja_Ventas_Tpv.Listados_Caja(ConexionAccessCentral, ConexionAccessAplicacion, CP, tamaño, Coloreador, Redimensionador, cod_tienda, cod_usuario, sincro_OK)
-#End If
         Dim fechaFin As DateTime
 
         fechaFin = Now
@@ -125,9 +123,7 @@ Partial Public Class frmPrincipal
             fechaFin = Now.AddDays(1)
         End If
 
-#If LISTADOS_CAJA Then
         lis_cajadiaria.CrearListadoCajaDiariaGeneralFormatoTicket(fechaFin, Now, False, usuario_logeado, codigoEmp, CInt(cod_empresa), chkTotalizado.Checked, IgnorarImporteEnvases, calc_importe_envases)
-#End If
 
     End Sub
 

@@ -45,7 +45,8 @@ Public Class ConteoCierreCajaTests
 
     ''' <summary>
     ''' Closing the till asks to confirm, records close number 1 with the counted cash, gives the
-    ''' balances since yesterday its number and keeps the opening cash entered for the next day.
+    ''' balances since yesterday its number and keeps the opening cash entered for the next day; the day's listing
+    ''' (028) then stops at its hidden strings.
     ''' </summary>
     <Fact>
     Public Sub CierraLaCaja()
@@ -65,7 +66,8 @@ Public Class ConteoCierreCajaTests
                                        Ctl(Of Button)(caja, "cmd_Aceptar").PerformClick()
                                    End Sub
             reloj.Start()
-            Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+            Dim ex = Assert.Throws(Of TypeInitializationException)(Sub() Ctl(Of Button)(f, "cmdAceptar").PerformClick())
+            Assert.Contains("EmbeddedData.", ex.Message)
             Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
         End Using
         Assert.Equal("1|150.0|7", CStr(Valor(cn, "SELECT NumCierre || '|' || TotalEfectivo || '|' || Usuario FROM CIERRE_CAJA")))
