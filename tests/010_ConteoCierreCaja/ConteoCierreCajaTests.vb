@@ -125,4 +125,15 @@ Public Class ConteoCierreCajaTests
         Ctl(Of Button)(f, "cmd_Salir").PerformClick()
         Assert.NotSame(f, ConteoCierreCaja.frmPrincipal.Instance(cn, "1", "2", r, "esp"))
     End Sub
+
+    ''' <summary>The flag opens the regional settings (009), which stop at their hidden strings.</summary>
+    <Fact>
+    Public Sub LaBanderaAbreLaConfiguracionRegional()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            Dim clic = GetType(ConteoCierreCaja.frmPrincipal).GetMethod("Bandera_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim ex = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() clic.Invoke(f, {Nothing, EventArgs.Empty}))
+            Assert.Contains("EmbeddedData.", ex.GetBaseException().StackTrace & ex.InnerException.Message)
+        End Using
+    End Sub
 End Class

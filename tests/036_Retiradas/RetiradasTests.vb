@@ -60,4 +60,15 @@ Public Class RetiradasTests
             Assert.Equal(1L, New OleDbCommand("SELECT COUNT(*) FROM ControlCajas", cn).ExecuteScalar())
         End Using
     End Sub
+
+    ''' <summary>The flag opens the regional settings (009), which stop at their hidden strings.</summary>
+    <Fact>
+    Public Sub LaBanderaAbreLaConfiguracionRegional()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            Dim clic = GetType(Retiradas.frm_Retiradas).GetMethod("Bandera_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim ex = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() clic.Invoke(f, {Nothing, EventArgs.Empty}))
+            Assert.Contains("EmbeddedData.", ex.GetBaseException().StackTrace & ex.InnerException.Message)
+        End Using
+    End Sub
 End Class
