@@ -83,8 +83,6 @@ Partial Public Class frmPrincipal
         sInsertCC &= My.Resources.cierre_caja_values5 & total_tarjetas & My.Resources.char_comilla_simple
         sInsertCC &= My.Resources.cierre_caja_values4 & sUsuario & My.Resources.char_comilla_simple
         sInsertCC &= My.Resources.cierre_caja_valuesNull & suma_canon & My.Resources.char_comilla_simple
-        ' The migration flag and owning cashier from CargarDatosMigracion go with the insert, so
-        ' that method must run first.
         bd.GrabacionBD("INSERT INTO " & My.Resources.cierre_caja & sInsertCC & ")")
         'MODIFICAMOS SALDO2000
         Dim campos As String = My.Resources.set_recuento & lCierreCaja & My.Resources.char_comilla_simple
