@@ -260,10 +260,10 @@ Partial Public Class frmPrincipal
 
         ' Takes the file name up to its first dot. For those two connection strings the Database
         ' name is used instead, and the result is upper case.
-        nombre = Split(System.IO.Path.GetFileName(Me.conBD.DataSource), ".")(0)
+        nombre = Split(System.IO.Path.GetFileName(Me.cnnPrincipal.DataSource), ".")(0)
 
-        If LCase(Me.conector._conexion.ConnectionString).Contains("bd_gesw_") = True Or LCase(Me.conector._conexion.ConnectionString).Contains("bd_centralizada") = True Then
-            nombre = Me.conBD.Database
+        If LCase(Me.bd._conexion.ConnectionString).Contains("bd_gesw_") = True Or LCase(Me.bd._conexion.ConnectionString).Contains("bd_centralizada") = True Then
+            nombre = Me.cnnPrincipal.Database
         End If
         Return UCase(nombre)
     End Function

@@ -57,7 +57,7 @@ Partial Public Class frmPrincipal
         ' Both outputs start empty, so they stay empty when the Equipo table has no rows.
         disco = ""
         procesador = ""
-        cadConexion = "<CadenaConexionAsistencia>"
+        cadConexion = My.Settings.CadenaConexionAsistencia
         cn = New OleDbConnection(cadConexion)
         cn.Open()
 

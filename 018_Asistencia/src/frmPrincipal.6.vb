@@ -45,7 +45,7 @@ Partial Public Class frmPrincipal
                 param("mail") = email
                 param("nombre") = nombre
                 param("consulta") = consulta
-                Dim datosConsulta = Await cliente.UploadValuesTaskAsync(New Uri("https://servicio-callcenter.example/ServicioCallcenter.asmx"), "POST", param)
+                Dim datosConsulta = Await cliente.UploadValuesTaskAsync(New Uri(My.Settings.UrlCallCenter), "POST", param)
                 Dim resultadoTexto As String = System.Text.Encoding.UTF8.GetString(datosConsulta)
                 Dim doc As System.Xml.Linq.XDocument =
                     System.Xml.Linq.XDocument.Parse(resultadoTexto)

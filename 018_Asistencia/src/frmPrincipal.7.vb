@@ -11,7 +11,7 @@ Partial Public Class frmPrincipal
 
         Dim tenantId As String = Me.ObtenerTenantId().Trim()
         Dim secreto As String = (Me.secretoParte1 & Me.secretoParte2).Trim()
-        Dim strUrl As String = "https://actualizador.example/api/token?id=" & consulta.TokenID.ToString() & "&tenantId=" & Uri.EscapeDataString(tenantId) & "&secreto=" & Uri.EscapeDataString(secreto)
+        Dim strUrl As String = My.Settings.UrlToken & "?id=" & consulta.TokenID.ToString() & "&tenantId=" & Uri.EscapeDataString(tenantId) & "&secreto=" & Uri.EscapeDataString(secreto)
 
         Try
             ' This setting is process-wide, so every later request in the process is limited to
@@ -45,11 +45,11 @@ Partial Public Class frmPrincipal
         End Try
     End Function
 
-    Private Async Sub dgvConsultasAzure_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Async Sub dgvConsultasAzure_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvConsultasAzure.CellDoubleClick
 
-        ' Header clicks give index -1. Only the TOKEN_URL column starts a delete.
+        ' Header clicks give index -1. Only the Borrar column starts a delete.
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso
-           Me.dgvConsultasAzure.Columns(e.ColumnIndex).Name = "TOKEN_URL" Then
+           Me.dgvConsultasAzure.Columns(e.ColumnIndex).Name = "Borrar" Then
 
             Dim row = TryCast(Me.dgvConsultasAzure.Rows(e.RowIndex).Tag, Consulta)
 

@@ -393,7 +393,7 @@ Public Class frmTestimonio
     Private Function hayInternet() As Boolean
         Dim resultadoPing As Boolean = False
         If My.Computer.Network.IsAvailable Then
-            If My.Computer.Network.Ping("www.google.com", 1000) Then
+            If My.Computer.Network.Ping(My.Settings.HostComprobacionRed, 1000) Then
                 resultadoPing = True
             End If
         End If
