@@ -15,6 +15,11 @@ Partial Public Class frmPrincipal
     ''' <summary>Creates the controls and hands the helpers built by the constructors to the names lanzarPrincipal and the handlers read.</summary>
     Private Sub CargarDatos()
         InitializeComponent()
+        ' The new-query inputs the designer hides are shown here, before the window exists (a TextBox first shown
+        ' during Load stays undrawn under Mono).
+        For Each c As Control In New Control() {txtEmail, txtConsulta, cmdEnviar, PictureBox2, Label9, lblWhatsApp}
+            c.Visible = True
+        Next
         conBD = cnnPrincipal
         conector = bd
         colorea = colores
@@ -43,9 +48,6 @@ Partial Public Class frmPrincipal
         dgvConsultasAzure.SetBounds(13, 117, ancho, 400)
         lblDetalleAzure.SetBounds(13, 527, ancho, 20)
         txtRespuestaAzure.SetBounds(13, 552, ancho, 160)
-        For Each c As Control In New Control() {txtEmail, txtConsulta, cmdEnviar, PictureBox2, Label9, lblWhatsApp}
-            c.Visible = True
-        Next
         NuevaConsultaAzure()
         IniciarVistaPrevia(False)
     End Sub

@@ -40,6 +40,23 @@ Public Class AsistenciaTests
         End While
     End Sub
 
+    ''' <summary>Runs accion while a message box asks, and answers it with respuesta.</summary>
+    Private Shared Sub Respondiendo(respuesta As DialogResult, accion As Action)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each v As Form In Application.OpenForms
+                                   If v.Modal Then t.Stop() : v.DialogResult = respuesta : Exit For
+                               Next
+                           End Sub
+        t.Start()
+        accion()
+        t.Dispose()
+    End Sub
+
+    Private Shared Function Textos(grid As DataGridView) As List(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToList()
+    End Function
+
     Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
         Return CType(f.Controls.Find(nombre, True)(0), T)
     End Function
@@ -60,5 +77,54 @@ Public Class AsistenciaTests
         Assert.Equal("La impresora no saca los tickets", CStr(fila.Cells(3).Value))
         Assert.Equal("Pendiente", CStr(fila.Cells(4).Value))
         Assert.Equal("", escrito)
+    End Sub
+
+    <Fact>
+    Public Sub Actualizar_trae_las_consultas_del_funcionario_hechas_en_otro_puesto()
+        Dim f = Abrir()
+        Using cliente As New Net.WebClient
+            cliente.UploadValues("http://127.0.0.1:8196/ServicioCallcenter.asmx", New Specialized.NameValueCollection From {{"rut", "11111111-1"}, {"consulta", "El lector no lee"}})
+            cliente.UploadValues("http://127.0.0.1:8196/ServicioCallcenter.asmx", New Specialized.NameValueCollection From {{"rut", "22222222-2"}, {"consulta", "De otro funcionario"}})
+        End Using
+        Dim grid = Ctl(Of DataGridView)(f, "dgvConsultasAzure")
+        Ctl(Of Button)(f, "btnActualizarAzure").PerformClick()
+        Esperar(Function() Textos(grid).Contains("El lector no lee"))
+        Dim lista = Textos(grid)
+        f.Close()
+        Assert.Contains("El lector no lee", lista)
+        Assert.DoesNotContain("De otro funcionario", lista)
+    End Sub
+
+    <Fact>
+    Public Sub Doble_clic_en_Borrar_y_si_borra_el_registro_en_el_servicio()
+        Dim f = Abrir()
+        Ctl(Of TextBox)(f, "txtConsulta").Text = "Consulta para borrar"
+        Ctl(Of Button)(f, "cmdEnviar").PerformClick()
+        Dim grid = Ctl(Of DataGridView)(f, "dgvConsultasAzure")
+        Esperar(Function() Textos(grid).Contains("Consulta para borrar"))
+        Dim fila = Textos(grid).IndexOf("Consulta para borrar")
+        Dim dobleClic = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Respondiendo(DialogResult.Yes, Sub() dobleClic.Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns("Borrar").Index, fila)}))
+        Esperar(Function() Not Textos(grid).Contains("Consulta para borrar"))
+        Dim lista = Textos(grid)
+        f.Close()
+        Assert.DoesNotContain("Consulta para borrar", lista)
+        Using cliente As New Net.WebClient
+            Assert.DoesNotContain("Consulta para borrar", cliente.DownloadString("http://127.0.0.1:8196/ServicioCallcenter.asmx?rut=11111111-1"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Un_email_no_valido_no_envia_nada()
+        Dim f = Abrir()
+        Ctl(Of TextBox)(f, "txtEmail").Text = "Cliente@Tienda.cl"
+        Ctl(Of TextBox)(f, "txtConsulta").Text = "No debe llegar"
+        Ctl(Of Button)(f, "cmdEnviar").PerformClick()
+        Dim aviso = Ctl(Of Label)(f, "lblEmailNoValido").Visible
+        f.Close()
+        Assert.True(aviso)
+        Using cliente As New Net.WebClient
+            Assert.DoesNotContain("No debe llegar", cliente.DownloadString("http://127.0.0.1:8196/ServicioCallcenter.asmx?rut=11111111-1"))
+        End Using
     End Sub
 End Class
