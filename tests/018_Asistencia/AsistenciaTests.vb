@@ -53,8 +53,21 @@ Public Class AsistenciaTests
         t.Dispose()
     End Sub
 
+    Private Shared Sub Enviar(f As Form, email As String, consulta As String)
+        Ctl(Of TextBox)(f, "txtEmail").Text = email
+        Ctl(Of TextBox)(f, "txtConsulta").Text = consulta
+        Ctl(Of Button)(f, "cmdEnviar").PerformClick()
+    End Sub
+
+    ''' <summary>The query texts the list shows.</summary>
     Private Shared Function Textos(grid As DataGridView) As List(Of String)
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToList()
+    End Function
+
+    Private Shared Function EnElServicio() As String
+        Using cliente As New Net.WebClient
+            Return cliente.DownloadString("http://127.0.0.1:8196/ServicioCallcenter.asmx?rut=11111111-1")
+        End Using
     End Function
 
     Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
@@ -64,9 +77,7 @@ Public Class AsistenciaTests
     <Fact>
     Public Sub Una_consulta_escrita_llega_al_servicio_y_vuelve_en_la_lista()
         Dim f = Abrir()
-        Ctl(Of TextBox)(f, "txtEmail").Text = "cliente@tienda.cl"
-        Ctl(Of TextBox)(f, "txtConsulta").Text = "La impresora no saca los tickets"
-        Ctl(Of Button)(f, "cmdEnviar").PerformClick()
+        Enviar(f, "cliente@tienda.cl", "La impresora no saca los tickets")
         Dim grid = Ctl(Of DataGridView)(f, "dgvConsultasAzure")
         Esperar(Function() grid.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells(3).Value) = "La impresora no saca los tickets"))
         Dim estado = Ctl(Of Label)(f, "lblEstadoAzure").Text
@@ -98,8 +109,7 @@ Public Class AsistenciaTests
     <Fact>
     Public Sub Doble_clic_en_Borrar_y_si_borra_el_registro_en_el_servicio()
         Dim f = Abrir()
-        Ctl(Of TextBox)(f, "txtConsulta").Text = "Consulta para borrar"
-        Ctl(Of Button)(f, "cmdEnviar").PerformClick()
+        Enviar(f, "", "Consulta para borrar")
         Dim grid = Ctl(Of DataGridView)(f, "dgvConsultasAzure")
         Esperar(Function() Textos(grid).Contains("Consulta para borrar"))
         Dim fila = Textos(grid).IndexOf("Consulta para borrar")
@@ -109,22 +119,34 @@ Public Class AsistenciaTests
         Dim lista = Textos(grid)
         f.Close()
         Assert.DoesNotContain("Consulta para borrar", lista)
-        Using cliente As New Net.WebClient
-            Assert.DoesNotContain("Consulta para borrar", cliente.DownloadString("http://127.0.0.1:8196/ServicioCallcenter.asmx?rut=11111111-1"))
-        End Using
+        Assert.DoesNotContain("Consulta para borrar", EnElServicio())
     End Sub
 
     <Fact>
     Public Sub Un_email_no_valido_no_envia_nada()
         Dim f = Abrir()
-        Ctl(Of TextBox)(f, "txtEmail").Text = "Cliente@Tienda.cl"
-        Ctl(Of TextBox)(f, "txtConsulta").Text = "No debe llegar"
-        Ctl(Of Button)(f, "cmdEnviar").PerformClick()
+        Enviar(f, "Cliente@Tienda.cl", "No debe llegar")
         Dim aviso = Ctl(Of Label)(f, "lblEmailNoValido").Visible
         f.Close()
         Assert.True(aviso)
-        Using cliente As New Net.WebClient
-            Assert.DoesNotContain("No debe llegar", cliente.DownloadString("http://127.0.0.1:8196/ServicioCallcenter.asmx?rut=11111111-1"))
+        Assert.DoesNotContain("No debe llegar", EnElServicio())
+    End Sub
+
+    <Fact>
+    Public Sub El_testimonio_se_prepara_hasta_la_licencia_que_esta_en_los_numeros_ocultos()
+        Dim con = Conexion()
+        Using cmd As New OleDbCommand("INSERT INTO EMPRES1 (CODIGO, EMPRESA) VALUES (1, 'Peña-Café')", con)
+            cmd.ExecuteNonQuery()
         End Using
+        Dim f As New Asistencia.frmTestimonio(con, "1", "1", New Utilidades.Redimensionar(con, "1", "1"), "Portugues")
+        f.Show()
+        Dim empresa = Ctl(Of Label)(f, "lblNomempresa").Text
+        Ctl(Of TextBox)(f, "txtConsulta").Text = "Muy contentos con la caja"
+        Dim fallo = Record.Exception(Sub() Ctl(Of Button)(f, "cmdEnviar").PerformClick())
+        Dim avance = Ctl(Of ProgressBar)(f, "progreso").Value
+        f.Close()
+        Assert.Equal("Peña-Café", empresa)
+        Assert.Contains("EmbeddedIntReader", fallo.Message)
+        Assert.Equal(7, avance)
     End Sub
 End Class
