@@ -41,6 +41,7 @@ Partial Public Class frmPrincipal
     ''' <summary>Brings the new-query and history panels (parked off screen by the designer) side by side into view and loads the list.</summary>
     Private Sub PrepararPaneles()
         pnlNuevaConsultaAzure.SetBounds(10, 95, 692, 730)
+        lblEstadoAzure.SetBounds(30, 502, 640, 78)
         pnlWhatsAzure.Location = New Point(30, 645)
         pnlHistorialAzure.SetBounds(pnlNuevaConsultaAzure.Right + 10, 95, frHijo.ClientSize.Width - pnlNuevaConsultaAzure.Right - 20, 730)
         Dim ancho As Integer = pnlHistorialAzure.ClientSize.Width - 26
