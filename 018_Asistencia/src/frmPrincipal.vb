@@ -128,7 +128,7 @@ Partial Class frmPrincipal
 
     Private Sub cmd_Salir_Click(sender As Object, e As System.EventArgs) Handles cmd_Salir.Click
         ' Clears the shared reference so it no longer points at a form that is closing.
-        formActual = Nothing
+        frPrincipal = Nothing
         Close()
     End Sub
 

@@ -149,4 +149,24 @@ Public Class AsistenciaTests
         Assert.Contains("EmbeddedIntReader", fallo.Message)
         Assert.Equal(7, avance)
     End Sub
+
+    <Fact>
+    Public Sub Si_el_servicio_no_responde_la_consulta_queda_escrita_y_se_avisa()
+        Dim f = Abrir()
+        Dim ajustes = Asistencia.My.MySettings.Default
+        ajustes("UrlCallCenter") = "http://127.0.0.1:8197/ServicioCallcenter.asmx"
+        Try
+            Respondiendo(DialogResult.OK, Sub()
+                                              Enviar(f, "", "Sin servicio")
+                                              Esperar(Function() Ctl(Of Label)(f, "lblEstadoAzure").ForeColor = Color.Firebrick)
+                                          End Sub)
+        Finally
+            ajustes("UrlCallCenter") = "http://127.0.0.1:8196/ServicioCallcenter.asmx"
+        End Try
+        Dim estado = Ctl(Of Label)(f, "lblEstadoAzure").Text
+        Dim escrito = Ctl(Of TextBox)(f, "txtConsulta").Text
+        f.Close()
+        Assert.Equal(Asistencia.My.Resources.FalloConsulta, estado)
+        Assert.Equal("Sin servicio", escrito)
+    End Sub
 End Class
