@@ -142,7 +142,9 @@ Public Class AsistenciaTests
         f.Show()
         Dim empresa = Ctl(Of Label)(f, "lblNomempresa").Text
         Ctl(Of TextBox)(f, "txtConsulta").Text = "Muy contentos con la caja"
-        Dim fallo = Record.Exception(Sub() Ctl(Of Button)(f, "cmdEnviar").PerformClick())
+        Dim fallo As Exception = Nothing
+        ' A message box (no network to ping) is answered rather than left waiting.
+        Respondiendo(DialogResult.OK, Sub() fallo = Record.Exception(Sub() Ctl(Of Button)(f, "cmdEnviar").PerformClick()))
         Dim avance = Ctl(Of ProgressBar)(f, "progreso").Value
         f.Close()
         Assert.Equal("Peña-Café", empresa)
