@@ -114,7 +114,7 @@ Partial Public Class frmPrincipal
         ' Places the listing window just inside the button panel, in screen coordinates.
         Dim CP As New Point(Me.Left + fr_botones.Left + 20, Me.Top + fr_cabecera.Top + fr_botones.Top + 50)
         Dim tamaño As Size = fr_botones.Size
-        Dim lis_cajadiaria As New Listados_Caja_Ventas.Listados_Caja(ConexionAccessCentral, ConexionAccessAplicacion, CP, tamaño, Coloreador, Redimensionador, cod_tienda, cod_usuario, sincro_OK)
+        Dim lis_cajadiaria As New Listados_Caja_Ventas_Tpv.Listados_Caja(ConexionAccessCentral, ConexionAccessAplicacion, CP, tamaño, Coloreador, Redimensionador, cod_tienda, cod_usuario, sincro_OK)
         Dim fechaFin As DateTime
 
         fechaFin = Now
@@ -182,7 +182,7 @@ Partial Public Class frmPrincipal
             Dim sentenciasql As String = "CIN_FECHA=#" & Date.Now.Date & "#"
             sentenciasql = sentenciasql & " AND LOC_NOMBRE='" & Replace(cod_empresa, "'", "''") & "'"
             'UPDATE DE LA CENTRAL
-            BD_Central.Update_BD_Local("CAJA_INICIAL", valores, usuario_logeado, sincro_OK, sentenciasql, False, "", "", "", 0)
+            BD_Central.GrabacionBD("UPDATE CAJA_INICIAL SET " & valores & " WHERE " & sentenciasql)
         Else
             ' Values are positional: date, time, company code, amount, then local name.
             Dim valores As String = " VALUES (#" & Date.Now.Date & "#"
@@ -192,7 +192,7 @@ Partial Public Class frmPrincipal
             valores = valores & ",'" & Replace(cod_empresa, "'", "''") & "'"
 
             'GRABAR EN BD_Central_BD_Local
-            BD_Central.Insert_BD_Local("CAJA_INICIAL", valores, usuario_logeado, sincro_OK, "")
+            BD_Central.GrabacionBD("INSERT INTO CAJA_INICIAL" & valores & ")")
         End If
     End Sub
 

@@ -97,7 +97,7 @@ Partial Public Class frmPrincipal
     Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         ' The shared reference is cleared before closing so it no longer points at a form that is
         ' being closed.
-        opcionMenuPrincipal = Nothing
+        _selectedInstance = Nothing
         Me.Close()
     End Sub
 
@@ -121,6 +121,7 @@ Partial Public Class frmPrincipal
         cadenaConexion = disco_procesador & proc_admin
         AbroConexionInformes()
 
+        cnConsultar = conRS : _con = con
         NombreBD = obtenerNombreBD()
 
         lanzarPrincipal()
@@ -156,6 +157,7 @@ Partial Public Class frmPrincipal
         cadenaConexion = disco_procesador & proc_admin
         AbroConexionInformes()
 
+        cnConsultar = conRS : _con = con
         NombreBD = obtenerNombreBD()
         ' "esp" stays as the language when no row is marked principal or when Nombre is null.
         idiomaTraducido = "esp"
