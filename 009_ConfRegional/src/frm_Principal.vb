@@ -64,91 +64,51 @@ Partial Public Class frm_Principal
     ''' form. A Windows Forms timer raises Tick on the UI thread, so its handler may touch controls
     ''' directly but blocks the screen while it runs.
     ''' </summary>
-    Friend WithEvents timerLanguage As System.Windows.Forms.Timer
-    Friend WithEvents lblZoom3 As System.Windows.Forms.Label
-    Friend WithEvents lblZoom4 As System.Windows.Forms.Label
-    Friend WithEvents lblZoom1 As System.Windows.Forms.Label
-    Friend WithEvents lblFlagInfo As System.Windows.Forms.Label
-    Friend WithEvents lblZoom2 As System.Windows.Forms.Label
-    Friend WithEvents lblTitle As System.Windows.Forms.Label
-    Friend WithEvents flagPictureBox2 As System.Windows.Forms.PictureBox
-    Friend WithEvents buttonsPanel2 As System.Windows.Forms.Panel
-    Friend WithEvents helpButton2 As System.Windows.Forms.Button
-    Friend WithEvents exitButton2 As System.Windows.Forms.Button
-    Friend WithEvents titleImageButton2 As System.Windows.Forms.Button
-    Friend WithEvents framePanel4 As System.Windows.Forms.Panel
-    Friend WithEvents languageListBox2 As System.Windows.Forms.ListBox
-    Friend WithEvents zoom4Button2 As System.Windows.Forms.Button
-    Friend WithEvents zoom3Button2 As System.Windows.Forms.Button
-    Friend WithEvents zoom2Button2 As System.Windows.Forms.Button
-    Friend WithEvents zoom1Button2 As System.Windows.Forms.Button
-    Friend WithEvents headerPanel2 As System.Windows.Forms.Panel
-    Friend WithEvents buttonFramePanel As System.Windows.Forms.Panel
-    Friend WithEvents cancelButton2 As System.Windows.Forms.Button
-    Friend WithEvents acceptButton2 As System.Windows.Forms.Button
-    Friend WithEvents selectedFlagPictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents panel4 As System.Windows.Forms.Panel
     Friend WithEvents panel5 As System.Windows.Forms.Panel
-    Friend WithEvents secondPrintNoRadio As System.Windows.Forms.RadioButton
-    Friend WithEvents secondPrintYesRadio As System.Windows.Forms.RadioButton
     Friend WithEvents label2 As System.Windows.Forms.Label
     Friend WithEvents panel24 As System.Windows.Forms.Panel
     Friend WithEvents panel27 As System.Windows.Forms.Panel
-    Friend WithEvents txtSimboloOtro2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtNomMoneda2 As System.Windows.Forms.TextBox
     Friend WithEvents label16 As System.Windows.Forms.Label
-    Friend WithEvents txtCotOtro2 As System.Windows.Forms.TextBox
     Friend WithEvents panel26 As System.Windows.Forms.Panel
     Friend WithEvents label15 As System.Windows.Forms.Label
-    Friend WithEvents txtCotDolar2 As System.Windows.Forms.TextBox
     Friend WithEvents panel25 As System.Windows.Forms.Panel
     Friend WithEvents label14 As System.Windows.Forms.Label
-    Friend WithEvents txtCotEuro2 As System.Windows.Forms.TextBox
     Friend WithEvents label13 As System.Windows.Forms.Label
     Friend WithEvents panel20 As System.Windows.Forms.Panel
     Friend WithEvents panel21 As System.Windows.Forms.Panel
-    Friend WithEvents txtAlbInicial2 As System.Windows.Forms.TextBox
     Friend WithEvents label10 As System.Windows.Forms.Label
     Friend WithEvents panel16 As System.Windows.Forms.Panel
     Friend WithEvents panel17 As System.Windows.Forms.Panel
-    Friend WithEvents txtFactInicial2 As System.Windows.Forms.TextBox
     Friend WithEvents label8 As System.Windows.Forms.Label
     Friend WithEvents panel18 As System.Windows.Forms.Panel
     Friend WithEvents panel19 As System.Windows.Forms.Panel
-    Friend WithEvents txtidFiscal2 As System.Windows.Forms.TextBox
     Friend WithEvents label9 As System.Windows.Forms.Label
     Friend WithEvents panel12 As System.Windows.Forms.Panel
     Friend WithEvents panel13 As System.Windows.Forms.Panel
     Friend WithEvents opt24H As System.Windows.Forms.RadioButton
-    Friend WithEvents opt12h2 As System.Windows.Forms.RadioButton
     Friend WithEvents label6 As System.Windows.Forms.Label
     Friend WithEvents panel14 As System.Windows.Forms.Panel
     Friend WithEvents panel15 As System.Windows.Forms.Panel
-    Friend WithEvents txtNomImpuesto2 As System.Windows.Forms.TextBox
     Friend WithEvents label7 As System.Windows.Forms.Label
     Friend WithEvents panel10 As System.Windows.Forms.Panel
     Friend WithEvents panel11 As System.Windows.Forms.Panel
     Friend WithEvents optNoQuitar_Punit As System.Windows.Forms.RadioButton
-    Friend WithEvents optQuitar_Punit2 As System.Windows.Forms.RadioButton
     Friend WithEvents label5 As System.Windows.Forms.Label
     Friend WithEvents panel8 As System.Windows.Forms.Panel
     Friend WithEvents panel9 As System.Windows.Forms.Panel
-    Friend WithEvents txtNumDecimales2 As System.Windows.Forms.TextBox
     Friend WithEvents label4 As System.Windows.Forms.Label
     Friend WithEvents panel6 As System.Windows.Forms.Panel
     Friend WithEvents panel7 As System.Windows.Forms.Panel
-    Friend WithEvents txtSimbolo2 As System.Windows.Forms.TextBox
     Friend WithEvents label3 As System.Windows.Forms.Label
     Friend WithEvents panel2 As System.Windows.Forms.Panel
     Friend WithEvents panel3 As System.Windows.Forms.Panel
-    Friend WithEvents divisa2 As System.Windows.Forms.ComboBox
     Friend WithEvents label1 As System.Windows.Forms.Label
     Friend WithEvents panel1 As System.Windows.Forms.Panel
     ''' <summary>
     ''' WithEvents on these custom controls lets the form handle their events with Handles clauses,
     ''' the same way as the standard controls above.
     ''' </summary>
-    Friend WithEvents panelBanderas2 As PanelTactil.PanelTactil
     Friend WithEvents label24 As System.Windows.Forms.Label
     Friend WithEvents panel22 As System.Windows.Forms.Panel
     Friend WithEvents Panel23 As System.Windows.Forms.Panel
