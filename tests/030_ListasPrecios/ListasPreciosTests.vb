@@ -110,4 +110,34 @@ Public Class ListasPreciosTests
             Assert.Equal(0L, CLng(Valor(cn, "SELECT (SELECT COUNT(*) FROM Promo) + (SELECT COUNT(*) FROM DetPromo) + (SELECT COUNT(*) FROM Promo_aguja)")))
         End Using
     End Sub
+    ''' <summary>
+    ''' A supplier's button leaves in the products grid only that supplier's products; cancelling saves no list.
+    ''' </summary>
+    <Fact>
+    Public Sub ElBotonDeUnProveedorFiltraLosProductosYCancelarNoGuarda()
+        Dim cn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Path.GetTempPath(), "lis_" & Guid.NewGuid().ToString("N") & ".mdb"))
+        cn.Open()
+        For Each s In {"INSERT INTO proveedores (codigo, nombre) VALUES (1, 'Joyas')", "INSERT INTO proveedores (codigo, nombre) VALUES (2, 'Modas')",
+                       "INSERT INTO VistaProductosTarifa (CODIGO_INTERNO, NOMBRE, PRECIO_VENTA, Proveedor) VALUES ('C1', 'Anillo', 20, '1')",
+                       "INSERT INTO VistaProductosTarifa (CODIGO_INTERNO, NOMBRE, PRECIO_VENTA, Proveedor) VALUES ('C2', 'Blusa', 30, '2')",
+                       "INSERT INTO VistaProductosTarifa (CODIGO_INTERNO, NOMBRE, PRECIO_VENTA, Proveedor) VALUES ('C3', 'Falda', 40, '2')"}
+            Call New OleDbCommand(s, cn).ExecuteNonQuery()
+        Next
+        Using f As New ListasPrecios.frmPrincipal(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "Español"),
+              d As New ListasPrecios.frmAltaTarifa(0)
+            d.Show()
+            Dim tipo = GetType(ListasPrecios.frmAltaTarifa), flags = BindingFlags.NonPublic Or BindingFlags.Instance
+            tipo.GetMethod("CargarProductosGrid", flags).Invoke(d, Nothing)
+            Assert.Equal(3, Ctl(Of DataGridView)(d, "gridProductos").Rows.Count)
+            ' The last button made is the last supplier by name: Modas.
+            Dim boton = tipo.GetProperty("objpanel_Prov", flags).GetValue(d)
+            tipo.GetMethod("objpanel_Prov_ClickBoton", flags).Invoke(d, {boton, boton})
+            Assert.Equal({"Blusa", "Falda"}, Ctl(Of DataGridView)(d, "gridProductos").Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("NOMBRE").Value.ToString))
+
+            Ctl(Of TextBox)(d, "txtNomTarifa").Text = "Invierno"
+            Ctl(Of Button)(d, "cmdCancelarNombre").PerformClick()
+            Assert.Equal(DialogResult.Cancel, d.DialogResult)
+            Assert.Equal(0L, CLng(Valor(cn, "SELECT COUNT(*) FROM Promo")))
+        End Using
+    End Sub
 End Class
