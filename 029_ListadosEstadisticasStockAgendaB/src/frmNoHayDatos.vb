@@ -1,6 +1,7 @@
 Public Class frmNoHayDatos
     Private Sub frmNoHayDatos_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
-        Me.Close()
+        ' Mono's WinForms raises LostFocus again while the closing window is disposed: it closes once.
+        If Not Disposing Then Me.Close()
     End Sub
 
     ''' <summary>
