@@ -87,10 +87,4 @@ Namespace Global.App.Resources
         Public Shared Employee As Graficos.Empleado
     End Class
 
-    Public NotInheritable Class StringArrayFactory
-        Public Shared Function CreateArray(length As Integer) As String()
-            Return New String(length - 1) {}
-        End Function
-    End Class
-
 End Namespace

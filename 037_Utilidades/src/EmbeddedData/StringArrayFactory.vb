@@ -2,8 +2,8 @@ Namespace EmbeddedData
     ''' <summary>
     ''' Allocates string arrays of the given length whose elements all start as Nothing.
     ''' </summary>
-    Friend NotInheritable Class StringArrayFactory
-        Friend Shared Function CreateArray(length As Integer) As String()
+    Public NotInheritable Class StringArrayFactory
+        Public Shared Function CreateArray(length As Integer) As String()
             Return New String(length - 1) {}
         End Function
     End Class

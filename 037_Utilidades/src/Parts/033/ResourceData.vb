@@ -78,7 +78,7 @@ Namespace App.ResourceData
 
     Public Class StringArrayFactory
         Public Shared Function Create(length As Integer) As String()
-            Return New String(length - 1) {}
+            Return Global.EmbeddedData.StringArrayFactory.CreateArray(length)
         End Function
     End Class
 
