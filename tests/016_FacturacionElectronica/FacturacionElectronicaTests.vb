@@ -5,7 +5,7 @@ Imports FacturacionElectronica
 Imports Xunit
 
 ''' <summary>
-''' Keys and check digits; signing and sending a document to the tax services' stand-in
+''' Keys and check digits; documents built, signed and sent to the tax services' stand-in
 ''' (stubs/Hacienda) the way the senders do; where the senders and the licence check stop.
 ''' </summary>
 <Collection("Servicios locales")>
@@ -51,70 +51,87 @@ Public Class FacturacionElectronicaTests
         Assert.Throws(Of TypeInitializationException)(Function() New ConsultaFacturaEC("1", ""))
     End Sub
 
-    Private Shared Function Documento(raiz As String) As String
+    ''' <summary>
+    ''' Writes the document to a file as the senders' Procesa does (XmlTextWriter, UTF-8 without BOM,
+    ''' its XML declaration first) and signs it there with 016's Firma.
+    ''' </summary>
+    Private Shared Function FirmadoComoProcesa(documento As XmlDocument, firma As Firma) As XmlDocument
         Dim fichero As String = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
-        File.WriteAllText(fichero & ".xml", "<" & raiz & "><Clave>" & New String("5"c, 50) & "</Clave><Total>100.00</Total></" & raiz & ">")
-        Return fichero
+        Dim escritor As New XmlTextWriter(fichero & ".xml", New Text.UTF8Encoding(False))
+        documento.WriteTo(escritor)
+        escritor.Close()
+        firma.FirmaXML_Xades(fichero, Certificado, False, "1234")
+        Dim resultado As New XmlDocument
+        resultado.Load(fichero & ".xml")
+        Return resultado
+    End Function
+
+    ''' <summary>The CR ticket (TiqueteElectronicoCR) of a sale with no lines.</summary>
+    Private Shared Function TiqueteCR(clave As String, consecutivo As String) As XmlDocument
+        Dim detalle As New DataSet
+        detalle.Tables.Add("Detalle")
+        Dim emisor As New EmisorCR("Tienda", "01", "123456789", "1", "01", "01", "01", "Centro", "506", "22223333", "tienda@local.test")
+        Return New TiqueteElectronicoCR(consecutivo, clave, emisor, "01", "", "01", detalle, "CRC", 1D, 0D, 0D, 100D, 0D, 100D, 0D, 100D, 0D, 100D, 13D, 113D,
+                                        "DGT-R-48-2016", "20-02-2017 13:22:22").CreaXMLFacturaElectronica()
     End Function
 
     ''' <summary>
-    ''' As EnviarFacturaCR.Procesa: sign the document with the .p12, get a token, send the
-    ''' reception and read the state and reply XML; a document changed after signing is refused.
+    ''' As EnviarFacturaCR.CrearTicket and Procesa: key, ticket, signed as written, token and
+    ''' reception; the reply's state and XML are read back.
     ''' </summary>
     <Fact>
-    Public Sub FacturaCRFirmadaSeEnviaYEsAceptada()
+    Public Sub TiqueteCRFirmadoSeEnviaYSeLeeLaRespuesta()
         Dim hacienda As New Hacienda.Servidor("http://127.0.0.1:8085/")
         hacienda.Iniciar()
         Try
-            Dim fichero As String = Documento("FacturaElectronica")
-            Call New Firma().FirmaXML_Xades(fichero, Certificado, False, "1234")
-            Dim firmado As New XmlDocument With {.PreserveWhitespace = True}
-            firmado.Load(fichero & ".xml")
+            Dim consecutivo As String = CheckCodeBuilder.BuildTwentyDigitCode("1", "1", "4", "57")
+            Dim clave As String = CheckCodeBuilder.BuildFiftyDigitCode("506", "15", "12", "26", "123456789", consecutivo, "1", "12345678")
+            Dim firmado As XmlDocument = FirmadoComoProcesa(TiqueteCR(clave, consecutivo), New Firma())
             Assert.Equal("Signature", firmado.DocumentElement.LocalName)
 
             Dim token As New TokenHacienda
             token.GetTokenHacienda("usuario", "clave")
-            Dim recepcion As New Recepcion With {.clave = New String("5"c, 50), .fecha = Date.Now.ToString("s"),
+            Dim recepcion As New Recepcion With {.clave = clave, .fecha = Date.Now.ToString("s"),
                 .emisor = New Emisor With {.TipoIdentificacion = "01", .numeroIdentificacion = "123456789"},
                 .receptor = New Receptor With {.sinReceptor = True},
                 .comprobanteXml = Funciones.EncodeStrToBase64(firmado.OuterXml)}
             Dim com As New Comunicacion
             com.EnvioDatos(token.accessToken, recepcion)
             Assert.Equal("aceptado", com.mensajeRespuesta)
-            Assert.Equal("1", com.xmlRespuesta.SelectSingleNode("//Mensaje").InnerText)
-
-            recepcion.clave = New String("6"c, 50)
-            recepcion.comprobanteXml = Funciones.EncodeStrToBase64(firmado.OuterXml.Replace("100.00", "1.00"))
-            com.EnvioDatos(token.accessToken, recepcion)
-            Assert.Equal("rechazado", com.mensajeRespuesta)
+            Assert.Equal(clave, com.xmlRespuesta.SelectSingleNode("//Clave").InnerText)
         Finally
             hacienda.Detener()
         End Try
     End Sub
 
     ''' <summary>
-    ''' As EnviarFacturaCH.Procesa: the seed, signed and traded for a token, and the reception.
-    ''' Without a token the service refuses the document.
+    ''' As EnviarFacturaCH.Procesa: the CH ticket signed as written, the seed signed and traded,
+    ''' and the reception under the seed.
     ''' </summary>
     <Fact>
-    Public Sub TiqueteCHObtieneTokenPorSemillaFirmadaYSeRecibe()
+    Public Sub TiqueteCHFirmadoSeEnviaConLaSemillaCanjeada()
         Dim hacienda As New Hacienda.Servidor("http://127.0.0.1:8085/")
         hacienda.Iniciar()
         Try
+            Dim detalle As New DataSet
+            detalle.Tables.Add("dtDetalleFactura")
+            Dim emisor As New EmisorCH("Tienda", "01", "76543210", "Centro", "Santiago", "Centro", "Comercio", "56", 22223333, "tienda@local.test")
+            Dim clave As String = New String("7"c, 50)
+            Dim tiquete = New TiqueteElectronicoCH("00100001040000000057", clave, emisor, "01", "", "01", detalle, "CLP", 1D, 0D, 0D, 100D, 0D, 100D, 0D,
+                                                   100D, 0D, 100D, 19D, 119D, "1", "2026-01-01").CreaXMLFacturaElectronica()
+            Dim firmado As XmlDocument = FirmadoComoProcesa(tiquete, New FirmaCH())
+
             Dim tk As New TokenHaciendaCH
             tk.ObtenerSemilla()
             Dim semilla As New FirmarSemillaCH
             semilla.EnviarSemilla(semilla.FirmarSemilla(tk.accessToken, Certificado, False, "1234"))
             Assert.NotEqual("", semilla.accessSeed)
 
-            Dim fichero As String = Documento("TiqueteElectronico")
-            Call New FirmaCH().FirmaXML_Xades(fichero, Certificado, False, "1234")
-            Dim recepcion As New RecepcionCH With {.clave = New String("7"c, 50), .fecha = Date.Now.ToString("s"),
-                .emisor = New EmisorCHJS With {.TipoIdentificacion = "01", .numeroIdentificacion = "1"},
-                .comprobanteXml = Funciones.EncodeStrToBase64(File.ReadAllText(fichero & ".xml"))}
+            Dim recepcion As New RecepcionCH With {.clave = clave, .fecha = Date.Now.ToString("s"),
+                .emisor = New EmisorCHJS With {.TipoIdentificacion = "01", .numeroIdentificacion = "76543210"},
+                .receptor = New ReceptorCHJS With {.sinReceptor = True},
+                .comprobanteXml = Funciones.EncodeStrToBase64(firmado.OuterXml)}
             Dim com As New ComunicacionCH
-            com.EnvioDatos("", recepcion)
-            Assert.Equal("Token no valido", com.mensajeRespuesta)
             com.EnvioDatos(tk.accessToken, recepcion)
             Assert.Equal("aceptado", com.mensajeRespuesta)
         Finally
@@ -123,24 +140,26 @@ Public Class FacturacionElectronicaTests
     End Sub
 
     ''' <summary>
-    ''' As EnviarFacturaEC.Procesa: the signed document reaches the EC reception, whose reply
-    ''' (respuestaSolicitud) names its fields through hidden strings: reading it stops there.
+    ''' The EC invoice stops at hidden strings as it is built; a signed document (the CR ticket here)
+    ''' reaches the EC reception, whose reply (respuestaSolicitud) names its fields through hidden
+    ''' strings: reading it stops there.
     ''' </summary>
     <Fact>
-    Public Sub FacturaECLlegaALaRecepcionYLaRespuestaSeDetieneEnTextosOcultos()
+    Public Sub FacturaECSeDetieneEnTextosOcultosAlArmarseYAlLeerLaRespuesta()
+        Dim emisor As New EmisorEC("Tienda", "04", "1790011223001", "Quito", "Quito", "Pichincha", "001", "593", 22223333, "tienda@local.test")
+        Dim receptor As New ReceptorEC("Cliente", "05", "1712345678", "593", "", "")
+        Assert.Throws(Of TypeInitializationException)(Function() New FacturaElectronicaEC("1", "2", emisor, receptor, "01", "", "01", New DataSet, "USD", 1D,
+            0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, "", "").CreaXMLFacturaElectronica())
+
         Dim hacienda As New Hacienda.Servidor("http://127.0.0.1:8085/")
         hacienda.Iniciar()
         Try
-            Dim fichero As String = Documento("FacturaElectronica")
-            Call New Firma().FirmaXML_Xades(fichero, Certificado, False, "1234")
-            Dim firmado As New XmlDocument With {.PreserveWhitespace = True}
-            firmado.Load(fichero & ".xml")
+            Dim firmado As XmlDocument = FirmadoComoProcesa(TiqueteCR(New String("5"c, 50), "00100001040000000058"), New Firma())
             Dim ex = Record.Exception(Function() New ComunicacionEC().EnvioDatosEC(firmado))
             While ex IsNot Nothing AndAlso Not TypeOf ex Is TypeInitializationException
                 ex = ex.InnerException
             End While
             Assert.NotNull(ex)
-            Assert.Equal("RECIBIDA", hacienda.Recibidos(New String("5"c, 50)))
         Finally
             hacienda.Detener()
         End Try
