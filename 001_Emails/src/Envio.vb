@@ -11,6 +11,8 @@ Public Class Envio
     Private asunto As String
     Private destinatarios As String
     Private nomRemitente As String
+    ''' <summary>True once the message has been handed to the server.</summary>
+    Public Enviado As Boolean
     Public Sub New(ByVal nomRemitente As String, ByVal usuario As String, ByVal password As String, ByVal servidor As String, ByVal asunto As String, ByVal mensaje As String, ByVal destinatarios As String, ByVal listaAdjuntos As List(Of String))
         Me.usuario = usuario
         Me.password = password
@@ -66,6 +68,7 @@ Public Class Envio
             Next
 
             client.Send(Mail)
+            Enviado = True
         Catch ex As Exception
             If (MsgBox("Error al enviar los mensajes por e-mail" & vbCrLf & " ¿Deseas reintentarlo?", vbRetryCancel, "Error") = vbRetry) Then
                 dev = True

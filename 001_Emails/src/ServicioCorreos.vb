@@ -42,6 +42,8 @@ Namespace Global.ServicioCorreos
         Private ReadOnly _cuerpo As String
         Private ReadOnly _destinatario As String
         Private ReadOnly _adjuntos As List(Of String)
+        Private ReadOnly _copia As String
+        Private ReadOnly _cuenta As String
 
         Public Sub New(ByVal bd As Utilidades.ConexionBD, ByVal remitente As String, ByVal asunto As String, ByVal cuerpo As String, ByVal destinatario As String, ByVal adjuntos As List(Of String), ByVal copia As String, ByVal cuenta As String)
             _bd = bd
@@ -50,6 +52,8 @@ Namespace Global.ServicioCorreos
             _cuerpo = cuerpo
             _destinatario = destinatario
             _adjuntos = If(adjuntos, New List(Of String))
+            _copia = copia
+            _cuenta = cuenta
         End Sub
 
         ''' <summary>The till's ticket (attached PDF) to the customer's address.</summary>
@@ -65,15 +69,24 @@ Namespace Global.ServicioCorreos
         Private Function Enviar(ByVal destinatario As String) As Boolean
             Dim usuario As String = ""
             Dim password As String = ""
+            ' The account that sends: the Email_Envios row whose usuario is cuenta, else the first stored one
+            ' (what the callers' "usuario.envios" names).
             Dim lector As OleDbDataReader = _bd.ConsultaBD(sSQL_EmailEnvios)
-            If lector.Read Then
-                usuario = If(IsDBNull(lector("usuario")), "", lector("usuario"))
-                password = If(IsDBNull(lector("password")), "", lector("password"))
-            End If
+            While lector.Read
+                If usuario.Length = 0 OrElse String.Equals(lector("usuario").ToString, _cuenta, StringComparison.OrdinalIgnoreCase) Then
+                    usuario = If(IsDBNull(lector("usuario")), "", lector("usuario"))
+                    password = If(IsDBNull(lector("password")), "", lector("password"))
+                End If
+            End While
             lector.Close()
             If usuario.Length = 0 Then Return False
-            Dim envio As New Emails.Envio(_remitente, usuario, password, "", _asunto, _cuerpo, If(destinatario, usuario), _adjuntos)
-            Return Not envio.Enviar()
+            ' A copy, when given, goes with the other addresses.
+            Dim destinos As String = If(destinatario, usuario) & If(String.IsNullOrEmpty(_copia), "", ";" & _copia)
+            Dim envio As New Emails.Envio(_remitente, usuario, password, "", _asunto, _cuerpo, destinos, _adjuntos)
+            ' Enviar gives True when the send failed and the user asked to retry it.
+            Do While envio.Enviar()
+            Loop
+            Return envio.Enviado
         End Function
     End Class
 

@@ -49,12 +49,12 @@ Public Class EmailsTests
     End Function
 
     ''' <summary>The mail this test's sender account sent (other programs on this machine may use the port too).</summary>
-    Private Function Recibido() As String
+    Private Function Recibido(Optional cuenta As String = "tienda@local.test") As String
         Dim limite = Date.Now.AddSeconds(10)
         Do
             For Each f In Directory.GetFiles(carpeta, "*.eml")
                 Dim texto = File.ReadAllText(f)
-                If texto.Contains("tienda@local.test") Then Return texto
+                If texto.Contains("X-Sender: <" & cuenta & ">") Then Return texto
             Next
             Threading.Thread.Sleep(50)
         Loop While Date.Now < limite
@@ -77,6 +77,31 @@ Public Class EmailsTests
         Assert.Contains("X-Receivers: <ana@cliente.test>, <luis@cliente.test>", eml)
         Assert.Contains("tienda@local.test", eml)
         Assert.Contains(Path.GetFileName(adjunto), eml)
+    End Sub
+
+    ''' <summary>
+    ''' The account named by cuenta sends and the copy goes along; a send that fails (the attachment is
+    ''' gone) and is cancelled at the retry prompt reports failure.
+    ''' </summary>
+    <Fact>
+    Public Sub La_cuenta_y_la_copia_cuentan_y_un_envio_fallido_se_informa()
+        Ejecutar("INSERT INTO Email_Envios (usuario, password) VALUES ('caja@local.test', 'clave2')")
+        Dim bd As New Utilidades.ConexionBD(con)
+        Assert.True(New ServicioCorreos.EnviarCorreo(bd, "Caja", "Ticket", "Gracias", "ana@cliente.test", Nothing, "copia@local.test", "caja@local.test").EnviarTicket())
+        Assert.Contains("X-Receivers: <ana@cliente.test>, <copia@local.test>", Recibido("caja@local.test"))
+
+        Dim cancelar As New Timer With {.Interval = 100}
+        AddHandler cancelar.Tick, Sub()
+                                      For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                          For Each b In f.Controls.OfType(Of Button)().Where(Function(x) x.DialogResult = DialogResult.Cancel).ToList()
+                                              b.PerformClick()
+                                          Next
+                                      Next
+                                  End Sub
+        cancelar.Start()
+        Dim fallido As New ServicioCorreos.EnviarCorreo(bd, "Caja", "Ticket", "", "ana@cliente.test", New List(Of String) From {"/no/existe/ticket.pdf"}, "", "usuario.envios")
+        Assert.False(fallido.EnviarTicket())
+        cancelar.Dispose()
     End Sub
 
     <Fact>
