@@ -6,10 +6,6 @@
 '   GET  ServicioCallcenter.asmx?rut=... lists that rut's queries (number, token, date, state, text, answer);
 '   POST api/token?id=... marks the query with that token as updated, DELETE api/token?id=... deletes it;
 '        both answer <token resultado="0"/> when the token exists, resultado="1" when it does not.
-Imports System.IO
-Imports System.Net
-Imports System.Text
-Imports System.Xml.Linq
 
 Public Class ServidorCallCenter
     Private Class Registro

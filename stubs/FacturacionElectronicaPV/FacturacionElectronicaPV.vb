@@ -2,9 +2,6 @@
 ' till calls as FacturacionElectronicaPV. The tax-authority services can't be had here: nothing is subscribed, so
 ' TicketBAI and VeriFactu read as not activated and nothing is pending. The connection, colour and resize classes
 ' are 008_RenbeDex's (ConexionNet, ColorearNet, RedimensionarNet); only the members the till calls are here.
-Imports System.Data.OleDb
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Public Class ConexionNet
     Inherits Global.RenbeDex.ConexionNet

@@ -11,43 +11,17 @@ Imports System.Xml
 Imports Newtonsoft.Json.Linq
 
 Public Class Servidor
-    Private ReadOnly escucha As New HttpListener
+    Inherits ServidorHttp
     Private ReadOnly credenciales As New HashSet(Of String)
     Private ReadOnly semillas As New HashSet(Of String)
     ''' <summary>Documents received, by key: their state.</summary>
     Public ReadOnly Recibidos As New Dictionary(Of String, String)
 
     Public Sub New(prefijo As String)
-        escucha.Prefixes.Add(prefijo)
+        MyBase.New(prefijo)
     End Sub
 
-    Public Sub Iniciar()
-        escucha.Start()
-        Dim hilo As New Threading.Thread(AddressOf Atender) With {.IsBackground = True}
-        hilo.Start()
-    End Sub
-
-    Public Sub Detener()
-        escucha.Stop()
-    End Sub
-
-    Private Sub Atender()
-        While escucha.IsListening
-            Dim ctx As HttpListenerContext
-            Try
-                ctx = escucha.GetContext()
-            Catch ex As Exception
-                Return
-            End Try
-            Try
-                Responder(ctx)
-            Catch ex As Exception
-                Enviar(ctx, 500, "text/plain", ex.Message)
-            End Try
-        End While
-    End Sub
-
-    Private Sub Responder(ctx As HttpListenerContext)
+    Protected Overrides Sub Responder(ctx As HttpListenerContext)
         Dim ruta As String = ctx.Request.Url.AbsolutePath.TrimEnd("/"c)
         Dim cuerpo As String = New StreamReader(ctx.Request.InputStream, Encoding.UTF8).ReadToEnd()
         Dim autorizado As Boolean = credenciales.Contains(Portador(ctx.Request))
@@ -163,24 +137,10 @@ Public Class Servidor
         ctx.Response.Headers("X-Error-Cause") = causa
         Enviar(ctx, estado, "text/plain", causa)
     End Sub
-
-    Private Shared Sub Enviar(ctx As HttpListenerContext, estado As Integer, tipo As String, texto As String)
-        Dim datos As Byte() = Encoding.UTF8.GetBytes(texto)
-        ctx.Response.StatusCode = estado
-        ctx.Response.ContentType = tipo
-        ctx.Response.ContentLength64 = datos.Length
-        ctx.Response.OutputStream.Write(datos, 0, datos.Length)
-        ctx.Response.Close()
-    End Sub
 End Class
 
 Module Programa
     Sub Main(args As String())
-        Dim s As New Servidor(If(args.Length > 0, args(0), "http://127.0.0.1:8085/"))
-        s.Iniciar()
-        Console.WriteLine("Hacienda (stand-in) listening; Enter ends it.")
-        ' Without a console (input closed) it serves until the process is ended.
-        If Console.ReadLine() Is Nothing Then Threading.Thread.Sleep(Threading.Timeout.Infinite)
-        s.Detener()
+        Call New Servidor(If(args.Length > 0, args(0), "http://127.0.0.1:8085/")).Servir("Hacienda (stand-in) listening; Enter ends it.")
     End Sub
 End Module
