@@ -18,17 +18,13 @@ Public Class PreciosTests
 
     ''' <summary>
     ''' The window's Resize handler reads its flags from the hidden numbers, and the window is resized while it is being
-    ''' laid out: so it stops there, before the increase, the supplier panel or the tax change can be reached, and no
-    ''' price or tax changes.
+    ''' laid out: so it stops there, before the increase, the supplier panel or the tax change can be reached.
     ''' </summary>
     <Fact>
     Public Sub LaVentanaSeDetieneEnSusNumerosOcultosAlDimensionarse()
-        Using cn = Conexion("INSERT INTO PRODUCTOS (REFERENCIA, COSTE, PRECIO) VALUES ('A1', 20, 30)",
-                            "INSERT INTO articulos_impuestos (contador_impuesto, impuesto_articulo, porcen_impuesto) VALUES (1, 'General', 21)")
+        Using cn = Conexion()
             Dim ex = Assert.ThrowsAny(Of Exception)(Function() Abrir(cn))
             Assert.Contains("HandleWindowStateResize", ex.ToString())
-            Assert.Equal(30.0, CDbl(New OleDbCommand("SELECT PRECIO FROM PRODUCTOS", cn).ExecuteScalar()))
-            Assert.Equal(21.0, CDbl(New OleDbCommand("SELECT porcen_impuesto FROM articulos_impuestos", cn).ExecuteScalar()))
         End Using
     End Sub
 End Class

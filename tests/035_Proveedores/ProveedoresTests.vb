@@ -9,7 +9,6 @@ Public Class ProveedoresTests
     <Fact>
     Public Sub La_ficha_para_al_hacerse_en_los_numeros_ocultos()
         Dim con = Conexion()
-        Ejecutar(con, "INSERT INTO Terceros (CodigoCliente, Nombre, Lg_Tipotercero) VALUES (1, 'Textiles Sur', 3)")
         Dim ex = Assert.ThrowsAny(Of Exception)(Function() New Proveedores.frm_Principal(con, "1", "1", New Utilidades.Redimensionar(con, "1", "1"), ""))
         Assert.IsType(Of TypeInitializationException)(ex)
         Assert.Contains("EmbeddedIntReader", ex.Message)
