@@ -73,7 +73,7 @@ Partial Class frmConfigEmail
         Me.Panel2.Location = New System.Drawing.Point(10, 102)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(380, 132)
-        Me.Panel2.TabIndex = 1
+        Me.Panel2.TabIndex = 72
         '
         'cmdSalir
         '
@@ -87,7 +87,7 @@ Partial Class frmConfigEmail
         Me.cmdSalir.Location = New System.Drawing.Point(136, 86)
         Me.cmdSalir.Name = "cmdSalir"
         Me.cmdSalir.Size = New System.Drawing.Size(120, 36)
-        Me.cmdSalir.TabIndex = 4
+        Me.cmdSalir.TabIndex = 116
         Me.cmdSalir.Text = "Salir"
         Me.cmdSalir.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdSalir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -104,7 +104,7 @@ Partial Class frmConfigEmail
         Me.cmdAyuda.Location = New System.Drawing.Point(10, 86)
         Me.cmdAyuda.Name = "cmdAyuda"
         Me.cmdAyuda.Size = New System.Drawing.Size(120, 36)
-        Me.cmdAyuda.TabIndex = 3
+        Me.cmdAyuda.TabIndex = 168
         Me.cmdAyuda.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.cmdAyuda.UseVisualStyleBackColor = False
         Me.cmdAyuda.Visible = False
@@ -116,7 +116,7 @@ Partial Class frmConfigEmail
         Me.lblInfoGuardado.Location = New System.Drawing.Point(10, 52)
         Me.lblInfoGuardado.Name = "lblInfoGuardado"
         Me.lblInfoGuardado.Size = New System.Drawing.Size(360, 28)
-        Me.lblInfoGuardado.TabIndex = 2
+        Me.lblInfoGuardado.TabIndex = 228
         Me.lblInfoGuardado.Text = "Datos guardados." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "La grabación se realizó con éxito."
         Me.lblInfoGuardado.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.lblInfoGuardado.Visible = False
@@ -133,7 +133,7 @@ Partial Class frmConfigEmail
         Me.Button1.Location = New System.Drawing.Point(136, 10)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(120, 36)
-        Me.Button1.TabIndex = 1
+        Me.Button1.TabIndex = 284
         Me.Button1.Text = "Guardar"
         Me.Button1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.Button1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -149,7 +149,7 @@ Partial Class frmConfigEmail
         Me.cmdAyudaHtml.Location = New System.Drawing.Point(10, 10)
         Me.cmdAyudaHtml.Name = "cmdAyudaHtml"
         Me.cmdAyudaHtml.Size = New System.Drawing.Size(120, 36)
-        Me.cmdAyudaHtml.TabIndex = 0
+        Me.cmdAyudaHtml.TabIndex = 352
         Me.cmdAyudaHtml.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.cmdAyudaHtml.UseVisualStyleBackColor = False
         Me.cmdAyudaHtml.Visible = False
@@ -162,7 +162,7 @@ Partial Class frmConfigEmail
         Me.Panel1.Location = New System.Drawing.Point(10, 10)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(380, 86)
-        Me.Panel1.TabIndex = 0
+        Me.Panel1.TabIndex = 396
         '
         'Bandera
         '
@@ -172,7 +172,7 @@ Partial Class frmConfigEmail
         Me.Bandera.Name = "Bandera"
         Me.Bandera.Size = New System.Drawing.Size(32, 32)
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.Bandera.TabIndex = 1
+        Me.Bandera.TabIndex = 424
         Me.Bandera.TabStop = False
         '
         'Label1
@@ -183,7 +183,7 @@ Partial Class frmConfigEmail
         Me.Label1.Location = New System.Drawing.Point(10, 10)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(360, 28)
-        Me.Label1.TabIndex = 0
+        Me.Label1.TabIndex = 480
         Me.Label1.Text = "Configuración correo"
         '
         'frPedirUsuario
@@ -200,7 +200,7 @@ Partial Class frmConfigEmail
         Me.frPedirUsuario.Location = New System.Drawing.Point(10, 240)
         Me.frPedirUsuario.Name = "frPedirUsuario"
         Me.frPedirUsuario.Size = New System.Drawing.Size(400, 620)
-        Me.frPedirUsuario.TabIndex = 2
+        Me.frPedirUsuario.TabIndex = 528
         '
         'frAdvertencias
         '
@@ -217,7 +217,7 @@ Partial Class frmConfigEmail
         Me.frAdvertencias.Location = New System.Drawing.Point(10, 10)
         Me.frAdvertencias.Name = "frAdvertencias"
         Me.frAdvertencias.Size = New System.Drawing.Size(380, 314)
-        Me.frAdvertencias.TabIndex = 6
+        Me.frAdvertencias.TabIndex = 560
         Me.frAdvertencias.Visible = False
         '
         'Label13
@@ -226,7 +226,7 @@ Partial Class frmConfigEmail
         Me.Label13.Location = New System.Drawing.Point(10, 276)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(360, 28)
-        Me.Label13.TabIndex = 8
+        Me.Label13.TabIndex = 588
         Me.Label13.Text = "Label13"
         Me.Label13.Visible = False
         '
@@ -237,7 +237,7 @@ Partial Class frmConfigEmail
         Me.Label2.Location = New System.Drawing.Point(10, 242)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(360, 28)
-        Me.Label2.TabIndex = 7
+        Me.Label2.TabIndex = 620
         Me.Label2.Text = "L.O.P.D :"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -248,7 +248,7 @@ Partial Class frmConfigEmail
         Me.chkCondiciones.Location = New System.Drawing.Point(10, 214)
         Me.chkCondiciones.Name = "chkCondiciones"
         Me.chkCondiciones.Size = New System.Drawing.Size(360, 22)
-        Me.chkCondiciones.TabIndex = 6
+        Me.chkCondiciones.TabIndex = 664
         Me.chkCondiciones.Text = "Acepto copiar en el fichero correspondiente los datos aquí proporcionados."
         Me.chkCondiciones.UseVisualStyleBackColor = True
         '
@@ -258,7 +258,7 @@ Partial Class frmConfigEmail
         Me.Label12.Location = New System.Drawing.Point(10, 180)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(360, 28)
-        Me.Label12.TabIndex = 5
+        Me.Label12.TabIndex = 704
         Me.Label12.Text = "Grabe correctamente los datos :"
         '
         'lblCorreo
@@ -267,7 +267,7 @@ Partial Class frmConfigEmail
         Me.lblCorreo.Location = New System.Drawing.Point(10, 146)
         Me.lblCorreo.Name = "lblCorreo"
         Me.lblCorreo.Size = New System.Drawing.Size(360, 28)
-        Me.lblCorreo.TabIndex = 4
+        Me.lblCorreo.TabIndex = 740
         Me.lblCorreo.Text = "Label9"
         Me.lblCorreo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -277,7 +277,7 @@ Partial Class frmConfigEmail
         Me.Label18.Location = New System.Drawing.Point(10, 112)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(360, 28)
-        Me.Label18.TabIndex = 3
+        Me.Label18.TabIndex = 780
         Me.Label18.Text = "Cerciórese antes de empezar a trabajar con el programa de tener configurado porpi" &
     "amente su cliente de correo."
         '
@@ -287,7 +287,7 @@ Partial Class frmConfigEmail
         Me.Label17.Location = New System.Drawing.Point(10, 78)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(360, 28)
-        Me.Label17.TabIndex = 2
+        Me.Label17.TabIndex = 816
         Me.Label17.Text = "Acepto que el presente programa gestione automáticamente y de manera interna y si" &
     "n depender de ninguna configuración externa cuentas de correo electrónico, en ad" &
     "elante cuenta, cliente de correo ó email."
@@ -298,7 +298,7 @@ Partial Class frmConfigEmail
         Me.Label16.Location = New System.Drawing.Point(10, 44)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(360, 28)
-        Me.Label16.TabIndex = 1
+        Me.Label16.TabIndex = 852
         Me.Label16.Text = "Las condiciones del presente programa, confirman contra cualquier posible reclama" &
     "ción."
         '
@@ -308,7 +308,7 @@ Partial Class frmConfigEmail
         Me.Label15.Location = New System.Drawing.Point(10, 10)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(360, 28)
-        Me.Label15.TabIndex = 0
+        Me.Label15.TabIndex = 888
         Me.Label15.Text = "La presente aplicación gestiona un registro que tiene la posibilidad de almacenar" &
     " una cierta cantidad de información por cada cuenta de email ó cliente de correo" &
     "."
@@ -320,7 +320,7 @@ Partial Class frmConfigEmail
         Me.Label11.Location = New System.Drawing.Point(10, 582)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(360, 28)
-        Me.Label11.TabIndex = 5
+        Me.Label11.TabIndex = 928
         Me.Label11.Text = "- Tipos de Clientes:"
         '
         'Panel5
@@ -330,7 +330,7 @@ Partial Class frmConfigEmail
         Me.Panel5.Location = New System.Drawing.Point(10, 520)
         Me.Panel5.Name = "Panel5"
         Me.Panel5.Size = New System.Drawing.Size(140, 56)
-        Me.Panel5.TabIndex = 4
+        Me.Panel5.TabIndex = 960
         '
         'Button2
         '
@@ -343,7 +343,7 @@ Partial Class frmConfigEmail
         Me.Button2.Location = New System.Drawing.Point(10, 10)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(120, 36)
-        Me.Button2.TabIndex = 0
+        Me.Button2.TabIndex = 1004
         Me.Button2.Text = "Aceptar"
         Me.Button2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
         Me.Button2.UseVisualStyleBackColor = False
@@ -355,7 +355,7 @@ Partial Class frmConfigEmail
         Me.Label7.Location = New System.Drawing.Point(10, 486)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(360, 28)
-        Me.Label7.TabIndex = 3
+        Me.Label7.TabIndex = 1052
         Me.Label7.Text = "Nombre cuenta"
         '
         'Panel4
@@ -367,7 +367,7 @@ Partial Class frmConfigEmail
         Me.Panel4.Location = New System.Drawing.Point(10, 376)
         Me.Panel4.Name = "Panel4"
         Me.Panel4.Size = New System.Drawing.Size(380, 104)
-        Me.Panel4.TabIndex = 2
+        Me.Panel4.TabIndex = 1084
         '
         'optPrivado
         '
@@ -376,7 +376,7 @@ Partial Class frmConfigEmail
         Me.optPrivado.Location = New System.Drawing.Point(10, 72)
         Me.optPrivado.Name = "optPrivado"
         Me.optPrivado.Size = New System.Drawing.Size(180, 22)
-        Me.optPrivado.TabIndex = 2
+        Me.optPrivado.TabIndex = 1124
         Me.optPrivado.Text = "Privado (Personal)"
         Me.optPrivado.UseVisualStyleBackColor = True
         '
@@ -386,7 +386,7 @@ Partial Class frmConfigEmail
         Me.Label9.Location = New System.Drawing.Point(10, 38)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(360, 28)
-        Me.Label9.TabIndex = 1
+        Me.Label9.TabIndex = 1164
         Me.Label9.Text = "Privado, para utilizar en la red del propio cliente."
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -398,7 +398,7 @@ Partial Class frmConfigEmail
         Me.optPublico.Location = New System.Drawing.Point(10, 10)
         Me.optPublico.Name = "optPublico"
         Me.optPublico.Size = New System.Drawing.Size(180, 22)
-        Me.optPublico.TabIndex = 0
+        Me.optPublico.TabIndex = 1212
         Me.optPublico.TabStop = True
         Me.optPublico.Text = "Público"
         Me.optPublico.UseVisualStyleBackColor = True
@@ -410,7 +410,7 @@ Partial Class frmConfigEmail
         Me.Label4.Location = New System.Drawing.Point(10, 342)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(360, 28)
-        Me.Label4.TabIndex = 1
+        Me.Label4.TabIndex = 1260
         Me.Label4.Text = "Tipo de cuenta"
         '
         'Panel3
@@ -428,14 +428,14 @@ Partial Class frmConfigEmail
         Me.Panel3.Location = New System.Drawing.Point(10, 10)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(380, 326)
-        Me.Panel3.TabIndex = 0
+        Me.Panel3.TabIndex = 1292
         '
         'Label10
         '
         Me.Label10.Location = New System.Drawing.Point(10, 288)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(360, 28)
-        Me.Label10.TabIndex = 8
+        Me.Label10.TabIndex = 1312
         Me.Label10.Text = "Se supone que seremos mas seguros si no tenemos activada la opción de grabar ést" &
     "a clave."
         Me.Label10.Visible = False
@@ -447,7 +447,7 @@ Partial Class frmConfigEmail
         Me.txtServidor.Location = New System.Drawing.Point(10, 252)
         Me.txtServidor.Name = "txtServidor"
         Me.txtServidor.Size = New System.Drawing.Size(360, 30)
-        Me.txtServidor.TabIndex = 7
+        Me.txtServidor.TabIndex = 1356
         Me.txtServidor.Visible = False
         '
         'Label3
@@ -456,7 +456,7 @@ Partial Class frmConfigEmail
         Me.Label3.Location = New System.Drawing.Point(10, 218)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(360, 28)
-        Me.Label3.TabIndex = 6
+        Me.Label3.TabIndex = 1384
         Me.Label3.Text = "Servidor :"
         Me.Label3.Visible = False
         '
@@ -466,7 +466,7 @@ Partial Class frmConfigEmail
         Me.Label19.Location = New System.Drawing.Point(10, 184)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(360, 28)
-        Me.Label19.TabIndex = 5
+        Me.Label19.TabIndex = 1412
         Me.Label19.Text = "Datos usuario correo:"
         '
         'Label8
@@ -475,7 +475,7 @@ Partial Class frmConfigEmail
         Me.Label8.Location = New System.Drawing.Point(10, 150)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(360, 28)
-        Me.Label8.TabIndex = 4
+        Me.Label8.TabIndex = 1436
         Me.Label8.Text = "Contraseña :"
         Me.Label8.Visible = False
         '
@@ -487,7 +487,7 @@ Partial Class frmConfigEmail
         Me.txtContraseña.Name = "txtContraseña"
         Me.txtContraseña.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtContraseña.Size = New System.Drawing.Size(360, 30)
-        Me.txtContraseña.TabIndex = 3
+        Me.txtContraseña.TabIndex = 1484
         '
         'Label6
         '
@@ -495,7 +495,7 @@ Partial Class frmConfigEmail
         Me.Label6.Location = New System.Drawing.Point(10, 80)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(360, 28)
-        Me.Label6.TabIndex = 2
+        Me.Label6.TabIndex = 1508
         Me.Label6.Text = "Usuario :"
         '
         'txtUsuario
@@ -505,7 +505,7 @@ Partial Class frmConfigEmail
         Me.txtUsuario.Location = New System.Drawing.Point(10, 44)
         Me.txtUsuario.Name = "txtUsuario"
         Me.txtUsuario.Size = New System.Drawing.Size(360, 30)
-        Me.txtUsuario.TabIndex = 1
+        Me.txtUsuario.TabIndex = 1548
         '
         'Label5
         '
@@ -513,7 +513,7 @@ Partial Class frmConfigEmail
         Me.Label5.Location = New System.Drawing.Point(10, 10)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(360, 28)
-        Me.Label5.TabIndex = 0
+        Me.Label5.TabIndex = 1572
         Me.Label5.Text = "Dirección de correo :"
         '
         'tmrInfoGuardado

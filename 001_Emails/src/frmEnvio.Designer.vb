@@ -96,7 +96,7 @@ Partial Class frmEnvio
         Me.fr_cabecera.Location = New System.Drawing.Point(10, 10)
         Me.fr_cabecera.Name = "fr_cabecera"
         Me.fr_cabecera.Size = New System.Drawing.Size(538, 986)
-        Me.fr_cabecera.TabIndex = 0
+        Me.fr_cabecera.TabIndex = 1872
         '
         'frConfirmacionEnvio
         '
@@ -115,7 +115,7 @@ Partial Class frmEnvio
         Me.frConfirmacionEnvio.Location = New System.Drawing.Point(10, 10)
         Me.frConfirmacionEnvio.Name = "frConfirmacionEnvio"
         Me.frConfirmacionEnvio.Size = New System.Drawing.Size(400, 558)
-        Me.frConfirmacionEnvio.TabIndex = 5
+        Me.frConfirmacionEnvio.TabIndex = 1904
         Me.frConfirmacionEnvio.Visible = False
         '
         'lblFin
@@ -126,7 +126,7 @@ Partial Class frmEnvio
         Me.lblFin.Location = New System.Drawing.Point(10, 520)
         Me.lblFin.Name = "lblFin"
         Me.lblFin.Size = New System.Drawing.Size(360, 28)
-        Me.lblFin.TabIndex = 10
+        Me.lblFin.TabIndex = 1948
         Me.lblFin.Text = "¡Entrega finalizada con exitos!"
         Me.lblFin.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.lblFin.Visible = False
@@ -141,7 +141,7 @@ Partial Class frmEnvio
         Me.cmdConfirmar.Location = New System.Drawing.Point(136, 478)
         Me.cmdConfirmar.Name = "cmdConfirmar"
         Me.cmdConfirmar.Size = New System.Drawing.Size(120, 36)
-        Me.cmdConfirmar.TabIndex = 9
+        Me.cmdConfirmar.TabIndex = 1988
         Me.cmdConfirmar.Text = "CONFIRMAR Y ENVIAR"
         Me.cmdConfirmar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdConfirmar.UseVisualStyleBackColor = False
@@ -156,7 +156,7 @@ Partial Class frmEnvio
         Me.Button3.Location = New System.Drawing.Point(10, 478)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(120, 36)
-        Me.Button3.TabIndex = 8
+        Me.Button3.TabIndex = 2040
         Me.Button3.Text = "Regresar"
         Me.Button3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.Button3.UseVisualStyleBackColor = False
@@ -174,7 +174,7 @@ Partial Class frmEnvio
         Me.frAdvertencias.Location = New System.Drawing.Point(10, 226)
         Me.frAdvertencias.Name = "frAdvertencias"
         Me.frAdvertencias.Size = New System.Drawing.Size(380, 246)
-        Me.frAdvertencias.TabIndex = 7
+        Me.frAdvertencias.TabIndex = 2080
         '
         'chkCondiciones
         '
@@ -183,7 +183,7 @@ Partial Class frmEnvio
         Me.chkCondiciones.Location = New System.Drawing.Point(10, 214)
         Me.chkCondiciones.Name = "chkCondiciones"
         Me.chkCondiciones.Size = New System.Drawing.Size(360, 22)
-        Me.chkCondiciones.TabIndex = 6
+        Me.chkCondiciones.TabIndex = 2120
         Me.chkCondiciones.Text = "Acepto y confirmo estar de acuerdo con lo especificado."
         Me.chkCondiciones.UseVisualStyleBackColor = True
         '
@@ -193,7 +193,7 @@ Partial Class frmEnvio
         Me.Label12.Location = New System.Drawing.Point(10, 180)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(360, 28)
-        Me.Label12.TabIndex = 5
+        Me.Label12.TabIndex = 2160
         Me.Label12.Text = "Una vez enviados los correos, estos serán marcados como ENVIADOS en el Sistema de" & _
     " Envíos, por lo que no serán internados nuevamente, TAMPOCO reversible."
         '
@@ -203,7 +203,7 @@ Partial Class frmEnvio
         Me.lblCorreo.Location = New System.Drawing.Point(10, 146)
         Me.lblCorreo.Name = "lblCorreo"
         Me.lblCorreo.Size = New System.Drawing.Size(360, 28)
-        Me.lblCorreo.TabIndex = 4
+        Me.lblCorreo.TabIndex = 2196
         Me.lblCorreo.Text = "19mil200 correos"
         Me.lblCorreo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -213,7 +213,7 @@ Partial Class frmEnvio
         Me.Label18.Location = New System.Drawing.Point(10, 112)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(360, 28)
-        Me.Label18.TabIndex = 3
+        Me.Label18.TabIndex = 2236
         Me.Label18.Text = "Tipo envío:"
         '
         'Label17
@@ -222,7 +222,7 @@ Partial Class frmEnvio
         Me.Label17.Location = New System.Drawing.Point(10, 78)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(360, 28)
-        Me.Label17.TabIndex = 2
+        Me.Label17.TabIndex = 2272
         Me.Label17.Text = "Enviar hoy"
         '
         'Label16
@@ -231,7 +231,7 @@ Partial Class frmEnvio
         Me.Label16.Location = New System.Drawing.Point(10, 44)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(360, 28)
-        Me.Label16.TabIndex = 1
+        Me.Label16.TabIndex = 2308
         Me.Label16.Text = "Sin enviar"
         '
         'Label15
@@ -240,7 +240,7 @@ Partial Class frmEnvio
         Me.Label15.Location = New System.Drawing.Point(10, 10)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(360, 28)
-        Me.Label15.TabIndex = 0
+        Me.Label15.TabIndex = 2344
         Me.Label15.Text = "Imprimir"
         '
         'lblTiempoEspera
@@ -251,7 +251,7 @@ Partial Class frmEnvio
         Me.lblTiempoEspera.Location = New System.Drawing.Point(10, 192)
         Me.lblTiempoEspera.Name = "lblTiempoEspera"
         Me.lblTiempoEspera.Size = New System.Drawing.Size(360, 28)
-        Me.lblTiempoEspera.TabIndex = 6
+        Me.lblTiempoEspera.TabIndex = 2384
         Me.lblTiempoEspera.Text = "00:00:00"
         Me.lblTiempoEspera.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -263,7 +263,7 @@ Partial Class frmEnvio
         Me.Label13.Location = New System.Drawing.Point(10, 158)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(360, 28)
-        Me.Label13.TabIndex = 5
+        Me.Label13.TabIndex = 2420
         Me.Label13.Text = "Tiempo restante:"
         Me.Label13.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -275,7 +275,7 @@ Partial Class frmEnvio
         Me.lblNumEnvios.Location = New System.Drawing.Point(10, 124)
         Me.lblNumEnvios.Name = "lblNumEnvios"
         Me.lblNumEnvios.Size = New System.Drawing.Size(360, 28)
-        Me.lblNumEnvios.TabIndex = 4
+        Me.lblNumEnvios.TabIndex = 2464
         Me.lblNumEnvios.Text = "De 100 enviados."
         Me.lblNumEnvios.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -287,7 +287,7 @@ Partial Class frmEnvio
         Me.Label10.Location = New System.Drawing.Point(10, 90)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(360, 28)
-        Me.Label10.TabIndex = 3
+        Me.Label10.TabIndex = 2500
         Me.Label10.Text = "Enviando..."
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -299,7 +299,7 @@ Partial Class frmEnvio
         Me.Label14.Location = New System.Drawing.Point(10, 56)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(360, 28)
-        Me.Label14.TabIndex = 2
+        Me.Label14.TabIndex = 2536
         Me.Label14.Text = "Bienvenido"
         Me.Label14.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -309,7 +309,7 @@ Partial Class frmEnvio
         Me.fr_SeparacionH12.Location = New System.Drawing.Point(10, 10)
         Me.fr_SeparacionH12.Name = "fr_SeparacionH12"
         Me.fr_SeparacionH12.Size = New System.Drawing.Size(120, 40)
-        Me.fr_SeparacionH12.TabIndex = 1
+        Me.fr_SeparacionH12.TabIndex = 2560
         '
         'frEspera
         '
@@ -320,7 +320,7 @@ Partial Class frmEnvio
         Me.frEspera.Location = New System.Drawing.Point(10, 10)
         Me.frEspera.Name = "frEspera"
         Me.frEspera.Size = New System.Drawing.Size(380, 108)
-        Me.frEspera.TabIndex = 0
+        Me.frEspera.TabIndex = 2592
         Me.frEspera.Visible = False
         '
         'lblCuentaEnvios
@@ -332,7 +332,7 @@ Partial Class frmEnvio
         Me.lblCuentaEnvios.Location = New System.Drawing.Point(10, 70)
         Me.lblCuentaEnvios.Name = "lblCuentaEnvios"
         Me.lblCuentaEnvios.Size = New System.Drawing.Size(360, 28)
-        Me.lblCuentaEnvios.TabIndex = 2
+        Me.lblCuentaEnvios.TabIndex = 2632
         Me.lblCuentaEnvios.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label9
@@ -343,7 +343,7 @@ Partial Class frmEnvio
         Me.Label9.Location = New System.Drawing.Point(10, 36)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(360, 28)
-        Me.Label9.TabIndex = 1
+        Me.Label9.TabIndex = 2668
         Me.Label9.Text = "Enviando:"
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -352,7 +352,7 @@ Partial Class frmEnvio
         Me.progreso.Location = New System.Drawing.Point(10, 10)
         Me.progreso.Name = "progreso"
         Me.progreso.Size = New System.Drawing.Size(360, 20)
-        Me.progreso.TabIndex = 0
+        Me.progreso.TabIndex = 2692
         '
         'ImagenTitulo
         '
@@ -363,7 +363,7 @@ Partial Class frmEnvio
         Me.ImagenTitulo.Location = New System.Drawing.Point(10, 940)
         Me.ImagenTitulo.Name = "ImagenTitulo"
         Me.ImagenTitulo.Size = New System.Drawing.Size(120, 36)
-        Me.ImagenTitulo.TabIndex = 4
+        Me.ImagenTitulo.TabIndex = 2720
         Me.ImagenTitulo.UseVisualStyleBackColor = False
         '
         'fr_botones
@@ -376,7 +376,7 @@ Partial Class frmEnvio
         Me.fr_botones.Location = New System.Drawing.Point(10, 878)
         Me.fr_botones.Name = "fr_botones"
         Me.fr_botones.Size = New System.Drawing.Size(518, 56)
-        Me.fr_botones.TabIndex = 3
+        Me.fr_botones.TabIndex = 2756
         '
         'cmdEnviar
         '
@@ -389,7 +389,7 @@ Partial Class frmEnvio
         Me.cmdEnviar.Location = New System.Drawing.Point(388, 10)
         Me.cmdEnviar.Name = "cmdEnviar"
         Me.cmdEnviar.Size = New System.Drawing.Size(120, 36)
-        Me.cmdEnviar.TabIndex = 3
+        Me.cmdEnviar.TabIndex = 2804
         Me.cmdEnviar.Text = "CONFIRMAR Y ENVIAR"
         Me.cmdEnviar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdEnviar.UseVisualStyleBackColor = False
@@ -404,7 +404,7 @@ Partial Class frmEnvio
         Me.cmd_Ayuda.Location = New System.Drawing.Point(262, 10)
         Me.cmd_Ayuda.Name = "cmd_Ayuda"
         Me.cmd_Ayuda.Size = New System.Drawing.Size(120, 36)
-        Me.cmd_Ayuda.TabIndex = 2
+        Me.cmd_Ayuda.TabIndex = 2856
         Me.cmd_Ayuda.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmd_Ayuda.UseVisualStyleBackColor = False
         Me.cmd_Ayuda.Visible = False
@@ -420,7 +420,7 @@ Partial Class frmEnvio
         Me.cmd_Salir.Location = New System.Drawing.Point(136, 10)
         Me.cmd_Salir.Name = "cmd_Salir"
         Me.cmd_Salir.Size = New System.Drawing.Size(120, 36)
-        Me.cmd_Salir.TabIndex = 1
+        Me.cmd_Salir.TabIndex = 2928
         Me.cmd_Salir.Text = "Regresar"
         Me.cmd_Salir.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmd_Salir.UseVisualStyleBackColor = False
@@ -434,7 +434,7 @@ Partial Class frmEnvio
         Me.cmdAyudaHtml.Location = New System.Drawing.Point(10, 10)
         Me.cmdAyudaHtml.Name = "cmdAyudaHtml"
         Me.cmdAyudaHtml.Size = New System.Drawing.Size(120, 36)
-        Me.cmdAyudaHtml.TabIndex = 0
+        Me.cmdAyudaHtml.TabIndex = 2976
         Me.cmdAyudaHtml.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdAyudaHtml.UseVisualStyleBackColor = False
         Me.cmdAyudaHtml.Visible = False
@@ -447,7 +447,7 @@ Partial Class frmEnvio
         Me.Bandera.Name = "Bandera"
         Me.Bandera.Size = New System.Drawing.Size(32, 32)
         Me.Bandera.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
-        Me.Bandera.TabIndex = 2
+        Me.Bandera.TabIndex = 3016
         Me.Bandera.TabStop = False
         '
         'lblTitulo
@@ -459,7 +459,7 @@ Partial Class frmEnvio
         Me.lblTitulo.Location = New System.Drawing.Point(10, 806)
         Me.lblTitulo.Name = "lblTitulo"
         Me.lblTitulo.Size = New System.Drawing.Size(360, 28)
-        Me.lblTitulo.TabIndex = 1
+        Me.lblTitulo.TabIndex = 3056
         Me.lblTitulo.Text = "ENVÍO DE EMAILS"
         '
         '_childPanel
@@ -472,7 +472,7 @@ Partial Class frmEnvio
         Me._childPanel.Location = New System.Drawing.Point(10, 10)
         Me._childPanel.Name = "frHijo"
         Me._childPanel.Size = New System.Drawing.Size(420, 790)
-        Me._childPanel.TabIndex = 0
+        Me._childPanel.TabIndex = 3088
         '
         'frPedirUsuario
         '
@@ -489,7 +489,7 @@ Partial Class frmEnvio
         Me.frPedirUsuario.Location = New System.Drawing.Point(10, 10)
         Me.frPedirUsuario.Name = "frPedirUsuario"
         Me.frPedirUsuario.Size = New System.Drawing.Size(380, 298)
-        Me.frPedirUsuario.TabIndex = 3
+        Me.frPedirUsuario.TabIndex = 3136
         Me.frPedirUsuario.Visible = False
         '
         'Label19
@@ -498,7 +498,7 @@ Partial Class frmEnvio
         Me.Label19.Location = New System.Drawing.Point(10, 260)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(360, 28)
-        Me.Label19.TabIndex = 7
+        Me.Label19.TabIndex = 3164
         Me.Label19.Text = "@empresa.example"
         '
         'Label8
@@ -507,7 +507,7 @@ Partial Class frmEnvio
         Me.Label8.Location = New System.Drawing.Point(10, 226)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(360, 28)
-        Me.Label8.TabIndex = 6
+        Me.Label8.TabIndex = 3188
         Me.Label8.Text = "Su contraseña será guardada de forma encriptada en nuestro sistema y solo el serv" & _
     "idor podrá acceder a ella."
         '
@@ -521,7 +521,7 @@ Partial Class frmEnvio
         Me.cmdGuardar.Location = New System.Drawing.Point(10, 184)
         Me.cmdGuardar.Name = "cmdGuardar"
         Me.cmdGuardar.Size = New System.Drawing.Size(120, 36)
-        Me.cmdGuardar.TabIndex = 5
+        Me.cmdGuardar.TabIndex = 3220
         Me.cmdGuardar.Text = "Guardar datos "
         Me.cmdGuardar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdGuardar.UseVisualStyleBackColor = False
@@ -532,7 +532,7 @@ Partial Class frmEnvio
         Me.Label7.Location = New System.Drawing.Point(10, 150)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(360, 28)
-        Me.Label7.TabIndex = 4
+        Me.Label7.TabIndex = 3264
         Me.Label7.Text = "Contraseña correo"
         Me.Label7.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -544,7 +544,7 @@ Partial Class frmEnvio
         Me.txtContraseña.Name = "txtContraseña"
         Me.txtContraseña.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtContraseña.Size = New System.Drawing.Size(360, 30)
-        Me.txtContraseña.TabIndex = 3
+        Me.txtContraseña.TabIndex = 3312
         '
         'Label6
         '
@@ -552,7 +552,7 @@ Partial Class frmEnvio
         Me.Label6.Location = New System.Drawing.Point(10, 80)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(360, 28)
-        Me.Label6.TabIndex = 2
+        Me.Label6.TabIndex = 3336
         Me.Label6.Text = "Correo electronico"
         '
         'txtUsuario
@@ -562,7 +562,7 @@ Partial Class frmEnvio
         Me.txtUsuario.Location = New System.Drawing.Point(10, 44)
         Me.txtUsuario.Name = "txtUsuario"
         Me.txtUsuario.Size = New System.Drawing.Size(360, 30)
-        Me.txtUsuario.TabIndex = 1
+        Me.txtUsuario.TabIndex = 3376
         '
         'Label5
         '
@@ -570,7 +570,7 @@ Partial Class frmEnvio
         Me.Label5.Location = New System.Drawing.Point(10, 10)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(360, 28)
-        Me.Label5.TabIndex = 0
+        Me.Label5.TabIndex = 3400
         Me.Label5.Text = "Usuario clave "
         '
         'Panel2
@@ -583,7 +583,7 @@ Partial Class frmEnvio
         Me.Panel2.Location = New System.Drawing.Point(10, 408)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(400, 372)
-        Me.Panel2.TabIndex = 2
+        Me.Panel2.TabIndex = 3432
         '
         'Panel3
         '
@@ -594,7 +594,7 @@ Partial Class frmEnvio
         Me.Panel3.Location = New System.Drawing.Point(10, 114)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(380, 248)
-        Me.Panel3.TabIndex = 3
+        Me.Panel3.TabIndex = 3452
         '
         'cmdBorrarArchivo
         '
@@ -606,7 +606,7 @@ Partial Class frmEnvio
         Me.cmdBorrarArchivo.Location = New System.Drawing.Point(10, 202)
         Me.cmdBorrarArchivo.Name = "cmdBorrarArchivo"
         Me.cmdBorrarArchivo.Size = New System.Drawing.Size(120, 36)
-        Me.cmdBorrarArchivo.TabIndex = 3
+        Me.cmdBorrarArchivo.TabIndex = 3484
         Me.cmdBorrarArchivo.Text = "Limpiar"
         Me.cmdBorrarArchivo.UseVisualStyleBackColor = False
         Me.cmdBorrarArchivo.Visible = False
@@ -618,7 +618,7 @@ Partial Class frmEnvio
         Me.txtMensaje.Multiline = True
         Me.txtMensaje.Name = "txtMensaje"
         Me.txtMensaje.Size = New System.Drawing.Size(360, 110)
-        Me.txtMensaje.TabIndex = 2
+        Me.txtMensaje.TabIndex = 3520
         '
         'lblNomAdjuntos
         '
@@ -626,7 +626,7 @@ Partial Class frmEnvio
         Me.lblNomAdjuntos.Location = New System.Drawing.Point(10, 52)
         Me.lblNomAdjuntos.Name = "lblNomAdjuntos"
         Me.lblNomAdjuntos.Size = New System.Drawing.Size(360, 28)
-        Me.lblNomAdjuntos.TabIndex = 1
+        Me.lblNomAdjuntos.TabIndex = 3556
         '
         'cmdAdjuntarArchivo
         '
@@ -638,7 +638,7 @@ Partial Class frmEnvio
         Me.cmdAdjuntarArchivo.Location = New System.Drawing.Point(10, 10)
         Me.cmdAdjuntarArchivo.Name = "cmdAdjuntarArchivo"
         Me.cmdAdjuntarArchivo.Size = New System.Drawing.Size(120, 36)
-        Me.cmdAdjuntarArchivo.TabIndex = 0
+        Me.cmdAdjuntarArchivo.TabIndex = 3588
         Me.cmdAdjuntarArchivo.Text = "Añadir archivo "
         Me.cmdAdjuntarArchivo.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdAdjuntarArchivo.UseVisualStyleBackColor = False
@@ -650,7 +650,7 @@ Partial Class frmEnvio
         Me.Label3.Location = New System.Drawing.Point(10, 80)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(360, 28)
-        Me.Label3.TabIndex = 2
+        Me.Label3.TabIndex = 3636
         Me.Label3.Text = "Mensaje"
         '
         'txtAsunto
@@ -660,7 +660,7 @@ Partial Class frmEnvio
         Me.txtAsunto.Location = New System.Drawing.Point(10, 44)
         Me.txtAsunto.Name = "txtAsunto"
         Me.txtAsunto.Size = New System.Drawing.Size(360, 30)
-        Me.txtAsunto.TabIndex = 1
+        Me.txtAsunto.TabIndex = 3676
         '
         'Label4
         '
@@ -669,7 +669,7 @@ Partial Class frmEnvio
         Me.Label4.Location = New System.Drawing.Point(10, 10)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(360, 28)
-        Me.Label4.TabIndex = 0
+        Me.Label4.TabIndex = 3716
         Me.Label4.Text = "Asunto "
         '
         'Panel1
@@ -685,7 +685,7 @@ Partial Class frmEnvio
         Me.Panel1.Location = New System.Drawing.Point(10, 56)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(380, 346)
-        Me.Panel1.TabIndex = 1
+        Me.Panel1.TabIndex = 3748
         '
         'txtNomRemitente
         '
@@ -694,7 +694,7 @@ Partial Class frmEnvio
         Me.txtNomRemitente.Location = New System.Drawing.Point(10, 306)
         Me.txtNomRemitente.Name = "txtNomRemitente"
         Me.txtNomRemitente.Size = New System.Drawing.Size(360, 30)
-        Me.txtNomRemitente.TabIndex = 6
+        Me.txtNomRemitente.TabIndex = 3788
         '
         'Label11
         '
@@ -703,7 +703,7 @@ Partial Class frmEnvio
         Me.Label11.Location = New System.Drawing.Point(10, 272)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(360, 28)
-        Me.Label11.TabIndex = 5
+        Me.Label11.TabIndex = 3828
         Me.Label11.Text = "Nombre Remitente"
         '
         'txtDirecciones
@@ -715,7 +715,7 @@ Partial Class frmEnvio
         Me.txtDirecciones.Name = "txtDirecciones"
         Me.txtDirecciones.ReadOnly = True
         Me.txtDirecciones.Size = New System.Drawing.Size(360, 110)
-        Me.txtDirecciones.TabIndex = 4
+        Me.txtDirecciones.TabIndex = 3876
         '
         'Label2
         '
@@ -724,7 +724,7 @@ Partial Class frmEnvio
         Me.Label2.Location = New System.Drawing.Point(10, 122)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(360, 28)
-        Me.Label2.TabIndex = 3
+        Me.Label2.TabIndex = 3916
         Me.Label2.Text = "Direcciones "
         '
         'Button1
@@ -737,7 +737,7 @@ Partial Class frmEnvio
         Me.Button1.Location = New System.Drawing.Point(10, 80)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(120, 36)
-        Me.Button1.TabIndex = 2
+        Me.Button1.TabIndex = 3948
         Me.Button1.Text = "Detener"
         Me.Button1.UseVisualStyleBackColor = False
         '
@@ -749,7 +749,7 @@ Partial Class frmEnvio
         Me.txtRemitente.Name = "txtRemitente"
         Me.txtRemitente.ReadOnly = True
         Me.txtRemitente.Size = New System.Drawing.Size(360, 30)
-        Me.txtRemitente.TabIndex = 1
+        Me.txtRemitente.TabIndex = 3996
         '
         'Label1
         '
@@ -758,7 +758,7 @@ Partial Class frmEnvio
         Me.Label1.Location = New System.Drawing.Point(10, 10)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(360, 28)
-        Me.Label1.TabIndex = 0
+        Me.Label1.TabIndex = 4036
         Me.Label1.Text = "Remitente "
         '
         'fr_SeparacionH1
@@ -767,7 +767,7 @@ Partial Class frmEnvio
         Me.fr_SeparacionH1.Location = New System.Drawing.Point(10, 10)
         Me.fr_SeparacionH1.Name = "fr_SeparacionH1"
         Me.fr_SeparacionH1.Size = New System.Drawing.Size(120, 40)
-        Me.fr_SeparacionH1.TabIndex = 0
+        Me.fr_SeparacionH1.TabIndex = 4056
         '
         'OpenFileDialog1
         '
