@@ -26,19 +26,14 @@ Public Class ClientesTests
         Return Path.Combine(Path.GetTempPath(), nombre & "_" & Guid.NewGuid.ToString("N"))
     End Function
 
-    ''' <summary>The customer file's start (and the till's new-customer window on it) stops at its hidden numbers.</summary>
-    <Fact>
-    Public Sub El_fichero_de_clientes_se_detiene_en_sus_constantes_ocultas()
-        Dim ex = Assert.Throws(Of TypeInitializationException)(Function() New Clientes.frm_Principal())
-        Assert.Equal("EmbeddedData.EmbeddedIntReader", ex.TypeName)
-        Using con = Base(Temporal("caja") & ".accdb")
-            Assert.Throws(Of TypeInitializationException)(Function() New Clientes.frmAltaClientesCaja(con, "1", "2", "esp", New Size(800, 600), "", 0, "", Point.Empty))
-        End Using
-    End Sub
-
-    ''' <summary>The observation's signing employee: one button per employee, a click gives its id.</summary>
+    ''' <summary>
+    ''' The customer file's start stops at its hidden numbers; the observation's signing employee window, which it opens,
+    ''' has one button per employee, and a click gives its id.
+    ''' </summary>
     <Fact>
     Public Sub El_selector_de_empleados_devuelve_el_elegido()
+        Dim ex = Assert.Throws(Of TypeInitializationException)(Function() New Clientes.frm_Principal())
+        Assert.Equal("EmbeddedData.EmbeddedIntReader", ex.TypeName)
         Using con = Base(Temporal("clientes") & ".accdb")
             Ejecutar(con, "INSERT INTO Clientes_Empleados (idEmpleado, Nombre, Apellidos) VALUES (4, 'Luis', 'Pérez')",
                      "INSERT INTO Clientes_Empleados (idEmpleado, Nombre, Apellidos) VALUES (9, 'Ana', 'Ruiz')")

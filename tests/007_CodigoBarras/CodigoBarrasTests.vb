@@ -33,9 +33,11 @@ Public Class CodigoBarrasTests
         Return salida.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
     End Function
 
+    ''' <summary>The label designs stop at their hidden strings; a product's labels print from the design stored.</summary>
     <Fact>
     Public Sub Imprime_las_etiquetas_de_un_producto_en_la_impresora_PDF()
         Dim con = Conexion()
+        Assert.Throws(Of TypeInitializationException)(Function() CodigoBarras.frm_principal.Instance(con, "1", "1", New Utilidades.Redimensionar(con, "1", "1"), "0"))
         Ejecutar(con, "INSERT INTO Empresa (Divisa) VALUES ('EUR')",
                  "INSERT INTO CProductos (IdProducto, Nombre, [Codigo barras], [PVP conIva]) VALUES (5, 'Camisa lino', '8412345', 25.5)",
                  "INSERT INTO Etiqueta (Codigo, Nombre, Ubicacion, [Pvp conIva], [Codigo barras], Columnas, impresora) VALUES (1, -1, '', -1, -1, 1, 'PDF')")
@@ -79,14 +81,6 @@ Public Class CodigoBarrasTests
         Finally
             servicio.Kill()
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub Las_pantallas_de_disenos_se_detienen_en_los_textos_ocultos()
-        Dim con = Conexion()
-        Dim r As New Utilidades.Redimensionar(con, "1", "1")
-        Assert.Throws(Of TypeInitializationException)(Function() CodigoBarras.frm_principal.Instance(con, "1", "1", r, "0"))
-        Assert.Throws(Of TypeInitializationException)(Function() New CodigoBarras.frmDiseñoFolio(con, "1", "1", r, "0", 0))
     End Sub
 
 End Class

@@ -77,4 +77,47 @@ Public Class ControlHorarioTests
         Assert.Equal("Llega tarde por la huelga", CStr(Valor(con, "SELECT Observacion FROM ObservacionesEmpleados WHERE CodEmpleado = 4 AND numObservacion = 1")))
     End Sub
 
+    ''' <summary>
+    ''' The request goes by mail to the server of the program's settings: here the SMTP stand-in on a free port, named in
+    ''' the appSettings of a configuration file the window reads as its program's (an application domain of its own).
+    ''' </summary>
+    <Fact>
+    Public Sub La_solicitud_llega_por_correo_al_servidor_de_los_ajustes()
+        Dim libre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        libre.Start()
+        Dim puerto As Integer = CType(libre.LocalEndpoint, Net.IPEndPoint).Port
+        libre.Stop()
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "solicitud_" & Guid.NewGuid.ToString("N"))
+        Dim servidor As New Smtp.ServidorSmtp(puerto, carpeta)
+        servidor.Iniciar()
+        Dim config = XDocument.Load(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
+        config.Root.AddFirst(<appSettings>
+                                 <add key="ServidorCorreo" value="127.0.0.1"/>
+                                 <add key="PuertoCorreo" value=<%= puerto %>/>
+                                 <add key="CorreoSolicitudes" value="soporte@localhost"/>
+                             </appSettings>)
+        Dim ajustes As String = IO.Path.Combine(carpeta, "ControlHorario.exe.config")
+        config.Save(ajustes)
+        Dim dominio = AppDomain.CreateDomain("solicitud", Nothing, New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = ajustes})
+        dominio.DoCallBack(AddressOf Solicitar)
+        Dim fin = CStr(dominio.GetData("fin"))
+        AppDomain.Unload(dominio)
+        servidor.Detener()
+        Assert.Equal("Solicitud enviada.", fin)
+        Dim correo As String = IO.File.ReadAllText(IO.Directory.GetFiles(carpeta, "*.eml").Single())
+        Dim cuerpo As String = Text.Encoding.UTF8.GetString(Convert.FromBase64String(correo.Split({vbLf & vbLf, vbCrLf & vbCrLf}, 2, StringSplitOptions.None)(1)))
+        Assert.Contains("X-Receivers: <soporte@localhost>", correo)
+        Assert.StartsWith("Nombre: Luis Perez" & vbCrLf & "Correo: luis@tienda.test" & vbCrLf & "Motivo: Renovación de la licencia", cuerpo)
+    End Sub
+
+    Private Shared Sub Solicitar()
+        Dim f As New Control_Horario.frmSolicitar(Datos(), "1", "1", Nothing, "CAS")
+        f.Show()
+        Ctl(Of TextBox)(f, "txtNombre").Text = "Luis Perez"
+        Ctl(Of TextBox)(f, "txtEmail").Text = "luis@tienda.test"
+        Pulsar(f, "cmdEnvio")
+        AppDomain.CurrentDomain.SetData("fin", Ctl(Of Label)(f, "lblFin").Text)
+        f.Close()
+    End Sub
+
 End Class

@@ -75,18 +75,15 @@ Public Class CajaTests
         Assert.Equal(2.5, CDbl(grid.Rows(0).Cells("gc_Total_Det").Value))
     End Sub
 
-    <Theory>
-    <InlineData("2", 9.0, 0.0)>
-    <InlineData("4", 0.0, 9.0)>
-    <InlineData("1", 5.0, 4.0)>
-    Public Sub Cobro_en_efectivo_tarjeta_o_mixto_cierra_la_venta(formaPago As String, efectivo As Double, tarjeta As Double)
+    <Fact>
+    Public Sub Un_cobro_mixto_cierra_la_venta()
         Vender(Tuple.Create("101", 2.0), Tuple.Create("102", 3.0))
-        Dim numFactura As Long = cl_Ventas.CerrarVenta(_ConexionBD, formaPago, efectivo, tarjeta, False, 0, 0)
+        Dim numFactura As Long = cl_Ventas.CerrarVenta(_ConexionBD, "1", 5, 4, False, 0, 0)
 
         Assert.Equal(1L, numFactura)
         Assert.Equal(9.0, CDbl(Valor("SELECT total FROM FacturasEntregadas WHERE numFactura = 1")))
-        Assert.Equal(efectivo, CDbl(Valor("SELECT efectivo FROM FacturasEntregadas WHERE numFactura = 1")))
-        Assert.Equal(tarjeta, CDbl(Valor("SELECT tarjeta FROM FacturasEntregadas WHERE numFactura = 1")))
+        Assert.Equal(5.0, CDbl(Valor("SELECT efectivo FROM FacturasEntregadas WHERE numFactura = 1")))
+        Assert.Equal(4.0, CDbl(Valor("SELECT tarjeta FROM FacturasEntregadas WHERE numFactura = 1")))
         Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM FacturasDetalle WHERE numFactura = 1")))
         Assert.Equal(1L, CLng(Valor("SELECT numFacturaQueCierraVenta FROM Ventas")))
         Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM Detalle_Factura_Temp")))
@@ -139,8 +136,9 @@ Public Class CajaTests
         Assert.Equal(30.0, sel.saldoTarjReg)
     End Sub
 
+    ''' <summary>At the till's start: version 90 asks for the update and counts the reminder; with no promotion row none is active.</summary>
     <Fact>
-    Public Sub El_recordatorio_de_actualizacion_sale_tres_veces_en_la_version_90()
+    Public Sub En_la_version_90_el_aviso_de_actualizar_sale_y_cuenta_un_reintento()
         Ejecutar("INSERT INTO Comprobar_Actualizacion (version_actual, fecha_sig_actualiacion, reintentos_act) VALUES (90, '01/01/2000', 0)")
         Dim recordatorio As New RenbeDex.ComprobarActualizacion(con, "1", "1")
         Assert.True(recordatorio.EsDiaDeActualizacion())

@@ -60,6 +60,8 @@ Public Class ListadosTests
         Assert.Equal(1L, CLng(dia("HORA8")))
         Assert.Equal(3L, CLng(dia("ClientesN_FLD")))
         Assert.Equal("Peluquería Sol", dia("EMP_NOM_FLD"))
+        ' The till and sales listings stop as they are built, at their hidden strings.
+        Assert.ThrowsAny(Of Exception)(Function() New Listados_Caja(conexion, informes, New Point(0, 0), New Size(400, 100), Nothing, Nothing, "", "", False))
     End Sub
 
     <Fact>
@@ -106,11 +108,6 @@ Public Class ListadosTests
                 File.Delete(f)
             Next
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub ElListadoDeCajaSeDetieneEnLasCadenasOcultas()
-        Assert.ThrowsAny(Of Exception)(Function() New Listados_Caja(conexion, informes, New Point(0, 0), New Size(400, 100), Nothing, Nothing, "", "", False))
     End Sub
 
 End Class
