@@ -116,7 +116,7 @@ Public Class CajaTests
     Public Sub El_ticket_de_la_venta_cerrada_se_imprime_al_fichero_pedido()
         Vender(Tuple.Create("101", 2.0), Tuple.Create("102", 1.0))
         cl_Ventas.CerrarVenta(_ConexionBD, "2", 5, 0, False, 0, 0)
-        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "ticket_" & Guid.NewGuid.ToString("N") & ".pdf")
+        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "ticket_" & Guid.NewGuid.ToString("N") & ".ps")
         Dim ft As New Caja_TPV.Ticket.ImprimirFactura(con, con, Point.Empty, Size.Empty, Nothing, Nothing, "", ruta)
         ft.CrearTicket(cl_Ventas.UltimaVentaCerrada)
         Assert.True(New IO.FileInfo(ruta).Length > 0)
