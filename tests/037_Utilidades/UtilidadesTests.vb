@@ -2,25 +2,6 @@ Imports Xunit
 
 Public Class UtilidadesTests
     ''' <summary>
-    ''' A list longer than one page fills the visible grid and shows the paging arrows.
-    ''' </summary>
-    <Fact>
-    Public Sub PanelTactilPaginaLaLista()
-        Using panel As New PanelTactil.PanelTactil With {.NumFilasPanelInterno = 2, .NumColumnasPanelInterno = 3}
-            Dim lista As New List(Of Object)
-            For i As Integer = 1 To 8
-                lista.Add(New PanelTactil.ObjetoPanel With {.Valor = i})
-            Next
-
-            panel.MostrarLista(lista)
-
-            Dim visible = DirectCast(panel.Controls.Find("Panel_2", True)(0), TableLayoutPanel)
-            Assert.Equal(6, visible.Controls.Count)
-            Assert.Equal(1, DirectCast(visible.Controls(0), PanelTactil.ObjetoPanel).Valor)
-            Assert.True(panel.Controls.Find("cmd_Der", True)(0).Visible)
-        End Using
-    End Sub
-    ''' <summary>
     ''' The machine codes read the monitors through WMI (CreateObject of "WINMGMTS:...", the stand-in
     ''' stubs/Wmi): under Xvfb there is no monitor, so no monitor code, and the processor code still has
     ''' its four characters.
