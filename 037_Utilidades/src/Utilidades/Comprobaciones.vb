@@ -45,11 +45,11 @@ Public Class Comprobaciones
                     If (InStr(cadena.text, separadordecimal, CompareMethod.Text) = 0) Then
                         'si no ha introducido aun el separador decimal
 
-                        Dim largo As Integer = cadena.Length
+                        Dim largo As Integer = cadena.Tag
                         If largo = 3 Then
                             'insertamos un cero antes del punto o coma introducida
                             cadena.text = "0" & cadena.text
-                            cadena.Length = 4
+                            cadena.Tag = 4
                         End If
                         'e insertamos el punto o coma correspondiente segun configuracion regional
                         Return separadordecimal
@@ -58,7 +58,7 @@ Public Class Comprobaciones
 
                 Else
                     cadena.text = "0"
-                    cadena.Length = 1
+                    cadena.Tag = 1
                     Return separadordecimal
 
                 End If
@@ -73,7 +73,7 @@ Public Class Comprobaciones
         Dim separadordecimal As String
 
         separadordecimal = System.Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator()
-        Dim sdigitos As Integer = cadena.Length
+        Dim sdigitos As Integer = cadena.Tag
 
 
         ' With the default of 0 decimals, only digits and control keys are allowed.
