@@ -48,10 +48,11 @@ Partial Public Class frmOpcionesCaja
         cierre.ShowDialog()
     End Sub
 
-    ''' <summary>Expenses: 012's window.</summary>
+    ''' <summary>Expenses: 012's window, on the till's connection (it closes it as it shuts, so it is opened again).</summary>
     Private Sub cmdGastos_Click(sender As Object, e As EventArgs) Handles cmdGastos.Click
-        Dim gastos As New ControlGastos.frmPrincipal()
+        Dim gastos As New ControlGastos.frmPrincipal With {.con = _conexion}
         gastos.ShowDialog()
+        If _conexion.State = ConnectionState.Closed Then _conexion.Open()
     End Sub
 
 End Class
