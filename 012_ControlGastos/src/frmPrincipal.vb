@@ -244,6 +244,17 @@ Partial Public Class frmPrincipal
 
     Private Sub frmPrincipal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         CargarGastos()
+        lblNumMeses.Visible = True
+        cmdSiguiente.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Choosing a concept's line asks for a further amount for it.
+    ''' </summary>
+    Private Sub gridGastos_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles gridGastos.CellClick
+        If e.RowIndex < 0 Then Exit Sub
+        Panel2.Visible = True
+        txtImporte.Focus()
     End Sub
 
     ''' <summary>
