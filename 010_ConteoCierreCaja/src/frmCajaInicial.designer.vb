@@ -27,18 +27,18 @@ Partial Class frmCajaInicial
         Me.fr_menu.Controls.Add(Me.Label1)
         Me.fr_menu.Controls.Add(Me.Label2)
         Me.fr_menu.Controls.Add(Me.txtCajaInicial)
-        Me.fr_menu.Location = New System.Drawing.Point(16, 20)
+        Me.fr_menu.Location = New System.Drawing.Point(0, 50)
         Me.fr_menu.Name = "fr_menu"
         Me.fr_menu.Padding = New System.Windows.Forms.Padding(24)
-        Me.fr_menu.Size = New System.Drawing.Size(28, 32)
+        Me.fr_menu.Size = New System.Drawing.Size(420, 130)
         Me.fr_menu.TabIndex = 36
         '
         'Label1
         '
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(56, 60)
+        Me.Label1.Location = New System.Drawing.Point(10, 10)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(64, 68)
+        Me.Label1.Size = New System.Drawing.Size(400, 40)
         Me.Label1.TabIndex = 72
         Me.Label1.Text = "Label1"
         '
@@ -47,9 +47,9 @@ Partial Class frmCajaInicial
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold)
         Me.Label2.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.Label2.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.Label2.Location = New System.Drawing.Point(88, 92)
+        Me.Label2.Location = New System.Drawing.Point(10, 65)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(96, 100)
+        Me.Label2.Size = New System.Drawing.Size(180, 40)
         Me.Label2.TabIndex = 104
         Me.Label2.Text = "Caja Inicial"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -57,9 +57,9 @@ Partial Class frmCajaInicial
         'txtCajaInicial
         '
         Me.txtCajaInicial.Font = New System.Drawing.Font("Microsoft Sans Serif", 22.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtCajaInicial.Location = New System.Drawing.Point(128, 132)
+        Me.txtCajaInicial.Location = New System.Drawing.Point(200, 65)
         Me.txtCajaInicial.Name = "txtCajaInicial"
-        Me.txtCajaInicial.Size = New System.Drawing.Size(136, 40)
+        Me.txtCajaInicial.Size = New System.Drawing.Size(200, 40)
         Me.txtCajaInicial.TabIndex = 144
         Me.txtCajaInicial.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -68,9 +68,9 @@ Partial Class frmCajaInicial
         Me.SeparacionH2.BackColor = System.Drawing.Color.Black
         Me.SeparacionH2.Controls.Add(Me.cmd_Salir)
         Me.SeparacionH2.Controls.Add(Me.cmd_Aceptar)
-        Me.SeparacionH2.Location = New System.Drawing.Point(152, 156)
+        Me.SeparacionH2.Location = New System.Drawing.Point(0, 180)
         Me.SeparacionH2.Name = "SeparacionH2"
-        Me.SeparacionH2.Size = New System.Drawing.Size(160, 164)
+        Me.SeparacionH2.Size = New System.Drawing.Size(420, 80)
         Me.SeparacionH2.TabIndex = 168
         '
         'cmd_Salir
@@ -80,9 +80,9 @@ Partial Class frmCajaInicial
         Me.cmd_Salir.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmd_Salir.Image = CType(resources.GetObject("cmd_Salir.Image"), System.Drawing.Image)
         Me.cmd_Salir.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.cmd_Salir.Location = New System.Drawing.Point(196, 200)
+        Me.cmd_Salir.Location = New System.Drawing.Point(215, 10)
         Me.cmd_Salir.Name = "cmd_Salir"
-        Me.cmd_Salir.Size = New System.Drawing.Size(204, 208)
+        Me.cmd_Salir.Size = New System.Drawing.Size(195, 60)
         Me.cmd_Salir.TabIndex = 212
         Me.cmd_Salir.UseVisualStyleBackColor = True
         '
@@ -93,9 +93,9 @@ Partial Class frmCajaInicial
         Me.cmd_Aceptar.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmd_Aceptar.Image = CType(resources.GetObject("cmd_Aceptar.Image"), System.Drawing.Image)
         Me.cmd_Aceptar.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.cmd_Aceptar.Location = New System.Drawing.Point(244, 248)
+        Me.cmd_Aceptar.Location = New System.Drawing.Point(10, 10)
         Me.cmd_Aceptar.Name = "cmd_Aceptar"
-        Me.cmd_Aceptar.Size = New System.Drawing.Size(252, 256)
+        Me.cmd_Aceptar.Size = New System.Drawing.Size(195, 60)
         Me.cmd_Aceptar.TabIndex = 260
         Me.cmd_Aceptar.Text = "Label5"
         Me.cmd_Aceptar.TextAlign = System.Drawing.ContentAlignment.TopLeft
@@ -106,9 +106,9 @@ Partial Class frmCajaInicial
         '
         Me.SeparacionH1.BackColor = System.Drawing.Color.Black
         Me.SeparacionH1.Controls.Add(Me.lblTitulo)
-        Me.SeparacionH1.Location = New System.Drawing.Point(276, 280)
+        Me.SeparacionH1.Location = New System.Drawing.Point(0, 0)
         Me.SeparacionH1.Name = "SeparacionH1"
-        Me.SeparacionH1.Size = New System.Drawing.Size(284, 288)
+        Me.SeparacionH1.Size = New System.Drawing.Size(420, 50)
         Me.SeparacionH1.TabIndex = 292
         '
         'lblTitulo
@@ -116,9 +116,9 @@ Partial Class frmCajaInicial
         Me.lblTitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.0!, System.Drawing.FontStyle.Bold)
         Me.lblTitulo.ForeColor = System.Drawing.Color.WhiteSmoke
         Me.lblTitulo.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.lblTitulo.Location = New System.Drawing.Point(308, 312)
+        Me.lblTitulo.Location = New System.Drawing.Point(0, 0)
         Me.lblTitulo.Name = "lblTitulo"
-        Me.lblTitulo.Size = New System.Drawing.Size(316, 320)
+        Me.lblTitulo.Size = New System.Drawing.Size(420, 50)
         Me.lblTitulo.TabIndex = 324
         Me.lblTitulo.Text = "Caja inicial"
         Me.lblTitulo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -127,12 +127,12 @@ Partial Class frmCajaInicial
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(344, 348)
+        Me.ClientSize = New System.Drawing.Size(420, 260)
         Me.Controls.Add(Me.fr_menu)
         Me.Controls.Add(Me.SeparacionH2)
         Me.Controls.Add(Me.SeparacionH1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.MinimumSize = New System.Drawing.Size(352, 356)
+        Me.MinimumSize = New System.Drawing.Size(436, 299)
         Me.Name = "frmCajaInicial"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Caja Inicial"
