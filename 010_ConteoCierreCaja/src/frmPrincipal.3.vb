@@ -88,6 +88,8 @@ Partial Public Class frmPrincipal
     Private Sub btnSalirSinCambiar_Click(ByVal sender As System.Object, e As System.EventArgs) Handles Button2.Click
         Panel1.Visible = True
         Panel2.Visible = True
+        ' Panel2 shares Panel1's place: this button brings the coin and note values forward.
+        Panel2.BringToFront()
     End Sub
 
     Private Sub textoNumerico(ByVal sender As Object, ByVal e As KeyPressEventArgs)
@@ -129,6 +131,7 @@ Partial Public Class frmPrincipal
         btnAceptarr_Click()
 
         Panel2.Visible = True
+        Panel1.BringToFront()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, e As System.EventArgs) Handles Button3.Click
@@ -138,6 +141,7 @@ Partial Public Class frmPrincipal
         txtNumMonedas.Text = ""
 
         Panel2.Visible = True
+        Panel1.BringToFront()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, e As System.EventArgs) Handles Button1.Click
