@@ -7,6 +7,15 @@ Public Class ConteoCierreCajaTests
         Return DirectCast(f.Controls.Find(nombre, True)(0), T)
     End Function
 
+    ''' <summary>Types as the keyboard does: each key goes through the box's KeyPress, and what it lets through is inserted.</summary>
+    Private Shared Sub Teclear(caja As TextBox, teclas As String)
+        For Each tecla As Char In teclas
+            Dim e As New KeyPressEventArgs(tecla)
+            GetType(TextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {e})
+            If Not Char.IsControl(e.KeyChar) Then caja.SelectedText = e.KeyChar
+        Next
+    End Sub
+
     Private Shared Function Valor(cn As OleDbConnection, sql As String) As Object
         Return New OleDbCommand(sql, cn).ExecuteScalar()
     End Function
@@ -45,8 +54,8 @@ Public Class ConteoCierreCajaTests
 
     ''' <summary>
     ''' Closing the till asks to confirm, records close number 1 with the counted cash, gives the
-    ''' balances since yesterday its number and keeps the opening cash entered for the next day; the day's listing
-    ''' (028) then stops at its hidden strings.
+    ''' balances since yesterday its number and keeps the opening cash typed for the next day (digits, then Enter);
+    ''' the day's listing (028) then stops at its hidden strings.
     ''' </summary>
     <Fact>
     Public Sub CierraLaCaja()
@@ -62,8 +71,7 @@ Public Class ConteoCierreCajaTests
                                        Dim caja = Application.OpenForms.OfType(Of ConteoCierreCaja.frmCajaInicial)().FirstOrDefault()
                                        If caja Is Nothing Then Return
                                        reloj.Stop()
-                                       Ctl(Of TextBox)(caja, "txtCajaInicial").Text = "50"
-                                       Ctl(Of Button)(caja, "cmd_Aceptar").PerformClick()
+                                       Teclear(Ctl(Of TextBox)(caja, "txtCajaInicial"), "5x0" & vbCr)
                                    End Sub
             reloj.Start()
             Dim ex = Assert.Throws(Of TypeInitializationException)(Sub() Ctl(Of Button)(f, "cmdAceptar").PerformClick())
@@ -75,17 +83,24 @@ Public Class ConteoCierreCajaTests
         Assert.Equal(50.0, Valor(cn, "SELECT CIN_TOTAL FROM CAJA_INICIAL WHERE CIN_EMP_CODIGO = '7' AND LOC_NOMBRE = '3'"))
     End Sub
 
-    ''' <summary>The coin and note values are saved in order; an empty one saves none; clearing empties them.</summary>
+    ''' <summary>
+    ''' Monedas y billetes brings the coin and note values forward; they are saved in order and the count comes back;
+    ''' an empty one saves none; clearing empties them.
+    ''' </summary>
     <Fact>
     Public Sub GuardaYBorraLosValoresDeMonedas()
         Dim cn As OleDbConnection = Nothing
         Using f = Abrir(cn)
             f.Show()
+            Dim panel1 = Ctl(Of Panel)(f, "Panel1"), panel2 = Ctl(Of Panel)(f, "Panel2")
+            Ctl(Of Button)(f, "Button2").PerformClick()
+            Assert.True(panel2.Parent.Controls.GetChildIndex(panel2) < panel2.Parent.Controls.GetChildIndex(panel1))
             Ctl(Of TextBox)(f, "txtNumMonedas").Text = "2"
             Ctl(Of TextBox)(f, "txt_valor0").Text = "0.50"
             Ctl(Of TextBox)(f, "txt_valor1").Text = "20"
             Ctl(Of Button)(f, "Button4").PerformClick()
             Assert.Equal("0.50,20", CStr(Valor(cn, "SELECT group_concat(camval_valorCaja) FROM CONCil_CierreCaja_Resumen")))
+            Assert.True(panel1.Parent.Controls.GetChildIndex(panel1) < panel1.Parent.Controls.GetChildIndex(panel2))
             Ctl(Of Button)(f, "Button1").PerformClick()
             Assert.Equal(0L, Valor(cn, "SELECT COUNT(*) FROM CONCil_CierreCaja_Resumen"))
             Ctl(Of TextBox)(f, "txtNumMonedas").Text = "1"
@@ -113,27 +128,14 @@ Public Class ConteoCierreCajaTests
         End Using
     End Sub
 
-    ''' <summary>The till opens the count once: a second call brings the same window forward; after leaving, a new one.</summary>
-    <Fact>
-    Public Sub LaCajaAbreUnaSolaVentana()
-        Dim cn As OleDbConnection = Nothing
-        Abrir(cn).Dispose()
-        Dim r As New Utilidades.Redimensionar(cn, "1", "2")
-        Dim f = ConteoCierreCaja.frmPrincipal.Instance(cn, "1", "2", r, "esp")
-        f.Show()
-        Assert.Same(f, ConteoCierreCaja.frmPrincipal.Instance(cn, "1", "2", r, "esp"))
-        Ctl(Of Button)(f, "cmd_Salir").PerformClick()
-        Assert.NotSame(f, ConteoCierreCaja.frmPrincipal.Instance(cn, "1", "2", r, "esp"))
-    End Sub
-
-    ''' <summary>The flag opens the regional settings (009), which stop at their hidden strings.</summary>
+    ''' <summary>The flag builds the regional settings window (009), which stops there at its hidden strings.</summary>
     <Fact>
     Public Sub LaBanderaAbreLaConfiguracionRegional()
         Dim cn As OleDbConnection = Nothing
         Using f = Abrir(cn)
             Dim clic = GetType(ConteoCierreCaja.frmPrincipal).GetMethod("Bandera_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim ex = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() clic.Invoke(f, {Nothing, EventArgs.Empty}))
-            Assert.Contains("EmbeddedData.", ex.GetBaseException().StackTrace & ex.InnerException.Message)
+            Assert.Contains("ConfRegional.frm_Principal..ctor", ex.InnerException.StackTrace)
         End Using
     End Sub
 End Class

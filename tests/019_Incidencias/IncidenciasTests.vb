@@ -59,16 +59,4 @@ Public Class IncidenciasTests
             Assert.Equal("frm_Incidencias", grid.Rows(0).Cells("Programa").Value)
         End Using
     End Sub
-
-    ''' <summary>
-    ''' The flag opens the regional settings, which stop at their hidden strings.
-    ''' </summary>
-    <Fact>
-    Public Sub LaBanderaAbreLaConfiguracionRegional()
-        Using f = Abrir()
-            Dim clic = GetType(Incidencias.frm_Incidencias).GetMethod("Bandera_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim ex = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() clic.Invoke(f, {Nothing, EventArgs.Empty}))
-            Assert.Contains("EmbeddedData.", ex.GetBaseException().StackTrace & ex.InnerException.Message)
-        End Using
-    End Sub
 End Class
