@@ -46,6 +46,7 @@ Namespace System.Data.OleDb
 
         Private Shared Function Raw(r As SqliteDataReader, i As Integer) As Object
             Try
+                If r.GetFieldType(i) Is GetType(Single) AndAlso Not r.IsDBNull(i) Then Return r.GetDouble(i) ' REAL: Mono.Data.Sqlite gives it as Single
                 Return r.GetValue(i)
             Catch ex As Exception ' a text SQLite can't read as the declared type (a date in another form)
                 Return r.GetString(i)

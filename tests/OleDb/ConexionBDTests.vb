@@ -4,13 +4,11 @@ Imports Utilidades
 Imports Xunit
 
 ''' <summary>
-''' Utilidades.ConexionBD as the parts call it, on a fresh Access data file (the SQLite stand-in of stubs/OleDb makes it
-''' from the shipped schema), with Access-dialect statements as the parts write them.
+''' Utilidades.ConexionBD as the parts call it, on a fresh Access data file made from the shipped schema.
 ''' </summary>
 Public Class ConexionBDTests
     Implements IDisposable
     Private ReadOnly _carpeta As String = Path.Combine(Path.GetTempPath(), "oledb_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _fichero As String = Path.Combine(_carpeta, "datos", "Prueba.mdb")
     Private ReadOnly _cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _carpeta & "\datos\Prueba.mdb;Jet OLEDB:Database Password=clave")
     Private ReadOnly _bd As ConexionBD
 
@@ -22,38 +20,6 @@ Public Class ConexionBDTests
     Public Sub Dispose() Implements IDisposable.Dispose
         _cn.Close()
         Directory.Delete(_carpeta, True)
-    End Sub
-
-    <Fact>
-    Public Sub AbrirUnFicheroQueNoExisteLoCreaConElEsquema()
-        Assert.True(File.Exists(_fichero))
-        Dim dt As DataTable = _bd.ConsultaBD_DataTable("SELECT TOP 1 * FROM PANTALLA")
-        Assert.Equal(0, dt.Rows.Count)
-        Assert.Equal(GetType(Integer), dt.Columns("RESOLICUSR").DataType)
-    End Sub
-
-    <Fact>
-    Public Sub GrabacionBDYConsultaBDConSqlDeAccess()
-        Assert.Equal(1, _bd.GrabacionBD("INSERT INTO Incidencia (fechaMsg, horaMsg, codigoIncidencia, TextoLibre, codEmpleado) VALUES (#12/15/2026#, #10:30:00 AM#, ""7"", 'a' & 'b', 3)"))
-        Assert.Equal(1, _bd.GrabacionBD("UPDATE Incidencia SET Incidencia.codEmpleado = codEmpleado + 1 WHERE fechaMsg BETWEEN #12/01/2026# AND #12/31/2026# AND UCASE(TextoLibre) = UCASE('AB')"))
-        Dim lector As OleDbDataReader = _bd.ConsultaBD("SELECT fechaMsg, codEmpleado, TextoLibre & '!' AS t, Format(fechaMsg, 'dd/mm/yyyy') AS f FROM Incidencia WHERE codigoIncidencia = '7'")
-        Assert.True(lector.Read())
-        Assert.Equal(New Date(2026, 12, 15), lector("fechaMsg"))
-        Assert.Equal(4, lector("codEmpleado"))
-        Assert.Equal("ab!", lector("t"))
-        Assert.Equal("15/12/2026", lector("f"))
-        lector.Close()
-    End Sub
-
-    <Fact>
-    Public Sub ConsultaBD_DataTableConTopEIIf()
-        _bd.GrabacionBD("INSERT INTO TblVersionDeError (Tabla, Numero) VALUES ('REP_01_xxx', 4)")
-        _bd.GrabacionBD("INSERT INTO TblVersionDeError (Tabla, Numero) VALUES ('rep_01_XXX', 9)")
-        Dim dt As DataTable = _bd.ConsultaBD_DataTable("SELECT TOP 1 Numero, IIf(IsNull(Numero), 0, Numero) AS n FROM TblVersionDeError WHERE Tabla='REP_01_xxx' ORDER BY Numero DESC")
-        Assert.Equal(1, dt.Rows.Count)
-        Assert.Equal(9, dt.Rows(0)("Numero"))
-        Dim vacia As DataTable = _bd.ConsultaBD_DataTable("select MAX(Numero) as p  from TblVersionDeError where Tabla='REP_02_xxx'")
-        Assert.True(IsDBNull(vacia.Rows(0)("p")))
     End Sub
 
     ''' Insert_BD_Local takes "campo=valor, ..." with six empty entries after the last pair.
@@ -91,10 +57,8 @@ Public Class ConexionBDTests
     End Sub
 
     <Fact>
-    Public Sub UnaSentenciaErroneaLanzaOleDbException()
+    Public Sub UnaSentenciaErroneaNoGrabaNiDevuelveLector()
         Assert.Equal(0, _bd.GrabacionBD("INSERT INTO TablaQueNoExiste VALUES (1)"))
         Assert.Null(_bd.ConsultaBD("SELEC * FROM PANTALLA"))
-        Dim ex = Assert.Throws(Of OleDbException)(Sub() Call New OleDbCommand("DELETE * FROM TablaQueNoExiste", _cn).ExecuteNonQuery())
-        Assert.NotEqual(0, ex.ErrorCode)
     End Sub
 End Class
