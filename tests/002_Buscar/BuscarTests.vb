@@ -53,9 +53,9 @@ Public Class BuscarTests
     <Fact>
     Public Sub Productos_cuenta_y_lista_los_que_coinciden()
         Dim con = Conexion()
-        Ejecutar(con, "INSERT INTO Productos (Codigo, Nombre, Precio) VALUES (12, 'Camisa lino', 25)",
+        Ejecutar(con, "INSERT INTO Productos (Codigo, Nombre, Precio) VALUES (12, 'Camisa lino', 39.9)",
                  "INSERT INTO Productos (Codigo, Nombre, Precio) VALUES (13, 'Pantalón', 40)")
-        Dim aviso As String = ""
+        Dim aviso As String = "", precio As Object = Nothing
         Dim r = EnDialogo(Function() New Buscar.Productos().Buscar(con),
                           Sub(f)
                               Ctl(Of TextBox)(f, "txtNomProd").Text = "Pijama"
@@ -63,9 +63,11 @@ Public Class BuscarTests
                               aviso = Ctl(Of Label)(f, "Label11").Text
                               Ctl(Of TextBox)(f, "txtNomProd").Text = "Cam"
                               Pulsar(f, "cmdBuscar")
+                              precio = Ctl(Of DataGridView)(f, "grid_resultado").Rows(0).Cells("prod_precio8v").Value
                               DobleClic(f, 0)
                           End Sub)
         Assert.Equal("No hay registros que coincidan", aviso)
+        Assert.Equal(39.9, precio)
         Assert.Equal("12-Camisa lino", r)
     End Sub
 
