@@ -80,7 +80,9 @@ Namespace System.Data.OleDb
                         all &= Regex.Replace(IO.File.ReadAllText(f), "--[^\n]*", "") & vbLf
                     Next
                 End If
-                _statements = Regex.Split(all, ";\s*(?:\r?\n|$|(?=(?:CREATE|INSERT)\b))", RegexOptions.IgnoreCase).Where(Function(x) x.Trim() <> "").ToList()
+                ' A table that several parts declare is made from a declaration with a key, where one has it (Apply).
+                _statements = Regex.Split(all, ";\s*(?:\r?\n|$|(?=(?:CREATE|INSERT)\b))", RegexOptions.IgnoreCase).Where(Function(x) x.Trim() <> "") _
+                    .OrderBy(Function(x) If(Regex.IsMatch(x, "^\s*CREATE\s+TABLE\b[^(]*\([\s\S]*\bPRIMARY\s+KEY\b", RegexOptions.IgnoreCase), 0, 1)).ToList()
                 _version = all.GetHashCode() Or 1
             End If
             If IO.File.Exists(file) Then
