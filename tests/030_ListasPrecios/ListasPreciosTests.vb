@@ -18,11 +18,13 @@ Public Class ListasPreciosTests
         GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(0, fila)})
     End Sub
 
-    ' Runs accion (which opens a modal window) and, once the window is up, enVentana on it.
+    ' Runs accion (which opens a modal window) and, once the window is up and its Shown has loaded the products (no
+    ' wait window left, whose loop would otherwise run enVentana before the list's own rows are read), enVentana on it.
     Private Shared Sub EnDialogo(accion As Action, enVentana As Action(Of Form))
         Dim fallo As Exception = Nothing
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
+                               If Application.OpenForms.OfType(Of Form)().Any(Function(w) w.GetType().Name = "frmEspera") Then Exit Sub
                                For Each f As Form In Application.OpenForms
                                    If f.Modal AndAlso f.Visible Then
                                        t.Stop()
