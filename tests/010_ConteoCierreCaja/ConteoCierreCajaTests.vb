@@ -54,7 +54,7 @@ Public Class ConteoCierreCajaTests
 
     ''' <summary>
     ''' Closing the till asks to confirm, records close number 1 with the counted cash, gives the
-    ''' balances since yesterday its number and keeps the opening cash typed for the next day (digits, then Enter);
+    ''' balances since yesterday its number and keeps the opening cash typed for the next day (an amount with decimals, then Enter);
     ''' the day's listing (028) then stops at its hidden strings.
     ''' </summary>
     <Fact>
@@ -71,7 +71,7 @@ Public Class ConteoCierreCajaTests
                                        Dim caja = Application.OpenForms.OfType(Of ConteoCierreCaja.frmCajaInicial)().FirstOrDefault()
                                        If caja Is Nothing Then Return
                                        reloj.Stop()
-                                       Teclear(Ctl(Of TextBox)(caja, "txtCajaInicial"), "5x0" & vbCr)
+                                       Teclear(Ctl(Of TextBox)(caja, "txtCajaInicial"), "8x0.50" & vbCr)
                                    End Sub
             reloj.Start()
             Dim ex = Assert.Throws(Of TypeInitializationException)(Sub() Ctl(Of Button)(f, "cmdAceptar").PerformClick())
@@ -80,7 +80,7 @@ Public Class ConteoCierreCajaTests
         End Using
         Assert.Equal("1|150.0|7", CStr(Valor(cn, "SELECT NumCierre || '|' || TotalEfectivo || '|' || Usuario FROM CIERRE_CAJA")))
         Assert.Equal(1L, Valor(cn, "SELECT Recuento FROM SALDO_2000"))
-        Assert.Equal(50.0, Valor(cn, "SELECT CIN_TOTAL FROM CAJA_INICIAL WHERE CIN_EMP_CODIGO = '7' AND LOC_NOMBRE = '3'"))
+        Assert.Equal(80.5, Valor(cn, "SELECT CIN_TOTAL FROM CAJA_INICIAL WHERE CIN_EMP_CODIGO = '7' AND LOC_NOMBRE = '3'"))
     End Sub
 
     ''' <summary>

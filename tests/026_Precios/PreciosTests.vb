@@ -3,12 +3,9 @@ Imports System.IO
 Imports Xunit
 
 Public Class PreciosTests
-    Private Shared Function Conexion(ParamArray sql() As String) As OleDbConnection
+    Private Shared Function Conexion() As OleDbConnection
         Dim cn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Path.GetTempPath(), "pre_" & Guid.NewGuid().ToString("N") & ".mdb"))
         cn.Open()
-        For Each s In sql
-            Call New OleDbCommand(s, cn).ExecuteNonQuery()
-        Next
         Return cn
     End Function
 

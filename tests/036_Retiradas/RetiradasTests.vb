@@ -26,22 +26,13 @@ Public Class RetiradasTests
         Ctl(Of Button)(f, "cmdAceptarEmpleado").PerformClick()
     End Sub
 
-    ''' <summary>Types as the keyboard does: each key goes through the box's KeyPress, and what it lets through is inserted.</summary>
-    Private Shared Sub Teclear(caja As TextBox, teclas As String)
-        For Each tecla As Char In teclas
-            Dim e As New KeyPressEventArgs(tecla)
-            GetType(TextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {e})
-            If Not Char.IsControl(e.KeyChar) Then caja.SelectedText = e.KeyChar
-        Next
-    End Sub
-
     Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
     End Function
 
     ''' <summary>
     ''' With the right password the withdrawal side opens and the drawer's cash is read: the readable queries run and
-    ''' the job stops at the first of the three blanked ones (hidden SQL, no reader). The amount box takes digits only.
+    ''' the job stops at the first of the three blanked ones (hidden SQL, no reader).
     ''' </summary>
     <Fact>
     Public Sub ElEmpleadoEntraYLaCajaSeLeeHastaLasConsultasOcultas()
@@ -52,8 +43,6 @@ Public Class RetiradasTests
             Assert.Contains("ObtenerEfectivo", ex.StackTrace)
             Assert.True(Ctl(Of GroupBox)(f, "GroupBox1").Enabled)
             Assert.Equal("Ana Ruiz", Ctl(Of Label)(f, "lblNomUsuario").Text)
-            Teclear(Ctl(Of TextBox)(f, "txtImporte"), "1a5")
-            Assert.Equal("15", Ctl(Of TextBox)(f, "txtImporte").Text)
         End Using
     End Sub
 

@@ -2,9 +2,9 @@ Imports Xunit
 
 Public Class UtilidadesTests
     ''' <summary>
-    ''' The machine codes read the monitors through WMI (CreateObject of "WINMGMTS:...", the stand-in
-    ''' stubs/Wmi): under Xvfb there is no monitor, so no monitor code, and the processor code still has
-    ''' its four characters.
+    ''' Codis runs through CreateObject of "WINMGMTS:..." (the stand-in stubs/Wmi) and its ExecQuery without
+    ''' throwing (it looks for one maker's monitor, so no code here); the processor code, whose System.Management
+    ''' query Mono lacks, falls back on it and still has its four characters.
     ''' </summary>
     <Fact>
     Public Sub LosCodigosDelEquipoSeLeenSinWindows()

@@ -57,7 +57,7 @@ Public Class Comprobaciones
                     End If
 
                 Else
-                    cadena.text = "0"
+                    If cadena.text = "" Then cadena.text = "0"
                     cadena.Tag = 1
                     Return separadordecimal
 
