@@ -31,8 +31,7 @@ Namespace FirmaXadesNet
                 ref.AddTransform(New XmlDsigEnvelopedSignatureTransform())
                 firma.AddReference(ref)
             Else
-                ' ENVELOPING: the document's root element (not its XML declaration) travels inside the
-                ' signature, in an Object of its own.
+                ' ENVELOPING: the document's root element travels inside the signature, in an Object of its own.
                 doc = New XmlDocument With {.PreserveWhitespace = True}
                 firma = New SignedXml(doc)
                 Dim datos As New DataObject With {.Id = id & "-Data", .Data = original.SelectNodes("/*")}

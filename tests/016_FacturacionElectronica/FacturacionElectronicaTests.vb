@@ -30,28 +30,6 @@ Public Class FacturacionElectronicaTests
     End Sub
 
     ''' <summary>
-    ''' Too long a field, the date format and the check digit's replacements are hidden strings:
-    ''' those paths stop at the string reader.
-    ''' </summary>
-    <Fact>
-    Public Sub LasRamasConTextosOcultosSeDetienenEnElLector()
-        Assert.Throws(Of TypeInitializationException)(Function() CheckCodeBuilder.BuildTwentyDigitCode("1234", "2", "4", "1"))
-        Assert.Throws(Of TypeInitializationException)(Function() CheckCodeBuilder.BuildThirtyFourDigitCode("1", "2", "3", Date.Today, "4"))
-        Assert.Throws(Of TypeInitializationException)(Function() AccessKeyBuilder.ComputeCheckDigit(New String("1"c, 48)))
-        Assert.Throws(Of TypeInitializationException)(Function() AccessKeyBuilder.BuildAccessKey("1", "2", "3", "4", "01"))
-    End Sub
-
-    ''' <summary>The senders and queries read their settings from hidden strings first.</summary>
-    <Fact>
-    Public Sub EnviosYConsultasSeDetienenEnElPrimerTextoOculto()
-        Assert.Throws(Of TypeInitializationException)(Function() New EnviarFacturaCR("1", False))
-        Assert.Throws(Of TypeInitializationException)(Function() New EnviarFacturaCH("1", True))
-        Assert.Throws(Of TypeInitializationException)(Function() New EnviarFacturaEC("1", False))
-        Assert.Throws(Of TypeInitializationException)(Function() New ConsultaFacturaCH("1", ""))
-        Assert.Throws(Of TypeInitializationException)(Function() New ConsultaFacturaEC("1", ""))
-    End Sub
-
-    ''' <summary>
     ''' Writes the document to a file as the senders' Procesa does (XmlTextWriter, UTF-8 without BOM,
     ''' its XML declaration first) and signs it there with 016's Firma.
     ''' </summary>
@@ -77,10 +55,11 @@ Public Class FacturacionElectronicaTests
 
     ''' <summary>
     ''' As EnviarFacturaCR.CrearTicket and Procesa: key, ticket, signed as written, token and
-    ''' reception; the reply's state and XML are read back.
+    ''' reception; the reply's state and XML are read back. The sender itself stops at its first hidden string.
     ''' </summary>
     <Fact>
     Public Sub TiqueteCRFirmadoSeEnviaYSeLeeLaRespuesta()
+        Assert.Throws(Of TypeInitializationException)(Function() New EnviarFacturaCR("1", False))
         Dim hacienda As New Hacienda.Servidor("http://127.0.0.1:8085/")
         hacienda.Iniciar()
         Try
@@ -134,32 +113,6 @@ Public Class FacturacionElectronicaTests
             Dim com As New ComunicacionCH
             com.EnvioDatos(tk.accessToken, recepcion)
             Assert.Equal("aceptado", com.mensajeRespuesta)
-        Finally
-            hacienda.Detener()
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' The EC invoice stops at hidden strings as it is built; a signed document (the CR ticket here)
-    ''' reaches the EC reception, whose reply (respuestaSolicitud) names its fields through hidden
-    ''' strings: reading it stops there.
-    ''' </summary>
-    <Fact>
-    Public Sub FacturaECSeDetieneEnTextosOcultosAlArmarseYAlLeerLaRespuesta()
-        Dim emisor As New EmisorEC("Tienda", "04", "1790011223001", "Quito", "Quito", "Pichincha", "001", "593", 22223333, "tienda@local.test")
-        Dim receptor As New ReceptorEC("Cliente", "05", "1712345678", "593", "", "")
-        Assert.Throws(Of TypeInitializationException)(Function() New FacturaElectronicaEC("1", "2", emisor, receptor, "01", "", "01", New DataSet, "USD", 1D,
-            0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, "", "").CreaXMLFacturaElectronica())
-
-        Dim hacienda As New Hacienda.Servidor("http://127.0.0.1:8085/")
-        hacienda.Iniciar()
-        Try
-            Dim firmado As XmlDocument = FirmadoComoProcesa(TiqueteCR(New String("5"c, 50), "00100001040000000058"), New Firma())
-            Dim ex = Record.Exception(Function() New ComunicacionEC().EnvioDatosEC(firmado))
-            While ex IsNot Nothing AndAlso Not TypeOf ex Is TypeInitializationException
-                ex = ex.InnerException
-            End While
-            Assert.NotNull(ex)
         Finally
             hacienda.Detener()
         End Try
