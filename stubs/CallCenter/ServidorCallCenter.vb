@@ -8,6 +8,7 @@
 '        both answer <token resultado="0"/> when the token exists, resultado="1" when it does not.
 
 Public Class ServidorCallCenter
+    Inherits ServidorHttp
     Private Class Registro
         Public Numero As Integer
         Public Token As String
@@ -15,44 +16,22 @@ Public Class ServidorCallCenter
         Public Fecha As DateTime
     End Class
 
-    Private ReadOnly _oyente As New HttpListener()
     Private ReadOnly _consultas As New List(Of Registro)
     Private _ultimo As Integer
 
     Public Sub New(ByVal puerto As Integer)
-        _oyente.Prefixes.Add("http://127.0.0.1:" & puerto & "/")
+        MyBase.New("http://127.0.0.1:" & puerto & "/")
     End Sub
 
-    Public Sub Iniciar()
-        _oyente.Start()
-        Dim hilo As New Threading.Thread(AddressOf Atender) With {.IsBackground = True}
-        hilo.Start()
+    Protected Overrides Sub Responder(ByVal ctx As HttpListenerContext)
+        Dim respuesta As XElement
+        SyncLock _consultas
+            respuesta = Contestar(ctx.Request)
+        End SyncLock
+        Enviar(ctx, 200, "text/xml; charset=utf-8", respuesta.ToString())
     End Sub
 
-    Public Sub Detener()
-        _oyente.Stop()
-    End Sub
-
-    Private Sub Atender()
-        While _oyente.IsListening
-            Dim ctx As HttpListenerContext
-            Try
-                ctx = _oyente.GetContext()
-            Catch ex As Exception
-                Exit While
-            End Try
-            Dim respuesta As XElement
-            SyncLock _consultas
-                respuesta = Responder(ctx.Request)
-            End SyncLock
-            Dim datos As Byte() = Encoding.UTF8.GetBytes(respuesta.ToString())
-            ctx.Response.ContentType = "text/xml; charset=utf-8"
-            ctx.Response.OutputStream.Write(datos, 0, datos.Length)
-            ctx.Response.Close()
-        End While
-    End Sub
-
-    Private Function Responder(ByVal pet As HttpListenerRequest) As XElement
+    Private Function Contestar(ByVal pet As HttpListenerRequest) As XElement
         Dim tempuri As XNamespace = "http://tempuri.org/"
         Dim ruta As String = pet.Url.AbsolutePath.ToLowerInvariant()
         If ruta.EndsWith("/api/token") Then

@@ -1,6 +1,6 @@
-' The HTTP listener loop of the local web-service stand-ins (stubs/Hacienda; stubs/LicenciaServidor links this
-' file): each request on this machine's prefix is answered by the stand-in's Responder on a background thread, an
-' error in it with 500 and its message, until Detener.
+' The HTTP listener loop of the local web-service stand-ins (stubs/Hacienda; stubs/LicenciaServidor, CallCenter and
+' AsistenteIA link this file): each request on this machine's prefix is answered by the stand-in's Responder on a
+' background thread, an error in it with 500 and its message, until Detener.
 Public MustInherit Class ServidorHttp
     Private ReadOnly escucha As New Net.HttpListener
 
