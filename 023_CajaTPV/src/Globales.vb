@@ -94,7 +94,7 @@ Partial Public Module Globales
     Public DEFAULT_DECIMALNUMBER As Integer = 2
     Public DIMENSION_HORIZ_AUTOMATICO As Boolean
     Public DTP_Enabled As Boolean
-    Public DecimalesCantidades As Integer
+    Public DecimalesCantidades As Integer = 2
     Public DiasDuracionTarjeta As Double
     Public DiasVentaDia As Integer
     Public EsFe As Boolean
@@ -259,7 +259,7 @@ Partial Public Module Globales
     Public cMsgEsteVale As String = ""
     Public cMsgValeYaAplicado As String = ""
     Public cMsgValeYaPagado As String = ""
-    Public cPuntoDecimal As Integer
+    Public cPuntoDecimal As Integer = 2
     Public cSQLCadenaVacio As String = ""
     Public cSQLCaracterPto As String = ""
     Public cSQLClientesEspFac As String = ""

@@ -321,14 +321,14 @@ Public NotInheritable Class MySession
     End Property
 End Class
 
-''' <summary>Shared settings the dialogs read (connection, language, resizer, decimal separator).</summary>
+''' <summary>Shared settings the dialogs read (connection, language, resizer, discount box's decimal count).</summary>
 Public NotInheritable Class Tactil
     Public Shared ReadOnly Property Login As String
         Get
             Return _discoconex
         End Get
     End Property
-    Public Shared separadorDecimal As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+    Public Shared separadorDecimal As Integer = 2
     Public Shared traducirFormulario As New Utilidades.Idiomas
 
     Public Shared ReadOnly Property cnnConexion As OleDb.OleDbConnection

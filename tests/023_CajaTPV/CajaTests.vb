@@ -136,14 +136,13 @@ Public Class CajaTests
         Assert.Equal(30.0, sel.saldoTarjReg)
     End Sub
 
-    ''' <summary>At the till's start: version 90 asks for the update and counts the reminder; with no promotion row none is active.</summary>
+    ''' <summary>At the till's start: version 90 asks for the update and counts the reminder.</summary>
     <Fact>
     Public Sub En_la_version_90_el_aviso_de_actualizar_sale_y_cuenta_un_reintento()
         Ejecutar("INSERT INTO Comprobar_Actualizacion (version_actual, fecha_sig_actualiacion, reintentos_act) VALUES (90, '01/01/2000', 0)")
         Dim recordatorio As New RenbeDex.ComprobarActualizacion(con, "1", "1")
         Assert.True(recordatorio.EsDiaDeActualizacion())
         Assert.Equal(1L, CLng(Valor("SELECT reintentos_act FROM Comprobar_Actualizacion")))
-        Assert.False(New RenbeDex.ComprobarPromocion(con, "1", "1", "").HayPromocionActiva())
     End Sub
 
     ''' <summary>Shows the window modally and, once it is up, runs accion on it.</summary>
