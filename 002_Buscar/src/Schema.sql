@@ -1,5 +1,5 @@
 -- 002_Buscar: the record tables its searches read (Status 1 = active), the views over them, its own lookups and the
--- workstation.
+-- workstation. tbl_Productos gives the price as the text the product search compares: comma decimals, none when whole.
 CREATE TABLE IF NOT EXISTS CLIENTES (Codigo INTEGER, Nombre TEXT COLLATE NOCASE, Apellidos TEXT COLLATE NOCASE, Telefono TEXT COLLATE NOCASE, Movil TEXT COLLATE NOCASE, Email TEXT COLLATE NOCASE, CodPostal TEXT COLLATE NOCASE, DNI TEXT COLLATE NOCASE, FecNac DATETIME, Status INTEGER DEFAULT 1);
 CREATE TABLE IF NOT EXISTS EMPLEADOS (Codigo INTEGER, Nombre TEXT COLLATE NOCASE, cod_empleado TEXT COLLATE NOCASE, apellidos TEXT COLLATE NOCASE, tlf_particular TEXT COLLATE NOCASE, movil TEXT COLLATE NOCASE, DNI_DOC TEXT COLLATE NOCASE, fecha_alta DATETIME, id_pais INTEGER, id_provincia INTEGER, id_poblacion INTEGER);
 CREATE TABLE IF NOT EXISTS Proveedores (Codigo INTEGER, Nombre TEXT COLLATE NOCASE, Contacto TEXT COLLATE NOCASE, Email TEXT COLLATE NOCASE, Telefono TEXT COLLATE NOCASE, Movil TEXT COLLATE NOCASE, NIF TEXT COLLATE NOCASE, Status INTEGER DEFAULT 1);
@@ -16,7 +16,7 @@ CREATE TABLE IF NOT EXISTS Generos (Codigo INTEGER, Nombre TEXT COLLATE NOCASE, 
 CREATE TABLE IF NOT EXISTS Temporadas (Codigo INTEGER, Nombre TEXT COLLATE NOCASE, Status INTEGER DEFAULT 1);
 CREATE TABLE IF NOT EXISTS Equipo (ENTORNO TEXT COLLATE NOCASE, PROCESADOR TEXT COLLATE NOCASE);
 CREATE VIEW IF NOT EXISTS BuscarClientes AS SELECT Codigo, Nombre AS Cliente, Apellidos, Telefono, Movil, Email, CodPostal, DNI, FecNac FROM CLIENTES WHERE Status = 1;
-CREATE VIEW IF NOT EXISTS tbl_Productos AS SELECT Codigo AS prod_codigo, Nombre AS prod_nombre, Precio AS prod_precio8v, CodBarras AS prod_codigo_E2, CodBarras AS prod_codigo_14a, CodBarras AS prod_codigo_14b, Seccion AS Seccion_id, Marca AS marc_id, Proveedor AS prov_id, Isbn AS prod_isbn, TipoImpuesto AS prod_tipo_imp FROM Productos WHERE Status = 1;
+CREATE VIEW IF NOT EXISTS tbl_Productos AS SELECT Codigo AS prod_codigo, Nombre AS prod_nombre, CASE WHEN Precio IS NOT NULL THEN REPLACE(printf('%.15g', Precio), '.', ',') END AS prod_precio8v, CodBarras AS prod_codigo_E2, CodBarras AS prod_codigo_14a, CodBarras AS prod_codigo_14b, Seccion AS Seccion_id, Marca AS marc_id, Proveedor AS prov_id, Isbn AS prod_isbn, TipoImpuesto AS prod_tipo_imp FROM Productos WHERE Status = 1;
 CREATE TABLE IF NOT EXISTS regional (id_regional INTEGER, nombre TEXT COLLATE NOCASE);
 CREATE TABLE IF NOT EXISTS impuesto (Campo TEXT COLLATE NOCASE, Valor REAL);
 CREATE TABLE IF NOT EXISTS producto (x_txt_pago TEXT COLLATE NOCASE, modalidad1 TEXT COLLATE NOCASE, modalidad2 TEXT COLLATE NOCASE, modalidad3 TEXT COLLATE NOCASE, x_txt_producto TEXT COLLATE NOCASE, precio_pvp REAL, x_interno_pp TEXT COLLATE NOCASE);

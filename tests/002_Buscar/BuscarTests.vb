@@ -63,11 +63,14 @@ Public Class BuscarTests
                               aviso = Ctl(Of Label)(f, "Label11").Text
                               Ctl(Of TextBox)(f, "txtNomProd").Text = "Cam"
                               Pulsar(f, "cmdBuscar")
+                              Ctl(Of TextBox)(f, "txtNomProd").Text = ""
+                              Ctl(Of TextBox)(f, "txtPrecioProd").Text = "39" & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & "9"
+                              Pulsar(f, "cmdBuscar")
                               precio = Ctl(Of DataGridView)(f, "grid_resultado").Rows(0).Cells("prod_precio8v").Value
                               DobleClic(f, 0)
                           End Sub)
         Assert.Equal("No hay registros que coincidan", aviso)
-        Assert.Equal(39.9, precio)
+        Assert.Equal("39,9", precio)
         Assert.Equal("12-Camisa lino", r)
     End Sub
 
