@@ -63,10 +63,6 @@ End Class
 
 Module Programa
     Sub Main(ByVal args As String())
-        Dim servidor As New ServidorCallCenter(If(args.Length > 0, CInt(args(0)), 8095))
-        servidor.Iniciar()
-        Console.WriteLine("CallCenter en http://127.0.0.1:" & If(args.Length > 0, args(0), "8095") & "/ (Intro para terminar)")
-        Console.ReadLine()
-        servidor.Detener()
+        Call New ServidorCallCenter(If(args.Length > 0, CInt(args(0)), 8095)).Servir("CallCenter en http://127.0.0.1:" & If(args.Length > 0, args(0), "8095") & "/ (Intro para terminar)")
     End Sub
 End Module
