@@ -73,6 +73,9 @@ Public Class Envio
             If (MsgBox("Error al enviar los mensajes por e-mail" & vbCrLf & " ¿Deseas reintentarlo?", vbRetryCancel, "Error") = vbRetry) Then
                 dev = True
             End If
+        Finally
+            Mail.Dispose()
+            client.Dispose()
         End Try
         Return dev
     End Function
