@@ -54,9 +54,9 @@ Public Class frmConfigEmail
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' All three fields must be filled even for a public account, whose server box stays
-        ' hidden; otherwise nothing is saved and no message is shown.
-        If txtUsuario.Text.Length > 0 And txtContraseña.Text.Length > 0 And txtServidor.Text.Length > 0 Then
+        ' User and password must be filled, and the server too unless the account is public,
+        ' whose server box stays hidden; otherwise nothing is saved and no message is shown.
+        If txtUsuario.Text.Length > 0 And txtContraseña.Text.Length > 0 And (optPublico.Checked Or txtServidor.Text.Length > 0) Then
             Dim publico As Boolean = optPublico.Checked
             Dim registros As Integer = ConexBD.GrabacionBD("")
             ' Single quotes are doubled for the SQL literal, so O'Brien is stored as O''Brien; the

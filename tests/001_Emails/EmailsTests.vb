@@ -135,4 +135,16 @@ Public Class EmailsTests
         End Using
     End Sub
 
+    ''' <summary>A public account (the default type, whose server box stays hidden) is saved with user and password.</summary>
+    <Fact>
+    Public Sub La_cuenta_publica_se_guarda_sin_servidor()
+        Using f As New ServicioCorreos.frmPrincipal(con, "1", "2", "es-ES")
+            f.Show()
+            Application.DoEvents()
+            Assert.True(Ctl(Of RadioButton)(f, "optPublico").Checked)
+            Ctl(Of Button)(f, "Button1").PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+    End Sub
+
 End Class
