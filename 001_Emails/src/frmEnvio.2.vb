@@ -95,8 +95,10 @@ Partial Public Class frmEnvio
         If txtUsuario.Text.Length > gCERO And txtContraseña.Text.Length > gCERO Then
             Dim Consulta As String = sSQL_EmailEnvios
             Dim BD As OleDbDataReader = DatabaseConnection.ConsultaBD(Consulta)
+            Dim bExisteFila As Boolean = BD.Read
+            BD.Close()
             ' An existing row is updated; with no row, a new one is inserted.
-            If BD.Read = gTRUE Then
+            If bExisteFila = gTRUE Then
                 Dim sSET As String
                 ' Single quotes are doubled because the values go inside SQL string literals, e.g.
                 ' a'b is written as a''b.
