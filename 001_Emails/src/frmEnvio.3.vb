@@ -9,6 +9,8 @@ Imports ConfRegional
 Partial Public Class frmEnvio
     Inherits System.Windows.Forms.Form
 
+    Private mLoteEnCurso As Boolean
+
     Private Function EstimatedTimeText() As String
         Dim vResultado As String = ""
 
@@ -71,8 +73,8 @@ Partial Public Class frmEnvio
             Me.Close()
         Else
             frConfirmacionEnvio.Visible = False
-            _childPanel.Visible = False
-            fr_botones.Visible = False
+            _childPanel.Visible = True
+            fr_botones.Visible = True
             tmrAdvertencias.Enabled = False
         End If
     End Sub
@@ -116,7 +118,7 @@ Partial Public Class frmEnvio
             Do
                 cargando = mThreadCarga.IsAlive
                 System.Windows.Forms.Application.DoEvents()
-                If cargando = False Then
+                If cargando = False And Not mLoteEnCurso Then
                     tmrEspera.Enabled = False
 
                     frEspera.Visible = False
@@ -134,6 +136,7 @@ Partial Public Class frmEnvio
 
     Private Sub OnSendTimerTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrEnvios.Tick
         ' Sending stops once every address has been handed out.
+        If mLoteEnCurso Then Exit Sub
         If (SendLimit < Me.AddressList.Count) = False Then
             tmrEnvios.Enabled = False
             frEspera.Visible = False
@@ -158,10 +161,12 @@ Partial Public Class frmEnvio
         ' so callers only call this while SendLimit is below the address count.
         pListaDirecciones = pListaDirecciones.Substring(0, pListaDirecciones.Length - 1)
 
+        mLoteEnCurso = True
         Call SendEmail(pListaDirecciones)
         ' Advanced only after SendEmail returns, so SendLimit counts addresses already handed to a
         ' send.
         SendLimit = SendLimit + cntEnvios
+        mLoteEnCurso = False
         lblCuentaEnvios.Text = SendLimit & " de " & Me.AddressList.Count
         lblTiempoEspera.Text = EstimatedTimeText()
 
@@ -181,6 +186,7 @@ Partial Public Class frmEnvio
                 StringFieldThree = dr("Codigo_Grupo")
             End If
         End If
+        dr.Close()
 
         ' With no row, or a null code, the value falls back by substring of pSiglas. Otherwise it
         ' stays empty.

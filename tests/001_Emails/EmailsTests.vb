@@ -125,6 +125,36 @@ Public Class EmailsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Sent in batches (more addresses than Maximo_Envios), each address gets the mail once, though
+    ''' the batch timer ticks while a batch is going out.
+    ''' </summary>
+    <Fact>
+    Public Sub Por_lotes_cada_direccion_recibe_el_correo_una_vez()
+        Dim destinos As New List(Of String) From {"a1@cliente.test", "a2@cliente.test", "a3@cliente.test"}
+        Using f As New Emails.frmEnvio(destinos)
+            Dim tipo As Type = GetType(Emails.frmEnvio)
+            tipo.GetField("RetryLimit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, 1)
+            CType(tipo.GetProperty("tmrEnvios", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Timer).Interval = 10
+            f.Show()
+            Application.DoEvents()
+            Ctl(Of TextBox)(f, "txtAsunto").Text = "Lote"
+            Ctl(Of TextBox)(f, "txtMensaje").Text = "Oferta"
+            Ctl(Of Button)(f, "cmdEnviar").PerformClick()
+            Ctl(Of CheckBox)(f, "chkCondiciones").Checked = True
+            Ctl(Of Button)(f, "cmdConfirmar").PerformClick()
+            Dim limite = Date.Now.AddSeconds(20)
+            Do Until Ctl(Of Label)(f, "lblFin").Visible OrElse Date.Now > limite
+                Application.DoEvents()
+            Loop
+        End Using
+        Threading.Thread.Sleep(500)
+        Dim correos = Directory.GetFiles(carpeta, "*.eml").Select(Function(x) File.ReadAllText(x)).ToList()
+        For Each d In destinos
+            Assert.Equal(1, correos.Where(Function(c) c.Contains("<" & d & ">")).Count())
+        Next
+    End Sub
+
     <Fact>
     Public Sub La_cuenta_de_envio_muestra_la_guardada()
         Using f As New ServicioCorreos.frmPrincipal(con, "1", "2", "es-ES")
