@@ -73,6 +73,7 @@ Public Class frmListadoClientes
         For Each fila As DataGridViewRow In grid_Clientes.Rows
             fila.Cells(Campos.Enviar).Value = Campos.no
         Next
+        txtEmailsSeleccionados.Text = "0"
     End Sub
     ''' <summary>
     ''' An empty address counts as valid. Otherwise it is valid when the pattern matches anywhere in
@@ -157,6 +158,7 @@ Public Class frmListadoClientes
         Me.Hide()
         Dim frperiodoEnvio = New frmEnvio(lstSeleccionados)
         frperiodoEnvio.ShowDialog()
+        frperiodoEnvio.Dispose()
         Me.Show()
     End Sub
 
