@@ -8,6 +8,7 @@ Public Class Generos
         If (result = DialogResult.OK) Then
             myResultado = f.MyResultado
         End If
+        f.Dispose()
 
         Return myResultado
     End Function
