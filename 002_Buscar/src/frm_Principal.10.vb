@@ -44,8 +44,8 @@ Partial Public Class frm_Principal
         Dim dt As DataTable = objconexlocal.ConsultaBD_DataTable(condicion)
         dt.TableName = str_nom_servicio_producto
         grid_resultado.DataSource = dt
-        ' This loop stops before the last column, so that column keeps its earlier visibility.
-        For i As Integer = 0 To grid_resultado.Columns.Count - 2
+        ' This loop visits every column, including the last one.
+        For i As Integer = 0 To grid_resultado.Columns.Count - 1
             grid_resultado.Columns(i).Visible = True
             ' The names are lowercased, so "Campo" and "VALOR" are hidden too.
             If LCase(grid_resultado.Columns(i).Name) = "campo" = True Or LCase(grid_resultado.Columns(i).Name) = "valor" = True Then
@@ -63,7 +63,7 @@ Partial Public Class frm_Principal
     ''' boxes are empty.
     ''' </summary>
     Private Sub buscar_x_arreglo()
-        Dim consulta As String = "select * from producto where STR("
+        Dim consulta As String = "select * from producto where ("
         Dim consulta_arreglo As String = ""
         If txtNomArreglo.Text.Length = 0 And txtcodArreglo.Text.Length = 0 And txtPrecioArreglo.Text.Length = 0 Then
             txtNomArreglo.Focus()
@@ -87,7 +87,10 @@ Partial Public Class frm_Principal
         If txtcodArreglo.Text <> "" Then
             consulta_arreglo = consulta_arreglo & " or x_interno_pp like '%" & txtcodArreglo.Text.Replace("'", "''") & "%'"
         End If
-        consulta = consulta & consulta_arreglo
+        If consulta_arreglo.StartsWith(" or ") Then
+            consulta_arreglo = consulta_arreglo.Substring(3)
+        End If
+        consulta = consulta & consulta_arreglo & ")"
         Ventana_msgbox("1010")
         llenargrid_resultados(consulta, My.Resources.c6dc8b6a6a19262d279af33c3564acc5)
     End Sub
