@@ -101,8 +101,10 @@ Partial Public Class frm_Principal
             fila = 0
         End If
 
+        If grid_resultado.Rows.Count = 0 Then Return
+
         ' Only rows with a postal code return a result; otherwise the window stays open.
-        If grid_resultado.Rows(CInt(fila)).Cells(B6_cod_postal).Value.ToString.Length > 0 Then
+        If Convert.ToString(grid_resultado.Rows(CInt(fila)).Cells(B6_cod_postal).Value).Length > 0 Then
             ' Builds postal code, a dash, then the code cell, for example "28001" and "15" give
             ' "28001-15".
             codigo_longitud = grid_resultado.Rows(CInt(fila)).Cells(B6_cod_postal).Value.ToString & "-" & grid_resultado.Rows(CInt(fila)).Cells(B7_cod).Value.ToString
