@@ -165,6 +165,7 @@ Partial Public Class frm_Principal
         ' With every filter empty, no conditions are added and focus returns to the name box.
         If txtNomEmp.Text.Length = 0 And txtApeEmp.Text.Length = 0 And txtTlfEmp.Text.Length = 0 And txtCodEmp.Text.Length = 0 And txtMovilEmp.Text.Length = 0 And txtDNIEmp.Text.Length = 0 Then
             txtNomEmp.Focus()
+            Exit Sub
         Else
 
             ' The text "Blanco" in the name box means no name filter, and the box is emptied on
