@@ -26,20 +26,23 @@ Partial Public Class frm_Principal
 
     Private Sub btnGraba_Clik()
         Cargaridentificacionregional()
-        Dim qry As String = "INSERT INTO proveedores (nombre,cod_proveedor,tlf_proveedor,nif_proveedor,contacto_proveedor) VALUES ("
+        Dim qry As String = "INSERT INTO proveedores ("
+        Dim cols As String = ""
+        Dim vals As String = ""
 
         If txtNomProv.Text.Length = 0 And txtCodProv.Text.Length = 0 And txtTlfProv.Text.Length = 0 And txtNIFProv.Text.Length = 0 And txtContactoProv.Text.Length = 0 Then
             txtNomProv.Focus()
+            Exit Sub
         Else
             ' The text "Proveedor" is treated as an empty name.
             If txtNomProv.Text = "Proveedor" Then txtNomProv.Text = ""
-            If txtNomProv.Text > "" Then qry &= "'" & SqlTexto(txtNomProv.Text) & "'"
-            If txtContactoProv.Text > "" Then qry &= ",'" & SqlTexto(txtContactoProv.Text) & "'"
-            If txtTlfProv.Text > "" Then qry &= ",'" & SqlTexto(txtTlfProv.Text) & "'"
-            If txtCodProv.Text > "" Then qry &= ",'" & SqlTexto(txtCodProv.Text) & "'"
-            If txtNIFProv.Text > "" Then qry &= ",'" & SqlTexto(txtNIFProv.Text) & "'"
+            If txtNomProv.Text > "" Then cols &= ",nombre" : vals &= ",'" & SqlTexto(txtNomProv.Text) & "'"
+            If txtCodProv.Text > "" Then cols &= ",cod_proveedor" : vals &= ",'" & SqlTexto(txtCodProv.Text) & "'"
+            If txtTlfProv.Text > "" Then cols &= ",tlf_proveedor" : vals &= ",'" & SqlTexto(txtTlfProv.Text) & "'"
+            If txtNIFProv.Text > "" Then cols &= ",nif_proveedor" : vals &= ",'" & SqlTexto(txtNIFProv.Text) & "'"
+            If txtContactoProv.Text > "" Then cols &= ",contacto_proveedor" : vals &= ",'" & SqlTexto(txtContactoProv.Text) & "'"
 
-            qry &= ");"
+            qry &= cols.TrimStart(","c) & ") VALUES (" & vals.TrimStart(","c) & ");"
         End If
 
         CommitQuery(qry, "registro del proveedor")
@@ -48,17 +51,19 @@ Partial Public Class frm_Principal
     Private Sub btnAltProd_Click()
         Dim qry As String = "INSERT INTO productos ("
         Dim values As String = ""
+        Dim cols As String = ""
 
         ' For the combo boxes, index 0 counts as no choice, so only indexes above 0 are written.
         If txtNomProd.Text.Length = 0 And txtcodProd.Text.Length = 0 And txtPrecioProd.Text.Length = 0 And txtCodBarrasProd.Text.Length = 0 And
             txtSecProd.SelectedIndex = 0 And txtProvProd.SelectedIndex = 0 And txtIsbn.Text.Length = 0 And txtTipoImpuestoProd.SelectedIndex = 0 And
             cbMarca.SelectedIndex = 0 Then
             txtNomProd.Focus()
+            Exit Sub
         Else
             ' The text "Producto" is treated as an empty name.
             If txtNomProd.Text = "Producto" Then txtNomProd.Text = ""
 
-            If txtNomProd.Text > "" Then values &= "nombre_prod,'" & SqlTexto(txtNomProd.Text) & "'"
+            If txtNomProd.Text > "" Then cols &= ",nombre_prod" : values &= ",'" & SqlTexto(txtNomProd.Text) & "'"
             If txtPrecioProd.Text > "" Then
                 Dim sep As String = System.Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 Dim precio As String = txtPrecioProd.Text
@@ -72,20 +77,23 @@ Partial Public Class frm_Principal
                     ' "1234.50".
                     precio = precio.Replace(",", "")
                 End If
-                values &= ",precio_prod," & SqlNumero(precio)
+                cols &= ",precio_prod"
+                values &= "," & SqlNumero(precio)
             End If
             If txtCodBarrasProd.Text > "" Then
                 ' These four catalogues store the barcode under four tax variants, including
                 ' cod_barras_recar. Other catalogues store only three.
                 If tipo_programa.Contains("DiscosCompactos") Or tipo_programa.Contains("DiscosDuros") Or tipo_programa.Contains("VideoJuegos") Or tipo_programa.Contains("Libros") Then
-                    qry = "INSERT INTO productos (cod_barras_cred,'" & SqlTexto(txtCodBarrasProd.Text) & "',cod_barras_deb,'" & SqlTexto(txtCodBarrasProd.Text) & "',cod_barras_exenta,'" & SqlTexto(txtCodBarrasProd.Text) & "',cod_barras_recar,'" & SqlTexto(txtCodBarrasProd.Text) & "',"
+                    cols &= ",cod_barras_cred,cod_barras_deb,cod_barras_exenta,cod_barras_recar"
+                    values &= ",'" & SqlTexto(txtCodBarrasProd.Text) & "','" & SqlTexto(txtCodBarrasProd.Text) & "','" & SqlTexto(txtCodBarrasProd.Text) & "','" & SqlTexto(txtCodBarrasProd.Text) & "'"
                 Else
-                    qry = "INSERT INTO productos (cod_barras_cred,'" & SqlTexto(txtCodBarrasProd.Text) & "',cod_barras_deb,'" & SqlTexto(txtCodBarrasProd.Text) & "',cod_barras_exenta,'" & SqlTexto(txtCodBarrasProd.Text) & "',"
+                    cols &= ",cod_barras_cred,cod_barras_deb,cod_barras_exenta"
+                    values &= ",'" & SqlTexto(txtCodBarrasProd.Text) & "','" & SqlTexto(txtCodBarrasProd.Text) & "','" & SqlTexto(txtCodBarrasProd.Text) & "'"
                 End If
             End If
-            If txtcodProd.Text > "" Then values &= ",cod_producto,'" & SqlTexto(txtcodProd.Text) & "'"
-            If txtSecProd.SelectedIndex > 0 Then values &= ",sector," & txtSecProd.SelectedValue
-            If txtProvProd.SelectedIndex > 0 Then values &= ",proveedor_principal," & txtProvProd.SelectedValue
+            If txtcodProd.Text > "" Then cols &= ",cod_producto" : values &= ",'" & SqlTexto(txtcodProd.Text) & "'"
+            If txtSecProd.SelectedIndex > 0 Then cols &= ",sector" : values &= "," & txtSecProd.SelectedValue
+            If txtProvProd.SelectedIndex > 0 Then cols &= ",proveedor_principal" : values &= "," & txtProvProd.SelectedValue
             If txtTipoImpuestoProd.SelectedIndex > 0 Then
                 Dim sep As String = System.Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 Dim impuesto As String = CStr(txtTipoImpuestoProd.SelectedValue)
@@ -97,17 +105,18 @@ Partial Public Class frm_Principal
                 Else
                     impuesto = impuesto.Replace(",", "")
                 End If
-                values &= ",tipo_impuesto," & SqlNumero(impuesto)
+                cols &= ",tipo_impuesto"
+                values &= "," & SqlNumero(impuesto)
             End If
             ' ISBN is written only for the Libros catalogue.
             If tipo_programa.Contains("Libros") Then
-                If txtIsbn.Text > "" Then values &= ",isbn,'" & SqlTexto(txtIsbn.Text) & "'"
+                If txtIsbn.Text > "" Then cols &= ",isbn" : values &= ",'" & SqlTexto(txtIsbn.Text) & "'"
             End If
             If tipo_programa.Contains("Libros") Or tipo_programa.Contains("DiscosCompactos") Or tipo_programa.Contains("DiscosDuros") Or tipo_programa.Contains("VideoJuegos") Then
-                If cbMarca.SelectedIndex > 0 Then values &= ",marca," & cbMarca.SelectedValue
+                If cbMarca.SelectedIndex > 0 Then cols &= ",marca" : values &= "," & cbMarca.SelectedValue
             End If
 
-            qry &= values & ");"
+            qry &= cols.TrimStart(","c) & ") VALUES (" & values.TrimStart(","c) & ");"
         End If
 
         CommitQuery(qry, "registro del producto")
