@@ -70,8 +70,8 @@ Partial Public Class frm_Principal
             End If
             'Tipo de Impuesto
             If txtTipoImpuestoProd.SelectedIndex > 0 Then
-                ' Applies the same separator rewrite as the price, but the value goes into the
-                ' query without quotes.
+                ' Applies the same separator rewrite as the price, and the value goes into the
+                ' query quoted the same way.
                 Dim separador As String = Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 Dim Impto As String = txtTipoImpuestoProd.SelectedValue
                 If separador = "." Then
@@ -80,7 +80,7 @@ Partial Public Class frm_Principal
                 Else
                     Impto = Impto.Replace(".", "")
                 End If
-                sWhere &= vbCrLf & " and prod_tipo_imp = " & Impto
+                sWhere &= vbCrLf & " and prod_tipo_imp = '" & Impto.Replace("'", "''") & "'"
             End If
 
             ' Every clause after the name starts with CRLF and " and". Trimming and then dropping
@@ -158,7 +158,7 @@ Partial Public Class frm_Principal
                 Else
                     Impto = Impto.Replace(".", "")
                 End If
-                sWhere &= vbCrLf & " and prod_tipo_imp = " & Impto
+                sWhere &= vbCrLf & " and prod_tipo_imp = '" & Impto.Replace("'", "''") & "'"
             End If
 
             sWhere = sWhere.TrimStart()
