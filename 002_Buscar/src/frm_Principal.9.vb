@@ -100,7 +100,7 @@ Partial Public Class frm_Principal
 #Region "AUTORES"
     Private Sub fijarCriteriosBusquedaAutores()
         Dim mensaje As String = _P36
-        If (txtNomAutor.Text.Length = 0) Then
+        If (txtNomAutor.Text.Length = 0 And txtApeAutor.Text.Length = 0) Then
             txtNomAutor.Focus()
         Else
             If txtNomAutor.Text = _P6 Then txtNomAutor.Text = ""
