@@ -13,9 +13,9 @@ Friend Module DocumentConverter
         If String.IsNullOrWhiteSpace(rutaEntrada) Then Throw New ArgumentException(DatabaseStrings.GetString(38))
         If Not File.Exists(rutaEntrada) Then Throw New FileNotFoundException(DatabaseStrings.GetString(163))
         If String.IsNullOrWhiteSpace(rutaSalida) Then Throw New ArgumentException(DatabaseStrings.GetString(264))
-        ' This check always runs, even when forzarSobreescritura is set. That flag only adds text
+        ' This check is skipped when forzarSobreescritura is set. That flag also adds text
         ' to the options slot.
-        If File.Exists(rutaSalida) Then Throw New ArgumentException(DatabaseStrings.GetString(365))
+        If Not forzarSobreescritura AndAlso File.Exists(rutaSalida) Then Throw New ArgumentException(DatabaseStrings.GetString(365))
 
         Dim appXls As Object = Nothing
         Try
