@@ -12,13 +12,15 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             MsgBox(ex.ToString())
+            Return False
         End Try
 
         ' If VERSION has no rows, today is used, the difference is 0 and the result is False.
         Dim FechaUltimaVersion As Date = Date.Now.Date
-        ' Only the first row after sorting by the text length of LAST is read, so the row with the
-        ' longest LAST value decides the date.
-        Dim sSql2 As String = "select *,LEN(LAST) as Tamano from VERSION ORDER BY LEN(LAST) DESC"
+        ' Only the first row after sorting by LAST, newest first, is read, so the newest date
+        ' decides.
+        Dim sSql2 As String = "select *,LEN(LAST) as Tamano from VERSION ORDER BY LAST DESC"
+        Try
         Dim da2 As New OleDbDataAdapter(sSql2, db)
         Dim dt2 As New DataTable()
         da2.Fill(dt2)
@@ -28,7 +30,9 @@ Partial Public Class Form1
             FechaUltimaVersion = IIf(IsDBNull(dtr2("LAST")), Date.Now, dtr2("LAST"))
         End If
         dtr2.Close()
+        Finally
         db.Close()
+        End Try
         ' DateDiff counts month boundaries crossed, not whole months: the 31st of one month to the
         ' 1st of the next gives 1.
         Dim DifMeses As Integer = DateDiff(DateInterval.Month, FechaUltimaVersion, Date.Now)
@@ -46,7 +50,10 @@ Partial Public Class Form1
             IO.Directory.CreateDirectory(Application.StartupPath + "\BDHistorico")
         End If
 
-        ' Overwrite is on, so an earlier copy with the same name is replaced.
+        ' An earlier copy with the same name is first kept under a dated name, so it is not lost.
+        If IO.File.Exists(Str2) Then
+            IO.File.Move(Str2, Application.StartupPath & "\BDHistorico\" & _databaseFileName & "_" & IO.File.GetLastWriteTime(Str2).ToString("yyyyMMddHHmmss") & ".MDB")
+        End If
         IO.File.Copy(Str1, Str2, True)
     End Sub
 

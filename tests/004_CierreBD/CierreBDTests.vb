@@ -19,6 +19,11 @@ Public Class CierreBDTests
         For Each fichero In {Path.Combine(Application.StartupPath, "BDHistorico", nombre & ".MDB"), Path.Combine(Application.StartupPath, nombre & ".mdb")}
             If File.Exists(fichero) Then File.Delete(fichero)
         Next
+        If Directory.Exists(Path.Combine(Application.StartupPath, "BDHistorico")) Then
+            For Each fichero In Directory.GetFiles(Path.Combine(Application.StartupPath, "BDHistorico"), nombre & "_*")
+                File.Delete(fichero)
+            Next
+        End If
     End Sub
 
     Private Function Cierre() As CierreBD.Form1
@@ -52,6 +57,37 @@ Public Class CierreBDTests
             Call New OleDbCommand("UPDATE VERSION SET LAST = #" & Date.Today.AddMonths(-12).ToString("MM/dd/yyyy") & "#", cn).ExecuteNonQuery()
         End Using
         Assert.False(Cierre().HayMasDeUnAnio())
+    End Sub
+
+    ''' <summary>The newest of several VERSION dates decides.</summary>
+    <Fact>
+    Public Sub DecideLaVersionMasReciente()
+        Base(Path.Combine("DB", nombre, "base.mdb"),
+             "INSERT INTO VERSION (LAST) VALUES (#" & Date.Today.AddMonths(-13).ToString("MM/dd/yyyy") & "#)",
+             "INSERT INTO VERSION (LAST) VALUES (#" & Date.Today.AddMonths(-1).ToString("MM/dd/yyyy") & "#)")
+        Assert.False(Cierre().HayMasDeUnAnio())
+    End Sub
+
+    ''' <summary>
+    ''' A second close does not overwrite the history copy of the first, which holds the rows the
+    ''' first close deleted from the live database.
+    ''' </summary>
+    <Fact>
+    Public Sub UnSegundoCierreConservaLaCopiaAnterior()
+        Base(Path.Combine("DB", nombre, "base.mdb"), "INSERT INTO VERSION (LAST) VALUES (#01/01/2020#)")
+        Dim f = Cierre()
+        f.CrearCopiaBaseDeDatos()
+        Base(Path.Combine("DB", nombre, "base.mdb"), "DELETE FROM VERSION")
+        f.CrearCopiaBaseDeDatos()
+
+        Dim filas As Integer = 0
+        For Each copia In Directory.GetFiles(Path.Combine(Application.StartupPath, "BDHistorico"), nombre & "*")
+            Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & copia)
+                cn.Open()
+                filas += CInt(New OleDbCommand("SELECT COUNT(*) FROM VERSION", cn).ExecuteScalar())
+            End Using
+        Next
+        Assert.Equal(1, filas)
     End Sub
 
     ''' <summary>
