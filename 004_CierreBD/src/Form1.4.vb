@@ -38,7 +38,8 @@ Partial Public Class Form1
         End Try
 
         ' No transaction wraps these statements. When one fails, the ones before it stay applied,
-        ' the rest are skipped, and only the message shows which step stopped.
+        ' the rest are skipped, the message shows which step stopped, and the error is passed on
+        ' to the caller.
         Try
             Consulta = DatabaseStrings.GetString(6442)
             ' Every statement uses the same layout: history password and path, Consulta twice, a
@@ -154,6 +155,7 @@ Partial Public Class Form1
 
         Catch ex As Exception
             Dim x As MsgBoxResult = MsgBox(DatabaseStrings.GetString(7832) + ex.Message)
+            Throw
 
         Finally
             ' The connection is closed on both the success and the error path, but only if it
