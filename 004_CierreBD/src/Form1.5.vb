@@ -186,9 +186,10 @@ Partial Public Class Form1
             cmdAcc.Dispose()
 
         Catch ex As Exception
-            ' The exception is reported here and not rethrown, so the caller returns normally and
-            ' cannot tell how many tables were copied.
+            ' The exception is reported here and then rethrown, so the caller learns that the copy
+            ' did not finish.
             Dim iResult As DialogResult = MessageBox.Show(DatabaseStrings.GetString(9940) & ex.Message)
+            Throw
         Finally
             ' The connection is closed on every path after it opened, including after a failed
             ' statement, and is left open for no later use.
