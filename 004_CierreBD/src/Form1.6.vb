@@ -117,23 +117,23 @@ Partial Public Class Form1
             Dim filasPromocionAlternativoDescuento As Integer = cmd.ExecuteNonQuery()
             cmd.Dispose()
             ' This second filter removes promotions whose start date is on or before the cutoff,
-            ' whatever their end date.
-            cmd = New OleDbCommand("DELETE * FROM PromocionAlternativoDescuento WHERE FechaINicio<=" & Format(fechaCorte, _dateFormat), conDbTPV)
+            ' provided their end date is also on or before it.
+            cmd = New OleDbCommand("DELETE * FROM PromocionAlternativoDescuento WHERE FechaINicio<=" & Format(fechaCorte, _dateFormat) & " AND FechaFin<=" & Format(fechaCorte, _dateFormat), conDbTPV)
             cmd.ExecuteNonQuery()
             cmd.Dispose()
-            cmd = New OleDbCommand("DELETE * FROM PromocionAlternativoDescuento WHERE FechaINicio<=" & Format(fechaCorte, _dateFormat), conDbTPV)
+            cmd = New OleDbCommand("DELETE * FROM PromocionAlternativoDescuento WHERE FechaINicio<=" & Format(fechaCorte, _dateFormat) & " AND FechaFin<=" & Format(fechaCorte, _dateFormat), conDbTPV)
             Dim filasPromocionAlternativoDescuentoInicio As Integer = cmd.ExecuteNonQuery()
             cmd.Dispose()
             cmd = New OleDbCommand("DELETE * FROM PromocionNDePorOferta WHERE FechaFin<=" & Format(fechaCorte, _dateFormat), conDbTPV)
             cmd.ExecuteNonQuery()
             cmd.Dispose()
-            cmd = New OleDbCommand("DELETE * FROM PromocionNDePorOferta WHERE FechaINicio<=" & Format(fechaCorte, _dateFormat), conDbTPV)
+            cmd = New OleDbCommand("DELETE * FROM PromocionNDePorOferta WHERE FechaINicio<=" & Format(fechaCorte, _dateFormat) & " AND FechaFin<=" & Format(fechaCorte, _dateFormat), conDbTPV)
             cmd.ExecuteNonQuery()
             cmd.Dispose()
             cmd = New OleDbCommand("DELETE * FROM PermanenciaParaPromociones WHERE FechaFinal<=" & Format(fechaCorte, _dateFormat), conDbTPV)
             Dim filasPermanenciaParaPromociones As Integer = cmd.ExecuteNonQuery()
             cmd.Dispose()
-            cmd = New OleDbCommand("DELETE * FROM PermanenciaParaPromociones WHERE FechaInicial<=" & Format(fechaCorte, _dateFormat), conDbTPV)
+            cmd = New OleDbCommand("DELETE * FROM PermanenciaParaPromociones WHERE FechaInicial<=" & Format(fechaCorte, _dateFormat) & " AND FechaFinal<=" & Format(fechaCorte, _dateFormat), conDbTPV)
             Dim filasPermanenciaParaPromocionesInicio As Integer = cmd.ExecuteNonQuery()
             cmd.Dispose()
             ' Coupons are aged by redemption date.
@@ -165,9 +165,9 @@ Partial Public Class Form1
         ' The archived file is read only when the upper bound is at or before the retention
         ' cutoff. A range that straddles the cutoff reads only the current file.
         If fechaLimite <= DateAdd(DateInterval.Month, -MonthsToKeep, DateTime.Now) Then
-            conDbVentasRespaldo = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; data source=" & Application.StartupPath & "\Anteriores\" & _databaseFileName & ".accdb")
+            conDbVentasRespaldo = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; data source=" & Application.StartupPath & "\Anteriores\" & _databaseFileName & ".accdb" & ";Jet OLEDB:Database Password=" & _databasePassword)
         Else
-            conDbVentasRespaldo = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; data source=" & Application.StartupPath & "\" & _databaseFileName & ".accdb")
+            conDbVentasRespaldo = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; data source=" & Application.StartupPath & "\" & _databaseFileName & ".accdb" & ";Jet OLEDB:Database Password=" & _databasePassword)
         End If
 
         ' Not guarded, so a missing file or an open failure propagates to the caller.
@@ -180,8 +180,11 @@ Partial Public Class Form1
         Dim paramFechaLimite As OleDbParameter = cmd.Parameters.AddWithValue("@Fechalimite", fechaLimite)
 
         da = New OleDbDataAdapter(cmd)
-        da.Fill(datos)
-        conDbVentasRespaldo.Close()
+        Try
+            da.Fill(datos)
+        Finally
+            conDbVentasRespaldo.Close()
+        End Try
         Return datos
     End Function
 
