@@ -59,14 +59,16 @@ Partial Public Class Form1
         conex = New OleDbConnection(sConexionConNext & strbd & ";Persist Security Info=True;Jet OLEDB:Database Password=" & _databasePassword)
 
         Try
-            ' If opening fails, the error is only shown in a message box and the method goes on to
-            ' Fill.
+            ' If opening fails, the error is only shown in a message box and the method returns
+            ' without reading.
             If (conex.State = ConnectionState.Closed) Then
                 conex.Open()
             End If
 
         Catch ex As System.Exception
             Dim MsgB As MsgBoxResult = MsgBox(ex.ToString)
+            conex.Dispose()
+            Exit Sub
         End Try
 
         Dim hoy As DateTime = DateTime.Now.Date
@@ -75,19 +77,23 @@ Partial Public Class Form1
         Dim dt2 As Data.DataTable
         Dim dr2 As DataTableReader
         dtAdapta2 = New OleDbDataAdapter(strSQL, conex)
-        dt2 = New DataTable()
-        i = dtAdapta2.Fill(dt2)
+        Try
+            dt2 = New DataTable()
+            i = dtAdapta2.Fill(dt2)
 
-        dr2 = dt2.CreateDataReader()
-        ' Only the first row is read. An empty table or a null clave leaves the Tag as an empty
-        ' string.
-        If dr2.Read() Then
-            txtClave.Tag = IIf(IsDBNull((dr2("clave"))), "", dr2("clave"))
-        Else
-            txtClave.Tag = ""
-        End If
-        dr2.Close()
-        conex.Close()
+            dr2 = dt2.CreateDataReader()
+            ' Only the first row is read. An empty table or a null clave leaves the Tag as an empty
+            ' string.
+            If dr2.Read() Then
+                txtClave.Tag = IIf(IsDBNull((dr2("clave"))), "", dr2("clave"))
+            Else
+                txtClave.Tag = ""
+            End If
+            dr2.Close()
+        Finally
+            dtAdapta2.Dispose()
+            conex.Close()
+        End Try
         ' Focus goes to the password box so staff can type right away.
         txtClave.Focus()
     End Sub
