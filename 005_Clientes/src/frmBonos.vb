@@ -143,7 +143,7 @@ Public Class frmBonos
                     Try
                         conexion.Open()
                     Catch ex As Exception
-
+                        Throw
                     End Try
 
                 End If
@@ -316,8 +316,24 @@ Public Class frmBonos
                 If continuar = MsgBoxResult.Yes Then
                     ' Both cell values are converted to Long at this call. An empty or non-numeric
                     ' cell throws here, before any delete is sent.
+                    Dim colBono As Integer = gridBonos.CurrentCell.ColumnIndex
+                    Dim numBonoSel As Object = gridBonos.Rows(gridBonos.CurrentCell.RowIndex).Cells(My.Resources.numero).Value
                     EliminarConsumo(gridBonos.Rows(gridBonos.CurrentCell.RowIndex).Cells(My.Resources.numero).Value, gridConsumos.Rows(e.RowIndex).Cells(My.Resources.indice).Value)
-                    RecargarConsumos()
+                    ' The package list may have been reloaded, so the same package is selected again
+                    ' before its consumptions are refreshed.
+                    Dim encontrado As Boolean = False
+                    For Each fila As DataGridViewRow In gridBonos.Rows
+                        If fila.Cells(My.Resources.numero).Value IsNot Nothing AndAlso fila.Cells(My.Resources.numero).Value.ToString = numBonoSel.ToString Then
+                            gridBonos.CurrentCell = fila.Cells(colBono)
+                            encontrado = True
+                            Exit For
+                        End If
+                    Next
+                    If encontrado Then
+                        RecargarConsumos()
+                    Else
+                        gridConsumos.DataSource = Nothing
+                    End If
                 End If
             End If
         End If
