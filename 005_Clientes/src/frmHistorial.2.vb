@@ -89,9 +89,9 @@ Partial Public Class frmHistorial
                         Try
                             _conexion.Open()
                         Catch ex As Exception
-                            ' A failed open ends the dialog without a message, unlike the errors
-                            ' caught below.
-                            Exit Sub
+                            ' A failed open is passed on to the handler below, which shows the
+                            ' message.
+                            Throw
                         End Try
                     End If
                 Catch ex As Exception
