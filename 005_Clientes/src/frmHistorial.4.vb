@@ -70,7 +70,7 @@ Partial Public Class frmHistorial
             frModObs.BackColor = _colorizer.ObtenerColor_Foco
             frModObsCaja.Visible = True
             frModObs.Visible = True
-            txtobs.Text = EmpleadoAnadioObs
+            txtobs.Text = Observacion
         End If
     End Sub
 
