@@ -209,6 +209,7 @@ Partial Public Class frmHistorial
             gridConsumo.Rows(lInd).Cells("Comercial").Value = DtrLinea("Comercial")
             gridConsumo.Rows(lInd).Cells("Pvp").Value = DtrLinea("PVP")
             gridConsumo.Rows(lInd).Cells("Dto").Value = DtrLinea("Dto")
+            gridConsumo.Rows(lInd).Cells("Importe").Value = DtrLinea("Importe")
             gridConsumo.Rows(lInd).Cells("Articulo").Value = DtrLinea("Articulo")
             gridConsumo.Rows(lInd).Cells("Descripcion").Value = DtrLinea("Descripcion")
             gridConsumo.Rows(lInd).DefaultCellStyle.BackColor = Color.Yellow
