@@ -53,6 +53,7 @@ Partial Public Class frmHistorial
         ' The dialog is modal, so the history window stays blocked until the vouchers window
         ' closes.
         frmBonos.ShowDialog()
+        frmBonos.Dispose()
     End Sub
 
     ''' <summary>
@@ -61,7 +62,7 @@ Partial Public Class frmHistorial
     ''' colour an invoice.
     ''' </summary>
     Private Sub HandleGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridConsumo.CellClick
-        If e.RowIndex > 0 Then
+        If e.RowIndex >= 0 Then
             Dim materialRowColor As Color = (gridConsumo.Rows(e.RowIndex).DefaultCellStyle.BackColor)
             If (materialRowColor <> Color.Yellow) Then
                 If (materialRowColor = Color.LightYellow) Then
@@ -110,9 +111,12 @@ Partial Public Class frmHistorial
         ' The report connection is opened here and closed after the document is built. It must be
         ' closed before the next reprint, because opening an already open OleDbConnection throws.
         _reportConnection.Open()
-        Dim f As New Ticket.ImprimirFactura(_conexion, _reportConnection, posicion, tamano, _colorizer, _resizer, _empleadoActual, "")
-        f.CrearFactura(numero)
-        _reportConnection.Close()
+        Try
+            Dim f As New Ticket.ImprimirFactura(_conexion, _reportConnection, posicion, tamano, _colorizer, _resizer, _empleadoActual, "")
+            f.CrearFactura(numero)
+        Finally
+            _reportConnection.Close()
+        End Try
     End Sub
 
     Public Sub ImpresionTicket(ByVal numero As Long)
@@ -130,9 +134,12 @@ Partial Public Class frmHistorial
         Dim posicion As New Point(Me.Width / 2 - 400, Me.Height / 2 - 200)
         Dim tamano As New Size(800, 400)
         _reportConnection.Open()
-        Dim f As New Ticket.ImprimirFactura(_conexion, _reportConnection, posicion, tamano, _colorizer, _resizer, _empleadoActual, "")
-        f.CrearAbonoModificacion(numero, StringTable.ResolveString(36225))
-        _reportConnection.Close()
+        Try
+            Dim f As New Ticket.ImprimirFactura(_conexion, _reportConnection, posicion, tamano, _colorizer, _resizer, _empleadoActual, "")
+            f.CrearAbonoModificacion(numero, StringTable.ResolveString(36225))
+        Finally
+            _reportConnection.Close()
+        End Try
     End Sub
 
     Public Sub ImpresionTicketAbono(ByVal numero As Long)
