@@ -18,6 +18,7 @@ Partial Class frm_Principal
         ConStringSQLITE = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source = " + Application.StartupPath + "\BD\" + "clientes.mdb;Jet OLEDB:Database Password=<database-password>;"
         Dim con As New OleDb.OleDbConnection(ConStringSQLITE)
         con.Open()
+        Try
         Dim ConexionBD As New ConexionBD(con)
         Dim rs As DataTableReader
         rs = ConexionBD.ConsultaBD_DataTableReader("Select * from Configuracion")
@@ -26,6 +27,8 @@ Partial Class frm_Principal
             disco = rs("NumeroDisco")
             procesador = rs("NumeroProcesador")
         End If
+        Finally
         con.Close()
+        End Try
     End Sub
 End Class
