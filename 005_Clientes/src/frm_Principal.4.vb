@@ -25,7 +25,9 @@ Partial Public Class frm_Principal
                                                        mycell.Value IsNot Nothing AndAlso
                                                        mycell.Value.ToString.ToUpper.Contains(If(Texto2 = String.Empty, Texto1.ToUpper, Texto1.ToUpper & String.Concat(" ", Texto2.ToUpper)))
                                                 Select myrow)
+                grid.CurrentCell = row.Cells(grid.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index)
                 grid.Rows(row.Index).Selected = True
+                encontrado = True
                 ' Only the first matching row is selected.
                 Exit For
             Next
@@ -50,7 +52,7 @@ Partial Public Class frm_Principal
             ' The query is lazy, so Any and FirstOrDefault each run it over the rows again.
             If rows2.Any() Then
                 grid.ClearSelection()
-                grid.CurrentCell = grid_Clientes.Rows(rows2.FirstOrDefault().Index).Cells("Nombre")
+                grid.CurrentCell = grid.Rows(rows2.FirstOrDefault().Index).Cells(If(grid.Columns.Contains("Nombre"), "Nombre", Col))
                 grid.Refresh()
                 encontrado = True
             End If
@@ -81,11 +83,16 @@ Partial Public Class frm_Principal
         If choofdlog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim sFile As String = choofdlog.FileName
             If sFile.Length > 0 Then
-                ' Tag keeps the full path of the chosen file alongside the loaded image.
-                picFoto.Tag = sFile
                 ' Load throws if the file is not a readable image, which the "All files" filter
                 ' allows.
-                picFoto.Load(sFile)
+                Try
+                    picFoto.Load(sFile)
+                Catch ex As Exception
+                    MsgBox("No se puede cargar la imagen seleccionada.", MsgBoxStyle.Exclamation, "Buscar foto cliente")
+                    Exit Sub
+                End Try
+                ' Tag keeps the full path of the chosen file alongside the loaded image.
+                picFoto.Tag = sFile
 
                 ' Change mode starts only when the user may edit and the form is already in edit
                 ' mode.
@@ -133,6 +140,7 @@ Partial Public Class frm_Principal
 
 
                     Dim resultado_espera As DialogResult = f.ShowDialog()
+                    f.Dispose()
 
                     Dim Report As String = "Informes.InformeClienteDetallado.rdlc"
                     ' A non-empty Subreport value in the Informes row with Codigo=1 selects the
@@ -145,6 +153,7 @@ Partial Public Class frm_Principal
                             Report = "Informes.InformeClienteDetalladoConSubInforme.rdlc"
                         End If
                     End If
+                    dta.Close()
 
                     Dim Informe As New frmMostrarInforme
                     Informe.ReportViewer1.LocalReport.ReportEmbeddedResource = Report
@@ -224,6 +233,7 @@ Partial Public Class frm_Principal
                 lb_Observaciones.Visible = True
                 txtObservaciones.Visible = False
             End If
+            f.Dispose()
 
         End If
     End Sub
