@@ -166,7 +166,7 @@ Partial Public Class frm_Principal
         Dim Sql As String = "select agmvacunaperiodetalle.*, vcitasagenda.idcitaagenda,vcitasagenda.idagmvac,vcitasagenda.centro as DescCentro,vcitasagenda.cama as DescCama from agmvacunaperiodetalle " &
                             "left join vcitasagenda on vcitasagenda.id=agmvacunaperiodetalle.idcitaagenda where vcitasagenda.idmovil=" & _clientId & " and vcitasagenda.fecha>='" & Format(dtpDesde.Value, _searchKey) & "' and vcitasagenda.fecha<='" & Format(dtpHasta.Value, _searchKey) & "' "
 
-        Sql = Sql & "order by idcitaagenda,vcitasagenda.fechareal"
+        Sql = Sql & "order by agmvacunaperiodetalle.idcitaagenda,vcitasagenda.fechareal"
 
         Dim dt As DataTable = _dbConnection.ConsultaBD_DataTable(Sql)
         dt.TableName = "citasagenda"
