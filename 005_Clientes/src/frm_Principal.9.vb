@@ -132,7 +132,7 @@ Partial Class frm_Principal
         End If
 
         ' The panel is collapsed whether or not the user confirmed.
-        Frame4.Height = lbIdiomas.Top - 227
+        Frame4.Height = lbIdiomas.Top - 20
 
     End Sub
 
