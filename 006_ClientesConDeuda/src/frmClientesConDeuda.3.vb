@@ -16,6 +16,7 @@ Partial Public Class frmClientesConDeuda
         Dim _rutauTuProyecto As String = "Provider=vfpoledb.1;Data Source=" & Application.StartupPath & "\BD_EXPERTIS\MYNEW.DBC"
         Dim conex As New OleDbConnection(_rutauTuProyecto)
         conex.Open()
+        Try
         Dim reg1 As Utilidades.ConexionBD
         reg1 = New Utilidades.ConexionBD(conex)
         ssql = "SELECT DISKNAME, NUCLEUS FROM MACHINE D INNER JOIN PC ON D.PCID = PC.PCID"
@@ -27,7 +28,9 @@ Partial Public Class frmClientesConDeuda
             disco = rs1.Item("DISKNAME")
             procesador = rs1.Item("NUCLEUS")
         End If
-        conex.Close()
+        Finally
+            conex.Close()
+        End Try
 
     End Sub
 
