@@ -68,7 +68,7 @@ Partial Public Class frmClientesConDeuda
         frPagos.Visible = False
         cmdModificarDeuda.Visible = False
         cmdEliminarDeuda.Visible = False
-        If e.RowIndex > 0 Then
+        If e.RowIndex >= 0 Then
             If e.ColumnIndex = grid_Deudas.Columns(StringTable.GetString(3129)).Index Then
                 Dim importeTotal As Double = grid_Deudas.Rows(e.RowIndex).Cells(StringTable.GetString(2013)).Value
                 Dim nomCliente As String = grid_Deudas.Rows(e.RowIndex).Cells(StringTable.GetString(6784)).Value
@@ -78,6 +78,7 @@ Partial Public Class frmClientesConDeuda
 
                 Dim f As New EnvioMensajes.frmMensaje(SharedState.DatabaseConnection, SharedState.DefaultLanguageCode, SharedState.ImageFolder, SharedState.Resizer, SharedState.ReportPath, num_factura, texto_mensaje)
                 cmd = f.ShowDialog()
+                f.Dispose()
             Else
                 _debtCount = grid_Deudas.Rows(e.RowIndex).Cells(StringTable.GetString(2974)).Value
                 _interestRate = grid_Deudas.Rows(e.RowIndex).Cells(StringTable.GetString(2013)).Value
