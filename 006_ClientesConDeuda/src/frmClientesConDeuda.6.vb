@@ -7,6 +7,12 @@ Partial Public Class frmClientesConDeuda
     Inherits Form
 
 
+    Private Function ValorSQL(valor As Object) As String
+        If TypeOf valor Is String Then Return "'" & CStr(valor).Replace("'", "''") & "'"
+        If TypeOf valor Is Date Then Return "'" & CDate(valor).ToString("yyyy-MM-dd HH:mm:ss") & "'"
+        Return Convert.ToString(valor)
+    End Function
+
     Sub PasarABDNueva(numventa As Long, esboleta As Boolean)
         Dim ARCHIVOBDNUEVO As String = "TPVDATOS.accdb"
         If System.IO.File.Exists(Application.StartupPath & "\" & ARCHIVOBDNUEVO) Then
@@ -28,20 +34,20 @@ Partial Public Class frmClientesConDeuda
                     & "CODBARRA, IVA_CB,DTO_CB,MDP," _
                     & "IVA21,IVA10,IVA4,IMPORTEBRUTO,DESCUENTO,BASEIMPONIBLE,IMPORTEIVA,PORCENTAJEIVA,ENTREGADOEFECTIVO,CAMBIO,YAPAGADO) VALUES " _
                     & "(" & numventa
-                SQL = SQL & "," & drPremios(0)
-                SQL = SQL & "," & drPremios(1)
-                SQL = SQL & "," & drPremios(2)
-                SQL = SQL & "," & drPremios(3)
-                SQL = SQL & "," & drPremios(4)
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(5)), Main.APP_IdPuntoVenta, drPremios(5))
-                SQL = SQL & "," & drPremios(6)
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(7)), 0, drPremios(7))
-                SQL = SQL & "," & drPremios(8)
+                SQL = SQL & "," & ValorSQL(drPremios(0))
+                SQL = SQL & "," & ValorSQL(drPremios(1))
+                SQL = SQL & "," & ValorSQL(drPremios(2))
+                SQL = SQL & "," & ValorSQL(drPremios(3))
+                SQL = SQL & "," & ValorSQL(drPremios(4))
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(5)), Main.APP_IdPuntoVenta, drPremios(5)))
+                SQL = SQL & "," & ValorSQL(drPremios(6))
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(7)), 0, drPremios(7)))
+                SQL = SQL & "," & ValorSQL(drPremios(8))
 
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(9)), 0, drPremios(9))
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(10)), 0, drPremios(10))
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(11)), 0, drPremios(11))
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(12)), "", drPremios(12))
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(9)), 0, drPremios(9)))
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(10)), 0, drPremios(10)))
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(11)), 0, drPremios(11)))
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(12)), "", drPremios(12)))
                 SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(13)), 0, drPremios(13))
                 SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(14)), 0, drPremios(14))
                 SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(15)), 0, drPremios(15))
@@ -76,19 +82,19 @@ Partial Public Class frmClientesConDeuda
                 SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(2)), 0, drPremios(2)) 'LOTERIA
                 SQL = SQL & ", " & VI.IIf(IsDBNull(drPremios(3)), 0, drPremios(3)) 'DESDEHASTA
                 SQL = SQL & ", " & VI.IIf(IsDBNull(drPremios(4)), Main.APP_IdPuntoVenta, drPremios(4)) 'DONDE
-                SQL = SQL & ", " & VI.IIf(IsDBNull(drPremios(5)), "", drPremios(5)) 'NUMSERIEFRA
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(6)), 0, drPremios(6)) 'NUMPAPELETA
-                SQL = SQL & "," & drPremios(7) 'fechahora
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(8)), 0, drPremios(8)) 'numlote
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(9)), "", drPremios(9)) 'numserielot
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(10)), "", drPremios(10)) 'IMPORTEMANUAL
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(11)), 0, drPremios(11)) 'importeper
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(12)), 0, drPremios(12)) 'ID_PVP
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(13)), 0, drPremios(13)) 'Terminal
+                SQL = SQL & ", " & ValorSQL(VI.IIf(IsDBNull(drPremios(5)), "", drPremios(5))) 'NUMSERIEFRA
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(6)), 0, drPremios(6))) 'NUMPAPELETA
+                SQL = SQL & "," & ValorSQL(drPremios(7)) 'fechahora
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(8)), 0, drPremios(8))) 'numlote
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(9)), "", drPremios(9))) 'numserielot
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(10)), "", drPremios(10))) 'IMPORTEMANUAL
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(11)), 0, drPremios(11))) 'importeper
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(12)), 0, drPremios(12))) 'ID_PVP
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(13)), 0, drPremios(13))) 'Terminal
                 SQL = SQL & "," & VI.IIf(drPremios(14) = "SI", 1, 0) 'VENTAANULADA
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(15)), "", drPremios(15)) 'FECHAHORAANULADO
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(16)), "", drPremios(16)) 'USERNAME
-                SQL = SQL & "," & VI.IIf(IsDBNull(drPremios(17)), "", drPremios(17)) 'numlotEmp
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(15)), "", drPremios(15))) 'FECHAHORAANULADO
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(16)), "", drPremios(16))) 'USERNAME
+                SQL = SQL & "," & ValorSQL(VI.IIf(IsDBNull(drPremios(17)), "", drPremios(17))) 'numlotEmp
                 SQL = SQL & ")"
 
                 If esboleta Then
