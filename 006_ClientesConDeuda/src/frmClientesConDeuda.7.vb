@@ -21,6 +21,10 @@ Partial Public Class frmClientesConDeuda
         ' Each sale code is followed by Saltolinea, so the joined list ends with a separator; Mid
         ' trims it with ComienzoTexto and LongitudIgualTexto before the list goes inside the
         ' query's closing bracket.
+        If str_mot.Length = 0 Then
+            grid_Motivos.DataSource = Nothing
+            Exit Sub
+        End If
         str_mot = Mid(str_mot, ComienzoTexto, str_mot.Length - LongitudIgualTexto)
         Dim con As String = String.Concat(CONSULTA_dBase, str_mot, ")")
 
@@ -122,6 +126,7 @@ Partial Public Class frmClientesConDeuda
         Dim pant_pago As New frmCobro(pt, tamaño, _clientCashId, lblNomCliente.Text, _clientId, _debtCount, _interestRate)
 
         Dim resultado As DialogResult = pant_pago.ShowDialog
+        pant_pago.Dispose()
 
         ' After a successful payment, the selected client is cleared and its panels and buttons
         ' are hidden, so nothing points at the paid debt.
