@@ -63,8 +63,9 @@ Partial Public Class frmClientesConDeuda
                             ApplyDeudaFilter(sender, EventArgs.Empty)
                             LoadDebts()
                         End If
-                        frModificarImporte.Visible = True
+                        frModificarImporte.Visible = False
                 End Select
+                frm.Dispose()
             End If
         End If
     End Sub
@@ -96,10 +97,11 @@ Partial Public Class frmClientesConDeuda
         Dim p = New Point(Me.Left + ChildFrame.Left + frMotivos.Left + 50, Me.Top + ChildFrame.Top + frMotivos.Top + 70)
 
         Dim pSize = frDeudas.Size
-        Dim frm As New frmEmpleados(p, pSize)
-        If frm.ShowDialog = DialogResult.OK Then
-            SelectEmployee = CType(frm.Valor, SharedState.DebtItem)
-        End If
+        Using frm As New frmEmpleados(p, pSize)
+            If frm.ShowDialog = DialogResult.OK Then
+                SelectEmployee = CType(frm.Valor, SharedState.DebtItem)
+            End If
+        End Using
     End Function
 
     Private Sub DeletePaymentRow(pRow As DataGridViewRow)
