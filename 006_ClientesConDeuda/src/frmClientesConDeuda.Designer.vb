@@ -601,7 +601,7 @@ Partial Class frmClientesConDeuda
         Me.fechapago.DataPropertyName = "fecha_pago"
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        DataGridViewCellStyle2.Format = "DD/MM/YY HH:MM:SS"
+        DataGridViewCellStyle2.Format = "dd/MM/yy HH:mm:ss"
         DataGridViewCellStyle2.NullValue = Nothing
         Me.fechapago.DefaultCellStyle = DataGridViewCellStyle2
         Me.fechapago.FillWeight = 1520.0!
@@ -762,7 +762,7 @@ Partial Class frmClientesConDeuda
         Me.fechaMotivo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.fechaMotivo.DataPropertyName = "fecha_pago"
         DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle9.Format = "DD/MM/YY HH:MM:SS"
+        DataGridViewCellStyle9.Format = "dd/MM/yy HH:mm:ss"
         DataGridViewCellStyle9.NullValue = Nothing
         Me.fechaMotivo.DefaultCellStyle = DataGridViewCellStyle9
         Me.fechaMotivo.HeaderText = "Fecha y Hora"
@@ -879,7 +879,7 @@ Partial Class frmClientesConDeuda
         Me.nomCliente.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.nomCliente.DataPropertyName = "Cliente"
         DataGridViewCellStyle13.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        DataGridViewCellStyle13.NullValue = "Luis Ortega Ruiz"
+        DataGridViewCellStyle13.NullValue = Nothing
         Me.nomCliente.DefaultCellStyle = DataGridViewCellStyle13
         Me.nomCliente.FillWeight = 2204.0!
         Me.nomCliente.HeaderText = "Nombre"
@@ -891,7 +891,7 @@ Partial Class frmClientesConDeuda
         Me.fecha.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.fecha.DataPropertyName = "fecha_pago"
         DataGridViewCellStyle14.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle14.Format = "DD/MM/YY HH:MM:SS"
+        DataGridViewCellStyle14.Format = "dd/MM/yy HH:mm:ss"
         DataGridViewCellStyle14.NullValue = Nothing
         Me.fecha.DefaultCellStyle = DataGridViewCellStyle14
         Me.fecha.HeaderText = "Fecha y Hora"
@@ -902,7 +902,7 @@ Partial Class frmClientesConDeuda
         '
         Me.importe.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.importe.DataPropertyName = "importe_total"
-        DataGridViewCellStyle15.Format = "T"
+        DataGridViewCellStyle15.Format = "N2"
         DataGridViewCellStyle15.NullValue = Nothing
         Me.importe.DefaultCellStyle = DataGridViewCellStyle15
         Me.importe.HeaderText = "importe_total"
@@ -914,7 +914,7 @@ Partial Class frmClientesConDeuda
         Me.Pagado.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.Pagado.DataPropertyName = "pagado"
         DataGridViewCellStyle16.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        DataGridViewCellStyle16.Format = "T"
+        DataGridViewCellStyle16.Format = "N2"
         DataGridViewCellStyle16.NullValue = Nothing
         Me.Pagado.DefaultCellStyle = DataGridViewCellStyle16
         Me.Pagado.HeaderText = "Pagado"
