@@ -186,6 +186,7 @@ Partial Public Class frmCobro
         ' Pais takes the ImporteAnterior of a row already tied to this invoice, or "." when there
         ' is none.
         If dt.Read Then encontrado = dt.Item("ImporteAnterior") Else encontrado = "."
+        dt.Close()
         Dim ValorT As Double
         ValorT = NuevoImporte
         Dim resultadoT As Double
