@@ -18,7 +18,7 @@ Partial Public Class frmCobro
         ' payment above the total gives a negative figure.
         lblimporeentrege = CDbl(txtTotal.Text) - entrega
 
-        Dim lecl As DataTableReader = SharedState.Database.ConsultaBD_DataTableReader("Select Observ from deudas")
+        Dim lecl As DataTableReader = SharedState.Database.ConsultaBD_DataTableReader("Select Observ from deudas Order By IdLinea")
         While lecl.Read
             listaObser.Add(lecl("Observ"))
         End While
@@ -96,16 +96,16 @@ Partial Public Class frmCobro
     Private Sub HandlePrintCheckChanged(sender As Object, e As EventArgs) Handles chkImprimir.CheckedChanged
         ' Saved as the text flag "1" or "0".
         Dim imprimir As String = IIf(chkImprimir.Checked = True, "1", "0")
-        Dim resp As Integer = SharedState.Database.GrabacionBD("Update Config Set Imprimir=" & " '" & SharedState.DefaultLanguageCode & SharedState.ImageFolder & "'")
+        Dim resp As Integer = SharedState.Database.GrabacionBD("Update Config Set Imprimir=" & " '" & imprimir & "'")
         Dim aRequest As Utilidades.ConexionBD = SharedState.Database
-        aRequest.GrabacionBD("Update Config Set Imprimir=" & " '" & SharedState.DefaultLanguageCode & SharedState.ImageFolder & "' '" & imprimir & "'")
+        aRequest.GrabacionBD("Update Config Set Imprimir=" & " '" & imprimir & "'")
     End Sub
 
     Private Sub HandleCashDrawerCheckChanged(sender As Object, e As EventArgs) Handles chkCajetin.CheckedChanged
         Dim imprimir As String = IIf(chkCajetin.Checked = True, "1", "0")
-        Dim resp As Integer = SharedState.Database.GrabacionBD("Update Config Set Cajetin=" & " '" & SharedState.DefaultLanguageCode & SharedState.ImageFolder & "'")
+        Dim resp As Integer = SharedState.Database.GrabacionBD("Update Config Set Cajetin=" & " '" & imprimir & "'")
         Dim aRequest As Utilidades.ConexionBD = SharedState.Database
-        Dim z As Integer = aRequest.GrabacionBD("Update Config Set Cajetin=" & " '" & SharedState.DefaultLanguageCode & SharedState.ImageFolder & "' '" & imprimir & "'")
+        Dim z As Integer = aRequest.GrabacionBD("Update Config Set Cajetin=" & " '" & imprimir & "'")
     End Sub
 
 End Class
