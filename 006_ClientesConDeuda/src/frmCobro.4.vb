@@ -105,7 +105,7 @@ Partial Public Class frmCobro
                 SaldoReal = 0
             End If
             Comando = "UPDATE Dinero_Deposito SET saldo='" & SaldoReal & "',"
-            bd.Update_BD_Local("Dinero_Deposito", Comando, "", True, "codigo=" & codigoCliente)
+            bd.Update_BD_Local("Dinero_Deposito", Comando, "", True, "codCliente=" & codigoCliente)
         End If
         dr.Close()
     End Sub
@@ -168,9 +168,9 @@ Partial Public Class frmCobro
         dr = bd.ConsultaBD_DataTableReader(Consulta)
         If dr.Read Then
             If IsDBNull(dr.Item(0)) = False Then
-                ' A missing or non-positive maximum returns 0. Otherwise the next number is the
+                ' A missing or negative maximum returns 0. Otherwise the next number is the
                 ' maximum plus one, so 41 gives 42.
-                If dr.Item(0) > 0 Then maxconsumo = dr.Item(0) + 1
+                If dr.Item(0) >= 0 Then maxconsumo = dr.Item(0) + 1
             End If
         End If
         Return maxconsumo
