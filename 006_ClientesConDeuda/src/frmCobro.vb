@@ -80,10 +80,10 @@ Partial Public Class frmCobro
         End If
         dtrEmpresa = SharedState.Database.ConsultaBD_DataTableReader("SELECT Cajetin FROM Usu_Sist_BalOpt WHERE Usuario = " & SharedState.DefaultLanguageCode & " AND Balanza = " & SharedState.ImageFolder)
         If dtrEmpresa.Read Then
-            If IsDBNull(dtrEmpresa.Item("Imprimir")) Then
+            If IsDBNull(dtrEmpresa.Item("Cajetin")) Then
                 chkCajetin.Checked = 0
             Else
-                chkCajetin.Checked = IIf(dtrEmpresa.Item("Imprimir") = "A", 1, 0)
+                chkCajetin.Checked = IIf(dtrEmpresa.Item("Cajetin") = "A", 1, 0)
             End If
         End If
 
@@ -175,7 +175,7 @@ Partial Public Class frmCobro
 
         ' Type 6 opens the split card/cash panel. Zeroing txtEntrega fires ActualizarCambio, which
         ' recalculates the change.
-        If tipoFPago = 6 Then
+        If Val(tipoFPago) = 6 Then
             frPagoMixto.Top = Me.Label2.Top
             frPagoMixto.Left = 3
 
@@ -184,7 +184,7 @@ Partial Public Class frmCobro
 
             txtMixtoTarjeta.Focus()
 
-        ElseIf tipoFPago = 7 Then
+        ElseIf Val(tipoFPago) = 7 Then
             ' Type 7 takes the exact total as the amount handed over and skips straight to
             ' choosing an employee.
             txtEntrega.Text = txtTotal.Text
@@ -223,6 +223,8 @@ Partial Public Class frmCobro
             Case 2
                 colorD = _formColorizer.ObtenercolorFondoBoton
             Case 3
+                colorD = _formColorizer.ObtenercolorFondoBoton
+            Case Else
                 colorD = _formColorizer.ObtenercolorFondoBoton
         End Select
 
