@@ -45,11 +45,11 @@ Public Class frmEmpleados
                 colorEmpleado = cargarColorDefecto(i)
             End If
             Dim empleado As SharedState.DebtItem = New SharedState.DebtItem(consulta(Utilidades.Tabla_Empleados.CodEmpleado).ToString, consulta(Utilidades.Tabla_Empleados.Nombre).ToString, consulta(Utilidades.Tabla_Empleados.NIF).ToString, consulta(Utilidades.Tabla_Empleados.Direccion).ToString, consulta(Utilidades.Tabla_Empleados.Telefono).ToString, consulta(Utilidades.Tabla_Empleados.Observaciones).ToString, consulta(Utilidades.Tabla_Empleados.CodigoBarrasFecha).ToString, 0)
-            ' The caption takes the first 20 characters of NIF, so each row's NIF text must be at
-            ' least that long or the whole load throws.
+            ' The caption takes at most the first 20 characters of NIF; a shorter or empty NIF
+            ' is used whole.
             Dim objpanel As PanelTactil.ObjetoPanel = SharedState.CreatePanelObject(empleado, "",
                     CStr(IIf(IsDBNull(consulta(Utilidades.Tabla_Empleados.Direccion)), "", consulta(Utilidades.Tabla_Empleados.Direccion))),
-                    SharedState.PrimaryColor, SharedState.SecondaryColor, colorEmpleado, CStr(consulta(Utilidades.Tabla_Empleados.Nombre) & "     " & consulta(Utilidades.Tabla_Empleados.NIF).ToString.Substring(0, 20) & " "), True)
+                    SharedState.PrimaryColor, SharedState.SecondaryColor, colorEmpleado, CStr(consulta(Utilidades.Tabla_Empleados.Nombre) & "     " & Strings.Left(consulta(Utilidades.Tabla_Empleados.NIF).ToString, 20) & " "), True)
             lista_Empleados.Add(objpanel)
             cont += 1
         End While
@@ -65,6 +65,8 @@ Public Class frmEmpleados
             Case 2
                 colorBoton = propiedades.ObtenercolorFondoBoton
             Case 3
+                colorBoton = propiedades.ObtenercolorFondoBoton
+            Case 4
                 colorBoton = propiedades.ObtenercolorFondoBoton
         End Select
         Return colorBoton
