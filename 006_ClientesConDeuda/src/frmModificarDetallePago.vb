@@ -125,7 +125,7 @@ Public Class frmModificarDetallePago
             If Dt("Color").ToString.Length > 50 Then
                 Color = Drawing.Color.FromArgb(255, Drawing.Color.FromArgb(Dt("Color")))
             Else
-                indice = num Mod 7
+                indice = num Mod 4
                 Color = cargarColorDefecto(indice)
             End If
             Dim objBtn As PanelTactil.ObjetoPanel = SharedState.CreatePanelObject(Valor, Valor.Code, IIf(IsDBNull(Dt("Nom")), "", Dt("Nom")), SharedState.PrimaryColor, SharedState.SecondaryColor, Color, "", False)
