@@ -452,6 +452,7 @@ Public Class Colorear
                 ' color_fondo_grid the grid selection colour in ColorearFormulario.
                 Cadena_Color_Letra_Cabecera_DataGridView = IIf(IsDBNull(rs("color_cabecera_grid")), 0, rs("color_cabecera_grid"))
                 Cadena_Color_Fondo_Lista = IIf(IsDBNull(rs("color_fondo_lista")), 0, rs("color_fondo_lista"))
+                Cadena_Color_Fondo_Cabecera_GridView = Cadena_Color_Fondo_Lista
                 Cadena_Color_Letra_Boton_Panel = IIf(IsDBNull(rs("color_letra_boton_panel")), 0, rs("color_letra_boton_panel"))
                 Cadena_Color_Foco_Grid = IIf(IsDBNull(rs("color_fondo_grid")), 0, rs("color_fondo_grid"))
                 Cadena_Color_Campo3 = IIf(IsDBNull(rs("color_campo3")), 0, rs("color_campo3"))
@@ -816,7 +817,8 @@ Public Class Colorear
 
     ''' <summary>
     ''' Moves this user to the next scheme by inserting a bar_cp row holding the current index plus
-    ''' one. When the current index is not below the highest idColor in BAR_Colores, it wraps to 1.
+    ''' one, then removing the user's rows with any other index. When the current index is not below
+    ''' the highest idColor in BAR_Colores, it wraps to 1.
     ''' With highest idColor 5, a current index of 3 inserts 4, and a current index of 5 or more
     ''' inserts 1. An empty BAR_Colores counts as a highest of 1.
     ''' </summary>
@@ -845,6 +847,10 @@ Public Class Colorear
             dbCommand = New OleDbCommand(cadena, Conexion)
             dbCommand.Parameters.AddWithValue("?", DiscoActual + Usuario)
             Dim rowsAffectedRsNotas As Integer = dbCommand.ExecuteNonQuery()
+            dbCommand.Dispose()
+            dbCommand = New OleDbCommand("delete from BAR_cp where formColores = ? and indiceColor <> " + CStr(indiceactual + 1), Conexion)
+            dbCommand.Parameters.AddWithValue("?", DiscoActual + Usuario)
+            dbCommand.ExecuteNonQuery()
 
         Catch ex As Exception
         End Try
