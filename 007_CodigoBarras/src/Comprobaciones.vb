@@ -39,9 +39,10 @@ Public Class Comprobaciones
                     Dim Cad As Integer = cadena.Tag
                     ' Tag 0 means no leading zero has been added yet. Setting it to 1 makes the
                     ' prefix happen only once per box.
-                    If Cad = 0 Then
+                    If Cad = 0 AndAlso cadena.SelectionStart = 0 Then
                         cadena.Text = "0" & cadena.Text
                         cadena.Tag = 1
+                        cadena.SelectionStart = 1
                     End If
                     ' Either the point or the comma key returns the culture's separator, so a
                     ' typed point becomes a comma under a comma culture. The String is narrowed to
@@ -52,6 +53,7 @@ Public Class Comprobaciones
                 'en el caso de cadena vacía
                 cadena.Text = "0"
                 cadena.Tag = 1
+                cadena.SelectionStart = cadena.Text.Length
                 Return coma
             End If
         End If
@@ -87,9 +89,9 @@ Public Class Comprobaciones
                 If Asc(tecla) = 46 Or Asc(tecla) = 44 Then 'El usuario a pulsado el punto 
                     carácter = Chr(0)
                 Else
-                    ' InStr is 1-based, so this compares Tag with the separator's 1-based
-                    ' position.
-                    If posComa < InStr(cadena.Text, coma) Then ' comprueba si el punto es antes o después
+                    ' InStr is 1-based, so this compares the 0-based caret with the separator's
+                    ' 1-based position.
+                    If cadena.SelectionStart < InStr(cadena.Text, coma) Then ' comprueba si el punto es antes o después
                         'es la fase entera del punto decimal
                         carácter = textoSoloNumeros(tecla)
                     Else
