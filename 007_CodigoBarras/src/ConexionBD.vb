@@ -175,9 +175,9 @@ Public Class ConexionBD
             comando = New OleDbCommand(consulta, _conexion)
             resultado = comando.ExecuteNonQuery
         Catch ex As OleDbException
-
+            resultado = -1
         Catch ex As Exception
-
+            resultado = -1
         End Try
 
         If Not (comando Is Nothing) Then
@@ -198,8 +198,8 @@ Public Class ConexionBD
         Campos = Split(Campos_Valores, ", ")
         For i = 0 To UBound(Campos) - 1
             If InStr(Campos(i), "=") = 0 Then
-                Campos(i - 1) = Campos(i - 1) & Campos(i)
-                Campos(i) = ""
+                Campos(i) = Campos(i - 1) & "," & Campos(i)
+                Campos(i - 1) = ""
             End If
         Next
 
@@ -232,7 +232,7 @@ Public Class ConexionBD
             Dim Sql_Insert As String = "INSERT INTO " & Tabla & " " & Select_Valores & " VALUES " & posicion
             Dim res As Integer = GrabacionBD(Sql_Insert)
 
-            If Migracion Then
+            If Migracion And res >= 0 Then
                 EscribirLog(Sql_Insert, tienda)
             End If
 
@@ -252,8 +252,8 @@ Public Class ConexionBD
         Campos = Split(Campos_Valores, ", ")
         For i = 0 To UBound(Campos) - 1
             If InStr(Campos(i), "=") = 0 Then
-                Campos(i - 1) = Campos(i - 1) & Campos(i)
-                Campos(i) = ""
+                Campos(i) = Campos(i - 1) & "," & Campos(i)
+                Campos(i - 1) = ""
             End If
         Next
 
@@ -281,7 +281,7 @@ Public Class ConexionBD
             If condicion = "" Then
                 consulta = "UPDATE " & Tabla & " SET " & variables
             Else
-                consulta = "UPDATE " & Tabla & " SET " & variables & " WHERE " & condicion
+                consulta = "UPDATE " & Tabla & " SET " & variables & IIf(tienda.Length > 0, " AND ", " WHERE ") & condicion
             End If
         Else
             variables = form_Edicion(Tabla, Select_Campos, Select_Valores2)
@@ -311,7 +311,7 @@ Public Class ConexionBD
                     consulta = consulta & " WHERE " & condArray
 
                 Else
-                    consulta = consulta & " WHERE " & condicion
+                    consulta = consulta & IIf(tienda.Length > 0, " AND ", " WHERE ") & condicion
                 End If
 
             End If
@@ -322,8 +322,8 @@ Public Class ConexionBD
             GenerarIncidencia(Tabla, condicion, variables, DetalleModificacion, CodIncidencia, codEmpleado_autor, textolibreincidencia)
         End If
 
-        GrabacionBD(consulta)
-        If Migracion = True Then
+        Dim res As Integer = GrabacionBD(consulta)
+        If Migracion = True And res >= 0 Then
             EscribirLog(consulta, tienda)
         End If
 
@@ -339,7 +339,7 @@ Public Class ConexionBD
         End If
 
         Dim res As Integer = GrabacionBD(consulta)
-        If (Migracion) Then
+        If (Migracion) And res >= 0 Then
             EscribirLog(consulta, tienda)
         End If
     End Sub
@@ -529,12 +529,12 @@ Public Class ConexionBD
         If (DetalleModificacion = "") Then
             'Si no hay detalle de modificacion
             GrabacionLOG_Incidencia = "INSERT INTO LOG_INCIDENCIAS_MODIFICACION (FechaHoraModificacion, CodigoIncidencia, NombreTabla, Condicion, cadenaValoresNuevos, textolibreincidencia, CodEmpleadoAutor) " & _
-                            "VALUES(" & Chr(34) & Date.Now.ToShortDateString & Chr(34) & "," & Chr(34) & Date.Now.ToShortTimeString & Chr(34) & ", " & codigoIncidencia & "," & Chr(34) & Tabla & Chr(34) & "," & Chr(34) & Replace(condicion, Chr(34), "'") & Chr(34) & "," & Chr(34) & textolibreincidencia & Chr(34) & "," & CStr(codEmpleado_Autor) & ")"
+                            "VALUES(" & Chr(34) & Date.Now.ToShortDateString & " " & Date.Now.ToShortTimeString & Chr(34) & ", " & codigoIncidencia & "," & Chr(34) & Tabla & Chr(34) & "," & Chr(34) & Replace(condicion, Chr(34), "'") & Chr(34) & "," & Chr(34) & Replace(cadenaValores, Chr(34), "'") & Chr(34) & "," & Chr(34) & textolibreincidencia & Chr(34) & "," & CStr(codEmpleado_Autor) & ")"
             Dim res As Integer = GrabacionBD(GrabacionLOG_Incidencia)
         Else
             Campo1 = Split(DetalleModificacion, ", ")(0)
-            Campo2 = Split(DetalleModificacion, ", ")(1)
-            Campo3 = Split(DetalleModificacion, ", ")(2)
+            If UBound(Split(DetalleModificacion, ", ")) >= 1 Then Campo2 = Split(DetalleModificacion, ", ")(1)
+            If UBound(Split(DetalleModificacion, ", ")) >= 2 Then Campo3 = Split(DetalleModificacion, ", ")(2)
             If ObtenerIncidencia(Tabla, condicion, cadenaValores, _
                 Campo1, DatoAnterior1, DatoNuevo1, _
                 Campo2, DatoAnterior2, DatoNuevo2, _
@@ -562,7 +562,7 @@ Public Class ConexionBD
         Dim pkIncidenciaAsociada As Long = GetNextId(codigoIncidencia, condicion)
 
         GrabacionLOG_Incidencia = "INSERT INTO LOG_INCIDENCIAS_MODIFICACION (FechaHoraModificacion, CodigoIncidencia, NombreTabla, Condicion, PK_INCIDENCIA, DatoModificacion_anterior, DatoModificacion_nuevo, textolibreincidencia, CodEmpleadoAutor) " & _
-                        "VALUES(" & Chr(34) & Date.Now.ToShortDateString & Chr(34) & "," & Chr(34) & Date.Now.ToShortTimeString & Chr(34) & ", " & codigoIncidencia & "," & Chr(34) & Tabla & Chr(34) & "," & Chr(34) & Replace(condicion, Chr(34), "'") & Chr(34) & "," & Chr(34) & CStr(pkIncidenciaAsociada) & Chr(34) & "," & Chr(34) & dato1_anterior & Chr(34) & "," & Chr(34) & dato1_nuevo & Chr(34) & "," & Chr(34) & textolibreincidencia & Chr(34) & "," & CStr(codEmpleado_Autor) & ")"
+                        "VALUES(" & Chr(34) & Date.Now.ToShortDateString & " " & Date.Now.ToShortTimeString & Chr(34) & ", " & codigoIncidencia & "," & Chr(34) & Tabla & Chr(34) & "," & Chr(34) & Replace(condicion, Chr(34), "'") & Chr(34) & "," & Chr(34) & CStr(pkIncidenciaAsociada) & Chr(34) & "," & Chr(34) & dato1_anterior & Chr(34) & "," & Chr(34) & dato1_nuevo & Chr(34) & "," & Chr(34) & textolibreincidencia & Chr(34) & "," & CStr(codEmpleado_Autor) & ")"
         Dim res As Integer = GrabacionBD(GrabacionLOG_Incidencia)
     End Sub
 
@@ -570,7 +570,7 @@ Public Class ConexionBD
         'Devuelve el PK siguiente al de la incidencia asociada con la condición
         Dim resultado As Long = 1
         Dim where As String = " WHERE "
-        Dim sql As String = "SELECT PK_INCIDENCIA FROM LOG_INCIDENCIAS WHERE CodigoIncidencia=" & codigoIncidencia & " AND Condicion=" & Chr(34) & condicion & Chr(34)
+        Dim sql As String = "SELECT PK_INCIDENCIA FROM LOG_INCIDENCIAS WHERE CodigoIncidencia=" & codigoIncidencia & " AND Condicion=" & Chr(34) & Replace(condicion, Chr(34), Chr(34) & Chr(34)) & Chr(34)
         Dim dr As DataTableReader = ConsultaBD_DataTableReader(sql)
         If (dr.Read) Then
             If Not (IsDBNull(dr("PK_INCIDENCIA"))) Then
@@ -609,7 +609,7 @@ Public Class ConexionBD
                 resultado = True
 
             End If
-            If Not Err() Is Nothing Then
+            If Err.Number <> 0 Then
 
                 If (Trim(UCase(dr(0)))) = (Trim(valoractual)) Then
 
@@ -637,7 +637,7 @@ Public Class ConexionBD
                     resultado = True
                 End If
 
-                If Not Err() Is Nothing Then
+                If Err.Number <> 0 Then
                     If (Trim(UCase(dr(1)))) = (Trim(valoractual)) Then
 
                     Else
@@ -662,7 +662,7 @@ Public Class ConexionBD
                     resultado = True
                 End If
 
-                If Not Err() Is Nothing Then
+                If Err.Number <> 0 Then
                     If (Trim(UCase(dr(2)))) = (Trim(buscarCadenaSQL(cadenaValores, Campo3))) Then
 
                     Else
@@ -732,9 +732,9 @@ Public Class ConexionBD
         Dim numFichero As Integer = FreeFile()
         Dim ficheroLog As String
         If tipo = "INCIDENCIAS" Then
-            ficheroLog = Dir(rutaLog & "\LOG_INCIDENCIAS.txt")
+            ficheroLog = rutaLog & "\LOG_INCIDENCIAS.txt"
         Else
-            ficheroLog = Dir(rutaLog & "\LOG_TABLAS_CAMBIOS.txt")
+            ficheroLog = rutaLog & "\LOG_TABLAS_CAMBIOS.txt"
         End If
         Dim escritor As System.IO.StreamWriter = New System.IO.StreamWriter(ficheroLog, True)
         escritor.WriteLine(texto)
