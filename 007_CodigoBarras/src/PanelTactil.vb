@@ -244,6 +244,9 @@ Public Class PanelTactil
         _ListaVariable = lista
         Dim incremento As Long = 0
 
+        ' Start again from Panel_2 at 0 with the other panels hidden.
+        ConfigInicial()
+
         'Pagina panel 2
         ListaAPanel(Panel_2, incremento)
         If _NumPaginas > 1 Then
@@ -427,6 +430,7 @@ Public Class PanelTactil
     End Sub
 
     Private Sub SiguienteElemento()
+        If tmrMovDerecha.Enabled Or tmrMovIzquierda.Enabled Then Exit Sub
 
         If _NumPaginas > 2 Then
             Select Case _PaginaActual
@@ -509,6 +513,7 @@ Public Class PanelTactil
     End Sub
 
     Private Sub AnteriorElemento()
+        If tmrMovDerecha.Enabled Or tmrMovIzquierda.Enabled Then Exit Sub
         If _NumPaginas > 2 Then
             Select Case _PaginaActual
                 Case 1
