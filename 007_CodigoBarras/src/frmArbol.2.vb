@@ -53,13 +53,13 @@ Partial Public Class frmArbol
 
         Dim conexion As String
         conexion = "Provider=" & "Microsoft.ACE.OLEDB.12.0" & ";Data Source=" & Application.StartupPath & "\db1.accdb;"
+        Dim bd_local As OleDbConnection = Nothing
+        Dim dtr As DataTableReader = Nothing
         Try
-            Dim bd_local As OleDbConnection
             bd_local = New OleDbConnection(conexion)
             bd_local.Open()
             Dim conBD As ConexionBD
             conBD = New ConexionBD(bd_local)
-            Dim dtr As DataTableReader
 
             dtr = conBD.ConsultaBD_DataTableReader("SELECT * FROM local")
             ' Only the first row of the table is read.
@@ -74,6 +74,9 @@ Partial Public Class frmArbol
             ' and the outputs stay empty.
             Dim p As Process
             p = Process.Start(Application.StartupPath & "\reinstalador.exe")
+        Finally
+            If dtr IsNot Nothing Then dtr.Close()
+            If bd_local IsNot Nothing Then bd_local.Close()
         End Try
 
 
