@@ -64,6 +64,7 @@ Partial Public Class frmArbol
             _dataSet = New DataSet(StringTable.ReadString(14590))
             _dataSet.Reset()
             Dim nRegistros As Integer = adaptador.Fill(_dataSet, StringTable.ReadString(14615))
+            conexion.Close()
         End If
     End Sub
 
@@ -173,6 +174,7 @@ Partial Public Class frmArbol
             Dim textos As New DataTable
 
             adaptador.Fill(textos)
+            conexion.Close()
             Dim cursor As DataTableReader = textos.CreateDataReader
             While cursor.Read
                 resultado = resultado & cursor(StringTable.ReadString(15359))
@@ -197,6 +199,7 @@ Partial Public Class frmArbol
             Dim textos As New DataTable
 
             adaptador.Fill(textos)
+            conexion.Close()
             Dim cursor As DataTableReader = textos.CreateDataReader
             While cursor.Read
                 resultado = resultado & cursor(StringTable.ReadString(15359))
