@@ -74,6 +74,7 @@ Partial Public Class frmArbol
 
             End While
             DRBusqueda.Close()
+            ConexionGlobal.Close()
         End If
     End Sub
 
@@ -103,6 +104,7 @@ Partial Public Class frmArbol
                 ExisteNodoPadre = True
 
             End If
+            ConexionGlobal.Close()
         End If
     End Function
 
@@ -143,6 +145,7 @@ Partial Public Class frmArbol
 
             End If
             DRBusqueda.Close()
+            ConexionGlobal.Close()
         End If
     End Sub
 
@@ -165,6 +168,7 @@ Partial Public Class frmArbol
 
             _dataSet.Reset()
             DA.Fill(_dataSet, "Enlaces")
+            ConexionBD.Close()
 
 
         End If
@@ -254,7 +258,7 @@ Partial Public Class frmArbol
 
         End If
         If nodoPadre.Nodes.Count > 0 Then
-            For Each nodo As TreeNode In nodoPadre.Nodes
+            For Each nodo As TreeNode In nodoPadre.Nodes.Cast(Of TreeNode)().ToArray()
 
 
                 If Not nodo Is Nothing Then
@@ -437,6 +441,7 @@ Partial Public Class frmArbol
                     ElseIf .Tag = "EspaciuO" Then
                         codigo = 32
                     ElseIf .Tag = "BuscaR" Then
+                        codigo = 13
 
                         OnSearchClick(cmdBuscar, Nothing)
                         PanelTeclado.Visible = False
