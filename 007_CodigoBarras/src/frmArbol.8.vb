@@ -125,6 +125,8 @@ Partial Public Class frmArbol
                     ' This blocks the UI thread until that process has exited.
                     runningProcess.WaitForExit()
                 Catch ex As Exception
+                Finally
+                    runningProcess.Dispose()
                 End Try
             Next
             ' Esperar un momento para que todos los procesos se cierren completamente
@@ -139,6 +141,7 @@ BarcodeApp.StringTable.ReadString(18010)
                 arguments
             Dim started As Boolean =
                 newProcess.Start()
+            newProcess.Dispose()
         End If
     End Sub
 End Class
