@@ -113,7 +113,7 @@ Public Class frmAsistente
         'obtenemos disco y procesador
         ruta = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Datos.mdb;"
         Try
-            Dim cxAux As New OleDbConnection(ruta)
+            Using cxAux As New OleDbConnection(ruta)
             cxAux.Open()
             Dim objCon As New ConexionBD(cxAux)
             Dim dr As DataTableReader = objCon.ConsultaBD_DataTableReader("select * from BBDD")
@@ -123,6 +123,7 @@ Public Class frmAsistente
                 procesador = dr.Item("Procesador")
             End If
             cxAux.Close()
+            End Using
         Catch err As Exception
             Process.Start(Application.StartupPath & "\arrancador.exe")
         End Try
@@ -182,7 +183,7 @@ Public Class frmAsistente
 
         ' Escribir datos en el cuerpo de la solicitud
         Using writer As New IO.StreamWriter(request.GetRequestStream())
-            Dim data = "{""prompt"": " + "Refactor and Do REST API Endpoint Generation with Swagger, Integrate Swagger with the existing REST API project and show results.dll Visual Basic with entity framework in Visual Studio" + ", ""max_tokens"": " + "20" + "}"
+            Dim data = "{""prompt"": """ + "Refactor and Do REST API Endpoint Generation with Swagger, Integrate Swagger with the existing REST API project and show results.dll Visual Basic with entity framework in Visual Studio" + """, ""max_tokens"": " + "20" + "}"
             writer.Write(data)
         End Using
 
@@ -202,8 +203,8 @@ Public Class frmAsistente
         txtRespuestaTexto.SelectionStart = txtRespuestaTexto.TextLength
 
         ' Configurar el formato de letra y color para la entrada del usuario
-        Dim userInputLength As Integer = userInput.Length - 2
-        txtRespuestaTexto.SelectionStart -= userInputLength
+        Dim userInputLength As Integer = userInput.Length - Environment.NewLine.Length
+        txtRespuestaTexto.SelectionStart -= userInputLength + 1
         txtRespuestaTexto.SelectionLength = userInputLength
         txtRespuestaTexto.SelectionFont = New Font("Arial", 10, FontStyle.Bold)
         txtRespuestaTexto.SelectionColor = Color.Red
