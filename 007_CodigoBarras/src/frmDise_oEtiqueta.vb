@@ -96,7 +96,7 @@ Public Class frmDiseñoEtiqueta
         dataREADER = DatabaseAccess.ConsultaBD_DataTableReader("SELECT   TOP 1 Nombre_impresora, Secuencia_corte,[nc_nombreImpresora_appi] FROM [MAG_IMPRESORA] WHERE ([Codigo_Empresa] = '" & discoProcesador & "')")
 
         If dataREADER.Read Then
-            _codigoimpresora_appi = IIf(IsDBNull(dataREADER(0)) = True, -1, dataREADER(0))
+            _codigoimpresora_appi = IIf(IsDBNull(dataREADER(2)) = True, -1, dataREADER(2))
             corteImpresora = IIf(IsDBNull(dataREADER(1)) = True, 1, dataREADER(1))
         End If
         dataREADER.Close()
@@ -586,9 +586,11 @@ Public Class frmDiseñoEtiqueta
             Dim rs_ticketNOMBRE As New System.Data.DataTable
             Dim adpNOMBRE As New System.Data.OleDb.OleDbDataAdapter("SELECT Codigo_etiqueta,Nombre_etiqueta,Nombre_nombre,[Nombre_Linea_N], Nombre_talla,Nombre_cor,Nombre_pvp, Nombre_cod_barras,Nombre_Corte,Nombre_centro_codigo," &
                                                               "Nombre_centro_nombre  ,nombre_talla_neg ,nombre_talla_cen,nombre_color_cen,centro_precio_cen,nombre_color_neg,nombre_color_cen,nombre_pvp_neg,nombre_pvp_cen,nombre_cod_barras_neg," &
-                                                              "nombre_cod_barras_cen,NOMBRE_COMPLETO_NEG,nombre_completo_cen,NOMBRE_COMPLETO,NOMBRE_LINEAS_EXTRA_ANTES,NOMBRE_LINEAS_EXTRA_DESPUES,NOMBRE_IMPRESORA,NOMBRE_E,[nc_nombreImpresora_appi],[Num_Columnas],[Nombre_x],[Nombre_y],[Codigo_x],[Codigo_y],[Precio_x],[Precio_y],[datasetcformas],[nombrecformas],[fechaCambioDiseno],[Nombredelaimpresora] " &
+                                                              "nombre_cod_barras_cen,NOMBRE_COMPLETO_NEG,nombre_completo_cen,NOMBRE_COMPLETO,NOMBRE_LINEAS_EXTRA_ANTES,NOMBRE_LINEAS_EXTRA_DESPUES,NOMBRE_IMPRESORA,NOMBRE_E,[nc_nombreImpresora_appi],[Num_Columnas],[Nombre_x],[Nombre_y],[Codigo_x],[Codigo_y],[Precio_x],[Precio_y],[datasetcformas],[nombrecformas],[fechaCambioDiseno],[Nombredelaimpresora],[NOMBRE_DESPUES_PVP],[last modified] " &
                                                               "FROM MAG_DISENO_ETIQ_HORIZONTAL_CODIGOENBARRAS", DatabaseAccess._conexion)
             Dim cmdBuilderNOMBRE As New System.Data.OleDb.OleDbCommandBuilder(adpNOMBRE)
+            cmdBuilderNOMBRE.QuotePrefix = "["
+            cmdBuilderNOMBRE.QuoteSuffix = "]"
             adpNOMBRE.InsertCommand = cmdBuilderNOMBRE.GetInsertCommand(True)
             Dim iNOMBRE As Integer = adpNOMBRE.Fill(rs_ticketNOMBRE)
             Dim rNOMBRE As DataRow = rs_ticketNOMBRE.NewRow
@@ -928,14 +930,18 @@ Public Class frmDiseñoEtiqueta
         Dim parte4 As String = ""
         Dim parte5 As String = ""
 
-        If UBound(Split(secuencia, ",")) > 0 Then parte1 = Split(secuencia, ",")(0)
-        If UBound(Split(secuencia, ",")) > 1 Then parte2 = Split(secuencia, ",")(1)
-        If UBound(Split(secuencia, ",")) > 2 Then parte3 = Split(secuencia, ",")(2)
-        If UBound(Split(secuencia, ",")) > 3 Then parte4 = Split(secuencia, ",")(3)
+        If UBound(Split(secuencia, ",")) >= 0 Then parte1 = Split(secuencia, ",")(0)
+        If UBound(Split(secuencia, ",")) >= 1 Then parte2 = Split(secuencia, ",")(1)
+        If UBound(Split(secuencia, ",")) >= 2 Then parte3 = Split(secuencia, ",")(2)
+        If UBound(Split(secuencia, ",")) >= 3 Then parte4 = Split(secuencia, ",")(3)
         If UBound(Split(secuencia, ",")) >= 4 Then parte5 = Split(secuencia, ",")(4)
 
 
-        Dim y = RawPrinterHelper.SendStringToPrinter(impresora, Chr(Val(parte1)) & Chr(Val(parte2)) & Chr(Val(parte3)) & Chr(Val(parte4)) & Chr(Val(parte5)))
+        Dim cadenaCorte As String = ""
+        For Each parte As String In New String() {parte1, parte2, parte3, parte4, parte5}
+            If parte <> "" Then cadenaCorte &= Chr(Val(parte))
+        Next
+        Dim y = RawPrinterHelper.SendStringToPrinter(impresora, cadenaCorte)
     End Sub
 
 
