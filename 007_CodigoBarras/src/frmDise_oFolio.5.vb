@@ -156,8 +156,8 @@ Partial Public Class frmDiseñoFolio
         Dim myFontRegularBarras As New Font(StringTable.ReadString(21105), FuenteCaracterNum, FontStyle.Regular)
         Dim myFontBoldBarras As New Font(StringTable.ReadString(21105), FuenteCaracterNum, FontStyle.Bold)
 
-        ' The first row starts one regular-font line height down from the top.
-        suma = myFontRegular.GetHeight(args.Graphics)
+        ' The first row starts one regular-font line height below the top margin.
+        suma = MedidaMargen_T_Superior + myFontRegular.GetHeight(args.Graphics)
 
 
         ' Each pass draws one row of up to Etiquetas_columnas labels. The loop ends when the price
@@ -295,11 +295,16 @@ Partial Public Class frmDiseñoFolio
         ' another page.
         args.HasMorePages = False
 
+        myFontRegular.Dispose()
+        myFontBold.Dispose()
+        myFontRegularBarras.Dispose()
+        myFontBoldBarras.Dispose()
+
 
     End Sub
 
     Private Sub OnFormShownEmpty(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_altopapel.TextChanged
-
+        cmdGuardarDiseño.Visible = True
     End Sub
 
     ''' <summary>
