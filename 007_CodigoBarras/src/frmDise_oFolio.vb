@@ -206,6 +206,7 @@ Partial Public Class frmDiseñoFolio
         'Se abre la conexión a la BD
         Dim conexion As New OleDbConnection(sCad)
         conexion.Open()
+        Try
 
         Dim conexioncdb As New ConexionBD(conexion)
         Dim Instit As System.Data.DataTableReader
@@ -217,8 +218,10 @@ Partial Public Class frmDiseñoFolio
             disco = CStr(Instit.Item(StringTable.ReadString(7581)))
             procesador = CStr(Instit.Item(StringTable.ReadString(7592)))
         End If
-        ' The reader is fully used by this point, so the connection is closed before returning.
+        Finally
+        ' The connection is closed before returning, whether or not the read succeeded.
         conexion.Close()
+        End Try
     End Sub
 
     ''' <summary>
