@@ -902,22 +902,24 @@ Public Class frmDiseñoGondola
 
 #Region "Cortar_Ticket"
     ''' <summary>
-    ''' Splits secuencia on the separator and always sends exactly five characters, each part read
-    ''' with Val, so a part "27" becomes Chr(27). A slot is filled only when there are more parts
-    ''' than its index. So with fewer than five parts the last part is not sent unless the string
-    ''' ends with a separator, and any empty slot is sent as Chr(0). With five or more parts, the
+    ''' Splits secuencia on the separator and sends one character for each part, read with Val,
+    ''' so a part "27" becomes Chr(27). Missing parts send nothing. With five or more parts, the
     ''' first five are used.
     ''' </summary>
     Public Sub CortarTicket(ByVal impresora As String, ByVal secuencia As String, ByVal puerto As String)
         Dim sec1 As String = "", sec2 As String = "", sec3 As String = ""
         Dim sec4 As String = "", sec5 As String = ""
-        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) > 0 Then sec1 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(0)
-        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) > 1 Then sec2 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(1)
-        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) > 2 Then sec3 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(2)
-        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) > 3 Then sec4 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(3)
+        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) >= 0 Then sec1 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(0)
+        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) >= 1 Then sec2 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(1)
+        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) >= 2 Then sec3 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(2)
+        If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) >= 3 Then sec4 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(3)
         If UBound(Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)) >= 4 Then sec5 = Split(secuencia, My.Resources.StringMsgBox.Label_cod5522)(4)
 
-        RawPrinterHelper.SendStringToPrinter(impresora, Chr(Val(sec1)) & Chr(Val(sec2)) & Chr(Val(sec3)) & Chr(Val(sec4)) & Chr(Val(sec5)))
+        Dim cadenaCorte As String = ""
+        For Each sec As String In New String() {sec1, sec2, sec3, sec4, sec5}
+            If sec <> "" Then cadenaCorte &= Chr(Val(sec))
+        Next
+        RawPrinterHelper.SendStringToPrinter(impresora, cadenaCorte)
 
     End Sub
 
@@ -1037,6 +1039,10 @@ Public Class frmDiseñoGondola
 
     Private Sub frmDisenno_Etiqueta_gondola_tg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CargarDatosIniciales()
+    End Sub
+
+    Private Sub frmDisenno_Etiqueta_gondola_tg_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If frmInstance Is Me Then frmInstance = Nothing
     End Sub
 
     ''' <summary>
