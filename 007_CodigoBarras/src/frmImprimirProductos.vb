@@ -408,7 +408,7 @@ Public Class frmImprimirProductos
 
     Private Sub CargarEtiqueta(_codEtiqueta As Integer)
 
-        Dim resultado = accesoBD.ConsultaBD_DataTableReader("SELECT * from Etiqueta where Codigo = " & _codEtiqueta)
+        Dim resultado = accesoBD.ConsultaBD_DataTableReader("SELECT * from " & IIf(esTallaColor, "EtiquetaTallaColor", "Etiqueta") & " where Codigo = " & _codEtiqueta)
 
         If resultado.Read Then
 
@@ -522,7 +522,7 @@ Public Class frmImprimirProductos
             Dim Etiqueta_AltoPapel As Integer = IIf(IsDBNull(resultado.Item("AltoPapel")), 0, resultado.Item("AltoPapel"))
             Dim Etiqueta_AnchoPapel As Integer = IIf(IsDBNull(resultado.Item("AnchoPapel")), 0, resultado.Item("AnchoPapel"))
 
-            Dim Etiqueta_Impresora As String = IIf(IsDBNull(resultado.Item("impresora")), 0, resultado.Item("impresora"))
+            Dim Etiqueta_Impresora As String = IIf(IsDBNull(resultado.Item("impresora")), "", resultado.Item("impresora"))
             Dim Fecha As Date = IIf(IsDBNull(resultado.Item("fecha")), Date.Now, resultado.Item("fecha"))
 
             etiquetaSeleccionada = New Etiqueta(CStr(codigoEtiqueta), nombreEtiqueta, nombreBoolean, nombreNegrita, nombreBoolean_centrado, tallaBoolean, tallaNegrita,
@@ -1121,6 +1121,7 @@ Public Class frmImprimirProductos
 
         If Me.Height <= 5 Then
             tmrCerrar.Enabled = False
+            If _miObjeto_ Is Me Then _miObjeto_ = Nothing
             Me.Close()
         End If
 
@@ -1186,7 +1187,7 @@ Public Class frmImprimirProductos
     End Class
 
     ''' <summary>
-    ''' Holds one row of the Etiqueta table as loaded by CargarEtiqueta. This form reads only
+    ''' Holds one row of the Etiqueta or EtiquetaTallaColor table as loaded by CargarEtiqueta. This form reads only
     ''' Impresora, Columnas and the show flags from it.
     ''' </summary>
     Public Class Etiqueta
