@@ -89,7 +89,7 @@ Public Class frmMenuAyuda
         Dim cadenaSQL As String
 
         Try
-            Dim miConexionAcceso As OleDbConnection = New OleDbConnection(CadenaAccess)
+            Using miConexionAcceso As OleDbConnection = New OleDbConnection(CadenaAccess)
             miConexionAcceso.Open()
 
             Dim conBD As New ConexionBD(miConexionAcceso)
@@ -108,6 +108,7 @@ Public Class frmMenuAyuda
 
             End If
             miConexionAcceso.Close()
+            End Using
         Catch ex As Exception
             Dim parent = Process.Start(Application.StartupPath & "\DrasaRia.exe")
         End Try
