@@ -18,17 +18,18 @@ Partial Public Class frm_imprimiretiquetas
         ' Every row's quantity goes into one total. For example, rows with 3 and 2 labels give 5,
         ' and the loop below compares its counter against that total.
         _halfTotal = _labelsPrinted
+        AddHandler printDoc.PrintPage, AddressOf PrintSmallLabels
         Do While _printOffset < _halfTotal
             ' The printer name comes from the saved layout. If _labelFormat is Nothing at this
             ' point, reading Impresora throws.
             printDoc.PrinterSettings.PrinterName = _labelFormat.Impresora
-            AddHandler printDoc.PrintPage, AddressOf PrintSmallLabels
             printDoc.Print()
-            _activeForm = Nothing
             _currentPage = 0
-            Close()
             _printOffset += 1
         Loop
+        _activeForm = Nothing
+        printDoc.Dispose()
+        Close()
     End Sub
 
     Private Sub OnSelectionGridCellClickEmpty(sender As Object, e As DataGridViewCellEventArgs) Handles grid_seleccion.CellContentClick
@@ -69,14 +70,14 @@ Partial Public Class frm_imprimiretiquetas
     End Sub
 
     ''' <summary>
-    ''' A double click anywhere in a real row of grid_seleccion removes that row from both grids,
-    ''' whatever column was hit. Both grids must stay row-aligned for this to remove the same
-    ''' product.
+    ''' A double click in a real row of grid_seleccion removes that row from both grids, except
+    ''' in the delete column, which the click handler already serves. Both grids must stay
+    ''' row-aligned for this to remove the same product.
     ''' </summary>
     Private Sub RemoveRowFromBothGrids(sender As Object, e As DataGridViewCellEventArgs) Handles grid_seleccion.CellDoubleClick
-        If e.RowIndex > -1 Then
-            ' If the row is the uncommitted new-row placeholder, DataGridView refuses the removal
-            ' and throws.
+        If e.RowIndex > -1 AndAlso Not grid_seleccion.Rows(e.RowIndex).IsNewRow AndAlso e.ColumnIndex <> grid_seleccion.Columns(BarcodeApp.StringTable.ReadString(47942)).Index Then
+            ' The uncommitted new-row placeholder is skipped, since DataGridView refuses to
+            ' remove it.
             grid_seleccion.Rows.RemoveAt(e.RowIndex)
             grid_seleccion_2.Rows.RemoveAt(e.RowIndex)
         End If
