@@ -136,17 +136,20 @@ Partial Public Class frm_imprimiretiquetas
 
         Dim cBD As New ConexionBD(conexionAux)
 
-        Dim drDatos As DataTableReader
+        Dim drDatos As DataTableReader = Nothing
 
-        drDatos = cBD.ConsultaBD_DataTableReader(StringTable.ReadString(7520))
+        Try
+            drDatos = cBD.ConsultaBD_DataTableReader(StringTable.ReadString(7520))
 
-        ' With no row, both values stay empty, and so does _connectionKey.
-        If drDatos.Read Then
-            disco = drDatos.Item(StringTable.ReadString(7581))
-            procesador = drDatos.Item(StringTable.ReadString(7592))
-        End If
-
-        conexionAux.Close()
+            ' With no row, both values stay empty, and so does _connectionKey.
+            If drDatos.Read Then
+                disco = drDatos.Item(StringTable.ReadString(7581))
+                procesador = drDatos.Item(StringTable.ReadString(7592))
+            End If
+        Finally
+            If drDatos IsNot Nothing Then drDatos.Close()
+            conexionAux.Close()
+        End Try
     End Sub
 
 End Class
