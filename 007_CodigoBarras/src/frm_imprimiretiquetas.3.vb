@@ -109,7 +109,7 @@ Partial Public Class frm_imprimiretiquetas
         Dim tr As DataTableReader
         tr = _database.ConsultaBD_DataTableReader(StringTable.ReadString(20010))
         While tr.Read
-            Dim codigo As Integer = IIf(IsDBNull(tr(StringTable.ReadString(20057))), 0, tr(StringTable.ReadString(27771)))
+            Dim codigo As Integer = IIf(IsDBNull(tr(StringTable.ReadString(27771))), 0, tr(StringTable.ReadString(27771)))
             ' Null columns become "", so the comparisons below never see DBNull.
             Dim nombre As String = IIf(IsDBNull(tr(StringTable.ReadString(19474))), "", tr(StringTable.ReadString(19474)))
 
@@ -349,7 +349,7 @@ Partial Public Class frm_imprimiretiquetas
         lb_titulogrid.Visible = True
         txt_nombreproducto.Text = ""
         ' An empty code box loads every product instead of searching. A non-empty code is stored
-        ' as the last scanned code and the grid is cleared before the search.
+        ' as the last scanned code. The grid is cleared before the search or the full load.
         If txt_codigoproducto.Text <> "" Then
             _lastScannedCode = txt_codigoproducto.Text
 
@@ -359,6 +359,10 @@ Partial Public Class frm_imprimiretiquetas
 
             Buscarproductoporcodigo()
         Else
+            While grid_productos.Rows.Count > 0
+                grid_productos.Rows.RemoveAt(0)
+            End While
+
             cargartodosproductos()
         End If
     End Sub
