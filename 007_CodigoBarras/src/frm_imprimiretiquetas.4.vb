@@ -44,7 +44,6 @@ Partial Public Class frm_imprimiretiquetas
                                 Else
                                     grid_productos.Rows(k).Cells(0).Value = glsnombre
                                 End If
-                                grid_productos.Rows(k).Cells(0).Value = glsnombre
                                 grid_productos.Rows(k).Cells(1).Value = glsreferencia
                                 grid_productos.Rows(k).Cells(2).Value = glsorden
                                 grid_productos.Rows(k).Cells(3).Value = glsdetalle
@@ -55,8 +54,8 @@ Partial Public Class frm_imprimiretiquetas
                         Else
                             glsreferencia = dr(StringTable.ReadString(29763))
                             glsnombre = dr(StringTable.ReadString(29792))
-                            glsnombre2 = dr(StringTable.ReadString(19665))
-                            gbsestatus = dr(StringTable.ReadString(29819))
+                            glsnombre2 = IIf(IsDBNull(dr(StringTable.ReadString(19665))), "", dr(StringTable.ReadString(19665)))
+                            gbsestatus = IIf(IsDBNull(dr(StringTable.ReadString(29819))), "", dr(StringTable.ReadString(29819)))
                             k = grid_productos.RowCount
                             Dim codigo As Integer = grid_productos.Rows.Add()
                             If glsnombre2 <> "" Then
@@ -73,8 +72,8 @@ Partial Public Class frm_imprimiretiquetas
                     Else
                         glsreferencia = dr(StringTable.ReadString(29763))
                         glsnombre = dr(StringTable.ReadString(29792))
-                        glsnombre2 = dr(StringTable.ReadString(19665))
-                        gbsestatus = dr(StringTable.ReadString(29819))
+                        glsnombre2 = IIf(IsDBNull(dr(StringTable.ReadString(19665))), "", dr(StringTable.ReadString(19665)))
+                        gbsestatus = IIf(IsDBNull(dr(StringTable.ReadString(29819))), "", dr(StringTable.ReadString(29819)))
                         k = grid_productos.RowCount
                         Dim codigo As Integer = grid_productos.Rows.Add()
                         If glsnombre2 <> "" Then
@@ -122,7 +121,6 @@ Partial Public Class frm_imprimiretiquetas
                                 Else
                                     grid_productos.Rows(k).Cells(0).Value = glsnombre
                                 End If
-                                grid_productos.Rows(k).Cells(0).Value = glsnombre
                                 grid_productos.Rows(k).Cells(1).Value = glsreferencia
                                 grid_productos.Rows(k).Cells(2).Value = glsorden
                                 grid_productos.Rows(k).Cells(3).Value = glsdetalle
@@ -133,8 +131,8 @@ Partial Public Class frm_imprimiretiquetas
                         Else
                             glsreferencia = dr(StringTable.ReadString(29763))
                             glsnombre = dr(StringTable.ReadString(29792))
-                            glsnombre2 = dr(StringTable.ReadString(19665))
-                            gbsestatus = dr(StringTable.ReadString(29819))
+                            glsnombre2 = IIf(IsDBNull(dr(StringTable.ReadString(19665))), "", dr(StringTable.ReadString(19665)))
+                            gbsestatus = IIf(IsDBNull(dr(StringTable.ReadString(29819))), "", dr(StringTable.ReadString(29819)))
                             k = grid_productos.RowCount
                             Dim codigo As Integer = grid_productos.Rows.Add()
                             If glsnombre2 <> "" Then
@@ -151,8 +149,8 @@ Partial Public Class frm_imprimiretiquetas
                     Else
                         glsreferencia = dr(StringTable.ReadString(29763))
                         glsnombre = dr(StringTable.ReadString(29792))
-                        glsnombre2 = dr(StringTable.ReadString(19665))
-                        gbsestatus = dr(StringTable.ReadString(29819))
+                        glsnombre2 = IIf(IsDBNull(dr(StringTable.ReadString(19665))), "", dr(StringTable.ReadString(19665)))
+                        gbsestatus = IIf(IsDBNull(dr(StringTable.ReadString(29819))), "", dr(StringTable.ReadString(29819)))
                         k = grid_productos.RowCount
                         Dim codigo As Integer = grid_productos.Rows.Add()
                         If glsnombre2 <> "" Then
