@@ -169,6 +169,7 @@ Partial Public Class frm_imprimiretiquetas
         Dim startPosition As Integer = 1
         ' Val gives 0 for an empty or non-numeric start box.
         startPosition = CInt(Val(txt_empezar.Text))
+        If startPosition < 1 Then startPosition = 1
         ' Millimetres are converted at 3.78 per mm (96 per inch); for example, 5 mm becomes
         ' CInt(18.9) = 19.
         gapYPx = CInt(_labelFormat.GapY * 3.78)
@@ -221,7 +222,7 @@ Partial Public Class frm_imprimiretiquetas
         barcodeCount = 0
         nameCount = 0
         sizeColorCount = 0
-        labelIndex = 0
+        labelIndex = _printedCount2
         rowIndex = 0
         rowCount = 0
         rowCount = _labelFormat.Filas
@@ -242,7 +243,7 @@ Partial Public Class frm_imprimiretiquetas
                         ' grid_seleccion_2 holds one row per label, so it needs at least
                         ' totalLabels rows. Its cells hold barcode (0), name (1), size (2), colour
                         ' (3) and price (4).
-                        productName = CStr(grid_seleccion_2.Rows(gridIndex).Cells(1).Value)
+                        productName = CStr(IIf(IsNothing(grid_seleccion_2.Rows(gridIndex).Cells(1).Value), "", grid_seleccion_2.Rows(gridIndex).Cells(1).Value))
                     End If
                     If nameCount < lastIndex Then
                         If _labelFormat.Nombre Then
@@ -313,7 +314,7 @@ Partial Public Class frm_imprimiretiquetas
                             price = CStr(IIf(IsNothing(grid_seleccion_2.Rows(gridIndex).Cells(4).Value), "", grid_seleccion_2.Rows(gridIndex).Cells(4).Value))
                         End If
                         ' _printedCount2 is the count that decides paging. It advances once per
-                        ' label here, or once per row when the price is hidden.
+                        ' label here, or by the labels of the row when the price is hidden.
                         If _printedCount2 < lastIndex Then
                             If price.Length > 0 Then
                                 ' The price text must be numeric or FormatNumber throws; for
@@ -341,7 +342,7 @@ Partial Public Class frm_imprimiretiquetas
                     labelIndex += 1
                 Next
             Else
-                _printedCount2 += 1
+                _printedCount2 += Math.Min(columnCount, lastIndex - rowStartIndex)
             End If
             labelIndex = rowStartIndex
             posY += 20
@@ -397,6 +398,12 @@ Partial Public Class frm_imprimiretiquetas
             i = 1
             rowIndex += 1
         Loop
+        nameFont.Dispose()
+        smallFont.Dispose()
+        smallBoldFont.Dispose()
+        boldFont.Dispose()
+        barcodeFont.Dispose()
+        barcodeBoldFont.Dispose()
         If _printedCount2 < lastIndex Then
             e.HasMorePages = True
         Else
