@@ -21,6 +21,7 @@ Partial Public Class frm_imprimiretiquetas
         Dim punto_salto_linea_codigobarras As Single = 17
         Dim empezar_numemuestra As Integer = 1
         empezar_numemuestra = Val(txt_empezar.Text)
+        If empezar_numemuestra < 1 Then empezar_numemuestra = 1
         Dim x1 As Integer
         Dim x2 As Integer
         Dim x3 As Integer
@@ -100,7 +101,7 @@ Partial Public Class frm_imprimiretiquetas
         item2 = 0
         item = 0
         cont3 = 0
-        i = 0
+        i = _printedCount2
         j = 0
         lineas_por_pagina = 0
         lineas_por_pagina = 20
@@ -129,7 +130,7 @@ Partial Public Class frm_imprimiretiquetas
                     If fila < 0 Then
                         nombre = ""
                     Else
-                        nombre = grid_seleccion_2.Rows(fila).Cells(1).Value
+                        nombre = IIf(IsNothing(grid_seleccion_2.Rows(fila).Cells(1).Value), "", grid_seleccion_2.Rows(fila).Cells(1).Value)
                     End If
                     If item < limit_item Then
 
@@ -248,7 +249,7 @@ Partial Public Class frm_imprimiretiquetas
                             End If
                             linea_vertical = linea_vertical + reflexion_columnas + ancho_total_columnas
                             ' Within the price pass the counter advances once per price drawn;
-                            ' with price printing off it advances once per row instead.
+                            ' with price printing off it advances by the labels in the row instead.
                             _printedCount2 = _printedCount2 + 1
                         End If
                     End If
@@ -256,7 +257,7 @@ Partial Public Class frm_imprimiretiquetas
                 Next
 
             Else
-                _printedCount2 = _printedCount2 + 1
+                _printedCount2 = _printedCount2 + Math.Min(cuantasColumnas, limit_item - starting_item)
             End If
             i = starting_item
             punto = punto + 10
@@ -330,6 +331,12 @@ Partial Public Class frm_imprimiretiquetas
         Else
             e.HasMorePages = False
         End If
+        arial10.Dispose()
+        arial8.Dispose()
+        arial8_negrita.Dispose()
+        arial10_negrita.Dispose()
+        codigo_barras_tamaño_pequeno.Dispose()
+        codigo_barras_tamaño_pequeno_negrita.Dispose()
 
     End Sub
 
@@ -418,6 +425,15 @@ Partial Public Class frm_imprimiretiquetas
             _printedCount2 += 1 'incremento el numero de etiquetas impresas
         Loop
         args.Graphics.DrawString(StringTable.ReadString(6152), font20, Brushes.Black, 0, y + 60)
+        font7.Dispose()
+        font10.Dispose()
+        font20.Dispose()
+        font20bold.Dispose()
+        font30bold.Dispose()
+        font10numero.Dispose()
+        font10numerobold.Dispose()
+        codigo_barras.Dispose()
+        codigo_barras_negrita.Dispose()
     End Sub
     Public Function ObtenerUnidadesMedidayPrecio(ByVal codProd As Long, ByRef precioxMedida As Double) As String
         Dim medidas As String = ""
