@@ -77,6 +77,7 @@ Partial Public Class frm_imprimiretiquetas
 
         Loop
         e.Graphics.DrawString("vfvoj", fuente10, Brushes.Black, 0, cont + 60)
+        fuente8.Dispose() : fuente10.Dispose() : fuente11.Dispose() : fuente22N.Dispose() : fuente6.Dispose() : fuente7.Dispose() : fuente_cb.Dispose() : fuente_cbN.Dispose()
     End Sub
     ''' <summary>
     ''' Packs space-separated words into lines of at most strLenMax characters. Only the first two
@@ -94,7 +95,7 @@ Partial Public Class frm_imprimiretiquetas
             If (linea & " " & pieza).Trim.Length <= strLenMax Then
                 linea = linea & " " & pieza
             Else
-                lineas.Add(linea.Trim)
+                If linea.Trim.Length > 0 Then lineas.Add(linea.Trim)
                 linea = pieza
             End If
         Next
@@ -133,16 +134,16 @@ Partial Public Class frm_imprimiretiquetas
         Dim f3 As String = ""
         Dim f4 As String = ""
         Dim f5 As String = ""
-        If UBound(Split(secuencia, " ")) > 0 Then
+        If UBound(Split(secuencia, " ")) >= 0 Then
             f1 = Split(secuencia, " ")(0)
         End If
-        If UBound(Split(secuencia, " ")) > 1 Then
+        If UBound(Split(secuencia, " ")) >= 1 Then
             f2 = Split(secuencia, " ")(1)
         End If
-        If UBound(Split(secuencia, " ")) > 2 Then
+        If UBound(Split(secuencia, " ")) >= 2 Then
             f3 = Split(secuencia, " ")(2)
         End If
-        If UBound(Split(secuencia, " ")) > 3 Then
+        If UBound(Split(secuencia, " ")) >= 3 Then
             f4 = Split(secuencia, " ")(3)
         End If
         If UBound(Split(secuencia, " ")) >= 4 Then
@@ -158,10 +159,10 @@ Partial Public Class frm_imprimiretiquetas
     Private Sub PrintLabelGrid(sender As System.Object, e As System.Drawing.Printing.PrintPageEventArgs)
 
 
-        Dim cont2 As Integer = 0
-        Dim c2 As Integer = 0
-        Dim c3 As Integer = 0
-        Dim c4 As Integer = 0
+        Dim cont2 As Integer = _printedCount2
+        Dim c2 As Integer = _printedCount2
+        Dim c3 As Integer = _printedCount2
+        Dim c4 As Integer = _printedCount2
         Dim colortalla As String
         Dim contAcum As Integer = 0 'acumula el total de etiqueta y el total de los numero de etiquetas
         Dim contX As Single = 0
@@ -176,6 +177,7 @@ Partial Public Class frm_imprimiretiquetas
         Dim contInicio As Integer = 1
         ' Val returns 0 for non-numeric text. A value of 1 starts at the first slot.
         contInicio = Val(txt_empezar.Text)
+        If contInicio < 1 Then contInicio = 1
 
         '#inicio de etiqueta
         'Medidas del papel y de las etiqeutas 
@@ -278,7 +280,7 @@ Partial Public Class frm_imprimiretiquetas
 
                     Else
 
-                        nombre = grid_seleccion_2.Rows(pos).Cells(1).Value
+                        nombre = IIf(IsNothing(grid_seleccion_2.Rows(pos).Cells(1).Value), "", grid_seleccion_2.Rows(pos).Cells(1).Value)
 
                     End If
 
@@ -374,7 +376,7 @@ Partial Public Class frm_imprimiretiquetas
 
 
                         ' Only the price band advances _printedCount2, once per column. If prices
-                        ' are off, it advances once per row instead. This counter alone decides
+                        ' are off, it advances by the row's columns at once. This counter alone decides
                         ' HasMorePages.
                         If _printedCount2 < contAcum Then
                             ' An empty price draws nothing but still uses up its column and its
@@ -409,7 +411,7 @@ Partial Public Class frm_imprimiretiquetas
                     c3 = (c3 + 1)
                 Next
             Else
-                _printedCount2 += 1
+                _printedCount2 = Math.Min(_printedCount2 + numcol, contAcum)
 
             End If
             c3 = o
@@ -484,13 +486,14 @@ Partial Public Class frm_imprimiretiquetas
             x += 1
 
         End While
-        ' Asks for another page while slots are left. The next call lays out the page again from
-        ' its first row.
+        ' Asks for another page while slots are left. The next call lays out the page from the
+        ' next slot.
         If _printedCount2 < contAcum Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False
         End If
+        fuente8.Dispose() : fuente8N2.Dispose() : fuente8N.Dispose() : fuente10N.Dispose() : fuente10NRei.Dispose() : fuente10NRei2.Dispose()
 
     End Sub
 
