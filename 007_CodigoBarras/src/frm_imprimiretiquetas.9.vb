@@ -30,7 +30,7 @@ Partial Public Class frm_imprimiretiquetas
 
         Dim difcant As Integer
         Dim x As Integer = 1
-        Do While x < i2                                     'bucle exterior (comprueba espacio en etiqueta)
+        Do While x <= i2                                    'bucle exterior (comprueba espacio en etiqueta)
             ' Slot x is left blank when it lies before the starting position or when every row has
             ' been placed.
             If i > x Or _currentRow > grid_seleccion.Rows.Count - 1 Then 'si quedan huecos sin imprimir los pone vacios
@@ -48,7 +48,7 @@ Partial Public Class frm_imprimiretiquetas
                     difcant = difcant - _columnCounter
                 End If
                 Do Until y > difcant              'sacamos tantos productos como unidades hay que imprimir (en cada iteración repetimos la línea de producto)
-                    texto2 = grid_seleccion.Rows(_currentRow).Cells(1).Value
+                    texto2 = IIf(IsNothing(grid_seleccion.Rows(_currentRow).Cells(1).Value), "", (grid_seleccion.Rows(_currentRow).Cells(1).Value))
                     If texto2.Length > 0 Then           'limitamos el tamaño del string
                         If texto2.Length > 20 Then texto2 = texto2.Substring(0, 20)
                     End If
@@ -271,6 +271,10 @@ Partial Public Class frm_imprimiretiquetas
             _printedCount2 += 1
         Loop
         e.Graphics.DrawString("    ", fuente, Brushes.Black, 0, y2 + 50)
+        fuente.Dispose()
+        fuenteB.Dispose()
+        fuenteCB.Dispose()
+        fuenteCBb.Dispose()
 
     End Sub
 
@@ -369,6 +373,13 @@ Partial Public Class frm_imprimiretiquetas
 
         Loop
         e.Graphics.DrawString("    ", fuente, Brushes.Black, 0, margensuperior + 60)
+        fuente.Dispose()
+        fuenteB.Dispose()
+        fuenteCambiFino.Dispose()
+        fuenteCambiFinoB.Dispose()
+        fuenteCB.Dispose()
+        fuenteCBb.Dispose()
+        textAlignment.Dispose()
 
     End Sub
 
