@@ -242,7 +242,7 @@ Public Class frm_principal
             nombre = IIf(IsDBNull(lector.Item(StringTable.ReadString(19474))), "", lector.Item(StringTable.ReadString(19474)))
             fecha = lector.Item(StringTable.ReadString(20355))
 
-            fecha = CDate(Format(fecha.ToString("dd/MM/yyyy"), ""))
+            fecha = fecha.Date
 
             ' RowCount is taken before Rows.Add, so it is the index of the row being added.
             NumFila = grid_etiquetas.RowCount
