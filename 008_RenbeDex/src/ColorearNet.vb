@@ -791,7 +791,7 @@ Public Class ColorearNet
         Dim indicecol As Long = 1
         'Obtenernos el numero de registros 
         Dim clase As New ConexionNet(_ConnBD)
-        Dim readerDatos As DataTableReader = clase.ConsultaBD_DataTableReader("select count(*) from campos")
+        Dim readerDatos As DataTableReader = clase.ConsultaBD_DataTableReader("select count(*) as total_ from campos")
         If readerDatos.Read Then
             ' New codes continue after the current row count: with 40 rows, the first inserted
             ' name gets Codigo 41.
