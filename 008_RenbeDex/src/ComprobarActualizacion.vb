@@ -27,8 +27,9 @@ Public Class ComprobarActualizacion
         If dr.Read Then
             Dim version As Integer = CInt(IIf(IsDBNull(dr(cs_VersionActual)) = True, 1, dr(cs_VersionActual)))
             ' A null date becomes today, so the version is raised on this call; the date is
-            ' compared as text, so both sides must use cs_FormatoFecha.
+            ' read with cs_FormatoFecha and compared with today, so both sides must use it.
             Dim fechaSig As String = CStr(IIf(IsDBNull(dr(cs_FechaSigActualiacion)) = True, fechaHoyString, dr(cs_FechaSigActualiacion)))
+            Dim fechaSigDate As Date
             Dim reintentosAct As Integer = CInt(IIf(IsDBNull(dr(cs_ReintentosAct)) = True, 0, dr(cs_ReintentosAct)))
             Dim instrucAct As String = ""
             ' Version 90 makes the method return True on three calls in a row, adding one to the
@@ -45,7 +46,7 @@ Public Class ComprobarActualizacion
                     instrucAct = instrucAct & "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_ReintentosAct & "=" & 0 & ";"
                     conexionN.GrabacionBD(instrucAct)
                 End If
-            ElseIf fechaSig = fechaHoyString Then
+            ElseIf fechaSig = fechaHoyString OrElse (Date.TryParseExact(fechaSig, cs_FormatoFecha, Nothing, Globalization.DateTimeStyles.None, fechaSigDate) AndAlso fechaSigDate < Date.Today) Then
                 instrucAct = "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_VersionActual & "=" & version + 1 & ";"
                 instrucAct = instrucAct & "UPDATE " & cs_Comprobar_Actualizacion & " SET " & cs_FechaSigActualiacion & "='" & Date.Now.AddDays(1).ToString(cs_FormatoFecha) & "';"
                 Dim res = conexionN.GrabacionBD(instrucAct)

@@ -145,6 +145,15 @@ Public Class CajaTests
         Assert.Equal(1L, CLng(Valor("SELECT reintentos_act FROM Comprobar_Actualizacion")))
     End Sub
 
+    ''' <summary>A reminder date that has passed (the till was not opened that day) still moves the count on.</summary>
+    <Fact>
+    Public Sub Una_fecha_de_aviso_pasada_sigue_contando_los_dias()
+        Ejecutar("INSERT INTO Comprobar_Actualizacion (version_actual, fecha_sig_actualiacion, reintentos_act) VALUES (5, '01/01/2000', 0)")
+        Dim recordatorio As New RenbeDex.ComprobarActualizacion(con, "1", "1")
+        Assert.False(recordatorio.EsDiaDeActualizacion())
+        Assert.Equal(6L, CLng(Valor("SELECT version_actual FROM Comprobar_Actualizacion")))
+    End Sub
+
     ''' <summary>Shows the window modally and, once it is up, runs accion on it.</summary>
     Private Shared Sub EnDialogo(ventana As Form, accion As Action(Of Form))
         Dim fallo As Exception = Nothing
