@@ -78,10 +78,13 @@ Public Class IdiomasNet
         ' Single quotes are doubled so the text stays inside the SQL literal, for example l'año
         ' becomes 'l''año'.
         registro = mDBADO.ConsultaBD_DataTableReader("SELECT TraduccionCas FROM Idiomas WHERE TraduccionUnid = '" & input.Replace("'", "''") & "'")
-        If registro.Read Then
-            inputByFunction = registro.Item("TraduccionCas")
-        End If
-        registro.Close()
+        Try
+            If registro.Read Then
+                inputByFunction = registro.Item("TraduccionCas")
+            End If
+        Finally
+            registro.Close()
+        End Try
 
         Return inputByFunction
     End Function
