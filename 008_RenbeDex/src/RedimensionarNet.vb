@@ -221,16 +221,21 @@ Public Class RedimensionarNet
         Dim anchoNuevo As Integer
         Dim altoNuevo As Integer
         ' A form at its minimum width or height grows to the full working area. Otherwise
-        ' anchoNuevo and altoNuevo are still 0, so they become the MinimumSize values.
+        ' anchoNuevo and altoNuevo are still 0, so they become the MinimumSize values, or keep
+        ' the current size when that MinimumSize value is zero.
         If anchoActual = form.MinimumSize.Width Or altoActual = form.MinimumSize.Height Then
             anchoNuevo = Screen.PrimaryScreen.WorkingArea.Width
             altoNuevo = Screen.PrimaryScreen.WorkingArea.Height
         Else
             If anchoNuevo < form.MinimumSize.Width Then
                 anchoNuevo = form.MinimumSize.Width
+            Else
+                anchoNuevo = anchoActual
             End If
             If altoNuevo < form.MinimumSize.Height Then
                 altoNuevo = form.MinimumSize.Height
+            Else
+                altoNuevo = altoActual
             End If
         End If
         CambiarTamaño(form, anchoActual, altoActual, anchoNuevo, altoNuevo)
