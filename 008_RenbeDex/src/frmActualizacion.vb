@@ -51,9 +51,9 @@ Public Class frmActualizacion
         Dim res As String = ""
         Dim nombreFichero As String() = Split(System.IO.Path.GetFileName(Coneccion.DataSource), "\")
         res = nombreFichero(0) 'seleccionamos el primero de los resultados
-        ' When the connection string names a server or data source, the database name replaces the
-        ' file name taken from DataSource.
-        If LCase(Coneccion.ConnectionString).Contains("server=") Or LCase(Coneccion.ConnectionString).Contains("data source=") Then
+        ' When the connection string names a server or data source and the connection reports a
+        ' database name, that name replaces the file name taken from DataSource.
+        If (LCase(Coneccion.ConnectionString).Contains("server=") Or LCase(Coneccion.ConnectionString).Contains("data source=")) AndAlso Coneccion.Database <> "" Then
             'Es una conexion MySql
             res = Coneccion.Database
         End If
@@ -115,6 +115,7 @@ Public Class frmActualizacion
     End Sub
 
     Private Sub cmdSalir_Click(sender As Object, e As EventArgs) Handles cmdSalir.Click
+        tmrAbrir.Enabled = False
         tmrCerrar.Enabled = True
     End Sub
 
