@@ -53,7 +53,7 @@ Partial Public Class frm_Principal
         Dim num_fiscal_actual As String
         Dim lResp As Integer
 
-        num_fiscal_actual = IIf(IsDBNull(txtidFiscal.Text) = True, EmbeddedStringReader.ReadString(3284), txtidFiscal.Text)
+        num_fiscal_actual = IIf(String.IsNullOrEmpty(txtidFiscal.Text) = True, EmbeddedStringReader.ReadString(3284), txtidFiscal.Text)
         If _invoiceNumbering IsNot Nothing Then
             cadena = EmbeddedStringReader.ReadString(5308) & _invoiceNumbering.First & EmbeddedStringReader.ReadString(4296)
             cadena = cadena & EmbeddedStringReader.ReadString(5323) & _invoiceNumbering.Second & EmbeddedStringReader.ReadString(4296)
@@ -90,7 +90,7 @@ Partial Public Class frm_Principal
 
         If rsDatos.Read() Then
             If rsDatos.Item(EmbeddedStringReader.ReadString(2593)) <> Me.txtFactInicial.Text Then
-                If UltimoNumFactura() < CLng(txtFactInicial.Text) Then
+                If txtFactInicial.Text <> "" AndAlso UltimoNumFactura() < CLng(txtFactInicial.Text) Then
                     lResp = MsgBox(EmbeddedStringReader.ReadString(5693), 20, EmbeddedStringReader.ReadString(5917))
                     If lResp = vbContinue Then
                         cadena = EmbeddedStringReader.ReadString(5960) & Me.txtFactInicial.Text & EmbeddedStringReader.ReadString(5973)
@@ -105,7 +105,7 @@ Partial Public Class frm_Principal
         rsDatos = _connection.ConsultaBD_DataTableReader(EmbeddedStringReader.ReadString(2604))
         If rsDatos.Read() Then
             If rsDatos.Item(EmbeddedStringReader.ReadString(2593)) <> Me.txtAlbInicial.Text Then
-                If UltimoNumAlbaran() < CLng(txtAlbInicial.Text) Then
+                If txtAlbInicial.Text <> "" AndAlso UltimoNumAlbaran() < CLng(txtAlbInicial.Text) Then
                     lResp = MsgBox(EmbeddedStringReader.ReadString(6219), 20, EmbeddedStringReader.ReadString(5917))
                     If lResp = vbContinue Then
                         cadena = EmbeddedStringReader.ReadString(5960) & Me.txtAlbInicial.Text & EmbeddedStringReader.ReadString(4296)
@@ -121,7 +121,7 @@ Partial Public Class frm_Principal
         rsDatos = _connection.ConsultaBD_DataTableReader(EmbeddedStringReader.ReadString(2721))
         If rsDatos.Read() Then
             If rsDatos.Item(EmbeddedStringReader.ReadString(2593)) <> Me.txtBoletaInicial.Text Then
-                If UltimoNumBoleta() < CLng(txtBoletaInicial.Text) Then
+                If txtBoletaInicial.Text <> "" AndAlso UltimoNumBoleta() < CLng(txtBoletaInicial.Text) Then
                     lResp = MsgBox(EmbeddedStringReader.ReadString(6587), 20, EmbeddedStringReader.ReadString(6789))
                     If lResp = vbContinue Then
                         cadena = EmbeddedStringReader.ReadString(5960) & Me.txtBoletaInicial.Text & EmbeddedStringReader.ReadString(4296)
@@ -142,7 +142,7 @@ Partial Public Class frm_Principal
         mensaje = EmbeddedStringReader.ReadString(7073)
         _connection.Update_BD_Local(EmbeddedStringReader.ReadString(6015), cadena, "", True, mensaje, True, "", "", "", nReg)
 
-        lResp = _connection.GrabacionBD(EmbeddedStringReader.ReadString(7124) & CStr(CDbl(IIf(Me.txtCotOtro.Text = "", 0, Me.txtCotOtro.Text))) & EmbeddedStringReader.ReadString(7274) & Me.txtNomMoneda.Text & EmbeddedStringReader.ReadString(4296) & Me.txtSimboloOtro.Text & EmbeddedStringReader.ReadString(7317))
+        lResp = _connection.GrabacionBD(EmbeddedStringReader.ReadString(7124) & CStr(CDbl(IIf(Me.txtCotOtro.Text = "", 0, Me.txtCotOtro.Text))) & EmbeddedStringReader.ReadString(7274) & Replace(Me.txtNomMoneda.Text, "'", "''") & EmbeddedStringReader.ReadString(4296) & Replace(Me.txtSimboloOtro.Text, "'", "''") & EmbeddedStringReader.ReadString(7317))
 
         Return True
     End Function
