@@ -147,9 +147,10 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub OpenReportParameters(sender As Object, e As EventArgs) Handles cmdParametrosRepDom.Click
-        Dim form As New frmParametrosRepDom(Me._accessConnection, Me._diskName, Me._currentFlagPath)
-        ' The dialog is modal and shares this window's connection.
-        form.ShowDialog()
+        Using form As New frmParametrosRepDom(Me._accessConnection, Me._diskName, Me._currentFlagPath)
+            ' The dialog is modal and shares this window's connection.
+            form.ShowDialog()
+        End Using
     End Sub
 #End Region
 
