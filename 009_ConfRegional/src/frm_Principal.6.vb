@@ -30,6 +30,7 @@ Partial Public Class frm_Principal
         strCon = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\bd\Conf.Mdb"
         Dim cn As New OleDbConnection(strCon)
         cn.Open()
+        Try
 
         Dim Con As New Utilidades.ConexionBD(cn)
         Dim rs As OleDbDataReader
@@ -39,7 +40,9 @@ Partial Public Class frm_Principal
             disco = rs("DiscoDuro")
             procesador = rs("Procesador")
         End If
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -146,6 +149,7 @@ Partial Public Class frm_Principal
         rs = bd.ConsultaBD("Select * From EmpresasDatos")
         ' Falls back to Español when the table has no row or Idioma is null.
         If rs.Read Then _otherCurrencyCode = IIf(IsDBNull(rs("Idioma")), "Español", rs("Idioma"))
+        rs.Close()
         ' The form is translated only when the stored language is not Español.
         If Not _otherCurrencyCode = "Español" Then
             _languages = New Idiomas
