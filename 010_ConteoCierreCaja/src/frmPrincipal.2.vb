@@ -198,7 +198,9 @@ Partial Public Class frmPrincipal
 
             ' The Tag holds the unit value of this type; substotal multiplies the typed count by
             ' it.
-            tx.Tag = CDbl(item)
+            Dim valorUnidad As Double
+            If Not Double.TryParse(item, valorUnidad) Then valorUnidad = 1
+            tx.Tag = valorUnidad
 
             Panel1.Controls.Add(tx)
 

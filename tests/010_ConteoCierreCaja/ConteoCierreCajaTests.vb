@@ -52,6 +52,19 @@ Public Class ConteoCierreCajaTests
         End Using
     End Sub
 
+    ''' <summary>A user with no payment types of his own counts on the code's named list, each unit worth one.</summary>
+    <Fact>
+    Public Sub CuentaEnLaListaPorDefecto()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            Call New OleDbCommand("DELETE FROM TIPOS_PAGOS_USUARIOS", cn).ExecuteNonQuery()
+            f.Show()
+            Assert.Equal("Efectivo", Ctl(Of Label)(f, "lbl_aux0").Text)
+            Ctl(Of TextBox)(f, "txt_aux0").Text = "12"
+            Assert.Equal("12.00", Ctl(Of TextBox)(f, "txt_total").Text)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Closing the till asks to confirm, records close number 1 with the counted cash, gives the
     ''' balances since yesterday its number and keeps the opening cash typed for the next day (an amount with decimals, then Enter);
