@@ -81,7 +81,10 @@ Partial Public Class frmPrincipal
         If txtNumMonedas.Text.Length > 0 Then
             ' The text is converted to the field count. Zero creates no fields, and empty text
             ' leaves the panel empty.
-            GenerarTextbox(txtNumMonedas.Text)
+            Dim numeroCampos As Integer
+            If Integer.TryParse(txtNumMonedas.Text, numeroCampos) Then
+                GenerarTextbox(numeroCampos)
+            End If
         End If
     End Sub
 
@@ -193,7 +196,9 @@ Partial Public Class frmPrincipal
         odata = cn.ConsultaBD_DataTableReader(sql)
         If odata.Read = True Then
 
-            Saldo_Inicial = odata("SaldoInicial")
+            If Not IsDBNull(odata("SaldoInicial")) Then
+                Saldo_Inicial = odata("SaldoInicial")
+            End If
 
         End If
 

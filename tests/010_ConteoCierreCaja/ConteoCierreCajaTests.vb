@@ -52,6 +52,17 @@ Public Class ConteoCierreCajaTests
         End Using
     End Sub
 
+    ''' <summary>A user with no counted balance yet opens with an opening cash of 0.</summary>
+    <Fact>
+    Public Sub AbreSinSaldoInicial()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            Call New OleDbCommand("DELETE FROM ConFac_ConteoCierreCaja", cn).ExecuteNonQuery()
+            f.Show()
+            Assert.Equal("0", Ctl(Of TextBox)(f, "ct_inicial").Text)
+        End Using
+    End Sub
+
     ''' <summary>A user with no payment types of his own counts on the code's named list, each unit worth one.</summary>
     <Fact>
     Public Sub CuentaEnLaListaPorDefecto()
