@@ -52,7 +52,7 @@ Partial Public Class frmPrincipal
         End If
 
         ' This is the only term that is subtracted; the other five are added.
-        dt = cnPrincipal.ConsultaBD_DataTableReader("SELECT MAX(fecha) AS Fecha,co_formaPago FROM vt_pagoVentaLocal WHERE CodigoVenta IN (SELECT co_Venta FROM Vt_Ventas WHERE EsDinero='N') AND actualizado='1' AND vt_Ventas.co_almacen='" & Replace(CodigoAlmacen, "'", "''") & "' AND fecha<='" & Format(Date.Now.AddDays(0), Formato_de_Fecha) & "' GROUP BY co_formaPago")
+        dt = cnPrincipal.ConsultaBD_DataTableReader("SELECT MAX(fecha) AS Fecha,co_formaPago FROM vt_pagoVentaLocal WHERE CodigoVenta IN (SELECT co_Venta FROM Vt_Ventas WHERE EsDinero='N' AND vt_Ventas.co_almacen='" & Replace(CodigoAlmacen, "'", "''") & "') AND actualizado='1' AND fecha<='" & Format(Date.Now.AddDays(0), Formato_de_Fecha) & "' GROUP BY co_formaPago")
         If dt.Read Then
             If IsDBNull(dt.Item("Fecha")) = False Then
                 If dt.Item("Fecha") > 0 Then
@@ -61,7 +61,7 @@ Partial Public Class frmPrincipal
             End If
         End If
 
-        dt = cnPrincipal.ConsultaBD_DataTableReader("SELECT MAX(fecha) AS Fecha,co_formaPago FROM vt_pagoVentaLocal WHERE CodigoVenta IN (SELECT Vt_ventas.co_venta FROM vt_Ventas INNER JOIN vt_notaEntrega ON vt_Ventas.numeroNE=vt_Notaentrega.numero_Not_Ent LEFT JOIN mov_inventarios ON vt_Notaentrega.Co_mov=mov_inventarios.co_mov LEFT JOIN mov_inventarios_detalle ON vt_Notaentrega.co_mov=mov_inventarios_detalle.co_mov WHERE mov_inventarios.motivo<>'NORMAL' AND Art_Almacen.Lotes_Activo" & " AND mov_inventarios.co_almacen='" & Replace(CodigoAlmacen, "'", "''") & "') AND vt_Notaentrega.fecha<='" & Format(Date.Now.AddDays(0), Formato_de_Fecha) & "' GROUP BY co_formaPago")
+        dt = cnPrincipal.ConsultaBD_DataTableReader("SELECT MAX(fecha) AS Fecha,co_formaPago FROM vt_pagoVentaLocal WHERE CodigoVenta IN (SELECT Vt_ventas.co_venta FROM vt_Ventas INNER JOIN vt_notaEntrega ON vt_Ventas.numeroNE=vt_Notaentrega.numero_Not_Ent LEFT JOIN mov_inventarios ON vt_Notaentrega.Co_mov=mov_inventarios.co_mov LEFT JOIN mov_inventarios_detalle ON vt_Notaentrega.co_mov=mov_inventarios_detalle.co_mov WHERE mov_inventarios.motivo<>'NORMAL' AND Art_Almacen.Lotes_Activo" & " AND mov_inventarios.co_almacen='" & Replace(CodigoAlmacen, "'", "''") & "' AND vt_Notaentrega.fecha<='" & Format(Date.Now.AddDays(0), Formato_de_Fecha) & "') GROUP BY co_formaPago")
         If dt.Read Then
             If IsDBNull(dt.Item("Fecha")) = False Then
                 If dt.Item("Fecha") > 0 Then
@@ -70,7 +70,7 @@ Partial Public Class frmPrincipal
             End If
         End If
 
-        dt = cnPrincipal.ConsultaBD_DataTableReader("SELECT MAX(fecha) AS Fecha,co_formaPago FROM vt_pagoVentaLocalIndefinido WHERE CodigoVenta IN (SELECT co_Venta FROM Vt_Ventas WHERE EsDinero='N') AND actualizado='1' AND vt_Ventas.co_almacen='" & Replace(CodigoAlmacen, "'", "''") & "' AND fecha<='" & Format(Date.Now.AddDays(0), Formato_de_Fecha) & "' GROUP BY co_formaPago")
+        dt = cnPrincipal.ConsultaBD_DataTableReader("SELECT MAX(fecha) AS Fecha,co_formaPago FROM vt_pagoVentaLocalIndefinido WHERE CodigoVenta IN (SELECT co_Venta FROM Vt_Ventas WHERE EsDinero='N' AND vt_Ventas.co_almacen='" & Replace(CodigoAlmacen, "'", "''") & "') AND actualizado='1' AND fecha<='" & Format(Date.Now.AddDays(0), Formato_de_Fecha) & "' GROUP BY co_formaPago")
         If dt.Read Then
             If IsDBNull(dt.Item("Fecha")) = False Then
                 If dt.Item("Fecha") > 0 Then
