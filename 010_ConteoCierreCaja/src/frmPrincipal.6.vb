@@ -176,7 +176,7 @@ Partial Public Class frmPrincipal
         strsqlCentral = strsqlCentral & " AND LOC_NOMBRE='" & Replace(cod_empresa, "'", "''") & "'"
         ConsultaCentral = BD_Central.ConsultaBD_DataTableReader(strsqlCentral)
         If ConsultaCentral.Read Then
-            Dim valores As String = "[CIN_FECHA]='" & DateTime.Now.ToShortTimeString & "'"
+            Dim valores As String = "[CIN_FECHA]=#" & Date.Now.Date & "#"
             valores = valores & ", [CIN_EMP_CODIGO]='" & codigoEmp & "'"
             valores = valores & ", [CIN_TOTAL]='" & importe & "'"
             Dim sentenciasql As String = "CIN_FECHA=#" & Date.Now.Date & "#"

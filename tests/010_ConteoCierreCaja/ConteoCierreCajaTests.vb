@@ -107,6 +107,19 @@ Public Class ConteoCierreCajaTests
         Assert.Equal(80.5, Valor(cn, "SELECT CIN_TOTAL FROM CAJA_INICIAL WHERE CIN_EMP_CODIGO = '7' AND LOC_NOMBRE = '3'"))
     End Sub
 
+    ''' <summary>The opening cash saved again on the same day changes that day's row; a third save adds none.</summary>
+    <Fact>
+    Public Sub GuardaLaCajaInicialUnaVezAlDia()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn)
+            f.Show()
+            f.GuardarCajaInicial(7, 80.5)
+            f.GuardarCajaInicial(7, 90)
+            f.GuardarCajaInicial(7, 95)
+        End Using
+        Assert.Equal("1|95.0", CStr(Valor(cn, "SELECT COUNT(*) || '|' || MAX(CIN_TOTAL) FROM CAJA_INICIAL")))
+    End Sub
+
     ''' <summary>
     ''' Monedas y billetes brings the coin and note values forward; they are saved in order and the count comes back;
     ''' an empty one saves none; clearing empties them.
