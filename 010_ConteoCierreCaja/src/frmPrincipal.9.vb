@@ -44,7 +44,7 @@ Partial Public Class frmPrincipal
 
     Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
         Dim OpConexion As OleDb.OleDbConnection
-        Dim objResultado As OleDb.OleDbDataReader
+        Dim objResultado As OleDb.OleDbDataReader = Nothing
         Dim ConectarBD As String
         Dim clsBD As ConexionBD
         ' Both outputs are cleared first, so callers get empty strings when no row with numpc=1
@@ -57,16 +57,19 @@ Partial Public Class frmPrincipal
 
         OpConexion = New OleDb.OleDbConnection(ConectarBD)
         OpConexion.Open()
-        clsBD = New ConexionBD(OpConexion)
+        Try
+            clsBD = New ConexionBD(OpConexion)
 
-        ' Obtener el disco            
-        objResultado = clsBD.ConsultaBD("SELECT * FROM [Cyc_Hardware] WHERE numpc=1")
-        ' Only the first matching row is read. Any further rows for numpc=1 are ignored.
-        If objResultado.Read Then
-            disco = objResultado("discoduro")
-            procesador = objResultado("procesador")
-        End If
-
-        OpConexion.Close()
+            ' Obtener el disco            
+            objResultado = clsBD.ConsultaBD("SELECT * FROM [Cyc_Hardware] WHERE numpc=1")
+            ' Only the first matching row is read. Any further rows for numpc=1 are ignored.
+            If objResultado.Read Then
+                disco = objResultado("discoduro")
+                procesador = objResultado("procesador")
+            End If
+        Finally
+            If objResultado IsNot Nothing Then objResultado.Close()
+            OpConexion.Close()
+        End Try
     End Sub
 End Class
