@@ -136,7 +136,7 @@ Partial Public Class frmPermisos
         SessionData.AjustarFormulario(Me)
         SessionData.ColorLetra = SessionData.cd.Obtenercolorletra
         SessionData.ColorBorde = cmd_Salir.FlatAppearance.BorderColor
-        lblTitulo.Text = lblTitulo.Text & ResourceStringPool.ReadPooledString(22906) & _currentEmployee.nombre & ResourceStringPool.ReadPooledString(6776) & _currentEmployee.apellidos.Substring(0, 1) & ResourceStringPool.ReadPooledString(1490)
+        lblTitulo.Text = lblTitulo.Text & ResourceStringPool.ReadPooledString(22906) & _currentEmployee.nombre & ResourceStringPool.ReadPooledString(6776) & Microsoft.VisualBasic.Strings.Left(_currentEmployee.apellidos, 1) & ResourceStringPool.ReadPooledString(1490)
         trvPermisos.BackColor = SessionData.cd.ObtenercolorTextBox
 
     End Sub
