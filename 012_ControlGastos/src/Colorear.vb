@@ -499,6 +499,7 @@ Public Class Colorear
         ' ya tenemos los colores.
         rgb = Split(Color_MarcoBoton, ";")
         For Each aCambiar In form.Controls
+            colores = Nothing
             'Aplicar al BackColor hijo del formulario el color que se haya 
             'elegido. 
 
@@ -708,6 +709,7 @@ Public Class Colorear
         End Select
 
         For Each aCambiar In aBuscar.Controls
+            colores = Nothing
 
             'Aplicar al BackColor hijo del formulario el color que se haya 
             'elegido. 
@@ -987,16 +989,17 @@ Public Class Colorear
                 If elemento.Contains("'") Then elemento = elemento.Replace("'", "''")
 
                 da = Cb.ConsultaBD_DataTableReader("SELECT * FROM Comun_Art_Mod_Y_Prec" & _
-                    " WHERE Articulo ='" & Replace(elemento, "'", "%") & "'")
+                    " WHERE Articulo ='" & Replace(elemento, "''", "%") & "'")
                 If Not da.Read Then ' No existe...
                     da.Close()
                     ' The counter advances only when a row is inserted. Texts that already exist
                     ' do not use up a code.
-                    Cb.GrabacionBD("INSERT INTO Comun_Art_Mod_Y_Prec (Codigo,Articulo) VALUES (" & NuevoCodigo & ",'" & Replace(elemento, "'", "%") & "')")
+                    Cb.GrabacionBD("INSERT INTO Comun_Art_Mod_Y_Prec (Codigo,Articulo) VALUES (" & NuevoCodigo & ",'" & Replace(elemento, "''", "%") & "')")
                     NuevoCodigo += 1
                 End If
             End If
         Next
+        Cb.GrabacionBD("UPDATE DatosMenu SET Nuevo_reg=" & (NuevoCodigo - 1))
         ' This is set even if some inserts failed under Resume Next. Later colourings of this
         ' instance therefore never collect or save labels again.
         NuevoReg = False
