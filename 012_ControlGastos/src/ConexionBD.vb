@@ -213,17 +213,21 @@ Public Class ConexionBD
         Campos = Split(Campos_Valores, "|")
         For i = 0 To UBound(Campos) - 1
             If InStr(Campos(i), "=") = 0 Then
-                Campos(i - 1) = Campos(i - 1) & Campos(i)
+                Campos(i - 1) = Campos(i - 1) & "|" & Campos(i)
                 Campos(i) = ""
             End If
         Next
+        Dim ultimo As Integer = UBound(Campos) - 1
+        While ultimo > 0 AndAlso Campos(ultimo) = ""
+            ultimo = ultimo - 1
+        End While
         ReDim NombreCampos(UBound(Campos))
         ReDim ValoresCampos(UBound(Campos))
         For i = 0 To UBound(Campos) - 1
             If Not Campos(i) = "" Then
                 NombreCampos(i) = Split(Campos(i), "=")(0)
-                ValoresCampos(i) = Replace(Split(Campos(i), "=")(1), "|", " ")
-                If i < UBound(Campos) - 1 Then
+                ValoresCampos(i) = Replace(Mid(Campos(i), InStr(Campos(i), "=") + 1), "|", " ")
+                If i < ultimo Then
                     cadena = cadena & NombreCampos(i) & ", "
                 Else
                     If tienda.Length > 0 Then
@@ -267,7 +271,7 @@ Public Class ConexionBD
         Campos = Split(Campos_Valores, "|")
         For i = 0 To UBound(Campos) - 1
             If InStr(Campos(i), "=") = 0 Then
-                Campos(i - 1) = Campos(i - 1) & Campos(i)
+                Campos(i - 1) = Campos(i - 1) & "|" & Campos(i)
                 Campos(i) = ""
             End If
         Next
@@ -276,7 +280,7 @@ Public Class ConexionBD
         For i = 0 To UBound(Campos) - 1
             If Not Campos(i) = "" Then
                 NombreCampos(i) = Split(Campos(i), "=")(0)
-                ValoresCampos(i) = Replace(Split(Campos(i), "=")(1), "|", " ")
+                ValoresCampos(i) = Replace(Mid(Campos(i), InStr(Campos(i), "=") + 1), "|", " ")
                 If i < UBound(Campos) - 1 Then
                     cadena = cadena & NombreCampos(i) & ", "
                 Else
@@ -558,17 +562,17 @@ Public Class ConexionBD
         Dim ValorCampo As String
         'Leemos el valor del campo PrimaryKey
         Dim dr As DataTableReader = ConsultaBD_DataTableReader(Consul_PrimaryKey)
-        If dr.Read() Then
+        If dr IsNot Nothing AndAlso dr.Read() Then
             ValorCampo = obtenerValor_PorCampo(CamposValores, Campo1)
             'Obtenemos mediante el registro el valor del campo antes de modificarlo
             On Error Resume Next
             Err.Clear()
-            If Trim(UCase(Str(dr(0)))) <> Trim(ValorCampo) Then
+            If IsNumeric(dr(0)) AndAlso Trim(UCase(Str(dr(0)))) <> Trim(ValorCampo) Then
                 ValorAnterior1 = UCase(Str(dr(0)))
                 ValorNuevo1 = ValorCampo
                 resultado = True
             End If
-            If Not Err() Is Nothing Then
+            If Err.Number <> 0 OrElse Not IsNumeric(dr(0)) Then
                 If Trim(UCase(dr(0))) <> Trim(ValorCampo) Then
                     ValorAnterior1 = UCase(dr(0))
                     ValorNuevo1 = ValorCampo
@@ -580,12 +584,12 @@ Public Class ConexionBD
                 ValorCampo = obtenerValor_PorCampo(CamposValores, Campo2)
                 On Error Resume Next
                 Err.Clear()
-                If Trim(UCase(Str(dr(1)))) <> Trim(ValorCampo) Then
+                If IsNumeric(dr(1)) AndAlso Trim(UCase(Str(dr(1)))) <> Trim(ValorCampo) Then
                     ValorAnterior2 = UCase(Str(dr(1)))
                     ValorNuevo2 = ValorCampo
                     resultado = True
                 End If
-                If Not Err() Is Nothing Then
+                If Err.Number <> 0 OrElse Not IsNumeric(dr(1)) Then
                     If Trim(UCase(dr(1))) <> Trim(ValorCampo) Then
                         ValorAnterior2 = UCase(dr(1))
                         ValorNuevo2 = ValorCampo
@@ -598,12 +602,12 @@ Public Class ConexionBD
                 ValorCampo = obtenerValor_PorCampo(CamposValores, Campo3)
                 On Error Resume Next
                 Err.Clear()
-                If Trim(UCase(Str(dr(2)))) <> Trim(ValorCampo) Then
+                If IsNumeric(dr(2)) AndAlso Trim(UCase(Str(dr(2)))) <> Trim(ValorCampo) Then
                     ValorAnterior3 = UCase(Str(dr(2)))
                     ValorNuevo3 = ValorCampo
                     resultado = True
                 End If
-                If Not Err() Is Nothing Then
+                If Err.Number <> 0 OrElse Not IsNumeric(dr(2)) Then
                     If Trim(UCase(dr(2))) <> Trim(obtenerValor_PorCampo(CamposValores, Campo3)) Then
                         ValorAnterior3 = UCase(dr(2))
                         ValorNuevo3 = ValorCampo
@@ -613,7 +617,7 @@ Public Class ConexionBD
                 On Error GoTo 0
             End If
         End If
-        dr.Close()
+        If dr IsNot Nothing Then dr.Close()
         ValorAnterior1 = Replace(ValorAnterior1, "'", "''")
         ValorAnterior2 = Replace(ValorAnterior2, "'", "''")
         ValorAnterior3 = Replace(ValorAnterior3, "'", "''")
@@ -627,7 +631,7 @@ Public Class ConexionBD
         Dim CampoValores As String = ""
         i = 0
         If UBound(Campos) > 0 Then
-            While i < UBound(Campos) And Not encontrado
+            While i <= UBound(Campos) And Not encontrado
                 If Trim(UCase(Split(Campos(i), "=")(0))) = UCase(NombreCampo) Then
                     CampoValores = UCase(Split(Campos(i), "=")(1))
                     CampoValores = Trim(CampoValores)
