@@ -28,6 +28,7 @@ Partial Public Class frm_Principal
 
             If v.Any Then
                 grid.Rows(v.FirstOrDefault.Index).Selected = centrarEnFila
+                Return True
             Else
                 Return False
             End If
@@ -236,7 +237,7 @@ Partial Public Class frm_Principal
         Dim emailEmp As String = ""
         Dim dtr2 = conexionInformes.ConsultaBD_DataTableReader(SELECT_price_email & codEmpleado)
         If dtr2.Read Then
-            emailEmp = dtr2!email_empleado
+            If Not IsDBNull(dtr2!email_empleado) Then emailEmp = CStr(dtr2!email_empleado)
         End If
 
         Return emailEmp
