@@ -156,7 +156,7 @@ Partial Public Class frm_Principal
         Try
             Me.ConexionGeneral.Open()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
