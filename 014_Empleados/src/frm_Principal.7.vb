@@ -21,6 +21,7 @@ Partial Public Class frm_Principal
         Dim c_bd As String = sLit1 + Application.StartupPath + sLit11
         Dim conexionBD As New OleDbConnection(c_bd)
         conexionBD.Open()
+        Try
 
         Dim sSQL As String
         Dim dr As DataTableReader
@@ -37,8 +38,10 @@ Partial Public Class frm_Principal
             procesador = dr(sLit93)
         End If
 
+        Finally
         'Cerramos la conexión
         conexionBD.Close()
+        End Try
 
     End Sub
 End Class
