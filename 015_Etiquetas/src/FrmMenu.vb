@@ -164,14 +164,17 @@ Partial Public Class FrmMenu
 
         Dim conn As New OleDbConnection(cadena)
         conn.Open()
-        Dim miBaseDatos As New ConexionBD(conn)
-        Dim aRegistro As OleDbDataReader = miBaseDatos.ConsultaBD("Select Disco,Procesador from paths")
-        ' Only the first row of paths is read. With no rows, both values stay empty.
-        If aRegistro.Read Then
-            disco = aRegistro.Item("Disco")
-            procesador = aRegistro.Item("Procesador")
-        End If
-        conn.Close()
+        Try
+            Dim miBaseDatos As New ConexionBD(conn)
+            Dim aRegistro As OleDbDataReader = miBaseDatos.ConsultaBD("Select Disco,Procesador from paths")
+            ' Only the first row of paths is read. With no rows, both values stay empty.
+            If aRegistro.Read Then
+                disco = aRegistro.Item("Disco")
+                procesador = aRegistro.Item("Procesador")
+            End If
+        Finally
+            conn.Close()
+        End Try
 
     End Sub
 
