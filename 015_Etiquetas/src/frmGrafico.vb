@@ -38,7 +38,7 @@ Public Class frmGrafico
 
         ' A non-empty file name puts the form in export mode: it hides itself, writes the PDF to
         ' that path and closes.
-        If (nomArchivo.Length > 0) Then
+        If (Not String.IsNullOrEmpty(nomArchivo)) Then
             Me.Size = New Size(0, 0)
             Me.Visible = False
             Me.TopMost = False
