@@ -64,16 +64,18 @@ Partial Public Class frm_imprimiretiquetas
         disco = ""
         procesador = ""
         Dim cadena As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Application.StartupPath & "\informes.mdb"
-        Dim Conexion As OleDbConnection = New OleDbConnection(cadena)
-        Conexion.Open()
-        Dim BD As Utilidades.ConexionBD = New ConexionBD(Conexion)
-        Dim Datos As OleDbDataReader = BD.ConsultaBD("SELECT * FROM DISK")
-        ' Only the first row is used.
-        If Datos.Read Then
-            disco = CStr(Datos("codigo_disk"))
-            procesador = CStr(Datos("procesador"))
-        End If
-        Conexion.Close()
+        Using Conexion As OleDbConnection = New OleDbConnection(cadena)
+            Conexion.Open()
+            Dim BD As Utilidades.ConexionBD = New ConexionBD(Conexion)
+            Using Datos As OleDbDataReader = BD.ConsultaBD("SELECT * FROM DISK")
+                ' Only the first row is used.
+                If Datos.Read Then
+                    disco = CStr(Datos("codigo_disk"))
+                    procesador = CStr(Datos("procesador"))
+                End If
+            End Using
+            Conexion.Close()
+        End Using
     End Sub
 #End Region
 
