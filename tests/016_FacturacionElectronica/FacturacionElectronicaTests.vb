@@ -25,7 +25,7 @@ Public Class FacturacionElectronicaTests
 
     <Fact>
     Public Sub AccessKeyBuilderArmaLaClaveDelDocumento()
-        Assert.Equal("50601220300000000123400100002040000012345112345678",
+        Assert.Equal("50601020300000000123400100002040000012345112345678",
                      AccessKeyBuilder.BuildDocumentKey("506", "1", "2", "3", "1234", "00100002040000012345", "1", "12345678"))
     End Sub
 

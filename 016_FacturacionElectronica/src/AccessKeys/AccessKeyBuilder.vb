@@ -164,7 +164,7 @@ Module AccessKeyBuilder
             'Serie
             cadena += serieComprobante.PadLeft(2, "0")
             'tipo documento receptor 
-            cadena += tipoDocReceptor.PadLeft(2, "2")
+            cadena += tipoDocReceptor.PadLeft(2, "0")
             'numero documento receptor
             cadena += numDocReceptor.PadLeft(2, "0")
             'Serie presencia
