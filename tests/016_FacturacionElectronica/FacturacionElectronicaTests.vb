@@ -20,7 +20,7 @@ Public Class FacturacionElectronicaTests
         Assert.Equal("00000000-0", CheckCodeBuilder.ComputeModulo11Digit("00000000"))
         Assert.Equal("00100002040000012345", CheckCodeBuilder.BuildTwentyDigitCode("1", "2", "4", "12345"))
         Dim clave As String = CheckCodeBuilder.BuildFiftyDigitCode("506", "1", "2", "3", "1234", "00100002040000012345", "1", "12345678")
-        Assert.Equal("50601220300000000123400100002040000012345112345678", clave)
+        Assert.Equal("50601020300000000123400100002040000012345112345678", clave)
     End Sub
 
     <Fact>

@@ -70,7 +70,7 @@ Friend Module CheckCodeBuilder
             Dim clave As String = ""
             clave = prefijo
             clave = clave & tipoEmision.PadLeft(2, "0"c)
-            clave = clave & tipoAmbiente.PadLeft(2, "2"c)
+            clave = clave & tipoAmbiente.PadLeft(2, "0"c)
             clave = clave & tipoDocumento.PadLeft(2, "0"c)
             clave = clave & serie.PadLeft(12, "0"c)
             clave = clave & claveBase
