@@ -167,7 +167,7 @@ Public Class EnviarFacturaCH
         objEmisor.numeroIdentificacion = _Emisor_numero_identificacion
         objEmisor.TipoIdentificacion = _Emisor_tipo_identificacion_cod
         Dim objReceptor As ReceptorCHJS = New ReceptorCHJS
-        If (IdCliente > 0) Then
+        If (IdCliente > 0 AndAlso Not esTicket) Then
             objReceptor = New ReceptorCHJS
             objReceptor.numeroIdentificacion = _Receptor_numero_identificacion
             objReceptor.TipoIdentificacion = _Receptor_tipo_identificacion_cod
