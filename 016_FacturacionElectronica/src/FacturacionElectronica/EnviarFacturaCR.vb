@@ -118,6 +118,7 @@ Public Class EnviarFacturaCR
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
 
         End Try
     End Sub
@@ -286,6 +287,7 @@ Public Class EnviarFacturaCR
         Else
             cliente = New ReceptorCR(StringResources.ReadString(7999), StringResources.ReadString(7242), StringResources.ReadString(7890), StringResources.ReadString(7300), StringResources.ReadString(7952), StringResources.ReadString(7980))
         End If
+        dr.Close()
         Return cliente
     End Function
 
