@@ -158,6 +158,7 @@ Public Class EnviarFacturaEC
             Procesa(xmlTiquete)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
