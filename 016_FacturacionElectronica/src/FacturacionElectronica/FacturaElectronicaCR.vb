@@ -203,26 +203,26 @@ Public Class FacturaElectronicaCR
                 wr.WriteElementString("MontoTotal", dr.Item(StringResources.ReadString(4733)).ToString)
                 ' The comma-to-point replacement makes an amount such as "1500,50", produced under
                 ' a comma-decimal culture, go out as "1500.50".
-                wr.WriteElementString("SubTotal", String.Format("{0:0.00}", dr.Item(StringResources.ReadString(4813)).ToString.Replace(",", ".")))
-                wr.WriteElementString(StringResources.ReadString(5757), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(4863)).ToString.Replace(",", ".")))
+                wr.WriteElementString("SubTotal", String.Format("{0:0.00}", dr.Item(StringResources.ReadString(4813))).Replace(",", "."))
+                wr.WriteElementString(StringResources.ReadString(5757), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(4863))).Replace(",", "."))
                 'Impuestos'
                 If Val(dr.Item("Impuesto_Tarifa").ToString) > 0 Then
                     wr.WriteStartElement("Impuesto")
-                    wr.WriteElementString("Tarifa", String.Format("{0:0.00}", dr.Item("Impuesto_Tarifa").ToString.Replace(",", ".")))
+                    wr.WriteElementString("Tarifa", String.Format("{0:0.00}", dr.Item("Impuesto_Tarifa")).Replace(",", "."))
                     wr.WriteElementString("Monto", dr.Item("Impuesto_Monto").ToString)
                     wr.WriteEndElement()
                 End If
 
-                wr.WriteElementString(StringResources.ReadString(5918), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(5935)).ToString.Replace(",", ".")))
-                wr.WriteElementString(StringResources.ReadString(9322), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(9349)).ToString.Replace(",", ".")))
+                wr.WriteElementString(StringResources.ReadString(5918), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(5935))).Replace(",", "."))
+                wr.WriteElementString(StringResources.ReadString(9322), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(9349))).Replace(",", "."))
                 ' This nested element stays open until the end call after the next three writes.
                 wr.WriteStartElement(StringResources.ReadString(5954))
                 wr.WriteElementString("Codigo", dr.Item(StringResources.ReadString(5971)).ToString)
                 wr.WriteElementString(StringResources.ReadString(9378), dr.Item(StringResources.ReadString(9403)).ToString)
                 wr.WriteElementString(StringResources.ReadString(6002), String.Format(StringResources.ReadString(6015), dr.Item(StringResources.ReadString(6028)).ToString.Replace(",", ".")))
-                wr.WriteElementString(StringResources.ReadString(6059), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(6070)).ToString.Replace(",", ".")))
+                wr.WriteElementString(StringResources.ReadString(6059), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(6070))).Replace(",", "."))
                 wr.WriteEndElement()
-                wr.WriteElementString(StringResources.ReadString(6099), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(6130)).ToString.Replace(",", ".")))
+                wr.WriteElementString(StringResources.ReadString(6099), String.Format("{0:0.00}", dr.Item(StringResources.ReadString(6130))).Replace(",", "."))
                 ' Closes LineaDetalle for the current row.
                 wr.WriteEndElement()
             Next
@@ -234,21 +234,21 @@ Public Class FacturaElectronicaCR
             'RESUMEN FACTURA
             wr.WriteStartElement("ResumenFactura")
             wr.WriteElementString("CodigoMoneda", codigoMoneda)
-            wr.WriteElementString("TipoCambio", CStr(tipoCambio))
-            wr.WriteElementString("TotalServGravados", String.Format("{0:0.00}", TotalServGravados.ToString.Replace(",", ".")))
-            wr.WriteElementString("TotalServExentos", String.Format("{0:0.00}", TotalServExentos.ToString.Replace(",", ".")))
+            wr.WriteElementString("TipoCambio", CStr(tipoCambio).Replace(",", "."))
+            wr.WriteElementString("TotalServGravados", String.Format("{0:0.00}", TotalServGravados).Replace(",", "."))
+            wr.WriteElementString("TotalServExentos", String.Format("{0:0.00}", TotalServExentos).Replace(",", "."))
 
-            wr.WriteElementString("TotalMercanciasGravadas", String.Format("{0:0.00}", TotalMercanciasGravadas.ToString.Replace(",", ".")))
+            wr.WriteElementString("TotalMercanciasGravadas", String.Format("{0:0.00}", TotalMercanciasGravadas).Replace(",", "."))
             ' Here the Decimal itself is formatted before the replacement, so it always gets two
             ' decimals: 1500.5 becomes "1500,50" or "1500.50", then "1500.50".
             wr.WriteElementString("TotalMercanciasExentas", String.Format("{0:0.00}", TotalMercanciasExentas).ToString.Replace(",", "."))
-            wr.WriteElementString("TotalGravado", String.Format("{0:0.00}", TotalGravado.ToString.Replace(",", ".")))
-            wr.WriteElementString("TotalExento", String.Format("{0:0.00}", TotalExento.ToString.Replace(",", ".")))
-            wr.WriteElementString("TotalVenta", String.Format("{0:0.00}", TotalVenta.ToString.Replace(",", ".")))
-            wr.WriteElementString("TotalDescuentos", String.Format("{0:0.00}", TotalDescuentos.ToString.Replace(",", ".")))
-            wr.WriteElementString("TotalVentaNeta", String.Format("{0:0.00}", TotalVentaNeta.ToString.Replace(",", ".")))
-            wr.WriteElementString("TotalImpuesto", String.Format("{0:0.00}", TotalImpuesto.ToString.Replace(",", ".")))
-            wr.WriteElementString("TotalComprobante", String.Format("{0:0.00}", TotalComprobante.ToString.Replace(",", ".")))
+            wr.WriteElementString("TotalGravado", String.Format("{0:0.00}", TotalGravado).Replace(",", "."))
+            wr.WriteElementString("TotalExento", String.Format("{0:0.00}", TotalExento).Replace(",", "."))
+            wr.WriteElementString("TotalVenta", String.Format("{0:0.00}", TotalVenta).Replace(",", "."))
+            wr.WriteElementString("TotalDescuentos", String.Format("{0:0.00}", TotalDescuentos).Replace(",", "."))
+            wr.WriteElementString("TotalVentaNeta", String.Format("{0:0.00}", TotalVentaNeta).Replace(",", "."))
+            wr.WriteElementString("TotalImpuesto", String.Format("{0:0.00}", TotalImpuesto).Replace(",", "."))
+            wr.WriteElementString("TotalComprobante", String.Format("{0:0.00}", TotalComprobante).Replace(",", "."))
             wr.WriteEndElement()
 
             'XML Resolución (definida por hacienda)
