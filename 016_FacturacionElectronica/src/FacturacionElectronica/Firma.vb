@@ -41,11 +41,12 @@ Public Class Firma
                     .Signer = New Signer(certDigitalX509)
                     }
 
-            Dim documentToSign2 = New FileStream(pathXML & ".xml", FileMode.Open)
-            Dim signedDocument2 As SignatureDocument = Xades.Sign(documentToSign2, parameters)
+            Dim signedDocument2 As SignatureDocument
+            Using documentToSign2 = New FileStream(pathXML & ".xml", FileMode.Open)
+                signedDocument2 = Xades.Sign(documentToSign2, parameters)
+            End Using
             ' Writes over the input file with the signed result.
             signedDocument2.Save(pathXML & ".xml")
-            documentToSign2.Close()
 
             signedDocument2 = Nothing
         Catch ex As Exception
