@@ -106,7 +106,7 @@ Public Class TiqueteElectronicoCH
             objXMLTestWriter.WriteElementString("NumeroConsecutivo", NumeroConsecutivo)
             ' The issue time is the local clock at the moment the XML is built, not a stored sale
             ' time, so rebuilding the same receipt gives a different value.
-            objXMLTestWriter.WriteElementString("FechaEmision", DateTime.Now.ToString("yyyy-MM-ddThh:mm:ss"))
+            objXMLTestWriter.WriteElementString("FechaEmision", DateTime.Now.ToString("yyyy-MM-ddTHH:mm:ss"))
             ''Estructura del Emisor
             objXMLTestWriter.WriteStartElement("Emisor")
 
@@ -172,25 +172,25 @@ Public Class TiqueteElectronicoCH
                 ' The decimal text depends on the current culture's ToString and on the separator
                 ' GeneralFunctions.GetDecSeparator returns. Every '.' in it is replaced by that
                 ' separator.
-                objXMLTestWriter.WriteElementString("PrecioUnitario", String.Format("{0:f5}", dr("preciounitario").ToString.Replace(".", GeneralFunctions.GetDecSeparator)))
-                objXMLTestWriter.WriteElementString("MontoTotal", String.Format("{0:f5}", dr("montolinea").ToString.Replace(".", GeneralFunctions.GetDecSeparator)))
+                objXMLTestWriter.WriteElementString("PrecioUnitario", String.Format("{0:f5}", dr("preciounitario")).Replace(".", GeneralFunctions.GetDecSeparator))
+                objXMLTestWriter.WriteElementString("MontoTotal", String.Format("{0:f5}", dr("montolinea")).Replace(".", GeneralFunctions.GetDecSeparator))
                 ' Val reads the leading number with '.' as the decimal point, so an empty or null
                 ' discount counts as zero. Descuento and NaturalezaDescuento are always written
                 ' together or not at all.
                 If Val(dr("MontoDescuento").ToString) > 0.0 Then
-                    objXMLTestWriter.WriteElementString("Descuento", String.Format("{0:f5}", dr("MontoDescuento").ToString.Replace(".", GeneralFunctions.GetDecSeparator)))
+                    objXMLTestWriter.WriteElementString("Descuento", String.Format("{0:f5}", dr("MontoDescuento")).Replace(".", GeneralFunctions.GetDecSeparator))
                     objXMLTestWriter.WriteElementString("NaturalezaDescuento", dr("DetalleDescuento").ToString)
                 End If
 
-                objXMLTestWriter.WriteElementString("SubTotal", String.Format("{0:f5}", dr("mostotalxlinea").ToString.Replace(".", GeneralFunctions.GetDecSeparator)))
+                objXMLTestWriter.WriteElementString("SubTotal", String.Format("{0:f5}", dr("mostotalxlinea")).Replace(".", GeneralFunctions.GetDecSeparator))
                 objXMLTestWriter.WriteStartElement("Impuesto")
 
                 objXMLTestWriter.WriteElementString("Codigo", dr("codImpuesto").ToString)
-                objXMLTestWriter.WriteElementString("Tarifa", String.Format("{0:f2}", dr("porcentajeimpuesto").ToString.Replace(".", GeneralFunctions.GetDecSeparator)))
-                objXMLTestWriter.WriteElementString("Monto", String.Format("{0:f5}", dr("montoimpuesto").ToString.Replace(".", GeneralFunctions.GetDecSeparator)))
+                objXMLTestWriter.WriteElementString("Tarifa", String.Format("{0:f2}", dr("porcentajeimpuesto")).Replace(".", GeneralFunctions.GetDecSeparator))
+                objXMLTestWriter.WriteElementString("Monto", String.Format("{0:f5}", dr("montoimpuesto")).Replace(".", GeneralFunctions.GetDecSeparator))
 
                 objXMLTestWriter.WriteEndElement() 'Fin Impuesto
-                objXMLTestWriter.WriteElementString("MontoTotalLinea", String.Format("{0:f5}", dr("montototallinea").ToString.Replace(".", GeneralFunctions.GetDecSeparator)))
+                objXMLTestWriter.WriteElementString("MontoTotalLinea", String.Format("{0:f5}", dr("montototallinea")).Replace(".", GeneralFunctions.GetDecSeparator))
 
                 objXMLTestWriter.WriteEndElement()
 
@@ -206,17 +206,17 @@ Public Class TiqueteElectronicoCH
             objXMLTestWriter.WriteElementString("TipoCambio", TipoCambio)
 
             'El Total los servicios gravados es el cálculo de todos los servicios que se prestan y que la transacción es Gravada
-            objXMLTestWriter.WriteElementString("TotalServGravados", String.Format("{0:f5}", (TotalServGravados.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalServExentos", String.Format("{0:f5}", (TotalServExentos.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalMercanciasGravadas", String.Format("{0:f5}", (TotalMercanciasGravadas.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
+            objXMLTestWriter.WriteElementString("TotalServGravados", String.Format("{0:f5}", (TotalServGravados)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalServExentos", String.Format("{0:f5}", (TotalServExentos)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalMercanciasGravadas", String.Format("{0:f5}", (TotalMercanciasGravadas)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
             objXMLTestWriter.WriteElementString("TotalMercanciasExentas", String.Format("{0:f5}", (TotalMercanciasExentas)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
-            objXMLTestWriter.WriteElementString("TotalGravado", String.Format("{0:f5}", (TotalGravado.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalExento", String.Format("{0:f5}", (TotalExento.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalVenta", String.Format("{0:f5}", (TotalVenta.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalDescuentos", String.Format("{0:f5}", (TotalDescuentos.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalVentaNeta", String.Format("{0:f5}", (TotalVentaNeta.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalImpuesto", String.Format("{0:f5}", (TotalImpuesto.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
-            objXMLTestWriter.WriteElementString("TotalComprobante", String.Format("{0:f5}", (TotalComprobante.ToString.Replace(".", GeneralFunctions.GetDecSeparator))))
+            objXMLTestWriter.WriteElementString("TotalGravado", String.Format("{0:f5}", (TotalGravado)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalExento", String.Format("{0:f5}", (TotalExento)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalVenta", String.Format("{0:f5}", (TotalVenta)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalDescuentos", String.Format("{0:f5}", (TotalDescuentos)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalVentaNeta", String.Format("{0:f5}", (TotalVentaNeta)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalImpuesto", String.Format("{0:f5}", (TotalImpuesto)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
+            objXMLTestWriter.WriteElementString("TotalComprobante", String.Format("{0:f5}", (TotalComprobante)).ToString.Replace(".", GeneralFunctions.GetDecSeparator))
 
             objXMLTestWriter.WriteEndElement() 'Fin del Resumen de Factura
             'Inicio de Informacion del Consecutivo
