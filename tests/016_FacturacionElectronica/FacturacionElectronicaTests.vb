@@ -53,6 +53,18 @@ Public Class FacturacionElectronicaTests
                                         "DGT-R-48-2016", "20-02-2017 13:22:22").CreaXMLFacturaElectronica()
     End Function
 
+    ''' <summary>The CR ticket's totals go out as plain numbers with a point, rounded to two decimals.</summary>
+    <Fact>
+    Public Sub TiqueteCRDaLosTotalesConPuntoYDosDecimales()
+        Dim detalle As New DataSet
+        detalle.Tables.Add("Detalle")
+        Dim emisor As New EmisorCR("Tienda", "01", "123456789", "1", "01", "01", "01", "Centro", "506", "22223333", "tienda@local.test")
+        Dim xml As XmlDocument = New TiqueteElectronicoCR("00100001040000000057", New String("5"c, 50), emisor, "01", "", "01", detalle, "CRC", 1D, 0D, 0D, 100D, 1500D, 1600D, 0D,
+                                                          1600D, 0D, 1600D, 13D, 1613.456D, "DGT-R-48-2016", "20-02-2017 13:22:22").CreaXMLFacturaElectronica()
+        Assert.Equal("1500", xml.SelectSingleNode("//*[local-name()='TotalMercanciasExentas']").InnerText)
+        Assert.Equal("1613.46", xml.SelectSingleNode("//*[local-name()='TotalComprobante']").InnerText)
+    End Sub
+
     ''' <summary>
     ''' As EnviarFacturaCR.CrearTicket and Procesa: key, ticket, signed as written, token and
     ''' reception; the reply's state and XML are read back. The sender itself stops at its first hidden string.

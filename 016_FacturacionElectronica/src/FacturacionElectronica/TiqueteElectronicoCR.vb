@@ -245,11 +245,11 @@ Public Class TiqueteElectronicoCR
 
                 writer.WriteElementString(StringResources.ReadString(5757), String.Format("{" + "0:N2" + "}", detalle(StringResources.ReadString(4863)).ToString().Replace(",", ".")))
 
-                ' Val reads only the leading number of the text: "12,5" gives 12, and text that
-                ' does not start with a digit gives 0. The discount block is written only when
-                ' that number is above zero, so a zero, negative or non-numeric discount leaves it
-                ' out.
-                If Val(detalle(StringResources.ReadString(5778)).ToString()) > 0 Then
+                ' Val reads only the leading number of the text, so a decimal comma is first
+                ' turned into a point: "12,5" gives 12.5, and text that does not start with a
+                ' digit gives 0. The discount block is written only when that number is above
+                ' zero, so a zero, negative or non-numeric discount leaves it out.
+                If Val(detalle(StringResources.ReadString(5778)).ToString().Replace(",", ".")) > 0 Then
                     writer.WriteStartElement(StringResources.ReadString(8276))
 
                     writer.WriteElementString(StringResources.ReadString(5809), String.Format("{" + "0:N2" + "}", detalle(StringResources.ReadString(5778)).ToString().Replace(",", ".")))
@@ -283,31 +283,31 @@ Public Class TiqueteElectronicoCR
             writer.WriteStartElement("ResumenFactura")
 
             writer.WriteElementString("CodigoMoneda", _codigoMoneda)
-            writer.WriteElementString("TipoCambio", _tipoCambio)
+            writer.WriteElementString("TipoCambio", _tipoCambio.ToString().Replace(",", "."))
 
             ' Decimal.ToString() uses no group separators, so the Replace swaps only the decimal
             ' comma, e.g. "1500,50" becomes "1500.50".
-            writer.WriteElementString("TotalServGravados", String.Format("{" + "0:N2" + "}", _TotalServGravados.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalServGravados", String.Format("{" + "0:N2" + "}", Math.Round(_TotalServGravados, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalServExentos", String.Format("{" + "0:N2" + "}", _TotalServExentos.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalServExentos", String.Format("{" + "0:N2" + "}", Math.Round(_TotalServExentos, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalMercanciasGravadas", String.Format("{" + "0:N2" + "}", _TotalMercanciasGravadas.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalMercanciasGravadas", String.Format("{" + "0:N2" + "}", Math.Round(_TotalMercanciasGravadas, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalMercanciasExentas", String.Format("{" + "0:N2" + "}", _TotalMercanciasExentas).ToString().Replace(",", "."))
+            writer.WriteElementString("TotalMercanciasExentas", String.Format("{" + "0:N2" + "}", Math.Round(_TotalMercanciasExentas, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalGravado", String.Format("{" + "0:N2" + "}", _TotalGravado.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalGravado", String.Format("{" + "0:N2" + "}", Math.Round(_TotalGravado, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalExento", String.Format("{" + "0:N2" + "}", _TotalExento.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalExento", String.Format("{" + "0:N2" + "}", Math.Round(_TotalExento, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalVenta", String.Format("{" + "0:N2" + "}", _TotalVenta.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalVenta", String.Format("{" + "0:N2" + "}", Math.Round(_TotalVenta, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalDescuentos", String.Format("{" + "0:N2" + "}", _TotalDescuentos.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalDescuentos", String.Format("{" + "0:N2" + "}", Math.Round(_TotalDescuentos, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalVentaNeta", String.Format("{" + "0:N2" + "}", _TotalVentaNeta.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalVentaNeta", String.Format("{" + "0:N2" + "}", Math.Round(_TotalVentaNeta, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalImpuesto", String.Format("{" + "0:N2" + "}", _TotalImpuesto.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalImpuesto", String.Format("{" + "0:N2" + "}", Math.Round(_TotalImpuesto, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
-            writer.WriteElementString("TotalComprobante", String.Format("{" + "0:N2" + "}", _TotalComprobante.ToString().Replace(",", ".")))
+            writer.WriteElementString("TotalComprobante", String.Format("{" + "0:N2" + "}", Math.Round(_TotalComprobante, 2, MidpointRounding.AwayFromZero).ToString().Replace(",", ".")))
 
             writer.WriteEndElement()
 
