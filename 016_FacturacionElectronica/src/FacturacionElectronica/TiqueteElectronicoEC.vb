@@ -148,16 +148,18 @@ Public Class TiqueteElectronicoEC
             objWriter.WriteStartElement("DetalleServicio")
             ' One LineaDetalle is written per row. An empty table gives an empty DetalleServicio.
             ' If there is no table named "Table", the lookup returns Nothing and the loop throws.
+            Dim numeroLinea As Integer = 0
             For Each row As System.Data.DataRow In dsDetalle.Tables("Table").Rows
                 objWriter.WriteStartElement("LineaDetalle")
                 ' A missing column throws ArgumentException. A DBNull value turns into an empty
                 ' string.
-                objWriter.WriteElementString("NumeroLinea", row("Codigo").ToString())
+                numeroLinea += 1
+                objWriter.WriteElementString("NumeroLinea", numeroLinea.ToString())
                 objWriter.WriteElementString("Codigo", row("Codigo").ToString())
                 objWriter.WriteElementString("CodigoComercial", row("Codigo").ToString())
                 objWriter.WriteElementString("Cantidad", row("Cantidad").ToString())
                 objWriter.WriteElementString("UnidadMedida", row("Codigo").ToString())
-                objWriter.WriteElementString("Detalle", String.Format("{0:0,0.00}", row("Detalle").ToString().Replace(".", ",")))
+                objWriter.WriteElementString("Detalle", row("Detalle").ToString())
                 objWriter.WriteElementString("PrecioUnitario", String.Format("{0:0,0.00}", row("PrecioUnitario").ToString().Replace(".", ",")))
                 objWriter.WriteElementString("MontoTotal", String.Format("{0:0,0.00}", row("MontoTotal").ToString().Replace(".", ",")))
                 objWriter.WriteElementString("MontoTotalLinea", String.Format("{0:0,0.00}", row("MontoTotalLinea").ToString().Replace(".", ",")))
