@@ -108,7 +108,7 @@ Public Class PanelTactil
         End Get
     End Property
     Private Sub QuitarRowStyles(tlp As TableLayoutPanel, porcentaje As Single)
-        While tlp.RowStyles.Count > 1
+        While tlp.RowStyles.Count > 0
             tlp.RowStyles.RemoveAt(0)
         End While
         For i = 0 To NumFilasPanelInterno - 1
@@ -133,7 +133,7 @@ Public Class PanelTactil
         End Get
     End Property
     Private Sub QuitarColumnStyles(tlp As TableLayoutPanel, porcentaje As Single)
-        While tlp.ColumnStyles.Count > 1
+        While tlp.ColumnStyles.Count > 0
             tlp.ColumnStyles.RemoveAt(0)
         End While
         For i = 0 To NumColumnasPanelInterno - 1
@@ -296,7 +296,7 @@ Public Class PanelTactil
             numMostrarMovIzq = NumAddMovimiento() - 1
         End If
 
-        If _porcentajeMovimiento > 1 Then
+        If _porcentajeMovimiento > 2 Then
             CargaPanelSelMovimiento()
         End If
 
@@ -416,7 +416,7 @@ Public Class PanelTactil
             valorMovimiento = numMostrarMovIzq - NumAddMovimiento() + 1
         End If
 
-        If _porcentajeMovimiento > 1 Then
+        If _porcentajeMovimiento > 2 Then
             CargaPanelSelMovimientoInLista()
         End If
     End Sub
