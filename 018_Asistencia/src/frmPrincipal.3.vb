@@ -223,7 +223,7 @@ Partial Public Class frmPrincipal
         Dim openDialog As New OpenFileDialog
         openDialog.Title = "Seleccionar base de datos secundaria"
         openDialog.InitialDirectory = "Y:\Datos\AppData\BD_Centralizada\"
-        openDialog.Filter = "Base de datos Microsoft ACCESS (*.MDB)|*.accdb"
+        openDialog.Filter = "Base de datos Microsoft ACCESS (*.MDB)|*.mdb;*.accdb"
         openDialog.FilterIndex = 1
         openDialog.RestoreDirectory = True
         Dim mensaje As DialogResult
@@ -237,12 +237,13 @@ Partial Public Class frmPrincipal
                     Dim cadenaConexion = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & rutaCompletaBD
 
                     Me.conBD = New OleDbConnection(cadenaConexion)
-                    ' A failed Open shows no message and leaves conBD holding an unopened
+                    ' A failed Open shows the error and leaves conBD holding an unopened
                     ' connection.
                     Try
                         Me.conBD.Open()
                     Catch ex As Exception
                         'Entramos para ver si hay errores en conexion
+                        mensaje = MessageBox.Show("No está disponible la conexión: " & ex.Message)
                     End Try
 
                 End If
@@ -280,7 +281,7 @@ Partial Public Class frmPrincipal
     End Function
 
     Private Sub txtEmail_TextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
-        lblEmailNoValido.Visible = True
+        lblEmailNoValido.Visible = Not IsValidEmail(txtEmail.Text)
     End Sub
 
     Private Sub frHijo_Paint(sender As Object, e As PaintEventArgs) Handles frHijo.Paint
