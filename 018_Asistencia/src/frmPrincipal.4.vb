@@ -52,25 +52,30 @@ Partial Public Class frmPrincipal
 
     Public Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
         Dim cn As OleDbConnection
-        Dim rs As DataTableReader
+        Dim rs As DataTableReader = Nothing
         Dim cadConexion As String
         ' Both outputs start empty, so they stay empty when the Equipo table has no rows.
         disco = ""
         procesador = ""
         cadConexion = My.Settings.CadenaConexionAsistencia
         cn = New OleDbConnection(cadConexion)
-        cn.Open()
+        Try
+            cn.Open()
 
-        Dim C As New ConexionBD(cn)
-        rs = C.ConsultaBD_DataTableReader("SELECT * FROM Equipo")
+            Dim C As New ConexionBD(cn)
+            rs = C.ConsultaBD_DataTableReader("SELECT * FROM Equipo")
 
-        ' Only the first row of Equipo is read. Any further rows are ignored.
-        If rs.Read = True Then
-            disco = rs("Disco")
-            procesador = rs("Procesador")
-        End If
-
-        cn.Close()
+            ' Only the first row of Equipo is read. Any further rows are ignored.
+            If rs.Read = True Then
+                disco = rs("Disco")
+                procesador = rs("Procesador")
+            End If
+        Finally
+            If rs IsNot Nothing Then
+                rs.Close()
+            End If
+            cn.Close()
+        End Try
     End Sub
 
 End Class
