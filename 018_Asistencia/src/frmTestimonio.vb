@@ -142,7 +142,7 @@ Public Class frmTestimonio
 
 
                     Catch ex As Exception
-
+                        MessageBox.Show(My.Resources.general_Error_al_abrir & ex.Message)
                     End Try
                 End If
             Catch ex As Exception
@@ -177,14 +177,17 @@ Public Class frmTestimonio
         Dim conmdb As String = My.Resources.conInforme
         Dim conx As OleDbConnection = New OleDbConnection(conmdb)
         conx.Open()
-        Dim m_ConexionBD As ConexionBD = New ConexionBD(conx)
-        Dim Consu As String = "select * from[PROCESADORES] where prosel = true"
-        Dim Registros As DataTableReader = m_ConexionBD.ConsultaBD_DataTableReader(Consu)
-        If Registros.Read Then
-            disco = Registros.Item("disco")
-            procesador = Registros.Item("procesador")
-        End If
-        conx.Close()
+        Try
+            Dim m_ConexionBD As ConexionBD = New ConexionBD(conx)
+            Dim Consu As String = "select * from[PROCESADORES] where prosel = true"
+            Dim Registros As DataTableReader = m_ConexionBD.ConsultaBD_DataTableReader(Consu)
+            If Registros.Read Then
+                disco = Registros.Item("disco")
+                procesador = Registros.Item("procesador")
+            End If
+        Finally
+            conx.Close()
+        End Try
     End Sub
 
 
