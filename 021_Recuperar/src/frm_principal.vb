@@ -374,7 +374,7 @@ Public Class frm_Principal
             _conexionBD.Update_BD_Local(queRecupera, ErrCommand, aux_fich, Nuevo, My.Resources.form6346 & codigo, True, "", "", "", 0)
         Else
             If aux_fich.Length > 0 Then
-                _conexionBD.Update_BD_Local(queRecupera, ErrCommand, aux_fich, Nuevo, My.Resources.form6346 & codigo & My.Resources.form6365 & aux_fich & My.Resources.form352, True, CampoIn, "", "", tiempoM2Repa)
+                _conexionBD.Update_BD_Local(queRecupera, ErrCommand, aux_fich, Nuevo, My.Resources.form6346 & codigo & My.Resources.form6365 & Replace(aux_fich, "'", "''") & My.Resources.form352, True, CampoIn, "", "", tiempoM2Repa)
             Else
                 _conexionBD.Update_BD_Local(queRecupera, ErrCommand, aux_fich, Nuevo, My.Resources.form6346 & codigo, True, CampoIn, "", "", tiempoM2Repa)
             End If
@@ -383,6 +383,9 @@ Public Class frm_Principal
 
     Private Function ObtenerStatusIn_A_NUEVO(codigo As String, aux_fich As String) As Boolean
         Dim Existe As Boolean = False
+
+        codigo = Replace(codigo, "'", "''")
+        aux_fich = Replace(aux_fich, "'", "''")
 
         Dim sql As String = My.Resources.form6396 & queRecupera & My.Resources.form6435 & codigo & My.Resources.form6484 & aux_fich & My.Resources.form352
 
@@ -512,6 +515,7 @@ Public Class frm_Principal
                     Try
                         _ConexionGlobal.Open()
                     Catch ex2 As Exception
+                        Throw
                     End Try
                 End If
             Catch Ex As Exception
@@ -531,17 +535,19 @@ Public Class frm_Principal
 
         sConnection = "PROVIDER=Microsoft.Jet.OLEDB.4.0;DATA SOURCE=" & Application.StartupPath & My.Resources.form118
         _conexionBD = New OleDbConnection(sConnection)
-        _conexionBD.Open()
+        Try
+            _conexionBD.Open()
 
-        Dim fsql_ As New ConexionBD(_conexionBD)
-        Dim NewRs As DataTableReader = fsql_.ConsultaBD_DataTableReader(My.Resources.form119)
+            Dim fsql_ As New ConexionBD(_conexionBD)
+            Dim NewRs As DataTableReader = fsql_.ConsultaBD_DataTableReader(My.Resources.form119)
 
-        If NewRs.Read Then
-            disco = NewRs!ENTORNO
-            procesador = NewRs!PROCESADOR
-        End If
-
-        _conexionBD.Close()
+            If NewRs.Read Then
+                disco = NewRs!ENTORNO
+                procesador = NewRs!PROCESADOR
+            End If
+        Finally
+            _conexionBD.Close()
+        End Try
     End Sub
 
 

@@ -43,4 +43,13 @@ Public Class RecuperarTests
         Assert.Equal(0L, CLng(Valor(con, "SELECT Status FROM Proveedores WHERE Codigo = 7")))
     End Sub
 
+    <Fact>
+    Public Sub Un_nombre_con_apostrofo_se_recupera()
+        Dim con = Conexion()
+        Ejecutar(con, "INSERT INTO EMPLEADOS (Codigo, Nombre, Status) VALUES (8, 'O''Neill', 0)")
+        Dim r = EnDialogo(Function() New Recuperar.Empleados().Recuperar(con), Sub(f) Pulsar(f, "cmdAceptar"))
+        Assert.Equal("8 - O'Neill", r)
+        Assert.Equal(1L, CLng(Valor(con, "SELECT Status FROM EMPLEADOS WHERE Codigo = 8")))
+    End Sub
+
 End Class
