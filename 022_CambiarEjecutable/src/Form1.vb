@@ -444,19 +444,19 @@ Public Class Form1
             End If
             Shell(Application.StartupPath & "\GD_Principal.exe")
         ElseIf System.IO.File.Exists(Application.StartupPath & "\GRATISUPERMERCADO.accdb") = True Then
-            If System.IO.File.Exists(Application.StartupPath & "\" & "GS_Principal_32.exe") = True Then
+            If System.IO.File.Exists(Application.StartupPath & "\" & "GM_Principal_32.exe") = True Then
                 If System.IO.File.Exists(Application.StartupPath & "\" & "Inicio.txt") = True Then
                     System.IO.File.Delete(Application.StartupPath & "\Inicio.txt")
-                    System.IO.File.Delete(Application.StartupPath & "\" & "GS_Principal.exe")
-                    System.IO.File.Copy(Application.StartupPath & "\" & "GS_Principal_32.exe", Application.StartupPath & "\" & "GS_Principal.exe")
-                    System.IO.File.Delete(Application.StartupPath & "\" & "GS_Principal_32.exe")
+                    System.IO.File.Delete(Application.StartupPath & "\" & "GM_Principal.exe")
+                    System.IO.File.Copy(Application.StartupPath & "\" & "GM_Principal_32.exe", Application.StartupPath & "\" & "GM_Principal.exe")
+                    System.IO.File.Delete(Application.StartupPath & "\" & "GM_Principal_32.exe")
                 End If
             Else
-                System.IO.File.Copy(Application.StartupPath & "\" & "GS_Principal.exe", Application.StartupPath & "\" & "GS_Principal_32.exe")
-                System.IO.File.Delete(Application.StartupPath & "\" & "GS_Principal.exe")
-                System.IO.File.Copy(Application.StartupPath & "\" & "GS_Principal_64.exe", Application.StartupPath & "\" & "GS_Principal.exe")
+                System.IO.File.Copy(Application.StartupPath & "\" & "GM_Principal.exe", Application.StartupPath & "\" & "GM_Principal_32.exe")
+                System.IO.File.Delete(Application.StartupPath & "\" & "GM_Principal.exe")
+                System.IO.File.Copy(Application.StartupPath & "\" & "GM_Principal_64.exe", Application.StartupPath & "\" & "GM_Principal.exe")
             End If
-            Shell(Application.StartupPath & "\GS_Principal.exe")
+            Shell(Application.StartupPath & "\GM_Principal.exe")
         ElseIf System.IO.File.Exists(Application.StartupPath & "\GRATISUPERMERCADO.accdb") = True Then
             If System.IO.File.Exists(Application.StartupPath & "\" & "GM_Principal_32.exe") = True Then
                 If System.IO.File.Exists(Application.StartupPath & "\" & "Inicio.txt") = True Then
