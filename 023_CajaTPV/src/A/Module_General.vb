@@ -35,14 +35,14 @@ Partial Module Module_General
 
         Titulo = ""
 
-        ' The filter ID, and in this branch the list title too, are joined straight into the query
-        ' text.
+        ' The filter ID is joined straight into the query text; in this branch the list title too,
+        ' with its quotes doubled.
         If EUROS Then
             Dim sb() As String = Matrices.NuevaMatriz(Constantes.Entero(46476))
             sb(Constantes.Entero(46480)) = Cadenas.Texto(88021)
             sb(Constantes.Entero(46484)) = CStr(Es_Campo_ID)
             sb(Constantes.Entero(46488)) = Cadenas.Texto(88535)
-            sb(Constantes.Entero(46492)) = Es_titulo_lista
+            sb(Constantes.Entero(46492)) = Replace(Es_titulo_lista, "'", "''")
             sb(Constantes.Entero(46496)) = Cadenas.Texto(88604)
 
             SQL = String.Concat(sb)
