@@ -51,7 +51,7 @@ Partial Module Modulo
 
             objPanel = CrearObjetoPanel(empleado, "", CStr(IIf(IsDBNull(dataReader("")), "", dataReader(""))),
                                         _colorFondoPanel, _colorFuentePanel, colorEmpleado,
-                                        CStr(dataReader("") & "" & dataReader("").ToString.Substring(0, 1) & ""), True)
+                                        CStr(dataReader("") & "" & Strings.Left(dataReader("").ToString, 1) & ""), True)
             lista.Add(objPanel)
             contador += 1
         End While
@@ -93,6 +93,7 @@ Partial Module Modulo
             Dim query As String = ""
             Dim dataReader As DataTableReader = _conexion.ConsultaBD_DataTableReader(query)
             If dataReader.Read() Then resultado = Boolean.Parse(CStr(dataReader("")))
+            dataReader.Close()
         End If
 
         Return resultado
@@ -240,7 +241,7 @@ Partial Module Modulo
     Public Function Truncar(valor As Double) As Double
         ' Cuts to two decimals toward zero without rounding. For example, 12.349 gives 12.34 and
         ' -1.239 gives -1.23.
-        Return Math.Truncate(valor * 100) / 100
+        Return CDbl(Math.Truncate(CDec(valor) * 100) / 100)
     End Function
 
     Partial Public Class ElementoVenta
