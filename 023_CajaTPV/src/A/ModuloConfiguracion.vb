@@ -134,7 +134,7 @@ Partial Module ModuloConfiguracion
         End If
         DR.Close()
 
-        DR = _conexion.ConsultaBD_DataTableReader(TextosOcultos.Obtener(80891) & codigoEmpresa & TextosOcultos.Obtener(5519))
+        DR = _conexion.ConsultaBD_DataTableReader(TextosOcultos.Obtener(80891) & codigoEmpresa.Replace("'", "''") & TextosOcultos.Obtener(5519))
         If DR.Read Then
             lIdEmpresa = DR(TextosOcultos.Obtener(21748))
             cDatoEmpresa = DR(TextosOcultos.Obtener(30099))
@@ -145,7 +145,7 @@ Partial Module ModuloConfiguracion
         ' cDatoEmpresa keep their earlier values.
         vDatoConexion = LeerDatoConexion(_conexion)
 
-        DR = _conexion.ConsultaBD_DataTableReader(TextosOcultos.Obtener(81035) & codigoEmpresa & TextosOcultos.Obtener(5519))
+        DR = _conexion.ConsultaBD_DataTableReader(TextosOcultos.Obtener(81035) & codigoEmpresa.Replace("'", "''") & TextosOcultos.Obtener(5519))
         If DR.Read Then
             cDatoEmpresa1 = IIf(IsDBNull(DR(TextosOcultos.Obtener(81509))), "", DR(TextosOcultos.Obtener(81509)))
             iDatoEmpresa2 = IIf(IsDBNull(DR(TextosOcultos.Obtener(81528))), TextosOcultos.Obtener(81555), DR(TextosOcultos.Obtener(81528)))
