@@ -111,6 +111,7 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
             Dim lineasActuales As New List(Of ce5b0ccef5d160dd09ea63af7cde7f593)
 
             ' Clears rows from a previous call so the merged lines do not pile up on old ones.
+            grid.DataSource = Nothing
             If grid.Rows.Count > 0 Then grid.Rows.Clear()
 
             Dim ficheroHistorico As String = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29077)
@@ -120,6 +121,7 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
             If System.IO.File.Exists(Application.StartupPath & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29092) & ficheroHistorico) Then
                 Dim cadenaConexion As String = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29107) & Application.StartupPath & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29092) & ficheroHistorico & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29200)
                 Dim cnxHistorico As New OleDbConnection(cadenaConexion)
+                Try
                 ' The history connection is opened here and closed and disposed below once its
                 ' reader is done.
                 If cnxHistorico.State = ConnectionState.Closed Then cnxHistorico.Open()
@@ -130,8 +132,10 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                     lineasHistorico.Add(lineaHistorico)
                 End While
                 lectorHistorico.Close()
-                cnxHistorico.Close()
-                cnxHistorico.Dispose()
+                Finally
+                    cnxHistorico.Close()
+                    cnxHistorico.Dispose()
+                End Try
             End If
 
             Dim lectorActual As DataTableReader = Conexion.ConsultaBD_DataTableReader(sql)
