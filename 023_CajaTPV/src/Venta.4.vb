@@ -364,7 +364,7 @@ Partial Public Class Venta
 
         Else
 
-            Me.SetearCuotas_PuntoVerde_Temp(bd, precioSinIva * ventaUnidadesItem, impuesto * ventaUnidadesItem, precioREtotal, precio_productoVenta)
+            Me.SetearCuotas_PuntoVerde_Temp(bd, precioSinIva * ventaUnidadesItem, impuesto * ventaUnidadesItem, If(precioREtotal = 0, 0.0, pvp * ventaUnidadesItem), precio_productoVenta)
 
         End If
 

@@ -75,6 +75,19 @@ Public Class CajaTests
         Assert.Equal(2.5, CDbl(grid.Rows(0).Cells("gc_Total_Det").Value))
     End Sub
 
+    ''' <summary>Without VAT included, a line sold again adds only the new unit's surcharge to the sale's header.</summary>
+    <Fact>
+    Public Sub Sin_iva_incluido_la_linea_sumada_anade_solo_el_recargo_de_la_nueva_unidad()
+        Ejecutar("UPDATE articulos SET recargo = 5.2 WHERE codigo = '101'")
+        Constantes.INCLUYE_IVA = False
+        Try
+            Vender(Tuple.Create("101", 1.0), Tuple.Create("101", 1.0))
+        Finally
+            Constantes.INCLUYE_IVA = True
+        End Try
+        Assert.Equal(0.16, CDbl(Valor("SELECT Recargo FROM Factura_Temp")), 2)
+    End Sub
+
     <Fact>
     Public Sub Un_cobro_mixto_cierra_la_venta()
         Vender(Tuple.Create("101", 2.0), Tuple.Create("102", 3.0))
