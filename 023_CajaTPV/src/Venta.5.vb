@@ -22,7 +22,7 @@ Partial Public Class Venta
 
         lector = bd.ConsultaBD_DataTableReader(sql)
         If lector.Read() Then
-            sqlInsert = "" & motivo & ""
+            sqlInsert = "" & Replace(motivo, "'", "''") & ""
             sqlInsert = sqlInsert & "" & lector("") & ""
             sqlInsert = sqlInsert & "" & lector("") & ""
             sqlInsert = sqlInsert & "" & IIf(IsDBNull(lector("")), 0, lector("")) & ""
