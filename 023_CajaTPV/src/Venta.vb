@@ -162,7 +162,7 @@ Partial Public Class Venta
         If dr.Read Then
             numPagoCuenta = dr("Id")
 
-            bd.Update_BD_Local("NumBono", "Id = " & CStr(numPagoCuenta + 1), "", 0 <> ModoFormacion, "Identificador = 'NumPagoCuenta'", 0 <> ModoOffline, "", "", "", 0)
+            bd.Update_BD_Local("NumPagoCuenta", "Id = " & CStr(numPagoCuenta + 1), "", 0 <> ModoFormacion, "Identificador = 'NumPagoCuenta'", 0 <> ModoOffline, "", "", "", 0)
         End If
         dr.Close()
 
@@ -263,7 +263,7 @@ Partial Public Class Venta
             Dim instruccion As String = "Id = " & CStr(numPagoCuenta + 1)
             Dim condicionActualizar As String = "Identificador = 'NumAbono'"
 
-            bd.Update_BD_Local("NumBono", instruccion, "", 0 <> ModoFormacion, condicionActualizar, 0 <> ModoOffline, "", "", "", 0)
+            bd.Update_BD_Local("NumAbono", instruccion, "", 0 <> ModoFormacion, condicionActualizar, 0 <> ModoOffline, "", "", "", 0)
         End If
 
         dr.Close()
