@@ -139,7 +139,7 @@ Partial Class frmBuscarEmail
         Me.Panel2.Controls.Add(Me.Button77)
         Me.Panel2.Location = New System.Drawing.Point(382, 29)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(915, 334)
+        Me.Panel2.Size = New System.Drawing.Size(915, 416)
         Me.Panel2.TabIndex = 89
         '
         'Button4
@@ -698,13 +698,13 @@ Partial Class frmBuscarEmail
         DataGridViewCellStyle15.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.grid_Clientes.DefaultCellStyle = DataGridViewCellStyle15
         Me.grid_Clientes.GridColor = System.Drawing.Color.WhiteSmoke
-        Me.grid_Clientes.Location = New System.Drawing.Point(2, 368)
+        Me.grid_Clientes.Location = New System.Drawing.Point(2, 447)
         Me.grid_Clientes.MultiSelect = False
         Me.grid_Clientes.Name = "grid_Clientes"
         Me.grid_Clientes.ReadOnly = True
         Me.grid_Clientes.RowHeadersVisible = False
         Me.grid_Clientes.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.grid_Clientes.Size = New System.Drawing.Size(1376, 450)
+        Me.grid_Clientes.Size = New System.Drawing.Size(1376, 370)
         Me.grid_Clientes.TabIndex = 88
         Me.grid_Clientes.Tag = "clientes"
         '
