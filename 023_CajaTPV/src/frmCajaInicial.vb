@@ -70,7 +70,7 @@ Public Class frmCajaInicial
 
     Public Sub GuardarCajaInicial()
         Dim dt As DataTableReader = enlacebaseposicion.ConsultaBD_DataTableReader("SELECT * FROM CajaInicial WHERE " _
-                                & "caja_inicial = True AND fecha = #" & Format(Date.Now, formatofecha) & "#" _
+                                & "fecha = #" & Format(Date.Now, formatofecha) & "#" _
                                 & " AND cod_empresa = " & Cod_Empresa & " ")
         ' A record for today and this company is updated; otherwise a new one is inserted.
         If dt.Read Then
