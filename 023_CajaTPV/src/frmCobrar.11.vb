@@ -42,9 +42,15 @@ Partial Public Class frmCobrar
             queryValesDescuentoUpdate = queryValesDescuentoUpdate & ", importeNoCubierto = '" & importeNoCubiertoRedondeado & "'"
             queryValesDescuentoUpdate = queryValesDescuentoUpdate & ", importeDisponible = '" & ModificoImporteValeNoConsumido & "'"
 
-            ' The row is matched by voucher and numfacturaAplicada, so every row of this voucher
-            ' sharing that invoice number receives these values.
-            datos.Update_BD_Local(TablaValesDescuento, queryValesDescuentoUpdate, "", False, "WHERE numValeAsociado = " & numVale & " and numfacturaAplicada = " & TablaValesSinImpresos_DR("numfacturaAplicada"), True, "", "", "", 0)
+            ' The row is matched by voucher and numfacturaAplicada (numBoletaAplicada for a receipt),
+            ' so every row of this voucher sharing that number receives these values.
+            Dim filtroAplicada As String
+            If IsDBNull(TablaValesSinImpresos_DR("numfacturaAplicada")) Then
+                filtroAplicada = " and numfacturaAplicada IS NULL and numBoletaAplicada = " & TablaValesSinImpresos_DR("numBoletaAplicada")
+            Else
+                filtroAplicada = " and numfacturaAplicada = " & TablaValesSinImpresos_DR("numfacturaAplicada")
+            End If
+            datos.Update_BD_Local(TablaValesDescuento, queryValesDescuentoUpdate, "", False, "WHERE numValeAsociado = " & numVale & filtroAplicada, True, "", "", "", 0)
 
         End While
         ' The reader is closed before disminuyoEnVales opens its own, so that call reads the
@@ -142,8 +148,8 @@ Partial Public Class frmCobrar
 
     Public Sub AñadoValeEnDatosImpresion(ByVal valeAplicado As Long)
         Dim num As Integer = 0
-        Dim lectorDR As DataTableReader = datos.ConsultaBD_DataTableReader("SELECT NumValeItem from ValesItemSinImpreso")
-        ' The next item number comes from the first row read plus 1. An empty table gives 0.
+        Dim lectorDR As DataTableReader = datos.ConsultaBD_DataTableReader("SELECT NumValeItem from ValesItemSinImpreso ORDER BY NumValeItem DESC")
+        ' The next item number comes from the highest number read plus 1. An empty table gives 0.
         If lectorDR.Read Then
             num = lectorDR("NumValeItem") + 1
         End If
