@@ -54,13 +54,14 @@ Partial Public Class frmCobrar
             posicion, tamano)
 
         If bonoDenda.ShowDialog = DialogResult.OK Then
-            ' Overwrites rather than adds to the previous voucher amount, yet each accepted dialog
-            ' subtracts again from the displayed total, which can go negative.
+            ' Overwrites the previous voucher amount; the displayed total gets the previous amount
+            ' back before the new one is subtracted, and can still go negative.
+            Dim impCuponesAnterior As Double = impCupones
             impCupones = bonoDenda.importeBonoDenda
 
             ' An empty total counts as zero; text that CDbl cannot read throws here.
             Dim impTotal As Double = If(txtTotal.Text.Length > 0, CDbl(txtTotal.Text), 0)
-            impTotal = impTotal - impCupones
+            impTotal = impTotal + impCuponesAnterior - impCupones
 
             ' Example: -3.5 with 2 decimals shows "(3.50)", and 0.5 shows ".50": no leading zero,
             ' parentheses for negatives, no digit grouping.
