@@ -46,8 +46,8 @@ Partial Public Class frmCobrar
         Else
             ' If the whole text is selected, the key replaces it instead of being appended to the
             ' old amount.
-            If txtEntrega.SelectionLength = Len(txtEntrega.Text) Then _
-            txtEntrega.Text = ""
+            If sender.SelectionLength = Len(sender.Text) Then _
+            sender.Text = ""
             Dim p As New Comprobaciones
             e.KeyChar = p.textoNumerico(e.KeyChar, sender, gNumDecimales)
         End If
@@ -84,7 +84,7 @@ Partial Public Class frmCobrar
             cmdTerminarVenta.Visible = True
         Else
             If txtEntrega.Text.Length > 0 Then
-                If (CDbl(txtEntrega.Text) >= CDbl(txtTotal.Text)) = False Then
+                If (CDbl(txtEntrega.Text) >= CDbl(txtTotal.Text)) = True Then
                     cmdTerminarVenta.Visible = True
                 Else
                     txtEntrega.Focus()
