@@ -126,7 +126,7 @@ Partial Public Class frmCobrar
                 ' A zero or negative total leaves the debt button as it already was.
                 If CE_TotalVenta > 0 Then
                     'si la facturación en Clientes obligatoria no puede vender sin seleccionarlo
-                    If (gForzarFacturaCliente.ToLower() = "SI") = False And CE_NoVendemos = True Then
+                    If (gForzarFacturaCliente.ToUpper() = "SI") = False And CE_NoVendemos = True Then
                         cmdDeuda.Visible = True
                     Else
                         cmdDeuda.Visible = False
@@ -138,7 +138,7 @@ Partial Public Class frmCobrar
 
     Private Sub cmdCancelarDinDep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelarDinDep.Click
         frInfoDinDep.Visible = False
-        txtEntrega.ReadOnly = True
+        txtEntrega.ReadOnly = False
     End Sub
 
     Private Sub cmdAceptarDinDep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptarDinDep.Click
