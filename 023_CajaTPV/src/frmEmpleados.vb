@@ -158,7 +158,7 @@ Public Class frmEmpleados
                 vectorTarifas.Add(objPanel_Tarifa)
                 AddHandler objPanel_Tarifa.ClickBoton, AddressOf botonTarifaPulsado
 
-                contador += 2
+                contador += 1
 
                 n = contador Mod 2
                 ColorAR = ObtenerColorAR(n)
@@ -167,7 +167,7 @@ Public Class frmEmpleados
                 vectorTarifas.Add(objPanel_Tarifa)
                 AddHandler objPanel_Tarifa.ClickBoton, AddressOf botonTarifaPulsado
 
-                contador += 2
+                contador += 1
 
                 Do While dtReaderTarifas.Read
                     ' Later rows with an empty name get no button.
@@ -180,7 +180,7 @@ Public Class frmEmpleados
                     objPanel_Tarifa = CargarDatosBoton(objTarifa, objTarifa.NombreTarifa, "", gc_ImagenNoVisible, gc_TipoBotonCaja, ColorAR, "", False)
                     vectorTarifas.Add(objPanel_Tarifa)
                     AddHandler objPanel_Tarifa.ClickBoton, AddressOf botonTarifaPulsado
-                    contador += 2
+                    contador += 1
                 Loop
                 Me.panelTarifas.MostrarLista(vectorTarifas)
             End If
