@@ -213,7 +213,7 @@ Partial Class frmLupa
         Me.lblNuevoDescuento.Name = "lblNuevoDescuento"
         Me.lblNuevoDescuento.Size = New System.Drawing.Size(360, 54)
         Me.lblNuevoDescuento.TabIndex = 68
-        Me.lblNuevoDescuento.Text = "NUEVA CANTIDAD"
+        Me.lblNuevoDescuento.Text = "NUEVO DESCUENTO"
         Me.lblNuevoDescuento.Visible = False
         '
         'lblNuevaCantidad
