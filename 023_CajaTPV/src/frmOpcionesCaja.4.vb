@@ -35,6 +35,7 @@ Partial Public Class frmOpcionesCaja
             constr = cadenaconexion(0) + cadenaconexion(1) + cadenaconexion(2)
 
             cn = New OleDbConnection(constr)
+            Try
 
             ' The connection was just created, so it is always closed here and this always opens
             ' it.
@@ -96,7 +97,7 @@ Partial Public Class frmOpcionesCaja
                 consultatotal = consultatotal & "IdAgenCred:" & 0 & ", "
 
 
-                Dim consultaentera As String
+                Dim consultaentera As String = ""
                 Dim tabla As String = "LINEAS_FACTURA"
                 If esboleta = True Then
                     tabla = "Boleta_Lineas"
@@ -104,7 +105,7 @@ Partial Public Class frmOpcionesCaja
                 ' Lines come from the matching lines table for the same CODVENTA as the header.
                 dr2 = BDConexion.ConsultaBD_DataTableReader("SELECT * FROM " & tabla & " WHERE CODVENTA=" & numventa)
                 While dr2.Read()
-                    consultaentera = "Factura Num: " & numventa & ", "
+                    consultaentera += "Factura Num: " & numventa & ", "
 
                     consultaentera += "Id:" + dr2("IDVENTA").ToString & "  ,"
                     consultaentera += "TotNeto:" & dr2("TOTALNETO") & " , "
@@ -202,7 +203,7 @@ Partial Public Class frmOpcionesCaja
                     consultatotal += "NumAplic:" & 0 & ", "
                     consultatotal += "IdAgenCred:" & 0 & ", "
 
-                    Dim consultaentera As String
+                    Dim consultaentera As String = ""
                     Dim tabla As String = "LINEAS_FACTURA"
                     If esboleta = True Then
                         tabla = "Boleta_Lineas"
@@ -214,7 +215,7 @@ Partial Public Class frmOpcionesCaja
                     rLista2 = BDConexion.ConsultaBD_DataTableReader(consulta2)
 
                     While rLista2.Read()
-                        consultaentera = "Factura Num: " & numventa & " *"
+                        consultaentera += "Factura Num: " & numventa & " *"
                         consultaentera += "Id:" & rLista2("IDVENTA").ToString & ","
                         consultaentera += "TotNeto:" & rLista2("TOTALNETO") & " , "
                         consultaentera += "CP:" & rLista2("CODFACTURA") & "  ,"
@@ -261,6 +262,9 @@ Partial Public Class frmOpcionesCaja
                 End While
                 rLista.Close()
             End If
+            Finally
+                cn.Dispose()
+            End Try
         End If
     End Sub
 End Class
