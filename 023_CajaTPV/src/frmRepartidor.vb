@@ -92,7 +92,7 @@ Public Class frmRepartidor
         Valor.Add(emp)
 
         ''Mostramos en el label el empleado seleccionado
-        lblNomEmpledo.Text = emp.Nombre & " " & emp.Apellidos.Substring(0, 2)
+        lblNomEmpledo.Text = emp.Nombre & " " & emp.Apellidos.Substring(0, Math.Min(2, emp.Apellidos.Length))
 
     End Sub
 
@@ -123,7 +123,7 @@ Public Class frmRepartidor
     Private Sub btnCopia1_Click(sender As Object, e As EventArgs) Handles btnCopia1.Click, btnCopia2.Click, btnCopia3.Click
         ' The table is emptied first because CargarCopias reads only the first row.
         db_local.Delete_BD_Local("Configuracion", "", True)
-        db_local.Insert_BD_Local("Configuracion", "(CopiasPorDefecto) VALUES (" & sender.Name & ")", "", True, "")
+        db_local.Insert_BD_Local("Configuracion", "(CopiasPorDefecto) VALUES (" & DirectCast(sender, Control).Name.Substring("btnCopia".Length) & ")", "", True, "")
         CargarCopias()
     End Sub
 

@@ -136,6 +136,20 @@ Public Class CajaTests
     End Sub
 
     <Fact>
+    Public Sub En_el_reparto_se_elige_un_empleado_sin_apellidos()
+        Ejecutar("INSERT INTO mpersonal (codigo, nombre, apellidos, Activo) VALUES (1, 'Ana', '', 1)",
+                 "INSERT INTO Configuracion (CopiasPorDefecto) VALUES (1)")
+        Dim reparto As New frmRepartidor(Point.Empty, New Size(800, 600), Nothing)
+        Dim nombre As String = ""
+        EnDialogo(reparto, Sub(f)
+                               Ctl(Of Button)(f, "cmdBoton").PerformClick()
+                               nombre = Ctl(Of Label)(f, "lblNomEmpledo").Text
+                           End Sub)
+
+        Assert.Equal("Ana ", nombre)
+    End Sub
+
+    <Fact>
     Public Sub La_tarjeta_regalo_elegida_da_su_codigo_y_saldo()
         Ejecutar("INSERT INTO tpv_tarjetasregalo (codigo, importe, fcaduc, numfactura) VALUES (77, 30, '2005-01-01', 5)")
         Dim sel As New frmSelTarjetaRegalo(Point.Empty, New Size(600, 400))
