@@ -101,6 +101,7 @@ Public Class frmSelTarjetaRegalo
                     End If
                 Else
                     'está cobrado
+                    caducidad = DR("fcaduc")
                     facvale = DR("numfactura")
                     cadena = "select numfactura, fecha, hora, nombre from tpv_facturas where numfactura=" & facvale
                     DR = Consultas.ConsultaBD_DataTableReader(cadena)

@@ -163,6 +163,21 @@ Public Class CajaTests
         Assert.Equal(30.0, sel.saldoTarjReg)
     End Sub
 
+    <Fact>
+    Public Sub Una_tarjeta_regalo_ya_cobrada_muestra_su_caducidad()
+        Ejecutar("INSERT INTO tpv_tarjetasregalo (codigo, importe, fcaduc, numfactura) VALUES (78, 0, '2030-05-01', 5)",
+                 "INSERT INTO tpv_facturas (numfactura, fecha, hora, nombre) VALUES (5, '02/01/2026', '10:00', 'Ana')")
+        Dim sel As New frmSelTarjetaRegalo(Point.Empty, New Size(600, 400))
+        Dim caducidad As String = ""
+        EnDialogo(sel, Sub(f)
+                           Ctl(Of TextBox)(f, "txtnumVale").Text = "78"
+                           Ctl(Of Button)(f, "cmdAplicaTRegalo").PerformClick()
+                           caducidad = Ctl(Of Label)(f, "lblCaducidad").Text
+                       End Sub)
+
+        Assert.Equal(New Date(2030, 5, 1).ToShortDateString, caducidad)
+    End Sub
+
     ''' <summary>At the till's start: version 90 asks for the update and counts the reminder.</summary>
     <Fact>
     Public Sub En_la_version_90_el_aviso_de_actualizar_sale_y_cuenta_un_reintento()
