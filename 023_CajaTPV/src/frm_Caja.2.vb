@@ -162,13 +162,13 @@ Partial Public Class frm_Caja
             ' depends on that configured value.
             If ComprobarSiHayTicketbaisPorFacturar() = CBool(RecuperarValorDicPermisos(37248)) Then
                 Dim sql As Integer
-                ' Clears both flags on every ticket marked created or in error, so they are all
+                ' Clears both flags on every ticket marked in error, so they are all
                 ' handled again as pending. This must run before the next update, or it would
                 ' clear the error marks that update sets.
                 sql = _ConexionBD.GrabacionBD("Update ticketsbai " &
                                             "Set creado=0, " &
                                             "error=0 " &
-                                            "where Creado=1 or error=1")
+                                            "where error=1")
 
                 ' Marks pending TicketBAI tickets in error again for sales whose fpago contains a
                 ' 5 or an 8 anywhere. LIKE matches the digit inside longer codes too, such as
