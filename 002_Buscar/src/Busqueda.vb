@@ -10,6 +10,7 @@ Friend Module Busqueda
         If (f.ShowDialog() = DialogResult.OK) Then
             myResultado = f.MyResultado
         End If
+        f.Dispose()
 
         Return myResultado
     End Function
