@@ -39,6 +39,7 @@ Partial Public Class frmEnvio
             Else
                 CloseForm(cmd_Salir, System.EventArgs.Empty)
             End If
+            frmEmail.Dispose()
         End If
         'Crear lista para adjuntos
         AttachmentList = New List(Of String)
