@@ -148,6 +148,7 @@ Partial Public Class frmHistorial
 
             Dim d As DialogResult = EmpleadoSeleccionado.ShowDialog()
             If d = Windows.Forms.DialogResult.OK Then Me._empleadoId = EmpleadoSeleccionado.Valor
+            EmpleadoSeleccionado.Dispose()
 
         End If
 
