@@ -136,6 +136,7 @@ Partial Public Class frm_Principal
         Dim frm As New EnvioMensajes.frmMensaje(_accessConnection, _connectionString2, _appDirectory, _resizer, _codigoEmpresa, CInt(_clientId), "")
 
             frm.ShowDialog()
+            frm.Dispose()
 
     End Sub
 
