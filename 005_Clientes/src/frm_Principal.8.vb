@@ -18,6 +18,7 @@ Partial Public Class frm_Principal
         ' CInt throws OverflowException if the client id is outside the Int32 range.
         Dim frmMensaje As New EnvioMensajes.frmMensaje(_accessConnection, _connectionString2, _appDirectory, _resizer, _codigoEmpresa, CInt(_clientId), "")
         frmMensaje.ShowDialog()
+        frmMensaje.Dispose()
     End Sub
 
     Private Sub OpenEmailOrMainForm(ByVal sender As Object, ByVal e As EventArgs) Handles cmdEmail.Click
@@ -31,16 +32,19 @@ Partial Public Class frm_Principal
         If configurado Then
             Dim frmCorreo As New ServicioCorreos.FrmEnvioCorreo(_accessConnection, _discountValue, _depositBalance, _connectionString2, _appDirectory, txtEmail.Text)
             Dim resultadoCorreo As DialogResult = frmCorreo.ShowDialog()
+            frmCorreo.Dispose()
         Else
             Dim respuesta As MsgBoxResult = MsgBox("", MsgBoxStyle.Information, "")
             Dim frmConfig As New ServicioCorreos.frmPrincipal(_accessConnection, _connectionString2, _appDirectory, _codigoEmpresa)
             Dim resultadoConfig As DialogResult = frmConfig.ShowDialog()
+            frmConfig.Dispose()
         End If
     End Sub
 
     Private Sub OpenBonuses(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBonos.Click
         Dim frm As New frmBonos(_accessConnection, _connectionString2, _appDirectory, _resizer, _codigoEmpresa, _bonusSearch, _isAdmin, _customerCode, _clientId, "")
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub CheckChangeModeOnClick(ByVal sender As Object, ByVal e As EventArgs) Handles chkWA.CheckedChanged
