@@ -161,13 +161,16 @@ Public Class frmBonos
         Dim connection As String = My.Resources.proveedorOLEDB & Application.StartupPath & (My.Settings.rutaBDInformes & "XML.mdb")
         Dim connec As New OleDbConnection(connection)
         connec.Open()
+        Try
         Dim consultas As New ConexionBD(connec)
         Dim dr As DataTableReader = consultas.ConsultaBD_DataTableReader(My.Resources.consConex)
         If dr.Read Then
             disco = dr.Item(My.Resources.NOMDISCO)
             procesador = dr.Item(My.Resources.NOMPROC)
         End If
+        Finally
         connec.Close()
+        End Try
     End Sub
     Public Sub lanzarPrincipal()
         InitializeComponent()
