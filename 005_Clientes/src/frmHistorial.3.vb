@@ -125,6 +125,7 @@ Partial Class frmHistorial
         Dim cn As OleDb.OleDbConnection
         cn = New OleDb.OleDbConnection(cadena)
         cn.Open()
+        Try
         Dim miConexion As New Utilidades.ConexionBD(cn)
         Dim RS As DataTableReader
         RS = miConexion.ConsultaBD_DataTableReader("Select * from tbDiscoyProcesador")
@@ -135,6 +136,8 @@ Partial Class frmHistorial
             procesador = RS("Procesador")
 
         End If
+        Finally
         cn.Close()
+        End Try
     End Sub
 End Class
