@@ -206,12 +206,15 @@ Partial Public Class frm_Principal
         procesador = ""
         Dim cn As New OleDbConnection("PROVIDER=Microsoft.Jet.OLEDB.4.0;DATA SOURCE=" & Application.StartupPath & "\Equipo.mdb")
         cn.Open()
-        Dim lector As DataTableReader = New ConexionBD(cn).ConsultaBD_DataTableReader("SELECT ENTORNO, PROCESADOR FROM Equipo")
-        If lector IsNot Nothing AndAlso lector.Read Then
-            disco = lector!ENTORNO
-            procesador = lector!PROCESADOR
-        End If
-        cn.Close()
+        Try
+            Dim lector As DataTableReader = New ConexionBD(cn).ConsultaBD_DataTableReader("SELECT ENTORNO, PROCESADOR FROM Equipo")
+            If lector IsNot Nothing AndAlso lector.Read Then
+                disco = lector!ENTORNO
+                procesador = lector!PROCESADOR
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Sub
 
     ''' <summary>Title label and one (label, text, control) row per filter of a panel.</summary>
