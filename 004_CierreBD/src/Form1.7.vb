@@ -156,11 +156,13 @@ Partial Public Class Form1
 
         Catch ex As Exception
             Dim _Respues As MsgBoxResult = MsgBox(ex.ToString)
+            Exit Sub
         End Try
 
         ' On an empty Fechas table, MAX returns one row holding NULL. That becomes 1 and then 2,
         ' so the first closing gets Numero 2. If the maximum is 7, the new row gets 8.
         Dim sCadenaSql As String = "Select max(numero) as numero from Fechas"
+        Try
         Dim daConsulta As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(sCadenaSql, Conexion)
         Dim dt As New DataTable
         Dim i As Integer = daConsulta.Fill(dt)
@@ -191,7 +193,9 @@ Partial Public Class Form1
         End If
 
         dtr.Close()
+        Finally
         Conexion.Close()
+        End Try
 
     End Sub
 
@@ -215,12 +219,14 @@ Partial Public Class Form1
         Catch ex As Exception
 
             Dim _Respues As MsgBoxResult = MsgBox(ex.ToString)
+            Exit Sub
 
         End Try
 
         ' Rows are added to the grid without clearing it first, so calling this twice lists each
         ' closing twice. The column order fecha, hora must match the grid's columns.
         Dim sCadenaSql As String = "Select fecha,hora from Fechas"
+        Try
 
         Dim daConsulta As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(sCadenaSql, Conexion)
         Dim dt As New DataTable
@@ -237,7 +243,9 @@ Partial Public Class Form1
         End While
 
         dtr.Close()
+        Finally
         Conexion.Close()
+        End Try
 
     End Sub
 
