@@ -106,6 +106,7 @@ Public Class frmModificarDetallePago
         Dim p As New Point(Me.Left + frFecha.Left, Me.Top + frFecha.Top)
         Dim frmTarifas As New frmEmpleados(p, frFecha.Size, False)
         Dim Resultado As Windows.Forms.DialogResult = frmTarifas.ShowDialog()
+        frmTarifas.Dispose()
         If Resultado = Windows.Forms.DialogResult.OK Then
             Dim Valor As SharedState.DebtItem = CType(frmTarifas.Valor, SharedState.DebtItem)
             Return Valor
