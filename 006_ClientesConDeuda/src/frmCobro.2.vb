@@ -119,7 +119,7 @@ Partial Public Class frmCobro
             Dim contacto As New SharedState.DebtItem(dt.Item("IdEmpleado").ToString, dt.Item("Nombre").ToString, dt.Item("NumerodeEmpleado").ToString, dt.Item("LModajal").ToString, dt.Item("PinEmpleado").ToString, dt.Item("LModKamid").ToString, dt.Item("DescuentoAplicado").ToString, 0)
 
             Dim bt As PanelTactil.ObjetoPanel = SharedState.CreatePanelObject(contacto, "", IIf(IsDBNull(dt.Item("LModajal")), "", dt.Item("LModajal")), SharedState.PrimaryColor, SharedState.SecondaryColor, Color,
-                                                            dt.Item("Nombre") & " " & dt.Item("NumerodeEmpleado").ToString.Substring(6, 6) & ".", False)
+                                                            dt.Item("Nombre") & " " & Mid(dt.Item("NumerodeEmpleado").ToString, 7, 6) & ".", False)
             AddHandler bt.ClickBoton, AddressOf OnEmployeeClicked
             listaContactos.Add(bt)
             i += 1
