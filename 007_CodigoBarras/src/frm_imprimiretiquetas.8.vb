@@ -125,8 +125,8 @@ Partial Public Class frm_imprimiretiquetas
     End Sub
     ''' <summary>
     ''' Splits secuencia on spaces and reads up to five numeric tokens by position. Each token goes
-    ''' through Val and then Chr. A token that is not taken stays "" and becomes Chr(0), so exactly
-    ''' five characters are always sent. Tokens after the fifth are ignored.
+    ''' through Val and then Chr. A token that is not taken stays "" and sends nothing. Tokens
+    ''' after the fifth are ignored.
     ''' </summary>
     Public Sub CortarTicket(ByVal impresora As String, ByVal secuencia As String, ByVal puerto As String)
         Dim f1 As String = ""
@@ -149,7 +149,11 @@ Partial Public Class frm_imprimiretiquetas
         If UBound(Split(secuencia, " ")) >= 4 Then
             f5 = Split(secuencia, " ")(4)
         End If
-        Dim cnt = RawPrinterHelper.SendStringToPrinter(impresora, Chr(Val(f1)) & Chr(Val(f2)) & Chr(Val(f3)) & Chr(Val(f4)) & Chr(Val(f5)))
+        Dim cadenaCorte As String = ""
+        For Each parte As String In New String() {f1, f2, f3, f4, f5}
+            If parte <> "" Then cadenaCorte &= Chr(Val(parte))
+        Next
+        Dim cnt = RawPrinterHelper.SendStringToPrinter(impresora, cadenaCorte)
     End Sub
     ''' <summary>
     ''' Fills one page with up to 12 rows of numcol labels. Each row is drawn in bands: name,
