@@ -794,28 +794,30 @@ Public Class frmImprimirProductos
         Dim cod3 As String = ""
         Dim cod4 As String = ""
 
-        ' The sequence is split on "-" and each part is read with Val as a character code. CODEX
-        ' is taken only when there are at least two parts, and a missing part stays empty, which
-        ' Val turns into 0.
-        If UBound(Split(secuencia, "-")) > 0 Then
+        ' The sequence is split on "-" and each part is read with Val as a character code. A
+        ' missing part stays empty and sends nothing.
+        If UBound(Split(secuencia, "-")) >= 0 Then
             CODEX = Split(secuencia, "-")(0)
         End If
-        If UBound(Split(secuencia, "-")) > 1 Then
+        If UBound(Split(secuencia, "-")) >= 1 Then
             cod1 = Split(secuencia, "-")(1)
         End If
-        If UBound(Split(secuencia, "-")) > 2 Then
+        If UBound(Split(secuencia, "-")) >= 2 Then
             cod2 = Split(secuencia, "-")(2)
         End If
-        If UBound(Split(secuencia, "-")) > 3 Then
+        If UBound(Split(secuencia, "-")) >= 3 Then
             cod3 = Split(secuencia, "-")(3)
         End If
         If UBound(Split(secuencia, "-")) >= 4 Then
             cod4 = Split(secuencia, "-")(4)
         End If
 
-        ' Exactly five characters are always sent: "1-2-3" sends codes 1, 2, 3, 0, 0, and any part
-        ' after the fifth is ignored.
-        RawPrinterHelper.SendStringToPrinter(impresora, Chr(Val(CODEX)) + Chr(Val(cod1)) + Chr(Val(cod2)) + Chr(Val(cod3)) + Chr(Val(cod4))) 'Corta el ticket
+        ' "1-2-3" sends codes 1, 2 and 3, and any part after the fifth is ignored.
+        Dim cadenaCorte As String = ""
+        For Each parte As String In New String() {CODEX, cod1, cod2, cod3, cod4}
+            If parte <> "" Then cadenaCorte &= Chr(Val(parte))
+        Next
+        RawPrinterHelper.SendStringToPrinter(impresora, cadenaCorte) 'Corta el ticket
 
     End Sub
 
