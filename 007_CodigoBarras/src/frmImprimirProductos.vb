@@ -748,7 +748,7 @@ Public Class frmImprimirProductos
 
 
         e.Graphics.DrawString("  ", nombreFuente_Negrita, Brushes.Black, 0, anchoNombre + 60)
-
+        nombreFuente_Normal.Dispose() : nombreFuente_Negrita.Dispose() : tallaFuente_Normal.Dispose() : pvpFuente_Normal.Dispose() : colorFuente_Normal.Dispose() : colorFuente_Negrita.Dispose() : codigoBarras_Normal.Dispose() : codigoBarras_Negrita.Dispose()
     End Sub
 
     ''' <summary>
@@ -976,7 +976,7 @@ Public Class frmImprimirProductos
         ' Column 1 holds the odd labels and every label has the same content, so column 1 is never
         ' shorter than column 2. That is why its y is used for the final blank line.
         e.Graphics.DrawString("  ", nombreFuente_Normal, Brushes.Black, 0, new_y_col1 + 50)
-
+        nombreFuente_Normal.Dispose() : nombreFuente_Negrita.Dispose() : codigoBarras_Normal.Dispose() : codigoBarras_Negrita.Dispose()
     End Sub
 
     Private Sub ImprimirPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
@@ -1073,7 +1073,7 @@ Public Class frmImprimirProductos
 
 
         e.Graphics.DrawString(" ", nombreFuente_Normal, Brushes.Black, 0, new_y + 60)
-
+        nombreFuente_Normal.Dispose() : nombreFuente_Negrita.Dispose() : tallaFuente_Normal.Dispose() : tallaFuente_Negrita.Dispose() : codigoBarras_Normal.Dispose() : codigoBarras_Negrita.Dispose() : sf.Dispose()
     End Sub
 
     Private Sub cmbEtiquetas_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbEtiquetas.SelectedIndexChanged
