@@ -1018,7 +1018,7 @@ Public Class frmDiseñoEtiqueta
             xPos = 0
             contColum += 1
         End While
-
+        printFont.Dispose() : printFontNeg.Dispose() : printFontBar.Dispose() : printFontNegBar.Dispose()
     End Sub
     Private Sub pd_PrintPage_UNA_COLUMNA_CONCODIGO(ByVal sender As System.Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
 
@@ -1072,7 +1072,7 @@ Public Class frmDiseñoEtiqueta
             ev.Graphics.DrawString(strColor_N, printFont, System.Drawing.Brushes.Black, xPos + 5, yPos)
         End If
         xPos = 0
-
+        printFont.Dispose() : printFontNeg.Dispose() : printFontBar.Dispose() : printFontNegBar.Dispose()
     End Sub
 
     Private Sub frmDiseñoEtiqueta_Load(sender As Object, e As EventArgs) Handles Me.Load
