@@ -988,7 +988,7 @@ Public Class frmDiseñoGondola
             abajo_etiqueta = 0
             c1 = c1 + 1
         End While
-
+        printFont_etiqueta.Dispose() : printFont_etiquetaNegrita.Dispose() : printFont_etiqueta_pvp.Dispose() : printFont_etiquetaNegrita_pvp.Dispose()
     End Sub
 
     Private Sub printDoc_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
@@ -1034,7 +1034,7 @@ Public Class frmDiseñoGondola
         End If
 
         abajo_etiqueta = 0
-
+        printFont_etiqueta.Dispose() : printFont_etiquetaNegrita.Dispose() : printFont_etiqueta_pvp.Dispose() : printFont_etiqueta_pvpRedu.Dispose() : printFont_etiquetaNegrita_pvp.Dispose()
     End Sub
 
     Private Sub frmDisenno_Etiqueta_gondola_tg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
