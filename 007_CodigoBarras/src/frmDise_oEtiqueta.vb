@@ -1109,13 +1109,16 @@ Public Class frmDiseñoEtiqueta
         Dim cadenaConexion As String = StringTable.ReadString(5247) & Application.StartupPath & StringTable.ReadString(7489)
         Dim conexionLocal As New OleDbConnection(cadenaConexion)
         conexionLocal.Open()
+        Try
         Dim baseLocal As New ConexionBD(conexionLocal)
         Dim lector As DataTableReader = baseLocal.ConsultaBD_DataTableReader(StringTable.ReadString(7520))
         If lector.Read Then
             disco = lector(StringTable.ReadString(7581))
             procesador = lector(StringTable.ReadString(7592))
         End If
-        conexionLocal.Close()
+        Finally
+            conexionLocal.Close()
+        End Try
     End Sub
 
     Private Sub Traducir()
