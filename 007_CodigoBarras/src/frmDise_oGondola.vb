@@ -151,6 +151,7 @@ Public Class frmDiseñoGondola
         Dim _rutaConexionInformes As String = My.Resources.StringMsgBox.Label_cod5247 + Application.StartupPath + My.Resources.StringMsgBox.Label_cod7489
         Dim conf_informes As New OleDbConnection(_rutaConexionInformes)
         conf_informes.Open()
+        Try
         Dim ds As DataTableReader
         Dim cn1 As New ConexionBD(conf_informes)
         ds = cn1.ConsultaBD_DataTableReader(My.Resources.StringMsgBox.Label_cod7520)
@@ -158,7 +159,9 @@ Public Class frmDiseñoGondola
             disco = CStr(ds(My.Resources.StringMsgBox.Label_cod7581))
             procesador = CStr(ds(My.Resources.StringMsgBox.Label_cod7592))
         End If
-        conf_informes.Close()
+        Finally
+            conf_informes.Close()
+        End Try
     End Sub
 
     Private Sub TraduccionFormularios()
