@@ -165,6 +165,7 @@ Public Class frmImprimirProductos
             "Data Source=" + Application.StartupPath + "\Datos\EvviFen.mdb"
         Dim conn As OleDbConnection = New OleDbConnection(connectionString)
         conn.Open()
+        Try
 
         Dim m_dbConn As New ConexionBD(conn)
         Dim reader As DataTableReader = m_dbConn.ConsultaBD_DataTableReader("select * from DiscoDuro")
@@ -175,7 +176,9 @@ Public Class frmImprimirProductos
             procesador = reader(0)
         End If
 
-        conn.Close()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     Public Sub lanzarPrincipal()
