@@ -143,13 +143,16 @@ Public Class frm_principal
         Dim cadena As String = StringTable.ReadString(5247) & Application.StartupPath & StringTable.ReadString(7489)
         Dim conexionLocal As OleDbConnection = New OleDbConnection(cadena)
         conexionLocal.Open()
+        Try
         Dim consultaLocal As ConexionBD = New ConexionBD(conexionLocal)
         Dim lector As DataTableReader = consultaLocal.ConsultaBD_DataTableReader(StringTable.ReadString(7520))
         If lector.Read() Then
             disco = CStr(lector.Item(StringTable.ReadString(7581)))
             procesador = CStr(lector.Item(StringTable.ReadString(7592)))
         End If
-        conexionLocal.Close()
+        Finally
+            conexionLocal.Close()
+        End Try
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
