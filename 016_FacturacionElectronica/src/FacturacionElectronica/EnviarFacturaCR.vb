@@ -142,6 +142,7 @@ Public Class EnviarFacturaCR
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
 
         End Try
     End Sub
