@@ -144,6 +144,7 @@ Public Class EnviarFacturaCH
 
         Catch ex As Exception
             Dim msgCorreo As MsgBoxResult = MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
