@@ -275,6 +275,7 @@ Public Class EnviarFacturaCH
             _ReceptorCH = New ReceptorCH(StringResources.ReadString(7999), StringResources.ReadString(7242), StringResources.ReadString(7890), _
                                        StringResources.ReadString(7300), StringResources.ReadString(7952), StringResources.ReadString(7980))
         End If
+        recorC.Close()
         Return _ReceptorCH
     End Function
 
