@@ -278,6 +278,7 @@ Public Class EnviarFacturaEC
 
 
         End If
+        ds.Close()
 
         Return receptorA
 
