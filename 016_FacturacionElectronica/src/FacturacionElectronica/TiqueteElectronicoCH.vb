@@ -177,7 +177,7 @@ Public Class TiqueteElectronicoCH
                 ' Val reads the leading number with '.' as the decimal point, so an empty or null
                 ' discount counts as zero. Descuento and NaturalezaDescuento are always written
                 ' together or not at all.
-                If Val(dr("MontoDescuento").ToString) > 0.0 Then
+                If Val(dr("MontoDescuento").ToString.Replace(",", ".")) > 0.0 Then
                     objXMLTestWriter.WriteElementString("Descuento", String.Format("{0:f5}", dr("MontoDescuento")).Replace(".", GeneralFunctions.GetDecSeparator))
                     objXMLTestWriter.WriteElementString("NaturalezaDescuento", dr("DetalleDescuento").ToString)
                 End If
