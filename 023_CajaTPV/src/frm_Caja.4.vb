@@ -28,6 +28,7 @@ Partial Public Class frm_Caja
             Dim nueva = trozos(0) & trozos(1) & trozos(2) & trozos(3) & trozos(4) & trozos(5)
             Dim ConexBase As Utilidades.ConexionBD
             Dim ConexionMutacion As New System.Data.OleDb.OleDbConnection(nueva)
+            Try
             If ConexionMutacion.State = ConnectionState.Closed Then ConexionMutacion.Open()
             ConexBase = New ConexionBD(ConexionMutacion)
 
@@ -131,6 +132,9 @@ Partial Public Class frm_Caja
                 End If
             End While
             Dr_Curlinea.Close()
+            Finally
+                ConexionMutacion.Dispose()
+            End Try
         End If
     End Sub
 
