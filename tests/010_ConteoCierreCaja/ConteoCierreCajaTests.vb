@@ -107,6 +107,17 @@ Public Class ConteoCierreCajaTests
         Assert.Equal(80.5, Valor(cn, "SELECT CIN_TOTAL FROM CAJA_INICIAL WHERE CIN_EMP_CODIGO = '7' AND LOC_NOMBRE = '3'"))
     End Sub
 
+    ''' <summary>The opening-cash box, empty, takes a separator as 0 and the separator, then two decimals and no more.</summary>
+    <Fact>
+    Public Sub LaCajaInicialTomaDosDecimales()
+        Dim cn As OleDbConnection = Nothing
+        Using f = Abrir(cn), caja As New ConteoCierreCaja.frmCajaInicial(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "esp", 2)
+            caja.Show()
+            Teclear(Ctl(Of TextBox)(caja, "txtCajaInicial"), ".505")
+            Assert.Equal("0" & Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator & "50", Ctl(Of TextBox)(caja, "txtCajaInicial").Text)
+        End Using
+    End Sub
+
     ''' <summary>The opening cash saved again on the same day changes that day's row; a third save adds none.</summary>
     <Fact>
     Public Sub GuardaLaCajaInicialUnaVezAlDia()

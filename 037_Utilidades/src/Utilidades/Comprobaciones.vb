@@ -57,7 +57,11 @@ Public Class Comprobaciones
                     End If
 
                 Else
-                    If cadena.text = "" Then cadena.text = "0"
+                    If cadena.text = "" Then
+                        cadena.text = "0"
+                        ' Setting the text puts the caret at the start; the separator goes after the zero.
+                        cadena.SelectionStart = 1
+                    End If
                     cadena.Tag = 1
                     Return separadordecimal
 
@@ -108,7 +112,7 @@ Public Class Comprobaciones
                     nulo = ChrW(0)
 
                 Else
-                    If sdigitos < InStr(cadena.text, separadordecimal, CompareMethod.Text) Then
+                    If cadena.SelectionStart < InStr(cadena.text, separadordecimal, CompareMethod.Text) Then
                         'no rebasamos aun los digitos del separador decimal
                         nulo = textoSoloNumeros(tecla)
                     Else
