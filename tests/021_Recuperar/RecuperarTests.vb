@@ -44,6 +44,20 @@ Public Class RecuperarTests
     End Sub
 
     <Fact>
+    Public Sub Con_migracion_pendiente_recupera_y_anota_la_sentencia()
+        Dim con = Conexion()
+        Ejecutar(con, "INSERT INTO _AUDITORIA_MIGRACIONES (campo) VALUES ('')",
+                 "INSERT INTO EMPLEADOS (Codigo, Nombre, Status) VALUES (9, 'Ana', 0)")
+        Dim pendientes As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Utilidades.ConexionBD).Assembly.Location), "GB5T0000.txt")
+        IO.File.Delete(pendientes)
+        Dim r = EnDialogo(Function() New Recuperar.Empleados().Recuperar(con), Sub(f) Pulsar(f, "cmdAceptar"))
+        Assert.Equal("9 - Ana", r)
+        Assert.Equal(1L, CLng(Valor(con, "SELECT Status FROM EMPLEADOS WHERE Codigo = 9")))
+        Assert.True(IO.File.Exists(pendientes))
+        IO.File.Delete(pendientes)
+    End Sub
+
+    <Fact>
     Public Sub Un_nombre_con_apostrofo_se_recupera()
         Dim con = Conexion()
         Ejecutar(con, "INSERT INTO EMPLEADOS (Codigo, Nombre, Status) VALUES (8, 'O''Neill', 0)")

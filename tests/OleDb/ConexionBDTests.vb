@@ -58,7 +58,7 @@ Public Class ConexionBDTests
 
     <Fact>
     Public Sub UnaSentenciaErroneaNoGrabaNiDevuelveLector()
-        Assert.Equal(0, _bd.GrabacionBD("INSERT INTO TablaQueNoExiste VALUES (1)"))
+        Assert.Equal(-1, _bd.GrabacionBD("INSERT INTO TablaQueNoExiste VALUES (1)"))
         Assert.Null(_bd.ConsultaBD("SELEC * FROM PANTALLA"))
     End Sub
 End Class

@@ -148,7 +148,9 @@ Partial Public Class ConexionBD
             Comando = New OleDb.OleDbCommand(consulta, _conexion)
             Num_Filas_Afectadas = Comando.ExecuteNonQuery
         Catch ex As OleDb.OleDbException
+            Num_Filas_Afectadas = -1
         Catch ex As Exception
+            Num_Filas_Afectadas = -1
         End Try
         If Comando Is Nothing Then Comando.Dispose()
         Return Num_Filas_Afectadas
@@ -163,6 +165,10 @@ Partial Public Class ConexionBD
                 txt_pares(k) = ""
             End If
         Next
+        Dim ultimo As Integer = UBound(txt_pares) - 1
+        While ultimo > 0 AndAlso txt_pares(ultimo) = ""
+            ultimo = ultimo - 1
+        End While
         Dim campos, valores As String()
         ReDim campos(UBound(txt_pares) + 1)
         ReDim valores(UBound(txt_pares) + 1)
@@ -171,7 +177,7 @@ Partial Public Class ConexionBD
             If txt_pares(k) <> "" Then
                 campos(k) = Split(txt_pares(k), "=")(0)
                 valores(k) = Replace(Split(txt_pares(k), "=")(1), ", ", " ")
-                If k < UBound(txt_pares) - 1 Then
+                If k < ultimo Then
                     consulta = consulta + campos(k) + ", "
                 Else
                     If tienda.Length > 0 Then
@@ -191,7 +197,7 @@ Partial Public Class ConexionBD
             Dim sql As String = "INSERT INTO " + Tabla + " " + consulta + " VALUES " + consulta2
 
             Dim quie5n_tabla = GrabacionBD(sql)
-            If Migracion Then GrabacionPendiente(sql, tienda)
+            If Migracion And quie5n_tabla >= 0 Then GrabacionPendiente(sql, tienda)
         End If
     End Sub
     Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "",
@@ -257,7 +263,7 @@ Partial Public Class ConexionBD
         End If
         If GeneraIncidencia Then GenerarIncidencia(Tabla, condicion, consulta2, DetalleModificacion, CodIncidencia, codEmpleado_autor, textolibreincidencia)
         Dim quie5n_tabla = GrabacionBD(sql)
-        If Migracion Then GrabacionPendiente(sql, tienda)
+        If Migracion And quie5n_tabla >= 0 Then GrabacionPendiente(sql, tienda)
     End Sub
     Public Sub Delete_BD_Local(ByVal Tabla As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "")
         Dim Consulta As String
@@ -268,7 +274,7 @@ Partial Public Class ConexionBD
             Consulta = "DELETE FROM " + Tabla + " WHERE " + condicion
         End If
         Dim quie5n_tabla = GrabacionBD(Consulta)
-        If Migracion Then GrabacionPendiente(Consulta, tienda)
+        If Migracion And quie5n_tabla >= 0 Then GrabacionPendiente(Consulta, tienda)
     End Sub
 #Region "OPTIMIZACION - NO SE INTRODUCEN DATOS > A LA CONDICION - NO SON CADENA CARACTER, NO SE INTRODUCEN DATOS VACIOS en las condiciones"
     Private Function optimizacion_SQL1(ByVal tabla As String, ByVal campos() As String, ByVal valores() As String) As String
@@ -462,8 +468,8 @@ Partial Public Class ConexionBD
             GrabacionBD(Consulta)
         Else
             dato2 = Split(DetalleModificacion, ", ")(1)
-            dato4 = Split(DetalleModificacion, ", ")(3)
-            dato6 = Split(DetalleModificacion, ", ")(5)
+            If UBound(Split(DetalleModificacion, ", ")) >= 3 Then dato4 = Split(DetalleModificacion, ", ")(3)
+            If UBound(Split(DetalleModificacion, ", ")) >= 5 Then dato6 = Split(DetalleModificacion, ", ")(5)
             If Descomponer_cadena(Tabla, condicion, cadenaValores, dato2, nombre_tabla, num_reg, dato4, dato1, dato3, dato6, dato5, dato7) Then
                 Consulta = "Insert into Incidencia(fechaMsg,horaMsg,codigoIncidencia,tablaIncidencia,condIncidencia" +
                     ",dato1_nombre,dato1_anterior,dato1_nuevo" +
@@ -559,14 +565,14 @@ Partial Public Class ConexionBD
     Private Sub GrabacionPendiente(ByVal sql As String, tienda As String)
         'MODO 1.2
         sql = Replace(sql, "INSERT INTO ", "")
-        Dim direc As String = ObtenerRutaxPrecioaxNombre()
+        Dim direc As String = ObtenerRutaxPrecioaxNombre(True)
         direc = direc
         Dim fichero As Integer = FreeFile()
         Dim nombre_fich As String
         If tienda = "CALL" Then
-            nombre_fich = Dir(direc + "GESTTCAL.txt", FileAttribute.Normal)
+            nombre_fich = direc + "GESTTCAL.txt"
         Else
-            nombre_fich = Dir(direc + "GB5T0000.txt", FileAttribute.Normal)
+            nombre_fich = direc + "GB5T0000.txt"
         End If
         Dim sw As New System.IO.StreamWriter(nombre_fich, True)
         sw.WriteLine(sql)
