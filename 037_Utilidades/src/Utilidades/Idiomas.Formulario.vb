@@ -49,10 +49,13 @@ Partial Public Class Idiomas
         Dim lector As DataTableReader = _dbConnection.ConsultaBD_DataTableReader("SELECT idiomas.text " &
                 "FROM Language INNER JOIN Idiomas ON language.Id_idioma=Idiomas.Id_idioma " &
                 "WHERE Idiomas.textBase ='" & texto.Replace("'", "''") & "'")
-        If lector.Read Then
-            resultado = CStr(lector.Item("text"))
-        End If
-        lector.Close()
+        Try
+            If lector.Read Then
+                resultado = CStr(lector.Item("text"))
+            End If
+        Finally
+            lector.Close()
+        End Try
         Return resultado
     End Function
 
