@@ -350,19 +350,14 @@ Partial Public Class frm_imprimiretiquetas
         txt_nombreproducto.Text = ""
         ' An empty code box loads every product instead of searching. A non-empty code is stored
         ' as the last scanned code. The grid is cleared before the search or the full load.
+        While grid_productos.Rows.Count > 0
+            grid_productos.Rows.RemoveAt(0)
+        End While
+
         If txt_codigoproducto.Text <> "" Then
             _lastScannedCode = txt_codigoproducto.Text
-
-            While grid_productos.Rows.Count > 0
-                grid_productos.Rows.RemoveAt(0)
-            End While
-
             Buscarproductoporcodigo()
         Else
-            While grid_productos.Rows.Count > 0
-                grid_productos.Rows.RemoveAt(0)
-            End While
-
             cargartodosproductos()
         End If
     End Sub
