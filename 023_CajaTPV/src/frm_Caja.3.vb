@@ -102,7 +102,8 @@ Partial Public Class frm_Caja
     Private Sub cmd_DireccionWeb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         ' If index.htm is not in the startup folder, the click does nothing.
         If File.Exists(Application.StartupPath & "\index.htm") Then
-            Dim callFile As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\index.htm")
+            Using callFile As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\index.htm")
+            End Using
         End If
     End Sub
 
