@@ -202,6 +202,7 @@ Partial Public Class frm_Caja
             Dim frmFacturas As New Ticket.frmReimpresion(My.Vars.ConexionTrabajo, My.Vars.CodigoActiveUser, My.Vars.TiempoCierreYCentrado, My.Vars.Impresora, My.Vars.FacturaFormatosPapel)
             Dim Resp As DialogResult
             Resp = frmFacturas.ShowDialog
+            frmFacturas.Dispose()
         End If
 
         txtCod.Focus()
@@ -233,6 +234,7 @@ Partial Public Class frm_Caja
                 LimpiarPantalla()
                 MostrarVenta(ListVentas.Valor)
             End If
+            ListVentas.Dispose()
 
             txtCod.Focus()
             If My.Vars.flagCodBarras = True Then txtCodBarras.Focus()
