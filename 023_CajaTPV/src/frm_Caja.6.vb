@@ -20,10 +20,14 @@ Partial Class frm_Caja
         dblAltoAnterior = Me.Height
     End Sub
 
+    Private estadoVentanaAnterior As FormWindowState = FormWindowState.Normal
+
     Private Sub frm_Caja_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Only maximizing is handled here, because maximizing does not raise ResizeBegin or
-        ' ResizeEnd. The baseline is the size from the last drag or maximize.
-        If WindowState = FormWindowState.Maximized Then
+        ' Only maximizing and restoring from maximized are handled here, because neither raises
+        ' ResizeBegin or ResizeEnd. The baseline is the size from the last drag, maximize or restore.
+        Dim blnRestaurado As Boolean = (WindowState = FormWindowState.Normal AndAlso estadoVentanaAnterior = FormWindowState.Maximized)
+        If WindowState <> FormWindowState.Minimized Then estadoVentanaAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse blnRestaurado Then
             Dim dblAnchoNuevo As Double = Me.Width
             Dim dblAltoNuevo As Double = Me.Height
             Me.Width = CInt(dblAnchoAnterior)
