@@ -135,6 +135,7 @@ Partial Public Class frm_Precios
         Try
             _dbConnection.Open()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
