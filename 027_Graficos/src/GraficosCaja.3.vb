@@ -167,12 +167,13 @@ Partial Public Class GraficosCaja
                         Dim fila As DataRow = t.NewRow
                         ' The comparison-year balance is stored negated, and the current-year
                         ' balance at 133 is not.
-                        fila("ID") = -lector("DebeSaldos")
+                        fila("ID") = If(IsDBNull(lector("DebeSaldos")), DBNull.Value, -lector("DebeSaldos"))
                         fila("FECHAD") = miFechaD2.ToShortDateString()
                         fila("AÑO") = _toDate.AddYears(1).Year.ToString
                         t.Rows.Add(fila)
                     End While
                 End If
+                BaseDatosTeorico.Close()
             End If
         End If
 
@@ -307,7 +308,7 @@ Partial Public Class GraficosCaja
             lector = DbConnection.ConsultaBD_DataTableReader(consulta)
             While lector.Read()
                 Dim fila As DataRow = t.NewRow
-                fila("ID") = -lector("DebeSaldos")
+                fila("ID") = If(IsDBNull(lector("DebeSaldos")), DBNull.Value, -lector("DebeSaldos"))
                 ' miFechaD2 still holds the day after _toDate here, so the comparison-year balance
                 ' uses that date, while the current-year balance above uses FECHA_SALDO.
                 fila("FECHAD") = miFechaD2.ToShortDateString()
