@@ -16,12 +16,9 @@ Partial Public Class GraficosCaja
 
         Dim sqlEU As String = ""
 
-        ' This deletes exactly one row, the one with the highest IDTablasInf, and every other
-        ' TablasInf row survives and is loaded again by the Fill below. On an empty table MAX
-        ' yields Null, the comparison matches nothing and nothing is deleted.
-        Dim stBj As Integer = RecordingDb.GrabacionBD("DELETE FROM TablasInf WHERE IDTablasInf =" & vbCrLf _
-                                          & "   (SELECT MAX (tI.IDTablasInf)" & vbCrLf _
-                                          & "   FROM TablasInf tI )")
+        ' This deletes every TablasInf row, so no row from an earlier run is loaded again by the
+        ' Fill below. On an empty table nothing is deleted.
+        Dim stBj As Integer = RecordingDb.GrabacionBD("DELETE FROM TablasInf")
 
         Dim drEU As DataTableReader
         Dim dtEU As New DataTable
@@ -191,6 +188,9 @@ Partial Public Class GraficosCaja
                     'Obtencion Pesetas Servicios Cobrados en EFECTIVO
                     sqlEU = String.Concat("SELECT  Sum(DINERO) AS DN, SUM(VOUCHER) AS VO, " &
                                           "SUM(CHEQUE) AS CH," &
+                                          "IIf(IsNull(Sum(DINERO)),0,Sum(DINERO))+ " &
+                                          " iIf(isnull(SUM(VOUCHER)),0,SUM(VOUCHER))+ " &
+                                          " IIf(IsNull(Sum(CHEQUE)),0,Sum(CHEQUE)) AS TOTAL," &
                                           " Month([FECHAFactura]) AS MESFact, Year([FECHAFactura]) AS ANNOFact" &
                                           " FROM " & Chr(34) & "TEXT;HDR=Yes;DATABASE=" & Application.StartupPath &
                                           "\ArchivosCalculo" & Chr(34) & ".ArchivoCalculosPrev.CSV" &
@@ -219,6 +219,9 @@ Partial Public Class GraficosCaja
                         'Obtencion CORONAS Servicios Cobrados en EFECTIVO Año anterior ejercicio
                         sqlEU = String.Concat("SELECT  Sum(DINERO) AS DN, SUM(VOUCHER) AS VO, " &
                                               "SUM(CHEQUE) AS CH," &
+                                              "IIf(IsNull(Sum(DINERO)),0,Sum(DINERO))+ " &
+                                              " iIf(isnull(SUM(VOUCHER)),0,SUM(VOUCHER))+ " &
+                                              " IIf(IsNull(Sum(CHEQUE)),0,Sum(CHEQUE)) AS TOTAL," &
                                               " Month([FECHAFactura]) AS MESFact, Year([FECHAFactura]) " &
                                               "AS ANNOFact" &
                                               " FROM " & Chr(34) & "TEXT;HDR=Yes;DATABASE=" &
@@ -304,7 +307,7 @@ Partial Public Class GraficosCaja
 
                 ''Obtención del saldo neto a final de mes a traves de la diferencia entre importe facturado e importe cobrado
                 sqlEU = String.Concat("SELECT Sum(salidas.Contado) AS SumOfContado, Sum(salidas.Talonario) AS SumOfTalonario," &
-                                      " iif(isnull([SumOfContado]+[SumOfTalonario]),0,[SumOfContado]+[SumOfTalonario]),0  as Total," &
+                                      " iif(isnull([SumOfContado]+[SumOfTalonario]),0,[SumOfContado]+[SumOfTalonario])  as Total," &
                                       " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                                       " FROM salidas" &
                                       " WHERE salidas.ClavePago='PEN' AND " &
@@ -352,6 +355,7 @@ Partial Public Class GraficosCaja
                     Loop
                 End If
 
+                cne.Close()
             End If
         End If
 
@@ -369,9 +373,10 @@ Partial Public Class GraficosCaja
                               " AND FECHAFactura <= ", Format(_toDate, DateFormat),
                               " GROUP BY Month([FECHAFactura]), Year([FECHAFactura])")
 
-        ' This block runs whether or not UseExternalFile is set or the file exists. Its FROM
+        ' This block runs only when UseExternalFile is not set and the file exists. Its FROM
         ' clause still names ArchivoCalculosPrev.CSV through the inline TEXT;HDR=Yes;DATABASE=
         ' source, read here through DbConnection.
+        If Not UseExternalFile AndAlso System.IO.File.Exists(Application.StartupPath & "\ArchivosCalculo\ArchivoCalculosPrev.csv") Then
         drEU = DbConnection.ConsultaBD_DataTableReader(sqlEU)
 
         Do While drEU.Read
@@ -386,6 +391,7 @@ Partial Public Class GraficosCaja
             drRow("APP_NAME") = _toDate.Year.ToString
             dtEU.Rows.Add(drRow)
         Loop
+        End If
 
         ' This is the previous-year counterpart of the query above, stored under the year after
         ' _toDate.
@@ -423,7 +429,7 @@ Partial Public Class GraficosCaja
 
         'Obtener Pesetas Servicios Talonario según la facturacion - cobro
         sqlEU = String.Concat("SELECT IIf(IsNull(Sum(salidas.Contado)),0,Sum(salidas.Contado))+ " &
-                              "IIf(IsNull(Sum(salidas.Talonario2)),0,Sum(salidas.Talonario)) as Total," &
+                              "IIf(IsNull(Sum(salidas.Talonario)),0,Sum(salidas.Talonario)) as Total," &
                               " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                               " FROM salidas" &
                               " WHERE salidas.ClavePago='PEN' AND salidas.FechaOrden >= ",
@@ -451,7 +457,7 @@ Partial Public Class GraficosCaja
         If IsCompared Then
             'Obtener Pesetas Servicios Cobrados Mismo Mes año anterior
             sqlEU = String.Concat("SELECT IIf(IsNull(Sum(salidas.Contado)),0,Sum(salidas.Contado))+ " &
-                                  "IIf(IsNull(Sum(salidas.Talonario2)),0,Sum(salidas.Talonario2)) as Total," &
+                                  "IIf(IsNull(Sum(salidas.Talonario)),0,Sum(salidas.Talonario)) as Total," &
                                   " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                                   " FROM salidas" &
                                   " WHERE salidas.ClavePago='PEN' AND salidas.FechaOrden >= ",
@@ -483,6 +489,9 @@ Partial Public Class GraficosCaja
             'Obtencion Pesetas Servicios Cobrados en EFECTIVO
             sqlEU = String.Concat("SELECT  Sum(DINERO) AS DN, SUM(VOUCHER) AS VO, " &
                                   "SUM(CHEQUE) AS CH," &
+                                  "IIf(IsNull(Sum(DINERO)),0,Sum(DINERO))+ " &
+                                  " iIf(isnull(SUM(VOUCHER)),0,SUM(VOUCHER))+ " &
+                                  " IIf(IsNull(Sum(CHEQUE)),0,Sum(CHEQUE)) AS TOTAL," &
                                   " Month([FECHAFactura]) AS MESFact, Year([FECHAFactura]) AS ANNOFact" &
                                   " FROM " & Chr(34) & "TEXT;HDR=Yes;DATABASE=" & Application.StartupPath &
                                   "\ArchivosCalculo" & Chr(34) & ".ArchivoCalculosPrev.CSV" &
@@ -564,7 +573,7 @@ Partial Public Class GraficosCaja
         If IsCompared Then
             'Euros 
             sqlEU = String.Concat("SELECT Sum(salidas.Contado) AS SumOfContado, Sum(salidas.Talonario) AS SumOfTalonario2," &
-                                  " [SumOfContado]-[SumOfTalonario2] As Total," &
+                                  " iif(isnull([SumOfContado]-[SumOfTalonario2]),0,[SumOfContado]-[SumOfTalonario2]) As Total," &
                                   " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                                   " FROM salidas" &
                                   " WHERE salidas.ClavePago='PEN' AND " &
@@ -593,7 +602,7 @@ Partial Public Class GraficosCaja
 
         ''Obtención del saldo neto a final de mes a traves de la diferencia entre importe facturado e importe cobrado
         sqlEU = String.Concat("SELECT Sum(salidas.Contado) AS SumOfContado, Sum(salidas.Talonario) AS SumOfTalonario," &
-                              " iif(isnull([SumOfContado]+[SumOfTalonario]),0,[SumOfContado]+[SumOfTalonario]),0  as Total," &
+                              " iif(isnull([SumOfContado]+[SumOfTalonario]),0,[SumOfContado]+[SumOfTalonario])  as Total," &
                               " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                               " FROM salidas" &
                               " WHERE salidas.ClavePago='PEN' AND " &
