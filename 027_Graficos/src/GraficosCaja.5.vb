@@ -62,7 +62,7 @@ Partial Public Class GraficosCaja
             If IO.File.Exists(Application.StartupPath & My.Resources.Resources.SeparadorRuta & nombreFichero) Then
                 Dim cadenaConexion As String = My.Resources.Resources.CadenaConexionConta_Parte1 & Application.StartupPath &
                                                My.Resources.Resources.SeparadorRuta & nombreFichero & My.Resources.Resources.CadenaConexionConta_Parte2
-                Dim conexionConta As New OleDb.OleDbConnection(cadenaConexion)
+                Using conexionConta As New OleDb.OleDbConnection(cadenaConexion)
                 If conexionConta.State = ConnectionState.Closed Then conexionConta.Open()
                 Dim conta As New ConexionBD(conexionConta)
 
@@ -175,6 +175,7 @@ Partial Public Class GraficosCaja
                     dgConta08(My.Resources.Resources.campoIDGrafico) = _year2
                     dt.Rows.Add(dgConta08)
                 End While
+                End Using
             End If
         End If
 
