@@ -96,6 +96,7 @@ Partial Public Class GraficosCaja
                 ' Every query in this block runs through this connection, which is handed to
                 ' ConexionBD after this check.
                 If OleDbConn.State = EmbeddedData.ReadInt32At(16888) Then OleDbConn.Open()
+                Try
                 conexion = New Utilidades.ConexionBD(OleDbConn)
 
                 values = StringArrayFactory.CreateArray(EmbeddedData.ReadInt32At(16892))
@@ -314,6 +315,10 @@ Partial Public Class GraficosCaja
                                                    _year2
                     dt.Rows.Add(row)
                 End While
+
+                Finally
+                    OleDbConn.Close()
+                End Try
 
             End If
 
