@@ -122,6 +122,8 @@ Partial Public Class GraficosCaja
                     tablaImprimir.Rows.Add(filaCaja4)
                 End While
 
+                BDCaja.Close()
+
             End If
 
         End If
