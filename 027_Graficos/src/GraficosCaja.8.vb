@@ -84,7 +84,7 @@ Partial Public Class GraficosCaja
         ' Writes back only the rows added in this method, through the generated insert command.
         numfilas = dAdaptador.Update(datosT)
 
-        Me.RecordingDb.GrabacionBD(StringTable.GetString(6165) & Me.Description &
+        Me.RecordingDb.GrabacionBD(StringTable.GetString(6165) & Replace(Me.Description, "'", "''") &
                            StringTable.GetString(6226) & Me._fromDate.ToShortDateString & StringTable.GetString(6291) & Me._toDate.ToShortDateString & StringTable.GetString(53734) &
                             Me._fromDate.ToShortDateString & StringTable.GetString(53801) & Me._toDate.ToShortDateString & StringTable.GetString(39354))
 
