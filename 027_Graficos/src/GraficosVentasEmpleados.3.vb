@@ -220,6 +220,7 @@ Partial Public Class GraficosVentasEmpleados
                         table.Rows.Add(row)
                     Loop
                 End If
+                oleConnection.Close()
             End If
         End If
 
