@@ -60,7 +60,7 @@ Partial Public Class GraficosVentasEmpleados
                 VectorCadena(EmbeddedData.ReadInt32At(956)) = BDCPd
                 VectorCadena(EmbeddedData.ReadInt32At(960)) = StringTable.GetStr(700)
                 Dim cadenaConexion As String = String.Concat(VectorCadena)
-                Dim conexionACPD As New OleDb.OleDbConnection(cadenaConexion)
+                Using conexionACPD As New OleDb.OleDbConnection(cadenaConexion)
                 ' The connection is opened only when its state matches the stored value, so an
                 ' already open connection is not opened a second time.
                 If conexionACPD.State = EmbeddedData.ReadInt32At(964) Then conexionACPD.Open()
@@ -258,6 +258,7 @@ Partial Public Class GraficosVentasEmpleados
                     tablaVentasEmpelados.Rows.Add(drVentasEmpleados)
 
                 End While
+                End Using
             End If
 
         End If
