@@ -68,9 +68,10 @@ Partial Public Class GraficosVentasEmpleados
             ' Parsed only when the field is not null and longer than 15 characters. Otherwise
             ' ParsedDate keeps its default and HasParsedDate keeps the value set above.
             If (IsDBNull(datR("CAMPOS")) = 0 AndAlso datR("CAMPOS").ToString.Length > 15) Then
-                ' ParseExact throws a FormatException when the text does not match the pattern.
-                ParsedDate = Date.ParseExact(datR("CAMPOS"), "yyyy/MM/dd", CultureInfo.InvariantCulture)
-                HasParsedDate = EmbeddedData.ReadInt32At(1376) <> 0
+                ' The first 10 characters are parsed; HasParsedDate changes only when they match the pattern.
+                If Date.TryParseExact(datR("CAMPOS").ToString.Substring(0, 10), "yyyy/MM/dd", CultureInfo.InvariantCulture, DateTimeStyles.None, ParsedDate) Then
+                    HasParsedDate = EmbeddedData.ReadInt32At(1376) <> 0
+                End If
             End If
         End If
         datR.Close()
