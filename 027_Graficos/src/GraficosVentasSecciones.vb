@@ -548,6 +548,7 @@ Public Class GraficosVentasSecciones
                         End While
                     End If
                 End If
+                OleDbconnectionStringSerialization.Dispose()
             End If
         End If
 
