@@ -136,6 +136,8 @@ Public Class GraficosVentasXFormaPago
         _informe._mesInf = _mes
         'Parámetros ocultos
         _informe._listCompleto = List_Completo
+        _informe._fechaIni = New Date(_anyo, If(_mes > 0, _mes, 1), 1)
+        _informe._fechaFin = If(_mes > 0, _informe._fechaIni.AddMonths(1).AddDays(-1), New Date(_anyo, 12, 31))
         ' These fields must be set before the thread starts, because the worker reads them without
         ' any locking.
         _informe._tituloInf = _titulo
@@ -232,7 +234,7 @@ Public Class GraficosVentasXFormaPago
                     ' A card row produces two chart rows. The first holds the card amount
                     ' (IMPOTAR) under the VISA payment name. The second holds IMPORECIB under the
                     ' name for NOMBRE_FORMA_PAGO_51, and only that second row gets the period
-                    ' label.
+                    ' label here. The first row copies it just before the update.
                     If _iDRow.Item(COL_VISA) = TIPO_PAGO_TARJETA Then
                         ' FormatNumber rounds to AppConfig.VALOR_TOTAL_LINEA_VENTA decimals and
                         ' returns text, and that text is what is stored in TIPO__PRECIO.
@@ -350,7 +352,7 @@ Public Class GraficosVentasXFormaPago
 
                 End If
 
-                _sentencia = CABECERA_VENTAS_MOSTRADOR & Me._anyoInf
+                _sentencia = CABECERA_VENTAS_MOSTRADOR & Me._anyoInf & FILTRO_MOSTRADOR_ABONO
                 If Me._mesInf > 0 Then _sentencia = _sentencia & CONDICION_MES_MOSTRADOR & Me._mesInf
                 _sentencia = _sentencia & CONDICION_MOSTRADOR
                 _iDRow = _db_Nube.ConsultaBD_DataTableReader(_sentencia)
@@ -395,6 +397,56 @@ Public Class GraficosVentasXFormaPago
                             If Me._mesInf > 0 Then _temp.Item(AÑO_PAR) = AppConfig.CambiarNombreMes(Me._mesInf) & SEPARADOR_METADATA & Me._anyo2Inf
                         Else
                             _temp.Item(TIPO__PRECIO) = -FormatNumber(_iDRow.Item(IMPOTOTAL), AppConfig.VALOR_TOTAL_LINEA_VENTA)
+                            _temp.Item(NOMBRE_TIPO_PAGO) = _iDRow.Item("RazonSocialEmpre")
+                            _temp.Item(AÑO_PAR) = Me._anyo2Inf
+                            If Me._mesInf > 0 Then _temp.Item(AÑO_PAR) = AppConfig.CambiarNombreMes(Me._mesInf) & SEPARADOR_METADATA & Me._anyo2Inf
+                        End If
+                        _dt.Rows.Add(_temp)
+                    Loop
+                End If
+
+                _sentencia = CABECERA_VENTAS_MOSTRADOR & Me._anyoInf & FILTRO_MOSTRADOR_VENTA
+                If Me._mesInf > 0 Then _sentencia = _sentencia & CONDICION_MES_MOSTRADOR & Me._mesInf
+                _sentencia = _sentencia & CONDICION_MOSTRADOR
+                _iDRow = _db_Nube.ConsultaBD_DataTableReader(_sentencia)
+                Do While _iDRow.Read
+                    Dim _temp As DataRow = _dt.NewRow
+                    If _iDRow.Item(COL_VISA) = TIPO_PAGO_TARJETA Then
+                        _temp.Item(TIPO__PRECIO) = FormatNumber(_iDRow.Item(IMPOTAR), AppConfig.VALOR_TOTAL_LINEA_VENTA)
+                        _temp.Item(NOMBRE_TIPO_PAGO) = AppConfig.NombreFormaPago(cn, MONEY_TYPE_VISA)
+                        _dt.Rows.Add(_temp)
+
+                        _temp = _dt.NewRow
+                        _temp.Item(TIPO__PRECIO) = FormatNumber(_iDRow.Item(IMPORECIB), AppConfig.VALOR_TOTAL_LINEA_VENTA)
+                        _temp.Item(NOMBRE_TIPO_PAGO) = AppConfig.NombreFormaPago(cn, NOMBRE_FORMA_PAGO_51)
+                        _temp.Item(AÑO_PAR) = Me._anyoInf
+                        If Me._mesInf > 0 Then _temp.Item(AÑO_PAR) = AppConfig.CambiarNombreMes(Me._mesInf) & SEPARADOR_METADATA & Me._anyoInf
+                    Else
+                        _temp.Item(TIPO__PRECIO) = FormatNumber(_iDRow.Item(IMPOTOTAL), AppConfig.VALOR_TOTAL_LINEA_VENTA)
+                        _temp.Item(NOMBRE_TIPO_PAGO) = _iDRow.Item("RazonSocialEmpre")
+                        _temp.Item(AÑO_PAR) = Me._anyoInf
+                        If Me._mesInf > 0 Then _temp.Item(AÑO_PAR) = AppConfig.CambiarNombreMes(Me._mesInf) & SEPARADOR_METADATA & Me._anyoInf
+                    End If
+                    _dt.Rows.Add(_temp)
+                Loop
+
+                If Me._anyo2Inf > 0 Then
+                    _sentencia = _sentencia.Replace(Me._anyoInf, Me._anyo2Inf)
+                    _iDRow = _db_Nube.ConsultaBD_DataTableReader(_sentencia)
+                    Do While _iDRow.Read
+                        Dim _temp As DataRow = _dt.NewRow
+                        If _iDRow.Item(COL_VISA) = TIPO_PAGO_TARJETA Then
+                            _temp.Item(TIPO__PRECIO) = FormatNumber(_iDRow.Item(IMPOTAR), AppConfig.VALOR_TOTAL_LINEA_VENTA)
+                            _temp.Item(NOMBRE_TIPO_PAGO) = AppConfig.NombreFormaPago(cn, MONEY_TYPE_VISA)
+                            _dt.Rows.Add(_temp)
+
+                            _temp = _dt.NewRow
+                            _temp.Item(TIPO__PRECIO) = FormatNumber(_iDRow.Item(IMPORECIB), AppConfig.VALOR_TOTAL_LINEA_VENTA)
+                            _temp.Item(NOMBRE_TIPO_PAGO) = AppConfig.NombreFormaPago(cn, NOMBRE_FORMA_PAGO_51)
+                            _temp.Item(AÑO_PAR) = Me._anyo2Inf
+                            If Me._mesInf > 0 Then _temp.Item(AÑO_PAR) = AppConfig.CambiarNombreMes(Me._mesInf) & SEPARADOR_METADATA & Me._anyo2Inf
+                        Else
+                            _temp.Item(TIPO__PRECIO) = FormatNumber(_iDRow.Item(IMPOTOTAL), AppConfig.VALOR_TOTAL_LINEA_VENTA)
                             _temp.Item(NOMBRE_TIPO_PAGO) = _iDRow.Item("RazonSocialEmpre")
                             _temp.Item(AÑO_PAR) = Me._anyo2Inf
                             If Me._mesInf > 0 Then _temp.Item(AÑO_PAR) = AppConfig.CambiarNombreMes(Me._mesInf) & SEPARADOR_METADATA & Me._anyo2Inf
@@ -456,6 +508,8 @@ Public Class GraficosVentasXFormaPago
                         _dt.Rows.Add(_temp)
                     Loop
                 End If
+
+                _conexion_Nube.Dispose()
 
             End If
 
@@ -627,8 +681,7 @@ Public Class GraficosVentasXFormaPago
 
         ' Local counter sales are read in two passes. Rows matched by FILTRO_MOSTRADOR_ABONO are
         ' stored negative here, and rows matched by FILTRO_MOSTRADOR_VENTA are stored positive
-        ' further down. The cloud block runs a single counter query with neither filter and
-        ' negates all of it.
+        ' further down. The cloud block splits its counter queries in the same way.
         _sentencia = CABECERA_VENTAS_MOSTRADOR & Me._anyoInf & FILTRO_MOSTRADOR_ABONO
         If Me._mesInf > 0 Then _sentencia = _sentencia & CONDICION_MES_MOSTRADOR & Me._mesInf
         _sentencia = _sentencia & CONDICION_MOSTRADOR
@@ -782,6 +835,11 @@ Public Class GraficosVentasXFormaPago
             Loop
         End If
 
+
+        ' Each card row takes the period label of the cash row added right after it.
+        For _i As Integer = 0 To _dt.Rows.Count - 2
+            If IsDBNull(_dt.Rows(_i).Item(AÑO_PAR)) Then _dt.Rows(_i).Item(AÑO_PAR) = _dt.Rows(_i + 1).Item(AÑO_PAR)
+        Next
 
         ' All rows from both sources reach the temporary table only here. An exception in any
         ' earlier query leaves the table empty, because the DELETE has already run.

@@ -56,10 +56,48 @@ Public Class GraficosTests
         Dim filas = CType(ventana.ReportViewer1.LocalReport.DataSources.Single(Function(d) d.Name = "TEMPORAL_FORMASPAGO").Value, DataTable).Rows.Cast(Of DataRow) _
             .Select(Function(r) r("TIPOPAGO") & "=" & CDbl(r("PRECIO")) & "@" & r("PERIODO")).ToList()
         Assert.Contains("Cheque=30@2024", filas)
-        Assert.Contains("Tarjeta=25@", filas)
+        Assert.Contains("Tarjeta=25@2024", filas)
         Assert.Contains("Efectivo=5@2024", filas)
         Assert.DoesNotContain("Cheque=99@2024", filas)
         Assert.DoesNotContain("Cheque=12@2024", filas)
+    End Sub
+
+    <Fact>
+    Public Sub ElListadoRegistraElPeriodoElegido()
+        Dim grafico As New GraficosVentasXFormaPago(New Point(0, 0), New Size(400, 100), "Español", False)
+
+        grafico.MostrarReportXFormasDePago("Ventas de marzo", 2024, 0, 3, False, "")
+
+        Application.OpenForms.OfType(Of frmGrafico)().Last().Close()
+        Assert.Equal("Desde " & New Date(2024, 3, 1).ToShortDateString & " hasta " & New Date(2024, 3, 31).ToShortDateString,
+                     New OleDbCommand("select PERIODO from LISTADOSGRAFICOS", informes).ExecuteScalar())
+    End Sub
+
+    <Fact>
+    Public Sub LasVentasDeMostradorDeLaNubeSumanComoLasLocales()
+        Dim nube As String = Path.Combine(Application.StartupPath, "Nube.mdb")
+        Try
+            Using cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & nube)
+                cn.Open()
+                For Each s As String In {"insert into formapago (codigo, nombre) values (3, 'Cheque')",
+                                         "insert into COBROS (FECHA, TIPO, FORMAPAGO, IMPORTETOTAL, ELIMINADO) values ('2024-06-01', 'M', 3, 40, 0)"}
+                    Call New OleDbCommand(s, cn).ExecuteNonQuery()
+                Next
+            End Using
+            Call New OleDbCommand("insert into UA (NOMBRETABLA, FECHULACT) values ('VENCIMIENTOS', '2024-01-01 10:00:00.00')", ventas).ExecuteNonQuery()
+            Dim grafico As New GraficosVentasXFormaPago(New Point(0, 0), New Size(400, 100), "Español", False)
+
+            grafico.MostrarReportXFormasDePago("Ventas por forma de pago", 2024, 0, 0, False, "")
+
+            Dim ventana As frmGrafico = Application.OpenForms.OfType(Of frmGrafico)().Last()
+            ventana.Close()
+            Dim filas = CType(ventana.ReportViewer1.LocalReport.DataSources.Single(Function(d) d.Name = "TEMPORAL_FORMASPAGO").Value, DataTable).Rows.Cast(Of DataRow) _
+                .Select(Function(r) r("TIPOPAGO") & "=" & CDbl(r("PRECIO")) & "@" & r("PERIODO")).ToList()
+            Assert.Contains("Cheque=40@2024", filas)
+            Assert.DoesNotContain("Cheque=-40@2024", filas)
+        Finally
+            If File.Exists(nube) Then File.Delete(nube)
+        End Try
     End Sub
 
     <Fact>
