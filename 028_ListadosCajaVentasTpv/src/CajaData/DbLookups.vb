@@ -162,7 +162,7 @@ Module DbLookups
 
     End Function
 
-    Public Function LoadRecordDetails(conexion As ConexionBD, codigo As Long, ByRef descripcion2 As String, codigoBarras As String, ByRef codigoTexto As String) As String
+    Public Function LoadRecordDetails(conexion As ConexionBD, codigo As Long, ByRef descripcion2 As String, ByRef codigoBarras As String, ByRef codigoTexto As String) As String
         Dim Resultado As String = ""
         ' The ByRef outputs are cleared first, so a code of zero or below, or a missing row,
         ' leaves them empty rather than holding the caller's old values.
