@@ -113,8 +113,9 @@ Partial Public Class Listados_Agenda_Bonos
                 Filtro = Filtro & " and tienda = '" & Replace(tiendaSel, "'", "''") & "'"
             End If
             Filtro = Filtro & " order by tipo,desde"
+        Else
+            Filtro = Filtro & " order by tienda,tipo"
         End If
-        Filtro = Filtro & " order by tienda,tipo"
         tabla = conexion_informes_SQLite.ConsultaBD(Filtro)
         While tabla.Read
             Dim ok As Boolean = True
@@ -186,9 +187,11 @@ Partial Public Class Listados_Agenda_Bonos
         While tabla.Read
             Dim Linea As Boolean = False
             Dim Numero As Integer = 1
-            ' Redemptions are matched on code and tiendaSel. With an empty tiendaSel, only rows
-            ' whose tienda is '' match.
-            Filtro = "SELECT * From relacion_bonos_descuento where cod_vta_real = '" & Replace(tabla("Codigo").ToString, "'", "''") & "' and tienda = '" & Replace(tiendaSel, "'", "''") & "'"
+            ' Redemptions are matched on code, and on tiendaSel when one is selected.
+            Filtro = "SELECT * From relacion_bonos_descuento where cod_vta_real = '" & Replace(tabla("Codigo").ToString, "'", "''") & "'"
+            If tiendaSel <> "" Then
+                Filtro = Filtro & " and tienda = '" & Replace(tiendaSel, "'", "''") & "'"
+            End If
             Dim tabla2 As OleDb.OleDbDataReader = conexion_informes_SQLite.ConsultaBD(Filtro)
             While tabla2.Read
                 Linea = True
@@ -210,6 +213,7 @@ Partial Public Class Listados_Agenda_Bonos
                 Numero = Numero + 1
                 dt.Rows.Add(dr)
             End While
+            tabla2.Close()
             ' A voucher with no redemption still appears, with recogido 0 and blank redemption
             ' fields.
             If Linea = False Then
@@ -226,6 +230,7 @@ Partial Public Class Listados_Agenda_Bonos
                 dt.Rows.Add(dr)
             End If
         End While
+        tabla.Close()
         Dim num2 As Integer = da.Update(dt)
         ' The logged range is the computed 365-day window, not desde and hasta.
         conexionInformes.GrabacionBD("insert into Listados (Fecha_Listado,Nombre,Contador_Tiendas,Empresa,Tipo_Filtro,Filtro_Fecha_Desde,Filtro_Fecha_Hasta) Values(Date(),'Agenda_Bonos','" & Replace(tienda, "'", "''") & "','" & Replace(espacio, "'", "''") & "','" & tipoFiltro & "','" & Format(DateTime.Now.AddDays(-365), Varios.FormatoFecha) & "','" & Format(Date.Now, Varios.FormatoFecha) & "')")

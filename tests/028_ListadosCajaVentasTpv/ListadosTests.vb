@@ -110,4 +110,52 @@ Public Class ListadosTests
         End Try
     End Sub
 
+    ''' <summary>Runs a voucher agenda with the spooler file beside the program holding the given rows: the rows it shows.</summary>
+    Private Function AgendaMostrada(principal As OleDbConnection, listado As Func(Of Listados_Agenda_Bonos), ParamArray filas As String()) As DataRow()
+        Dim marca As String = Path.Combine(Application.StartupPath, "Spooler_SQLite.txt")
+        Dim spooler As String = Path.Combine(Application.StartupPath, "Spooler_SQLite_Agenda_Bonos.mdb")
+        File.WriteAllText(marca, "")
+        Try
+            Using bonos As OleDbConnection = Abrir(spooler)
+                Ejecutar(bonos, "delete from Seguimientos_Bonos", "delete from relacion_bonos_descuento")
+                Ejecutar(bonos, filas)
+            End Using
+            Ejecutar(principal, "insert into configuracion_ventas (contador_tiendas, Idioma, empresa) values ('T1', 'ES', 'Peluquería Sol')")
+
+            listado().CrearListadoAgendaBonos(New Point(0, 0), New Size(400, 100), New Colorear(principal, "1", "1", "Listados"), New Redimensionar(principal, "1", "1"))
+
+            Dim grafico As frmGrafico = Application.OpenForms.OfType(Of frmGrafico)().Last()
+            grafico.Close()
+            Return CType(grafico.ReportViewer1.LocalReport.DataSources(0).Value, DataTable).Rows.Cast(Of DataRow).ToArray()
+        Finally
+            For Each f As String In {marca, spooler, spooler & "-wal", spooler & "-shm"}
+                File.Delete(f)
+            Next
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub AgendaDeBonosSinTiendaMuestraLasVentasDeCadaTienda()
+        Dim filas As DataRow() = AgendaMostrada(conexion, Function() New Listados_Agenda_Bonos(conexion, informes, "Español", "Peluqueria", False, Today.AddDays(-60), Today),
+            "insert into Seguimientos_Bonos (Codigo, tipo, desde, hasta, tienda, contador_tiendas, recogido, total_pendiente_dev, usuario, num_albaran, num_factura) values ('B8', 'Bono', '" & Format(Today.AddDays(-30), "yyyy-MM-dd") & "', '" & Format(Today.AddDays(-1), "yyyy-MM-dd") & "', 'Centro', 'T1', 20, 30, 1, 56, 0)",
+            "insert into relacion_bonos_descuento (cod_vta_real, tienda, fecha_recogido, usuario, num_factura, tipo) values ('B8', 'Centro', '2024-03-05', 'Eva', 121, 'Factura')")
+
+        Dim fila As DataRow = filas.Single()
+        Assert.Equal("B8", fila("idiomas"))
+        Assert.Equal("Vta: 1", fila("descripcion"))
+        Assert.Equal("121 F", fila("num_factura"))
+    End Sub
+
+    <Fact>
+    Public Sub AgendaDeBonosDelSpoolerSQLiteOrdenaPorTipo()
+        Using torsato As OleDbConnection = Abrir(Path.Combine(carpeta, "torsato.mdb"))
+            Dim filas As DataRow() = AgendaMostrada(torsato, Function() New Listados_Agenda_Bonos(torsato, informes, "Español", "Peluqueria", False, #2/13/2024#, #4/20/2024#, "", "1"),
+                "insert into Seguimientos_Bonos (Codigo, tipo, desde, hasta, tienda, usuario, num_albaran, num_factura) values ('B9', 'Bono', '2024-03-15', '2024-03-20', '', 1, 57, 0)",
+                "insert into Seguimientos_Bonos (Codigo, tipo, desde, hasta, tienda, usuario, num_albaran, num_factura) values ('B10', 'Abono', '2024-03-16', '2024-03-20', '', 0, 0, 0)")
+
+            Assert.Equal({"B10", "57"}, filas.Select(Function(f) CStr(f("albaran"))).ToArray())
+            Assert.Equal("Código, Idiomas", Tabla(informes, "select Tipo_Filtro from Listados where Nombre = 'Agenda_Bonos'").Rows(0)(0))
+        End Using
+    End Sub
+
 End Class
