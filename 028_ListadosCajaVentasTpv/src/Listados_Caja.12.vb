@@ -25,13 +25,16 @@ Partial Public Class Listados_Caja
         End If
 
         l_longTexto = l_textoNuevo.Length
-        ' Both sides get the same number of spaces: "abc" to width 8 gets 2 each side and 7
-        ' characters, so an odd gap leaves the result one short.
+        ' Both sides get the same number of spaces: "abc" to width 8 gets 2 each side, and an
+        ' odd gap gets one more space at the end so the result reaches 8.
         Dim l_mitadNumCaracteres As Integer = (numCaracteres - l_longTexto) \ 2
 
         For l_i As Integer = 1 To l_mitadNumCaracteres
             l_textoNuevo = " " & l_textoNuevo & " "
         Next
+        If l_textoNuevo.Length < numCaracteres Then
+            l_textoNuevo &= " "
+        End If
 
         Return l_textoNuevo
     End Function
@@ -72,7 +75,7 @@ Partial Public Class Listados_Caja
         End If
 
         ' The amount is right-aligned in whatever width the ticket and concept leave.
-        Dim restoCaracteres = numCaracteres - l_resultado.Length
+        Dim restoCaracteres = Math.Max(numCaracteres - l_resultado.Length, 0)
 
         l_resultado &= textoDerecha(FormatNumber(importe, DecimalPlaces2), restoCaracteres)
 
@@ -95,7 +98,7 @@ Partial Public Class Listados_Caja
                 l_resultado &= Mid$(texto, RON, numCaracteres - 1) & Constants.vbCrLf
                 RON = numCaracteres
                 While Not RON >= (texto.Length)
-                    If texto.Substring(RON).Length > numCaracteres Then
+                    If texto.Substring(RON).Length >= numCaracteres Then
                         l_resultado &= Mid$(texto, RON, numCaracteres - 1) & Constants.vbCrLf
                         RON += numCaracteres - 1
                     Else
