@@ -41,6 +41,7 @@ Partial Public Class Listados_Caja
                                             & TextoSql(rs.Item("Caja")) & "','" _
                                             & nombre.Replace("'", "''") & "')")
         End While
+        rs.Close()
 
         num_mueva = ReportAccess.GrabacionBD("UPDATE temptabla SET campo20 = '" & HeaderText.Replace("'", "''") & "', campo21='" & TextoSql(espacio) & "', campo16='Desde " & StartDate.ToShortDateString & " hasta " & EndDate.ToShortDateString & "'")
     End Sub
@@ -56,10 +57,10 @@ Partial Public Class Listados_Caja
         num_mueva = ReportAccess.GrabacionBD("DELETE FROM temptabla")
 
         'consulto la informacion de la compra y la guardo
-        Dim consulta As String = "SELECT numticket, Sum(importe) AS SumaDeimporte " &
+        Dim consulta As String = "SELECT numticket, Sum(importe) AS SumaDeimporte, Max(fecha_hora) AS Fecha " &
         "FROM lineas_tarjetas_regalo " &
-        "WHERE fecha_hora >= " & StartDate & " " &
-        "AND fecha_hora <= " & EndDate & " " &
+        "WHERE fecha_hora >= " & Format(StartDate, DateFormat) & " " &
+        "AND fecha_hora <= " & Format(EndDate, DateFormat) & " " &
         "GROUP BY numticket"
         Dim rs As OleDbDataReader = Database.ConsultaBD(consulta)
         While rs.Read
@@ -71,22 +72,23 @@ Partial Public Class Listados_Caja
                                     & importe & ",'" _
                                     & TextoSql(rs.Item("Fecha")) & "')")
         End While
+        rs.Close()
 
         'Añado los datos complementarios
         Dim rs2 As OleDbDataReader
-        consulta = "SELECT numTicket, fecha_hora, count(*) as numeroTarjeta, importe as ImporteUnitario, de43_tarjetas_regalo.numcadenas," _
+        consulta = "SELECT numTicket, fecha_hora, count(*) as numeroTarjeta, importe as ImporteUnitario, de43_tarjetas_regalo.precio, de43_tarjetas_regalo.numcadenas," _
         & "de43_tarjetas_regalo.establecimientos, de43_tarjetas_regalo.cadenas " _
         & "FROM lineas_tarjetas_regalo inner join de43_tarjetas_regalo " _
         & "ON (lineas_tarjetas_regalo.numTarjeta = de43_tarjetas_regalo.num_Cadenas AND " _
         & "lineas_tarjetas_regalo.importe = de43_tarjetas_regalo.precio) " _
-        & "WHERE fecha_hora >= " & StartDate & " " _
-        & "AND fecha_hora <= " & EndDate & " " _
+        & "WHERE fecha_hora >= " & Format(StartDate, DateFormat) & " " _
+        & "AND fecha_hora <= " & Format(EndDate, DateFormat) & " " _
         & "group by numTicket, fecha_hora, lineas_tarjetas_regalo.numtarjeta, importe, " _
-        & "de43_tarjetas_regalo.numcadenas, de43_tarjetas_regalo.establecimientos, de43_tarjetas_regalo.Cadenas"
+        & "de43_tarjetas_regalo.numcadenas, de43_tarjetas_regalo.establecimientos, de43_tarjetas_regalo.Cadenas, de43_tarjetas_regalo.precio"
         rs2 = Database.ConsultaBD(consulta)
         While rs2.Read
             Dim num_ticket As Integer = rs2.Item("numTicket")
-            Dim nCad As Integer = rs2.Item("numero")
+            Dim nCad As Integer = rs2.Item("numeroTarjeta")
             Dim importeUnitario As Double = rs2.Item("ImporteUnitario")
             Dim precio As Double = rs2.Item("precio")
             Dim numCadenas As String = rs2.Item("numcadenas")
@@ -97,6 +99,7 @@ Partial Public Class Listados_Caja
                                     & num_ticket & "," & nCad & ",'" & importeUnitario & "','" & precio & "','" _
                                     & numCadenas.Replace("'", "''") & "','" & establecimiento.Replace("'", "''") & "', '" & cadena.Replace("'", "''") & "')")
         End While
+        rs2.Close()
         num_mueva = ReportAccess.GrabacionBD("UPDATE temptabla SET campo20 = '" & HeaderText.Replace("'", "''") & "', campo21='" & TextoSql(espacio) & "', campo16='Desde " & StartDate.ToShortDateString & " hasta " & EndDate.ToShortDateString & "'")
     End Sub
 
@@ -104,7 +107,7 @@ Partial Public Class Listados_Caja
         Dim total_efectivo As Double = 0
         Dim total_tarjeta As Double = 0
         Dim total_importe As Double = 0
-        Dim total_vales As Long = 0
+        Dim total_vales As Double = 0
         'Borro la tabla temporal
         Dim num_mueva As Integer = ReportAccess.GrabacionBD("DELETE FROM temptabla")
 
@@ -123,10 +126,10 @@ Partial Public Class Listados_Caja
             "FROM Abonos " &
             "WHERE Abonos.Fecha >= " & Format(StartDate, DateFormat) & " " &
             "AND Abonos.Fecha <= " & Format(EndDate, DateFormat) & " "
+        cadena = cadena & "ORDER BY Abonos.Fecha, Abonos.CentroVenta, Abonos.Caja, Abonos.numfactura"
         If IsAccessDatabase Then
             cadena = cadena.Replace("Abonos", "Abonos_Mig")
         End If
-        cadena = cadena & "ORDER BY Abonos.Fecha, Abonos.CentroVenta, Abonos.Caja, Abonos.numfactura"
 
         Dim rs As OleDbDataReader = Database.ConsultaBD(cadena)
         While rs.Read
@@ -177,15 +180,16 @@ Partial Public Class Listados_Caja
             "FROM Abonos " &
             "WHERE Abonos.Fecha >= " & Format(StartDate, DateFormat) & " " &
             "AND Abonos.Fecha <= " & Format(EndDate, DateFormat) & " "
+        cadena = cadena & "ORDER BY Abonos.Fecha, Abonos.CentroVenta, Abonos.Caja, Abonos.numfactura"
         If IsAccessDatabase Then
             cadena = cadena.Replace("Abonos", "Abonos_Mig")
         End If
-        cadena = cadena & "ORDER BY Abonos.Fecha, Abonos.CentroVenta, Abonos.Caja, Abonos.numfactura"
 
         rs = Database.ConsultaBD(cadena)
-        If rs.Read Then
-            total_vales = CLng(IIf(IsDBNull(rs.Item("Importe")), 0, rs.Item("Importe")))
-        End If
+        While rs.Read
+            total_vales = total_vales + CDbl(IIf(IsDBNull(rs.Item("Importe")), 0, rs.Item("Importe")))
+        End While
+        rs.Close()
 
         cadena = "UPDATE temptabla SET total1='" & HeaderText.Replace("'", "''") & "', " &
             "total2='" & TextoSql(espacio) & "', " &
@@ -206,6 +210,7 @@ Partial Public Class Listados_Caja
             If rsFPago.Read Then
                 ObtenerNomFPagoAbono = IIf(IsDBNull(rsFPago.Item("Descripcion")), "", " " & rsFPago.Item("Descripcion"))
             End If
+            rsFPago.Close()
         End If
     End Function
 
