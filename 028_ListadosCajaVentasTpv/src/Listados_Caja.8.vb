@@ -30,12 +30,13 @@ Partial Public Class Listados_Caja
         End If
         ' Register rows match either the plain name or the name with "xx" appended. Quotes are
         ' doubled so the name stays a single SQL literal.
-        If CashRegisterFilter <> "" Then VentasImpuestos = VentasImpuestos + " or Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "xx' or Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "'"
+        If CashRegisterFilter <> "" Then VentasImpuestos = VentasImpuestos + " and (Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "xx' or Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "')"
         ' The closing parenthesis requires the resource prefix to have opened one.
         VentasImpuestos += ") group by Tasaimp"
 
 
         ConsultaBD = Database.ConsultaBD(VentasImpuestos)
+        Try
         Do While ConsultaBD.Read
             If impuestoincluido Then
 
@@ -65,7 +66,7 @@ Partial Public Class Listados_Caja
             If ConsultaBD("formapago") = 3 Then
 
                 Dim consultafp As OleDbDataReader
-                consultafp = Database.ConsultaBD("Select formapago,sum(importeprod) from Escandallo where serietpv='" & ConsultaBD("Tasaimp"))
+                consultafp = Database.ConsultaBD("Select formapago,sum(importeprod) from Escandallo where serietpv='" & ConsultaBD("Tasaimp") & "' group by formapago")
 
                 Do While consultafp.Read
                     If Not AdditionalConcepts.Keys.Contains(consultafp("formapago")) Then
@@ -75,12 +76,13 @@ Partial Public Class Listados_Caja
                     End If
 
                 Loop
+                consultafp.Close()
             ElseIf ConsultaBD("importedevolucion") > 0 Then
 
                 Dim importefra As Double
 
                 If impuestoincluido Then
-                    importefra = ConsultaBD("importeventas")
+                    importefra = ConsultaBD("base")
 
                 Else
                     importefra = ConsultaBD("importeventas")
@@ -92,7 +94,7 @@ Partial Public Class Listados_Caja
                 Try
                     ' Example: importeventas 100, descuecta 10 and importerecibido 20 give
                     ' importefra 70.
-                    If ConsultaBD("descuecta") > 0 Then importefra = importefra - ConsultaBD("descuecta")
+                    If Not IsDBNull(ConsultaBD("descuecta")) AndAlso ConsultaBD("descuecta") > 0 Then importefra = importefra - ConsultaBD("descuecta")
                     Dim ImporteRecibidoEntrada As Double = 0
                     ' A null received amount counts as zero.
                     If Not IsDBNull(ConsultaBD("importerecibido")) Then
@@ -122,6 +124,7 @@ Partial Public Class Listados_Caja
                         ' A null sum counts as zero.
                         importeivas = If(IsDBNull(Conimportesenb("entregabs")), 0, Conimportesenb("entregabs")) + importeivas
                     End While
+                    Conimportesenb.Close()
 
                     importefra += importeivas
 
@@ -134,7 +137,9 @@ Partial Public Class Listados_Caja
             End If
         Loop
 
-        ConsultaBD.Close()
+        Finally
+            ConsultaBD.Close()
+        End Try
 
         textorecuperado = TextoDetalle("", My.Resources.Listados.totalimpuestos, CashIncome, DecimalPlaces, False)
 
@@ -189,10 +194,10 @@ Partial Public Class Listados_Caja
 
         VentasImpuestos = My.Resources.Listados.Ventasbol & Format(StartDate, DateFormat) & "# and Fecha_venta<=#" & Format(EndDate, DateFormat) & "#" & "" & IIf(SeriesFilter > -1, " and Forpago='Caja" & SeriesFilter & "'", "")
         If CashClosureId > -1 Then
-            ' With a closure selected, seriecli must also equal "Caja" followed by SeriesFilter.
-            VentasImpuestos = VentasImpuestos & " and Cuenta=" & CashClosureId & " and seriecli='Caja" & SeriesFilter & "'"
+            ' With a closure and a series filter selected, seriecli must also equal "Caja" followed by SeriesFilter.
+            VentasImpuestos = VentasImpuestos & " and Cuenta=" & CashClosureId & IIf(SeriesFilter > -1, " and seriecli='Caja" & SeriesFilter & "'", "")
         End If
-        If CashRegisterFilter <> "" Then VentasImpuestos = VentasImpuestos + " or Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "xx' or Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "'"
+        If CashRegisterFilter <> "" Then VentasImpuestos = VentasImpuestos + " and (Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "xx' or Serietpv='" & Replace(CashRegisterFilter, "'", "''") & "')"
 
         VentasImpuestos += ") group by Tasaimp"
 
@@ -217,7 +222,7 @@ Partial Public Class Listados_Caja
             If ConsultaBD("formapago") = 3 Then
 
                 Dim consultafp As OleDbDataReader
-                consultafp = Database.ConsultaBD("Select formapago,sum(importeprod) from Escandallo where serietpv='" & ConsultaBD("Tasaimp"))
+                consultafp = Database.ConsultaBD("Select formapago,sum(importeprod) from Escandallo where serietpv='" & ConsultaBD("Tasaimp") & "' group by formapago")
 
                 Do While consultafp.Read
                     If Not AdditionalConcepts.Keys.Contains(consultafp("formapago")) Then
@@ -227,6 +232,7 @@ Partial Public Class Listados_Caja
                     End If
 
                 Loop
+                consultafp.Close()
             ElseIf ConsultaBD("importedevolucion") > 0 Then
 
                 Dim importefra As Double
@@ -242,7 +248,7 @@ Partial Public Class Listados_Caja
                 End If
 
                 Try
-                    If ConsultaBD("descuecta") > 0 Then importefra = importefra - ConsultaBD("descuecta")
+                    If Not IsDBNull(ConsultaBD("descuecta")) AndAlso ConsultaBD("descuecta") > 0 Then importefra = importefra - ConsultaBD("descuecta")
                     Dim ImporteRecibidoEntrada As Double = 0
                     If Not IsDBNull(ConsultaBD("importerecibido")) Then
                         ImporteRecibidoEntrada = ConsultaBD("importerecibido")
