@@ -17,7 +17,7 @@ Partial Public Class Listados_Estadisticas
         Dim dc As New OleDb.OleDbCommandBuilder(da)
         da.InsertCommand = dc.GetInsertCommand(True)
         Dim result As Integer = da.Fill(datos)
-        listintro = "SELECT distinct art_hlp.Tienda, Ventas.nombre, art_hlp.numfact " +
+        listintro = "SELECT distinct art_hlp.Tienda, Ventas.nombre, art_hlp.numfact, art_hlp.Total, art_hlp.liq " +
                       "FROM (select * from [ventas] where (fecha>=" + Format(desde, DateFormat) + " AND Fecha<=" + Format(hasta, DateFormat) + ")"
         ' An empty tiendaSel leaves the query without a store filter.
         If tiendaSel <> "" Then
@@ -28,6 +28,7 @@ Partial Public Class Listados_Estadisticas
         Dim numFactActual As Long = -1
         dbRS2 = bd_anterior.ConsultaBD(listintro)
         Dim fila As DataRow = Nothing
+        Try
         ' The first line is read outside the loop to seed numFactActual. With no results, fila
         ' stays Nothing and nothing is added.
         If dbRS2.Read Then
@@ -76,18 +77,22 @@ Partial Public Class Listados_Estadisticas
                 End If
             End If
         Loop
+        Finally
+            dbRS2.Close()
+        End Try
         ' The last invoice is not closed by a change of numfact, so it is added after the loop.
         If Not fila Is Nothing Then datos.Rows.Add(fila)
 
         If list_completo = True Then
             fila = Nothing
-            listintro = "SELECT distinct art_hlp.Tienda, Ventas.nombre, art_hlp.numfact " +
+            listintro = "SELECT distinct art_hlp.Tienda, Ventas.nombre, art_hlp.numfact, art_hlp.Total, art_hlp.liq " +
                           "FROM (select * from [ventas] where (fecha>=" + Format(desde, DateFormat) + " AND Fecha<=" + Format(hasta, DateFormat) + ")"
             If tiendaSel <> "" Then
                 listintro = listintro + " and (tienda='" + Replace(tiendaSel, "'", "''") + "' or tienda='" + Replace(tiendaSel, "'", "''") + "')"
             End If
             listintro = listintro + ") Art_hlp inner join [Ventas] ON art_hlp.art_id=Ventas.idarticulo order by art_hlp.Tienda asc "
             dbRS2 = bd_anterior.ConsultaBD(listintro)
+            Try
             If dbRS2.Read Then
                 numFactActual = dbRS2("numfact")
                 fila = datos.NewRow
@@ -127,6 +132,9 @@ Partial Public Class Listados_Estadisticas
                     End If
                 End If
             Loop
+            Finally
+                dbRS2.Close()
+            End Try
             If Not fila Is Nothing Then datos.Rows.Add(fila)
         End If
         ' One Update inserts the rows of both listings.
