@@ -30,6 +30,7 @@ Partial Public Class Listados_Estadisticas
         Dim resultadoB As Integer = adaptador.Fill(TablaBenef)
 
         Dim sql1 As String = ""
+        Dim tablaOrigen As String = If(tipo_Programa.Contains("CajaVuelto") Or tipo_Programa.Contains("TactilVuelto"), "TicketsVentas", "RegistroCambios")
         sql1 = "SELECT  RegistroCambios.Fecha, RegistroCambios.TipoOrigen, RegistroCambios.cod_Factura, RegistroCambios.TipoMov, RegistroCambios.idFactura, Facturas_Ventas.Ruta_Factura, RegistroCambios.cod_Linea, " &
             "RegistroCambios.cod_Articulo, RegistroCambios.Descrip, RegistroCambios.Cantidad, RegistroCambios.precioCompra, RegistroCambios.precio_compraSiva, RegistroCambios.precioVenta/RegistroCambios.Cantidad as precioVenta, RegistroCambios.precioVenta as precioVentasiva, RegistroCambios.Familia " &
             "FROM Facturas_Ventas INNER JOIN RegistroCambios ON Facturas_Ventas.Cod_Factura = RegistroCambios.cod_Factura where ((Facturas_Ventas.codProveedor 
@@ -44,7 +45,7 @@ Partial Public Class Listados_Estadisticas
         ' An empty tiendaSel means all shops. Doubling single quotes stops a shop name from
         ' closing the SQL literal. The shop code is matched as it stands and also with a trailing
         ' C or T.
-        If tiendaSel <> "" Then sql1 = sql1 & " And (TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "C' or  TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or  TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "T')"
+        If tiendaSel <> "" Then sql1 = sql1 & " And (" & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "C' or  " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or  " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "T')"
 
 
         ' Tickets and invoices are read through bd_anterior. The rows are written through
@@ -81,7 +82,7 @@ Partial Public Class Listados_Estadisticas
                 rr.Item("ruta_Factura") = reader.Item("ruta_Factura") & " " & observ
                 'Es devolucion
                 ' cambiar precio venta por el devuelto
-                If Not IsDBNull(reader.Item("TotalTicket")) Then If reader.Item("TotalTicket").ToString.Length > 0 And reader.Item("TotalTicket") <> "" Then rr.Item("precioVentaSiva") = totalDevuelto
+                If Not IsDBNull(reader.Item("TotalTicket")) Then If reader.Item("TotalTicket").ToString.Length > 0 And reader.Item("TotalTicket").ToString <> "" Then rr.Item("precioVentaSiva") = totalDevuelto
                 ' The ticket id and TotalTicket are joined as text, so id 120 with a total of 35
                 ' becomes "12035". cod_Factura keeps the plain id.
                 rr.Item("idFactura") = reader.Item("idFactura") & reader.Item("TotalTicket")
@@ -90,8 +91,8 @@ Partial Public Class Listados_Estadisticas
             TablaBenef.Rows.Add(rr)
 
         End While
-        ' Second pass, over direct-sale invoices. In the ticket programs it runs the same ticket
-        ' query as the first pass.
+        ' Second pass, over direct-sale invoices. The ticket programs read no rows here: their
+        ' ticket query was read in the first pass.
         sql1 = "SELECT  RegistroCambios.Fecha, RegistroCambios.TipoOrigen, RegistroCambios.cod_Factura, RegistroCambios.TipoMov, RegistroCambios.idFactura, Facturas_Venta_Directa.Ruta_Factura, RegistroCambios.cod_Linea, " &
             "RegistroCambios.cod_Articulo, RegistroCambios.Descrip, RegistroCambios.Cantidad, RegistroCambios.precioCompra, RegistroCambios.precio_compraSiva, RegistroCambios.precioVenta/RegistroCambios.Cantidad as precioVenta, RegistroCambios.precioVenta as precioVentasiva, RegistroCambios.Familia " &
             "FROM Facturas_Venta_Directa INNER JOIN RegistroCambios ON Facturas_Venta_Directa.Cod_Factura = RegistroCambios.cod_Factura where ((Facturas_Venta_Directa.codProveedor 
@@ -103,12 +104,12 @@ Partial Public Class Listados_Estadisticas
 
         ' Same supplier and shop filters as the first pass.
         If codProveedor > -1 Then sql1 = sql1 & " And cod_Proveedor=" & codProveedor
-        If tiendaSel <> "" Then sql1 = sql1 & " And (TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "C' or  TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or  TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "T')"
+        If tiendaSel <> "" Then sql1 = sql1 & " And (" & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "C' or  " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or  " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "T')"
 
 
         reader = bd_anterior.ConsultaBD(sql1)
 
-        While reader.Read
+        While Not (tipo_Programa.Contains("CajaVuelto") Or tipo_Programa.Contains("TactilVuelto")) AndAlso reader.Read
             Dim rr As DataRow = TablaBenef.NewRow
             rr.Item("Fecha") = reader.Item("Fecha")
 
@@ -133,7 +134,7 @@ Partial Public Class Listados_Estadisticas
                 rr.Item("ruta_Factura") = reader.Item("ruta_Factura") & " " & observ
                 'Es devolucion
                 ' cambiar precio venta por el devuelto
-                If Not IsDBNull(reader.Item("TotalTicket")) Then If reader.Item("TotalTicket").ToString.Length > 0 And reader.Item("TotalTicket") <> "" Then rr.Item("precioVentaSiva") = totalDevuelto
+                If Not IsDBNull(reader.Item("TotalTicket")) Then If reader.Item("TotalTicket").ToString.Length > 0 And reader.Item("TotalTicket").ToString <> "" Then rr.Item("precioVentaSiva") = totalDevuelto
                 rr.Item("idFactura") = reader.Item("idFactura") & reader.Item("TotalTicket")
 
             End If
@@ -153,12 +154,12 @@ Partial Public Class Listados_Estadisticas
             as desde" & Format(desde, DateFormat) & " and hasta" & Format(hasta, DateFormat) & ")"
 
         If codProveedor > -1 Then sql1 = sql1 & " And cod_Proveedor=" & codProveedor
-        If tiendaSel <> "" Then sql1 = sql1 & " And (TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "C' or  TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or  TicketsVentas.tipoorigen='" & Replace(tiendaSel, "'", "''") & "T')"
+        If tiendaSel <> "" Then sql1 = sql1 & " And (" & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "C' or  " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "' or  " & tablaOrigen & ".tipoorigen='" & Replace(tiendaSel, "'", "''") & "T')"
 
         ' Third pass, over returns. The query already returns the quantity as minus
         ' RegistroCambios.Cantidad.
         reader = bd_anterior.ConsultaBD(sql1)
-        While reader.Read
+        While Not (tipo_Programa.Contains("CajaVuelto") Or tipo_Programa.Contains("TactilVuelto")) AndAlso reader.Read
             Dim rr As DataRow = TablaBenef.NewRow
             rr.Item("Fecha") = reader.Item("Fecha")
 
@@ -171,7 +172,7 @@ Partial Public Class Listados_Estadisticas
             rr.Item("ruta_Factura") = reader.Item("ruta_Factura")
             rr.Item("cod_Articulo") = reader.Item("cod_Articulo")
             rr.Item("Descrip") = reader.Item("Descrip")
-            rr.Item("Cantidad") = -reader.Item("Cantidad")
+            rr.Item("Cantidad") = reader.Item("Cantidad")
             rr.Item("precioVentaSiva") = reader.Item("precioVentaSiva")
             rr.Item("precioCompra") = -reader.Item("precioCompra")
             rr.Item("cod_Factura") = reader.Item("idFactura")
@@ -183,7 +184,7 @@ Partial Public Class Listados_Estadisticas
                 rr.Item("ruta_Factura") = reader.Item("ruta_Factura") & " " & observ
                 'Es devolucion
                 ' cambiar precio venta por el devuelto
-                If Not IsDBNull(reader.Item("TotalTicket")) Then If reader.Item("TotalTicket").ToString.Length > 0 And reader.Item("TotalTicket") <> "" Then rr.Item("precioVentaSiva") = totalDevuelto
+                If Not IsDBNull(reader.Item("TotalTicket")) Then If reader.Item("TotalTicket").ToString.Length > 0 And reader.Item("TotalTicket").ToString <> "" Then rr.Item("precioVentaSiva") = totalDevuelto
                 rr.Item("idFactura") = reader.Item("idFactura") & reader.Item("TotalTicket")
 
             End If
