@@ -68,6 +68,7 @@ Partial Public Class Listados_Ventas
             F(StringTable.DecodeString(4404)) = dtReader(StringTable.DecodeString(176199))
             dtgTotal.Rows.Add(F)
         End While
+        dtReader.Close()
 
         'venta al detalle de pagadas al contado con datáfono
         strSql = StringTable.DecodeString(176226) & Format(desde, DateFormat) & StringTable.DecodeString(1021) & Format(hasta, DateFormat) & StringTable.DecodeString(174677) & codEmpleado & StringTable.DecodeString(177052)
@@ -102,6 +103,7 @@ Partial Public Class Listados_Ventas
             P(StringTable.DecodeString(4404)) = dtReader(StringTable.DecodeString(176199))
             dtgTotal.Rows.Add(P)
         End While
+        dtReader.Close()
         ' Sales paid with promissory notes are included only for the full listing. Every other
         ' block runs either way.
         If List_Completo = True Then
@@ -133,6 +135,7 @@ Partial Public Class Listados_Ventas
                 P(StringTable.DecodeString(4404)) = dtReader(StringTable.DecodeString(176199))
                 dtgTotal.Rows.Add(P)
             End While
+            dtReader.Close()
         End If
         'Cobros de deudas
         strSql = StringTable.DecodeString(68922) & Format(desde, DateFormat) & StringTable.DecodeString(1021) & Format(hasta, DateFormat) & StringTable.DecodeString(180400) & codEmpleado
@@ -155,6 +158,7 @@ Partial Public Class Listados_Ventas
                 dtgTotal.Rows.Add(R)
             End If
         End While
+        dtReader.Close()
         '
         ' AÑADIMOS LOS PAGOS DE DEUDAS O PREDEUDAS DESDE EL LISTADO DE CAJA
         '
@@ -175,6 +179,7 @@ Partial Public Class Listados_Ventas
                 dtgTotal.Rows.Add(L)
             End If
         End While
+        dtReader.Close()
 
         ' Quantity and amount are both negated. A returned line of 2 units worth 30 is stored as
         ' -2 and -30, offsetting the matching sale rows.
@@ -206,6 +211,7 @@ Partial Public Class Listados_Ventas
             S(StringTable.DecodeString(4404)) = -dtReader(StringTable.DecodeString(176199))
             dtgTotal.Rows.Add(S)
         End While
+        dtReader.Close()
 
         ' Each record counts as exactly -1 unit with its amount negated, whatever the record
         ' itself contains.
@@ -224,6 +230,7 @@ Partial Public Class Listados_Ventas
             T(StringTable.DecodeString(4404)) = -dtReader(StringTable.DecodeString(5958))
             dtgTotal.Rows.Add(T)
         End While
+        dtReader.Close()
 
         ' Unlike the neighbouring blocks, these rows stay positive: quantity 1 and the amount as
         ' read, so they add to the total.
@@ -242,6 +249,7 @@ Partial Public Class Listados_Ventas
             U(StringTable.DecodeString(4404)) = dtReader(StringTable.DecodeString(5958))
             dtgTotal.Rows.Add(U)
         End While
+        dtReader.Close()
 
         ' These rows subtract their amount with quantity -1 and leave the description column
         ' unset.
@@ -259,6 +267,7 @@ Partial Public Class Listados_Ventas
             V(StringTable.DecodeString(4404)) = -dtReader(StringTable.DecodeString(5958))
             dtgTotal.Rows.Add(V)
         End While
+        dtReader.Close()
 
         ' All rows are written in this single call. If any query above throws, this line is never
         ' reached and nothing from this run is saved.
