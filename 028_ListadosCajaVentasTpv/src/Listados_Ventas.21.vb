@@ -28,7 +28,7 @@ Partial Public Class Listados_Ventas
 
         strError = "SELECT *" &
         " FROM Ventas_Eliminadas" &
-        " WHERE " & DateFormat & " BETWEEN #" & Format(Desde, DateFormat) & "# And #" & Format(Hasta, DateFormat) & "#" & " And (TPV = 40 OR TPV = 41)"
+        " WHERE FechaVenta BETWEEN #" & Format(Desde, DateFormat) & "# And #" & Format(Hasta, DateFormat) & "#" & " And (TPV = 40 OR TPV = 41)"
         If _isAlternateProvider Then strError = strError.Replace("(TPV = 40 OR TPV = 41)", "(TPV = 40)")
         DESGLOSE_CAJA = MainDatabase.ConsultaBD(strError)
 
