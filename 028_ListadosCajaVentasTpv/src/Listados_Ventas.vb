@@ -88,6 +88,7 @@ Public Class Listados_Ventas
             impuestoincluido = IIf(IsDBNull(datos(StringTable.DecodeString(82361))), StringTable.DecodeString(82368), datos(StringTable.DecodeString(82361)))
 
         End If
+        datos.Close()
         ' Without a company row this holds only the separator.
         espacio = CompanyTaxId & StringTable.DecodeString(4697) & Emp_Dir
 
@@ -137,6 +138,7 @@ Public Class Listados_Ventas
                 impuestoincluido = True
             End If
         End If
+        datos.Close()
 
         ' Any returned row turns double numbering on, whatever its contents.
         datos = Database.ConsultaBD(StringTable.DecodeString(83242))
