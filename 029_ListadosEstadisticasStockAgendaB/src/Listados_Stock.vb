@@ -76,6 +76,7 @@ Public Class Listados_Stock
             Emp_Dir = IIf(IsDBNull(drw("direccion")), "", drw("direccion"))
             Emp_Cif = IIf(IsDBNull(drw("cif")), "", drw("cif"))
         End If
+        drw.Close()
 
         espacio = Emp_Cif + " -  " + Emp_Dir
 
@@ -235,6 +236,7 @@ Public Class Listados_Stock
 
 
         End While
+        drwHistoricoStock.Close()
         ' All added rows are inserted in one Update. The header fields are written afterwards with
         ' UPDATE, so every row carries them; with zero rows nothing is changed.
         da.Update(tabla)
