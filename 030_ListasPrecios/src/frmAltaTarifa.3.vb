@@ -40,8 +40,6 @@ Partial Public Class frmAltaTarifa
     Dim frmE As frmEspera
     Dim vivo As Boolean
 
-    CargarProductosGrid()
-
     ' The load runs on its own thread so the UI thread stays free to run the polling loop below.
     mThreadCarga = New Threading.Thread(AddressOf Me.CargarProductosGrid)
     mThreadCarga.Start()

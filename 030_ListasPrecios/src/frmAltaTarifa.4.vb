@@ -27,7 +27,7 @@ Partial Public Class frmAltaTarifa
         If bindingArticulos IsNot Nothing Then bindingArticulos.Filter = "Proveedor = '" & Replace(e.Valor, "'", "''") & "'"
     End Sub
 
-    ' Runs on the form's thread and again on mThreadCarga: the grid is set on the form's thread.
+    ' Runs on mThreadCarga: the grid is set on the form's thread.
     Private Sub CargarProductosGrid()
         Dim tabla As New DataTable
         Dim da As New OleDbDataAdapter("SELECT * FROM " & NombreVista & " ORDER BY NOMBRE", gConexion)
