@@ -13,6 +13,7 @@ Public Class frmPrincipal
     ''' </summary>
     Dim ultAncho As Double
     Dim ultAlto As Double
+    Dim estabaMaximizado As Boolean = False
 
 
     ''' <summary>
@@ -220,6 +221,9 @@ Public Class frmPrincipal
 
 
             CargaGridDatos()
+            cmdModificar.Visible = False
+            cmdEliminar.Visible = False
+            posicionGrid = 0
         End If
 
 
@@ -272,8 +276,8 @@ Public Class frmPrincipal
         Get
             ' Only the first call builds the form, with the arguments given. Later calls ignore
             ' their arguments and bring the existing instance to the front until boFormInstance is
-            ' cleared.
-            If boFormInstance Is Nothing Then
+            ' cleared or its form disposed.
+            If boFormInstance Is Nothing OrElse boFormInstance.IsDisposed Then
                 boFormInstance = New frmPrincipal(conexion, disco, proc, tamaño, idiomaTrad)
             Else
                 boFormInstance.Activate()
@@ -398,15 +402,17 @@ Public Class frmPrincipal
         Dim cn As New OleDbConnection(cadena)
         cn.Open()
 
-        Dim conexionConfig As New Utilidades.ConexionBD(cn)
-        Dim datos As DataTableReader = conexionConfig.ConsultaBD_DataTableReader("SELECT * FROM Tbl_Configuracion")
+        Try
+            Dim conexionConfig As New Utilidades.ConexionBD(cn)
+            Dim datos As DataTableReader = conexionConfig.ConsultaBD_DataTableReader("SELECT * FROM Tbl_Configuracion")
 
-        If datos.Read() Then
-            disco = datos("Disco")
-            procesador = datos("Proc")
-        End If
-
-        cn.Close()
+            If datos.Read() Then
+                disco = datos("Disco")
+                procesador = datos("Proc")
+            End If
+        Finally
+            cn.Close()
+        End Try
 
     End Sub
 #End Region
@@ -439,9 +445,11 @@ Public Class frmPrincipal
 
     Private Sub frmPrincipal_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
-        ' Only maximizing is rescaled here. It scales from the size saved by the last load or
-        ' drag.
-        If WindowState = FormWindowState.Maximized Then
+        ' Maximizing, and restoring to normal after it, are rescaled here. Each scales from the
+        ' size saved by the last load, drag or state change.
+        If WindowState = FormWindowState.Maximized OrElse (WindowState = FormWindowState.Normal AndAlso estabaMaximizado) Then
+
+            estabaMaximizado = (WindowState = FormWindowState.Maximized)
 
             Dim ancho As Double = Me.Width
             Dim alto As Double = Me.Height

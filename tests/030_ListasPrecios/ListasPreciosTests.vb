@@ -113,6 +113,31 @@ Public Class ListasPreciosTests
         End Using
     End Sub
     ''' <summary>
+    ''' Once a list is deleted, Delete and Modify wait for a row to be chosen again: pressed at once, the button acts
+    ''' on no other list (the last row gone, it ended in an index out of range).
+    ''' </summary>
+    <Fact>
+    Public Sub TrasEliminarUnaListaLosBotonesNoActuanSobreOtra()
+        Dim cn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Path.GetTempPath(), "lis_" & Guid.NewGuid().ToString("N") & ".mdb"))
+        cn.Open()
+        For Each s In {"INSERT INTO Promo (identificador, NombrePromo, Desde, Hasta, nProd) VALUES (1, 'Invierno', '2024-01-01', '2024-01-31', 0)",
+                       "INSERT INTO Promo (identificador, NombrePromo, Desde, Hasta, nProd) VALUES (2, 'Verano', '2024-07-01', '2024-07-31', 0)"}
+            Call New OleDbCommand(s, cn).ExecuteNonQuery()
+        Next
+        Using f As New ListasPrecios.frmPrincipal(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "Español")
+            f.Show()
+            Clic(f, "gridPromosDescuentos", 1)
+            EnDialogo(Sub() Ctl(Of Button)(f, "cmdEliminar").PerformClick(),
+                      Sub(aviso) aviso.Controls.OfType(Of Button)().First().PerformClick())
+            Assert.Equal(1, Ctl(Of DataGridView)(f, "gridPromosDescuentos").Rows.Count)
+
+            EnDialogo(Sub() Ctl(Of Button)(f, "cmdEliminar").PerformClick(),
+                      Sub(aviso) aviso.Controls.OfType(Of Button)().First().PerformClick())
+            Assert.Equal("Invierno", CStr(Valor(cn, "SELECT NombrePromo FROM Promo")))
+            Assert.Equal(1L, CLng(Valor(cn, "SELECT COUNT(*) FROM Promo")))
+        End Using
+    End Sub
+    ''' <summary>
     ''' A supplier's button leaves in the products grid only that supplier's products; cancelling saves no list.
     ''' </summary>
     <Fact>
