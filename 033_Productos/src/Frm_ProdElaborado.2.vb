@@ -46,9 +46,9 @@ Partial Public Class frm_ProdElaborado
             txtSegundoImpuesto.Visible = (gVerSegundoImpuesto = 1)
             Label7.Visible = (gVerSegundoImpuesto = 1)
         Else
-            Label8.Visible = (gVerSegundoImpuesto = 1)
-            txtSegundoImpuesto.Visible = (gVerSegundoImpuesto = 1)
-            Label7.Visible = (gVerSegundoImpuesto = 1)
+            Label8.Visible = False
+            txtSegundoImpuesto.Visible = False
+            Label7.Visible = False
         End If
 
 
