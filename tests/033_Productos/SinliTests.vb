@@ -53,4 +53,28 @@ Public Class SinliTests
         End Using
     End Sub
 
+    ' A SINLI shipment (ENVIO v08) read by frmImportarEnvio: a header that says SISLI and version 0003 is taken, and a
+    ' shipment type that is not ER, IM or IC (here RI, the letters between ER and IM) is refused.
+    <Fact>
+    Public Sub UnEnvioConTipoDeEnvioNoValidoSeRechazaTrasLaCabecera()
+        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "envio_" & Guid.NewGuid().ToString("N"))
+        Dim fichero As String = ruta & ".txt"
+        Dim linea1 As String = "CECECE--------" & Campo("", 8) & Campo("SISLI", 16) & "0003" & Campo("", 10)
+        Dim linea2 As String = Campo("I", 8) & Campo("Distribuidora Ejemplo", 30) & Campo("0003", 15) & Campo("A1234", 11) &
+                               "15012024" & "FV" & "RI" & "  " & Campo("", 24) & "0000000000" & "EUR" & Campo("", 63)
+        IO.File.WriteAllLines(fichero, {linea1, linea2}, Text.Encoding.GetEncoding("iso-8859-1"))
+        Using con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ".mdb")
+            con.Open()
+            Using f As New frmImportarEnvio(con, New Utilidades.ConexionBD(con), "", False, New Utilidades.Redimensionar(con, "1", "1"),
+                                            New Utilidades.Colorear(con, "1", "1", "Productos.frmImportarEnvio"), Nothing)
+                Dim tipo As Type = GetType(frmImportarEnvio)
+                Dim txtRuta As TextBox = CType(tipo.GetProperty("txtRuta", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), TextBox)
+                txtRuta.Text = fichero
+                tipo.GetMethod("LeerFichero", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                Dim lblResumen As Label = CType(tipo.GetProperty("lblResumen", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Label)
+                Assert.Equal("El tipo de envio debe ser ER, IM o IC", lblResumen.Text)
+            End Using
+        End Using
+    End Sub
+
 End Class

@@ -39,7 +39,7 @@ Public Class LectorEnvioV08
         ' calls are only reached on a 52-character line.
         If l1.Length <> 52 OrElse
                 l1.Substring(0, 14) <> "CECECE--------" OrElse
-                l1.Substring(22, 30).Trim() <> "SISLI" OrElse
+                l1.Substring(22, 16).Trim() <> "SISLI" OrElse
                 l1.Substring(38, 4) <> "0003" Then
             Throw New InvalidDataException("Fallo en la linea 1, cabecera del sinli")
         End If
@@ -67,7 +67,7 @@ Public Class LectorEnvioV08
                 Throw New InvalidDataException("El numero de albaran no puede estar vacio")
             ElseIf .TipoDocumento <> "FV" AndAlso .TipoDocumento <> "NV" Then
                 Throw New InvalidDataException("El tipo de documento debe ser FV o NV")
-            ElseIf "ER-IM-IC".Replace("-", "").IndexOf(.TipoEnvio, StringComparison.InvariantCultureIgnoreCase) < 0 Then
+            ElseIf .TipoEnvio <> "ER" AndAlso .TipoEnvio <> "IM" AndAlso .TipoEnvio <> "IC" Then
                 Throw New InvalidDataException("El tipo de envio debe ser ER, IM o IC")
             ' Feria is not trimmed, so a blank code has to be compared as two spaces.
             ElseIf .Feria <> "  " AndAlso .Feria <> "01" Then
@@ -168,7 +168,7 @@ Public Class LectorEnvioV08
                 Throw New InvalidDataException($"La indicación de novedades de la linea {numeroLinea} debe estar vacia o contener 'NV'")
             ElseIf .TipoPrecio <> "  " AndAlso .TipoPrecio <> "PV" Then
                 Throw New InvalidDataException($"El tipo de precio de la linea {numeroLinea}, debe estar vacio o contener 'PV'")
-            ElseIf .TipoPrecio = "PV" AndAlso .TipoPrecioLibre <> "  " AndAlso .TipoPrecioLibre <> "VP" Then
+            ElseIf .TipoPrecio = "PV" AndAlso .TipoPrecioLibre <> "" AndAlso .TipoPrecioLibre <> "VP" Then
                 Throw New InvalidDataException($"El tipo de precio libre de la linea {numeroLinea}, debe estar vacio o contener 'VP'")
             ' TipoPrecioLibre is trimmed, so with no price type an empty value passes this check.
             ElseIf .TipoPrecio = "  " AndAlso .TipoPrecioLibre.Length > 0 AndAlso .TipoPrecioLibre <> "  " AndAlso .TipoPrecioLibre <> "VP" Then
