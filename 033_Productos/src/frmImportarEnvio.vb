@@ -172,8 +172,8 @@ Public Class frmImportarEnvio
         For Each caracter As Char In If(inicial, "")
             If Char.IsDigit(caracter) Then
                 numerosIsbnPosibles.Append(caracter)
-            ElseIf Char.ToUpperInvariant(caracter) = "X"c Then
-                numerosIsbnPosibles.Append("10")
+            ElseIf Char.ToUpperInvariant(caracter) = "X"c AndAlso numerosIsbnPosibles.Length = 9 Then
+                numerosIsbnPosibles.Append("X"c)
             ElseIf caracter = "-"c OrElse Char.IsWhiteSpace(caracter) Then
                 ' Nada: ignoramos el caracter si es un guio o un espacio en blanco
             Else
@@ -185,7 +185,7 @@ Public Class frmImportarEnvio
 
         ' Si el numero que tenemos incluye el prefijo 978 lo eliminamos porque en
         ' la bd puede esta totalmente.
-        If numerosPosibles.Length = 13 Then
+        If numerosPosibles.Length = 13 AndAlso numerosPosibles.StartsWith("978", StringComparison.Ordinal) Then
             numerosPosibles = numerosPosibles.Substring(3, 10)
         End If
 
@@ -205,7 +205,7 @@ Public Class frmImportarEnvio
         End If
 
         If numerosPosibles.Length = 13 OrElse numerosPosibles.Length = 10 Then
-            resultado.Add(If(numerosPosibles.Length = 13, numerosPosibles.Substring(3, 10), numerosPosibles))
+            resultado.Add(If(numerosPosibles.Length = 13 AndAlso numerosPosibles.StartsWith("978", StringComparison.Ordinal), numerosPosibles.Substring(3, 10), numerosPosibles))
         End If
 
         Return resultado
