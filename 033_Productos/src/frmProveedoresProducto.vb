@@ -180,6 +180,13 @@ Public Class frmProveedoresProducto
             Dim r As DialogResult = MessageBox.Show("no se ha podido modificar el orden del proveedor seleccionado")
             Exit Sub
         ElseIf Me.cnx.GrabacionBD("UPDATE proveedores_producto SET orden = " & o1 & " WHERE productos_codigo = " & Me.codigoProducto & " AND proveedores_codigo = " & k2) < 1 Then
+            ' The other row has no link row (the main supplier): the selected one gets its order back.
+            Using cmd As New OleDbCommand("UPDATE proveedores_producto SET orden = ? WHERE productos_codigo = ? AND proveedores_codigo = ?", Me.cnx._conexion)
+                cmd.Parameters.AddWithValue("?", o1)
+                cmd.Parameters.AddWithValue("?", Me.codigoProducto)
+                cmd.Parameters.AddWithValue("?", k1)
+                cmd.ExecuteNonQuery()
+            End Using
             Dim r As DialogResult = MessageBox.Show("no se ha podido modificar el orden del proveedor seleccionado")
             Exit Sub
         Else
