@@ -75,10 +75,10 @@ Partial Class frm_Principal
 
     Private Function GetColorByCode(cc As Object) As Color
         Select Case cc
-            Case 0 : Return Color.Aquamarine
-            Case 1 : Return Color.Khaki
-            Case 2 : Return Color.Coral
-            Case 3 : Return Color.Beige
+            Case 0, 4, 8, 12, 16 : Return Color.Aquamarine
+            Case 1, 5, 9, 13, 17 : Return Color.Khaki
+            Case 2, 6, 10, 14, 18 : Return Color.Coral
+            Case 3, 7, 11, 15 : Return Color.Beige
         End Select
     End Function
 
