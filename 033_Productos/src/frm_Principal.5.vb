@@ -54,8 +54,8 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub UpdateMargin2(sender As Object, e As EventArgs) Handles txtCoste.TextChanged
-        If Not txtCoste.Text = String.Empty And Not txtPrecio.Text = String.Empty Then
-            ' Margin is price minus cost, and it is recalculated only when both boxes have text.
+        If IsNumeric(txtCoste.Text) AndAlso IsNumeric(txtPrecio.Text) Then
+            ' Margin is price minus cost, and it is recalculated only when both boxes hold numbers.
             ' For example, price 12.5 and cost 10 give "2.50".
             txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), 2, TriState.True, TriState.True, TriState.True)
         End If
@@ -90,7 +90,13 @@ Partial Public Class frm_Principal
             If fichero.Length > 0 Then
                 If IsFileSizeValid(fichero) Then
                     picImagenTPV.Tag = fichero
-                    picImagenTPV.Invoke(Sub() picImagenTPV.Image = Image.FromFile(fichero))
+                    picImagenTPV.Invoke(Sub()
+                                            Dim anterior As Image = picImagenTPV.Image
+                                            Using img As Image = Image.FromFile(fichero)
+                                                picImagenTPV.Image = New Bitmap(img)
+                                            End Using
+                                            If anterior IsNot Nothing Then anterior.Dispose()
+                                        End Sub)
                     If _canModify Then
                         If _autoSaveEnabled Then
                             ModoCambios()

@@ -131,4 +131,15 @@ Public Class FichaProductoTests
         Assert.Equal(0, CInt(Escalar("SELECT COUNT(*) FROM FMFamilia")))
     End Sub
 
+    ' Text that is not a number yet (a lone sign, pasted in) in the cost or price box leaves the margin as it is;
+    ' once both boxes hold numbers the margin is price minus cost.
+    <Fact>
+    Public Sub UnSignoSueltoEnCosteOPrecioNoRompeElMargen()
+        Control(Of TextBox)("txtPrecio").Text = "12"
+        Control(Of TextBox)("txtCoste").Text = "-"
+        Control(Of TextBox)("txtPrecio").Text = "15"
+        Control(Of TextBox)("txtCoste").Text = "10"
+        Assert.Equal(5.0, CDbl(Control(Of TextBox)("txtmargen").Text))
+    End Sub
+
 End Class
