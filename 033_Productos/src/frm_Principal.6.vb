@@ -42,8 +42,12 @@ Partial Public Class frm_Principal
     Private Sub ScaleFormOnRestore(sender As Object, e As System.EventArgs) Handles Me.Resize
         Dim W As Double, h As Double
 
-        ' Only the maximized state is handled here; drags are left to ResizeEnd.
-        If Me.WindowState = FormWindowState.Maximized = True Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+
+        ' Only maximizing and restoring from maximized are handled here; drags are left to ResizeEnd.
+        If Me.WindowState = FormWindowState.Maximized = True OrElse restored Then
             W = Me.Width
             h = Me.Height
             Me.Width = _formWidth
