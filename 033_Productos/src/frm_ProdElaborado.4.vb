@@ -218,7 +218,7 @@ Partial Public Class frm_ProdElaborado
         ' Margin is price minus cost to two decimals with no digit grouping, e.g. price 12.50 and
         ' cost 8.20 give 4.30. It runs before the modify check, so read-only records still show a
         ' margin.
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" Then
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
             'calcular margen compara el coste con el precio
             txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), 2, TriState.False, TriState.False, TriState.False)
         End If
