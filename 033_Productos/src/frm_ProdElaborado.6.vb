@@ -235,8 +235,10 @@ Partial Public Class frm_ProdElaborado
 
             If _flagTwo = True Then
                 ' Any cell click removes the whole current row without confirmation.
-                gridIngredientes.Rows.Remove(gridIngredientes.CurrentRow)
-                ModoCambios()
+                If e.RowIndex >= 0 AndAlso gridIngredientes.CurrentRow IsNot Nothing Then
+                    gridIngredientes.Rows.Remove(gridIngredientes.CurrentRow)
+                    ModoCambios()
+                End If
 
             End If
 
