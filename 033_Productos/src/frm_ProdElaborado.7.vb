@@ -17,9 +17,9 @@ Partial Public Class frm_ProdElaborado
 #Region "Datagrid"
     Private Sub RemoveBarcodeOnCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grid_Codigos.CellClick
 
-        ' The removal dialog opens only when grid_Codigos holds more than 60 rows; a click on a
-        ' smaller grid does nothing.
-        If grid_Codigos.RowCount > 60 Then
+        ' The removal dialog opens only when grid_Codigos holds at least one row; a click on an
+        ' empty grid does nothing.
+        If grid_Codigos.RowCount > 0 Then
             Dim Posicion As New Point
             Posicion.Y = Me.fr_NuevoCodigo_2.Top
             Posicion.X = Me.fr_NuevoCodigo_2.Left
