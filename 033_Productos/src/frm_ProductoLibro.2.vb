@@ -26,6 +26,8 @@ Partial Public Class frm_ProductoLibro
 
     Public Sub New() 'Hacemos un "Constructor Vacío" por si arranca sin conexiones definidas 
 
+        InitializeComponent()
+
         _principal.ObtenerDisco_Procesador(_userName, _authCode)
         ' The data key is built only after ObtenerDisco_Procesador, from the values _userName and
         ' _authCode then hold.
