@@ -32,9 +32,9 @@ Partial Public Class frm_ProductoLibro
             txtSegundoImpuesto.Visible = True
             lblPorcentajeImpuesto2.Visible = True
         Else
-            lblImpuesto2.Visible = True
-            txtSegundoImpuesto.Visible = True
-            lblPorcentajeImpuesto2.Visible = True
+            lblImpuesto2.Visible = False
+            txtSegundoImpuesto.Visible = False
+            lblPorcentajeImpuesto2.Visible = False
         End If
 
         ' The modify restriction is looked up by the form's Name, so renaming the form changes
@@ -129,10 +129,10 @@ Partial Public Class frm_ProductoLibro
         AddHandler objpanel_Secc.ClickBoton, AddressOf ProveedorClick
         objListSeccion.Add(objpanel_Secc)
         While ds.Read
-            ConfigurarBotonPanel(objpanel_Secc, ObtenerColorCategoria(objPanel_Secc_Anterior Mod 18), ds(NOMBRE_PROVEEDORES), "", New Principal.Editorial(ds(COD_PROVEEDORES).ToString, ds(NOMBRE_PROVEEDORES).ToString))
+            ConfigurarBotonPanel(objpanel_Secc, ObtenerColorCategoria(objPanel_Secc_Anterior Mod Principal.RANGO_COLORES_ETIQUETAS), ds(NOMBRE_PROVEEDORES), "", New Principal.Editorial(ds(COD_PROVEEDORES).ToString, ds(NOMBRE_PROVEEDORES).ToString))
             AddHandler objpanel_Secc.ClickBoton, AddressOf EditorialClick
             objListSeccion.Add(objpanel_Secc)
-            objPanel_Secc_Anterior += 18
+            objPanel_Secc_Anterior += Principal.OPERANDO_COLORES
         End While
         panelSecciones.MostrarLista(objListSeccion)
     End Sub
