@@ -50,11 +50,11 @@ Partial Public Class frm_ProductoLibro
   End Sub
 
   Private Sub ApplyButtonVisibility()
-    ' Each call toggles these controls rather than setting them. Two calls leave them as they
-    ' were, so callers must pair them.
-    fm_boton.Visible = Not fm_boton.Visible
-    txtCodigoBarras.Visible = Not txtCodigoBarras.Visible
-    Label5.Visible = Not Label5.Visible
+    ' Each call sets these controls to their browsing state: the button frame hidden and the
+    ' barcode box and its label shown.
+    fm_boton.Visible = False
+    txtCodigoBarras.Visible = True
+    Label5.Visible = True
     MostrarProducto()
   End Sub
 #End Region
