@@ -36,12 +36,18 @@ Partial Public Class frm_ProductoTexGenerico
         FormHeight = Me.Height
 
     End Sub
+    Private _lastWindowState As FormWindowState = FormWindowState.Normal
+
     ''' <summary>
-    ''' Maximizing does not raise ResizeBegin or ResizeEnd, so the maximized case is scaled
-    ''' here. It uses the last recorded size as the base.
+    ''' Maximizing, and restoring from maximized, raise no ResizeBegin or ResizeEnd, so both are
+    ''' scaled here. They use the last recorded size as the base.
     ''' </summary>
     Private Sub ScaleWhenRestored(sender As Object, e As System.EventArgs) Handles Me.Resize
-        If WindowState = FormWindowState.Maximized Then
+        Dim wasMaximized As Boolean = _lastWindowState = FormWindowState.Maximized
+        If WindowState <> FormWindowState.Minimized Then
+            _lastWindowState = WindowState
+        End If
+        If WindowState = FormWindowState.Maximized OrElse (WindowState = FormWindowState.Normal AndAlso wasMaximized) Then
             Dim nuevoAncho As Double = Me.Width
             Dim nuevoAlto As Double = Me.Height
 
