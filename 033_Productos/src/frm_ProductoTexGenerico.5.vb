@@ -91,7 +91,7 @@ Partial Public Class frm_ProductoTexGenerico
         Dim Lista As New List(Of Object)
         Dim dtr As DataTableReader
 
-        dtr = _conexionBD.ConsultaBD_DataTableReader("select codigo, soc as nombre from PRClien where clienprov = 2 ")
+        dtr = _conexionBD.ConsultaBD_DataTableReader("select codigo, soc as nombre, '' as direccion, '' as telefono, '' as foto from PRClien where clienprov = 2 ")
 
         Dim ColorBoton As Color
 
@@ -127,7 +127,7 @@ Partial Public Class frm_ProductoTexGenerico
         Dim dtr As DataTableReader
         Dim ColorBoton As Color
 
-        dtr = _conexionBD.ConsultaBD_DataTableReader("select codigo, titulo as nombre from PRSec ")
+        dtr = _conexionBD.ConsultaBD_DataTableReader("select codigo, titulo as nombre, '' as direccion, '' as telefono, '' as foto from PRSec ")
 
         Call ConfigurarObjetoPanel(objpanel_Secc, ColorPorTipo(BinaryResourceReader.ReadInt32(24100)), "", "", ObjectSlot.Item)
         ' This button is wired to the supplier handler. Both handlers send the same value for both
