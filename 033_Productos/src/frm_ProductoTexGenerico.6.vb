@@ -124,6 +124,7 @@ Partial Public Class frm_ProductoTexGenerico
     Private Sub OnProductGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Productos.CellClick
         Dim row As Long
         row = e.RowIndex
+        If grid_Productos.Rows.Count = 0 Then Exit Sub
         ' A header click (row -1) or an out-of-range index falls back to the first row.
         If row < 0 Or (row < grid_Productos.Rows.Count) = False Then
             row = 0
