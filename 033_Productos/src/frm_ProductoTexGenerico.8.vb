@@ -59,6 +59,7 @@ Partial Public Class frm_ProductoTexGenerico
                 ' closes is the one deleted.
                 PrincipalLogic.EliminarCodigoBarras(_conexionBD, _connection, CStr(grid_Codigos.CurrentRow.Cells("Codigo_Barras").Value), _lastInsertId, grid_Codigos, _barcodeSource, _allowEdit)
             End If
+            Eliminar_Cbarras.Dispose()
 
         End If
     End Sub
@@ -90,5 +91,6 @@ Partial Public Class frm_ProductoTexGenerico
         ' CInt throws OverflowException if _lastInsertId is outside the Integer range.
         Dim Imprimir As New CodigoBarras.frmImprimirProductos(_connection, Disk, Processor, Redi, SelectedLanguage, Punto, Size, CInt(_lastInsertId))
         Imprimir.ShowDialog()
+        Imprimir.Dispose()
     End Sub
 End Class
