@@ -172,6 +172,7 @@ Partial Public Class frm_ProductoTexTallaColor
         Dim RowIndex As Long
         RowIndex = e.RowIndex
         ' A header click gives RowIndex -1, so out-of-range rows fall back to the first row.
+        If grid_Productos.Rows.Count = 0 Then Exit Sub
         If RowIndex < 0 Or RowIndex >= grid_Productos.Rows.Count Then
             RowIndex = 0
         End If
