@@ -193,6 +193,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
     Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridPrecios.CellClick
 
+        If e.RowIndex < 0 Then Exit Sub
         SelectVariantCell(gridPrecios.CurrentCell.RowIndex, gridPrecios.CurrentCell.ColumnIndex)
     End Sub
 
