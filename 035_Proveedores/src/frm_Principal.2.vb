@@ -169,7 +169,7 @@ Partial Public Class frm_Principal
             grid_Proveedores.Columns(i).Visible = True
 
 
-            If (LCase(grid_Proveedores.Columns(i).Name) <> LCase("txtNombre")) Or (LCase(grid_Proveedores.Columns(i).Name) <> LCase("txtDeuda")) = False Then
+            If (LCase(grid_Proveedores.Columns(i).Name) <> LCase("txtNombre")) And (LCase(grid_Proveedores.Columns(i).Name) <> LCase("txtDeuda")) Then
                 grid_Proveedores.Columns(i).Visible = False
             End If
 
