@@ -27,6 +27,7 @@ Partial Public Class frm_Principal
         Else
             _idProveedor = 1
         End If
+        Reg.Close()
 
         Consulta = StringResources.ReadString(1651)
         ' The connection string is lowercased before the Contains checks, so its casing does not
@@ -48,6 +49,7 @@ Partial Public Class frm_Principal
         Else
             txtcodigo.Text = StringResources.ReadString(2132)
         End If
+        Reg.Close()
 
 
         ' A non-numeric result leaves the field empty, so it falls back to the same default as "no
