@@ -25,14 +25,17 @@ Partial Public Class frm_Principal
 
         If Columna <> String.Empty Then
             ' Matching is a case-insensitive substring test on the named column, so "ab" matches
-            ' "CABO". Only the first matching row is selected.
+            ' "CABO". A row whose cell equals the text is preferred; otherwise the first match is used.
             Dim liFoundRows = From oRow As DataGridViewRow In grid.Rows
                               From oCell As DataGridViewCell In oRow.Cells
                               Where oCell.OwningColumn.Name = Columna _
                                 AndAlso (oCell.Value.ToString.ToUpper).Contains(TextoABuscar.ToUpper)
                               Select oRow
             If liFoundRows.Any Then
-                grid.Rows(liFoundRows.FirstOrDefault.Index).Selected = True
+                Dim oFila As DataGridViewRow = If(liFoundRows.FirstOrDefault(Function(r) r.Cells(Columna).Value.ToString.ToUpper = TextoABuscar.ToUpper), liFoundRows.FirstOrDefault)
+                grid.CurrentCell = oFila.Cells(0)
+                oFila.Selected = True
+                resultado = True
             End If
         Else
             Dim liFoundRows As IEnumerable(Of DataGridViewRow)
