@@ -108,11 +108,11 @@ Partial Public Class frm_Principal
         Dim dat As String
         dat = My.Resources.BD1.ToString
         _accessConnection = New OleDbConnection(dat)
-        ' A failed Open is swallowed, leaving _accessConnection created but closed.
+        ' A failed Open is passed on to the caller.
         Try
             _accessConnection.Open()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
