@@ -17,15 +17,20 @@ Partial Public Class frm_Principal
         Dim CadenaConexion As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Config.mdb"
         Dim Conexion As OleDbConnection = New OleDbConnection(CadenaConexion)
         Conexion.Open()
-        Dim BD As ConexionBD = New ConexionBD(Conexion)
+        Dim dtValidar As DataTableReader = Nothing
+        Try
+            Dim BD As ConexionBD = New ConexionBD(Conexion)
 
-        Dim dtValidar As DataTableReader = BD.ConsultaBD_DataTableReader("Select * from Configuracion")
-        ' Only the first row is read; any further rows are ignored.
-        If dtValidar.Read = True Then
-            disco = dtValidar("Disco")
-            procesador = dtValidar("Procesador")
-        End If
-        Conexion.Close()
+            dtValidar = BD.ConsultaBD_DataTableReader("Select * from Configuracion")
+            ' Only the first row is read; any further rows are ignored.
+            If dtValidar.Read = True Then
+                disco = dtValidar("Disco")
+                procesador = dtValidar("Procesador")
+            End If
+        Finally
+            If dtValidar IsNot Nothing Then dtValidar.Close()
+            Conexion.Close()
+        End Try
     End Sub
 
 End Class
