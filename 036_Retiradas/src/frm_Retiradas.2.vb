@@ -128,7 +128,7 @@ Partial Public Class frm_Retiradas
 
             ' Every matching row is read. Pagos is added only when Cobros is above zero.
             While _DataReaderAux.Read
-                If _DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) > 0 Then
+                If Not IsDBNull(_DataReaderAux(cDI.Cobros)) AndAlso (_DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) > 0) Then
                     _TotalAux = _TotalAux + _DataReaderAux(cDI.Pagos)
                 End If
             End While
@@ -145,7 +145,7 @@ Partial Public Class frm_Retiradas
             _DataReaderAux = ConexionBD.ConsultaBD_DataTableReader(_strSQL)
 
             While _DataReaderAux.Read
-                If _DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) > 0 Then
+                If Not IsDBNull(_DataReaderAux(cDI.Cobros)) AndAlso (_DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) <> 0 And _DataReaderAux(cDI.Cobros) > 0) Then
                     _TotalAux = _TotalAux + _DataReaderAux(cDI.Pagos)
                 End If
             End While
@@ -181,7 +181,8 @@ Partial Public Class frm_Retiradas
         End If
         _DataReaderAux.Close()
 
-        ' This query filters only on the date, so rows in every currency are included.
+        ' This query filters only on the date: the rows in another currency, and the sales, returns
+        ' and TPV rows counted above, are skipped in the loop.
         _strSQL = "SELECT *" _
              & " FROM " & cDI.ControlCajas _
              & " WHERE (Fecha_CtrlCaja " & cWHERE.IgualString & " '" & Format(fechaAux, ModeloFecha) & "')"
@@ -189,13 +190,17 @@ Partial Public Class frm_Retiradas
         _DataReaderAux = ConexionBD.ConsultaBD_DataTableReader(_strSQL)
 
         While _DataReaderAux.Read
+            If UCase(_DataReaderAux("Moneda_Ctrl_Caja").ToString) <> UCase(Moneda) _
+                Or UCase(_DataReaderAux(cDI.Tipo_Operacion).ToString) = cWHERE.FiltroTipoOperacionCtrlCaja.Ventas _
+                Or UCase(_DataReaderAux(cDI.Tipo_Operacion).ToString) = cWHERE.FiltroTipoOperacionCtrlCaja.Devoluciones _
+                Or UCase(_DataReaderAux("Cargo_CtrlCaja").ToString) = "TPV" Or UCase(_DataReaderAux("Cargo_CtrlCaja").ToString) = "TPV_BBC" Then Continue While
             ' Deposits add nothing. Cash entries add their Cobros, and every other operation type
             ' adds its Pagos.
             If _DataReaderAux(cDI.Tipo_Operacion) <> cWHERE.FiltroTipoOperacionCtrlCaja.Depositos _
                 And _DataReaderAux(cDI.Tipo_Operacion) <> cWHERE.FiltroTipoOperacionCtrlCaja.Entradas Then
-                _TotalAux = _TotalAux + (_DataReaderAux(cDI.Pagos))
+                _TotalAux = _TotalAux + (IIf(IsDBNull(_DataReaderAux(cDI.Pagos)), 0, _DataReaderAux(cDI.Pagos)))
             ElseIf _DataReaderAux(cDI.Tipo_Operacion) = cWHERE.FiltroTipoOperacionCtrlCaja.Entradas Then
-                _TotalAux = _TotalAux + (_DataReaderAux(cDI.Cobros))
+                _TotalAux = _TotalAux + (IIf(IsDBNull(_DataReaderAux(cDI.Cobros)), 0, _DataReaderAux(cDI.Cobros)))
             End If
         End While
         _DataReaderAux.Close()
