@@ -589,9 +589,9 @@ Partial Public Class Colorear
         End If
 
         Dim PartesDevueltas() As String
-        ' DiscoEmpresa and ProcedimientoEmpresa are joined directly after "[discoempresa]=": "2"
-        ' and "07" give [discoempresa]=207.
-        PartesDevueltas = {"SELECT * FROM Pro_OperAdmin WHERE [Formulario]='", Replace(NombreFormulario, "'", "''"), "' AND [Campo]='", Replace(ModuloAplicacion, "'", "''"), "' AND [discoempresa]=", DiscoEmpresa, ProcedimientoEmpresa, ";"}
+        ' DiscoEmpresa goes to [discoempresa] and ProcedimientoEmpresa goes to
+        ' [procedimientoempresa].
+        PartesDevueltas = {"SELECT * FROM Pro_OperAdmin WHERE [Formulario]='", Replace(NombreFormulario, "'", "''"), "' AND [Campo]='", Replace(ModuloAplicacion, "'", "''"), "' AND [discoempresa]=", DiscoEmpresa, " AND [procedimientoempresa]=", ProcedimientoEmpresa, ";"}
         Dim Consulta As String = String.Concat(PartesDevueltas)
         Dim BScon As ConexionBD = New ConexionBD(Conex)
         Dim lector As DataTableReader = BScon.ConsultaBD_DataTableReader(Consulta)
@@ -641,13 +641,13 @@ Partial Public Class Colorear
 
             'si el indice actual del formulario es inferior al que existe, es que hay un hueco en el conjunto de indices
             If IndiceFormularioActual < IndiceMaximo Then
-                ' For example, a form index of 101 against a counter of 150 writes 2, while an
+                ' For example, a form index of 101 against a counter of 150 writes 150 again, while an
                 ' index of 200 against 150 writes 201.
-                IndiceFormularioActual = 1
+                IndiceFormularioActual = IndiceMaximo - 1
             End If
 
             'Creamos la consulta para darle un nuevo valor a la propiedad
-            Consulta = "Update Pro_OperGuardadas SET[ICPOper]=" & IndiceFormularioActual + 1 & " WHERE ICPdescripcion='SIGUIENTE INDICECOL'" & DiscoEmpresa & ProcedimientoEmpresa & ";"
+            Consulta = "Update Pro_OperGuardadas SET[ICPOper]=" & IndiceFormularioActual + 1 & " WHERE ICPdescripcion='SIGUIENTE INDICECOL';"
             Cmd = New OleDb.OleDbCommand(Consulta, Conex)
 
             ' Unlike Fill, ExecuteNonQuery needs Conex already open. On a closed connection the
