@@ -391,7 +391,6 @@ Partial Public Class GraficosCaja
             drRow("APP_NAME") = _toDate.Year.ToString
             dtEU.Rows.Add(drRow)
         Loop
-        End If
 
         ' This is the previous-year counterpart of the query above, stored under the year after
         ' _toDate.
@@ -425,6 +424,7 @@ Partial Public Class GraficosCaja
                 drRow("APP_NAME") = _toDate.AddYears(1).Year.ToString
                 dtEU.Rows.Add(drRow)
             Loop
+        End If
         End If
 
         'Obtener Pesetas Servicios Talonario según la facturacion - cobro
@@ -485,7 +485,7 @@ Partial Public Class GraficosCaja
         End If
 
         'Calculamos la prevision de servicios a talonario prevista para el año
-        If IncludeAll Then
+        If IncludeAll AndAlso Not UseExternalFile AndAlso System.IO.File.Exists(Application.StartupPath & "\ArchivosCalculo\ArchivoCalculosPrev.csv") Then
             'Obtencion Pesetas Servicios Cobrados en EFECTIVO
             sqlEU = String.Concat("SELECT  Sum(DINERO) AS DN, SUM(VOUCHER) AS VO, " &
                                   "SUM(CHEQUE) AS CH," &
