@@ -281,7 +281,7 @@ Partial Public Class GraficosCaja
                 If IsCompared Then
                     'Saldo pendiente en negativo año anterior
                     sqlEU = String.Concat("SELECT Sum(salidas.Contado) AS SumOfContado, Sum(salidas.Talonario) AS SumOfTalonario2," &
-                                          " [SumOfContado]-[SumOfTalonario2] As Total," &
+                                          " iif(isnull([SumOfContado]-[SumOfTalonario2]),0,[SumOfContado]-[SumOfTalonario2]) As Total," &
                                           " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                                           " FROM salidas" &
                                           " WHERE salidas.ClavePago='PEN' AND " &
@@ -331,7 +331,7 @@ Partial Public Class GraficosCaja
                 If IsCompared Then
                     'Obtener Coronas Pendientes mismo Mes año anterior
                     sqlEU = String.Concat("SELECT Sum(salidas.Contado) AS SumOfContado, Sum(salidas.Talonario) AS SumOfTalonario," &
-                                          " [SumOfContado]+[SumOfTalonario] As Total," &
+                                          " iif(isnull([SumOfContado]+[SumOfTalonario]),0,[SumOfContado]+[SumOfTalonario]) As Total," &
                                           " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                                           " FROM salidas" &
                                           " WHERE salidas.ClavePago='PEN' AND " &
@@ -626,7 +626,7 @@ Partial Public Class GraficosCaja
         If IsCompared Then
             'Obtener Coronas Pendientes mismo Mes año anterior
             sqlEU = String.Concat("SELECT Sum(salidas.Contado) AS SumOfContado, Sum(salidas.Talonario) AS SumOfTalonario," &
-                                  " [SumOfContado]+[SumOfTalonario] As Total," &
+                                  " iif(isnull([SumOfContado]+[SumOfTalonario]),0,[SumOfContado]+[SumOfTalonario]) As Total," &
                                   " Month(salidas.FechaOrden) AS MESFact, Year(salidas.FechaOrden) AS ANNOFact" &
                                   " FROM salidas" &
                                   " WHERE salidas.ClavePago='PEN' AND " &
