@@ -519,6 +519,9 @@ Partial Public Class GraficosCaja
                 'Obtencion CORONAS Servicios Cobrados en EFECTIVO Año anterior ejercicio
                 sqlEU = String.Concat("SELECT  Sum(DINERO) AS DN, SUM(VOUCHER) AS VO, " &
                                       "SUM(CHEQUE) AS CH," &
+                                      "IIf(IsNull(Sum(DINERO)),0,Sum(DINERO))+ " &
+                                      " iIf(isnull(SUM(VOUCHER)),0,SUM(VOUCHER))+ " &
+                                      " IIf(IsNull(Sum(CHEQUE)),0,Sum(CHEQUE)) AS TOTAL," &
                                       " Month([FECHAFactura]) AS MESFact, Year([FECHAFactura]) " &
                                       "AS ANNOFact" &
                                       " FROM " & Chr(34) & "TEXT;HDR=Yes;DATABASE=" &
