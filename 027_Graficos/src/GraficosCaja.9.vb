@@ -61,6 +61,7 @@ Partial Public Class GraficosCaja
 
                     dtLocal.Rows.Add(drRow)
                 End While
+                oConnNumerico.Close()
 
             End If
 
