@@ -1044,7 +1044,7 @@ Public Class GraficosVentasSecciones
         resultado = mdaMSVTS.Update(dtMSVTS)
         ' Stores the store name and the date range for the report header. The dates use the
         ' current culture's short date pattern, so the text varies with regional settings.
-        resultado = conTemporal.GrabacionBD(StringTable.GetString(6165) & nombreTienda & StringTable.GetString(6226) & fechaDesde.ToShortDateString & StringTable.GetString(6291) & fechaHasta.ToShortDateString & StringTable.GetString(6356))
+        resultado = conTemporal.GrabacionBD(StringTable.GetString(6165) & Replace(nombreTienda, "'", "''") & StringTable.GetString(6226) & fechaDesde.ToShortDateString & StringTable.GetString(6291) & fechaHasta.ToShortDateString & StringTable.GetString(6356))
 
 
         ' With a month, the title becomes title, separator, month name, separator, year; otherwise
@@ -1057,7 +1057,7 @@ Public Class GraficosVentasSecciones
         End If
         ' The title is written after the store details. Both are stored before the worker ends,
         ' and MostrarReportXSecciones waits for the thread to stop before it opens the report.
-        resultado = conTemporal.GrabacionBD(String.Concat(StringTable.GetString(6359), titulo, StringTable.GetString(27931)))
+        resultado = conTemporal.GrabacionBD(String.Concat(StringTable.GetString(6359), Replace(titulo, "'", "''"), StringTable.GetString(27931)))
 
 
     End Sub
