@@ -455,7 +455,7 @@ Partial Public Class GraficosVentasEmpleados
 
         'Save table
         Dim updateCount As Integer = adapter.Update(table)
-        SecondaryConnection.GrabacionBD(StringTable.GetString(6165) & EmployeeName & StringTable.GetString(6226) & StartDate.ToShortDateString() & StringTable.GetString(6291) & EndDate.ToShortDateString() & StringTable.GetString(6356))
+        SecondaryConnection.GrabacionBD(StringTable.GetString(6165) & Replace(EmployeeName, "'", "''") & StringTable.GetString(6226) & StartDate.ToShortDateString() & StringTable.GetString(6291) & EndDate.ToShortDateString() & StringTable.GetString(6356))
 
         'Chart title
         If ComparisonYear > EmbeddedData.ReadInt32At(796) Then
@@ -465,7 +465,7 @@ Partial Public Class GraficosVentasEmpleados
         Else
             Title &= StringTable.GetString(11624) & Employee.nombre & StringTable.GetString(11624) & Mid(Employee.apellidos, EmbeddedData.ReadInt32At(916), EmbeddedData.ReadInt32At(920)) & StringTable.GetString(6420) & SelectedYear & StringTable.GetString(11627)
         End If
-        Dim finalLog As Integer = SecondaryConnection.GrabacionBD(StringTable.GetString(6359) & Title & StringTable.GetString(11630))
+        Dim finalLog As Integer = SecondaryConnection.GrabacionBD(StringTable.GetString(6359) & Replace(Title, "'", "''") & StringTable.GetString(11630))
     End Sub
 
 End Class
