@@ -203,6 +203,7 @@ Partial Public Class Listados_Caja
 
 
         ConsultaBD = Database.ConsultaBD(VentasImpuestos)
+        Try
         Do While ConsultaBD.Read
             If impuestoincluido Then
 
@@ -274,7 +275,9 @@ Partial Public Class Listados_Caja
 
         Loop
 
-        ConsultaBD.Close()
+        Finally
+            ConsultaBD.Close()
+        End Try
 
         Return textorecuperado
     End Function
