@@ -145,6 +145,7 @@ Partial Public Class Listados_Agenda_Bonos
                 dt.Rows.Add(dr)
             End If
         End While
+        tabla.Close()
         ' All rows added above are inserted in this single call.
         Dim num2 As Integer = da.Update(dt)
         ' Date() is evaluated by the database. The filter dates use Varios.FormatoFecha, not
