@@ -101,6 +101,7 @@ Partial Public Class Listados_Caja
             ' starts as True when no row is read.
             impuestoincluido = IIf(IsDBNull(n(CajaData.StringTable.DecodeString(82361))), CajaData.StringTable.DecodeString(82368), n(CajaData.StringTable.DecodeString(82361)))
         End If
+        n.Close()
         ' This is built even when no header row was found, so it can hold only the separator.
         espacio = Company & CajaData.StringTable.DecodeString(4697) & Branch
 
@@ -135,6 +136,7 @@ Partial Public Class Listados_Caja
             Header = IIf(IsDBNull(n(CajaData.StringTable.DecodeString(83075))), "", n(CajaData.StringTable.DecodeString(83075)))
 
         End If
+        n.Close()
         ' The second query is derived by text replacement from the first, so it keeps the same
         ' disk and processor filter.
         consulta = consulta.Replace(CajaData.StringTable.DecodeString(83088), CajaData.StringTable.DecodeString(83109))
