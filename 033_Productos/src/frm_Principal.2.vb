@@ -136,10 +136,10 @@ Partial Public Class frm_Principal
         sender.BackColor = _colorizer.ObtenercolorTextBox
     End Sub
     Private Sub UpdateMargin(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStockMinimo.TextChanged, txtSegundoImpuesto.TextChanged, txtPrecio.TextChanged, txtnombre.TextChanged, txtmargen.TextChanged, txtImpuesto.TextChanged, txtcodigo.TextChanged, txtPrecioXMedida.TextChanged
-        ' Left as is while either field is empty, so an old margin stays until both are filled.
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" Then
+        ' Left as is while either field holds no number, so an old margin stays until both do.
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
             ' Margin is price minus cost, rounded to two decimals; price 12.50 and cost 8.20 give
-            ' 4.30. Both texts are converted implicitly, so non-numeric text throws here.
+            ' 4.30.
             txtmargen.Text = FormatNumber(txtPrecio.Text - txtCoste.Text, 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         End If
         If _canModify = True Then
