@@ -119,6 +119,7 @@ Partial Public Class frm_ProductoLibro
                 _principal.EliminarCodigoBarras(_database, _connection, grid_Codigos.CurrentRow.Cells(StringResourceReader.ReadString(4413)).Value, _currentProductId, grid_Codigos, _barcodeReference, _barcodeFlag)
 
             End If
+            ventana.Dispose()
         End If
 
     End Sub
