@@ -30,6 +30,7 @@ Partial Public Class frm_ProductoTexTallaColor
                 ' from the current row.
                 _mainForm.EliminarCodigoBarras(_database, _dbConnection, CStr(grid_Codigos.CurrentRow.Cells("copia codigo original").Value), _productId, grid_Codigos, _barcodeFilter, _isReadOnly)
             End If
+            FrEliminarCodigo.Dispose()
         End If
     End Sub
 
@@ -86,6 +87,7 @@ Partial Public Class frm_ProductoTexTallaColor
         ' OverflowException here.
         Dim FrImprimirCBarras As New CodigoBarras.frmImprimirProductos(_dbConnection, _diskId, _loginPassword, objRedimensionar, _companyCode, pos, Tamano, CInt(_productId), BinaryResourceReader.ReadInt32(34116) <> 0)
         Dim ent As DialogResult = FrImprimirCBarras.ShowDialog
+        FrImprimirCBarras.Dispose()
 
     End Sub
 
