@@ -96,6 +96,7 @@ Partial Public Class frm_Principal
 
     Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Clientes.CellClick
         Dim seleccion As Long = e.RowIndex
+        If grid_Clientes.Rows.Count = 0 Then Exit Sub
         ' Header clicks report RowIndex -1, so anything outside the rows falls back to the first
         ' row.
         If seleccion < 0 Or seleccion >= grid_Clientes.Rows.Count Then seleccion = 0
