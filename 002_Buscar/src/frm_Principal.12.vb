@@ -25,9 +25,13 @@ Partial Class frm_Principal
     End Sub
 
     Private Sub Principal_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Maximizing raises Resize but not ResizeBegin or ResizeEnd, so it is handled here.
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        ' Maximizing and restoring raise Resize but not ResizeBegin or ResizeEnd, so both are handled
+        ' here.
         ' Inicio_ANCHO and Inicio_ALTO must already hold the pre-maximize size.
-        If Me.WindowState = FormWindowState.Maximized Then
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim Ancho_form As Double = Me.Width
             Dim Alto_form As Double = Me.Height
             Me.Width = Inicio_ANCHO
