@@ -23,9 +23,12 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub frm_Principal_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' ResizeEnd is not raised when the window is maximised, so the maximise is rescaled here.
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        ' ResizeEnd is not raised when the window is maximised or restored, so both are rescaled here.
         ' The old size comes from the last stored V_AnchoForm and V_AltoForm.
-        If Me.WindowState = FormWindowState.Maximized Then
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim AnchoNuevo As Double = Me.Width
             Dim AltoNuevo As Double = Me.Height
             Me.Width = CInt(V_AnchoForm)
