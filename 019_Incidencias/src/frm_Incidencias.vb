@@ -227,8 +227,12 @@ Public Class frm_Incidencias
     ''' Redimensiona los controles al maximizar el formulario
     ''' </summary>
     Private Sub frm_Incidencias_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Only maximising is handled here. Ordinary dragging is handled in ResizeEnd.
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        ' Only maximising, and restoring from it, are handled here. Ordinary dragging is handled in
+        ' ResizeEnd.
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim anchuraNueva As Double = Me.Width
             Dim alturaNueva As Double = Me.Height
             Me.Width = CInt(Me.anchuraForm)
