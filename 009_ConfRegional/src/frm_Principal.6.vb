@@ -75,10 +75,14 @@ Partial Public Class frm_Principal
 
     ''' <summary>
     ''' Resize fires on every size change, but ResizeEnd is not raised when the form is maximized.
-    ''' So only the maximized case is scaled here, the same way as ApplyScaledSize.
+    ''' So only the maximized case, and the restore from it, are scaled here, the same way as
+    ''' ApplyScaledSize.
     ''' </summary>
     Private Sub ResizeWhenMaximized(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim anx, any As Double
             anx = Me.Width
             any = Me.Height
