@@ -420,7 +420,10 @@ Public Class frm_Principal
     End Sub
 
     Private Sub frm_Principal_resize(sender As Object, e As System.EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
 
             Dim currFrmWidth As Double = Me.Width
             Dim currFrmHeight As Double = Me.Height
