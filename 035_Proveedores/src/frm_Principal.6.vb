@@ -27,9 +27,12 @@ Partial Class frm_Principal
     End Sub
 
     Private Sub ResizeWhenMaximized(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Resize fires on every size change, but only maximizing is rescaled here. Drag resizing
-        ' is handled on ResizeEnd.
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        ' Resize fires on every size change, but only maximizing, and restoring from it, are rescaled
+        ' here. Drag resizing is handled on ResizeEnd.
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
 
             ' The base size here is the one last stored on ResizeBegin or by an earlier rescale.
             Dim hSc As Double = Me.Width
