@@ -264,10 +264,13 @@ Partial Public Class frm_Principal
         Me.Close()
     End Sub
 
-    ''' <summary>Only maximizing is rescaled, from the size last kept.</summary>
+    ''' <summary>Only maximizing, and restoring from it, are rescaled, from the size last kept.</summary>
     Private Sub frm_Principal_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If cargando OrElse objTamaño_objetos Is Nothing Then Exit Sub
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim W As Double = Me.Width, h As Double = Me.Height
             Me.Width = dblHistorico
             Me.Height = dblDatoLoco
