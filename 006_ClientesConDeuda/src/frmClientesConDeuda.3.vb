@@ -56,11 +56,14 @@ Partial Public Class frmClientesConDeuda
     End Sub
 
     ''' <summary>
-    ''' Resize fires on every size change; only maximising rescales here, because drags go through
-    ''' ResizeBegin and ResizeEnd.
+    ''' Resize fires on every size change; only maximising, and restoring from it, rescale here,
+    ''' because drags go through ResizeBegin and ResizeEnd.
     ''' </summary>
     Private Sub OnWindowStateChanged(sender As Object, e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim AnchoAnterior, AltoAnterior As Double
             AnchoAnterior = Me.Width
             AltoAnterior = Me.Height
