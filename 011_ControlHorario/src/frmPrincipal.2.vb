@@ -73,11 +73,14 @@ Partial Public Class frmPrincipal
     End Sub
 
     ''' <summary>
-    ''' Same steps as ScaleFormToSavedSize, but only while the window is maximized. In any other
-    ''' state, neither the form nor the stored size is touched.
+    ''' Same steps as ScaleFormToSavedSize, but only while the window is maximized or just restored
+    ''' from it. In any other state, neither the form nor the stored size is touched.
     ''' </summary>
     Private Sub ScaleFormWhenMaximized(sender As Object, e As EventArgs)
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             ' Captured before the assignments below, for the same reason as in
             ' ScaleFormToSavedSize.
             Dim Width_Form_Anterior As Double = Me.Width
