@@ -2,11 +2,14 @@ Partial Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Resize fires on every size change, including each step of a drag, but only a maximize is
-    ''' scaled here; drags are handled once, at ResizeEnd.
+    ''' Resize fires on every size change, including each step of a drag, but only a maximize, and
+    ''' the restore from it, are scaled here; drags are handled once, at ResizeEnd.
     ''' </summary>
     Private Sub ScaleOnWindowStateChange(sender As Object, e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim AnchoAntes As Double = Me.Width
             Dim AltoAntes As Double = Me.Height
             ' The form goes back to the stored size before scaling, and the size it just reached
