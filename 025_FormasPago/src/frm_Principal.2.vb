@@ -29,9 +29,12 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub frm_Principal_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
-        ' Only maximizing is rescaled here (drags are left to ResizeEnd): in any other state the
-        ' size set below raises Resize again, without end.
-        If Me.WindowState <> FormWindowState.Maximized Then Exit Sub
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        ' Only maximizing, and restoring from it, are rescaled here (drags are left to ResizeEnd): in
+        ' any other state the size set below raises Resize again, without end.
+        If Me.WindowState <> FormWindowState.Maximized AndAlso Not restored Then Exit Sub
         Dim 너비 As Double = Me.Width
         Dim 높이 As Double = Me.Height
 
