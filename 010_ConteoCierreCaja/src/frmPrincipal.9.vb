@@ -28,9 +28,13 @@ Partial Public Class frmPrincipal
     Private Sub frmPrincipal_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim AnchoPrevio As Double = 0
         Dim AltoPrevio As Double = 0
-        ' Only maximizing is handled here. Drag resizes go through ResizeEnd, and WinForms raises
-        ' ResizeBegin/ResizeEnd only for user drags, not for maximizing.
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        ' Only maximizing, and restoring from it, are handled here. Drag resizes go through ResizeEnd,
+        ' and WinForms raises ResizeBegin/ResizeEnd only for user drags, not for maximizing or
+        ' restoring.
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             AnchoPrevio = Me.Width
             AltoPrevio = Me.Height
             Me.Width = AnchoForm
