@@ -37,9 +37,12 @@ Partial Public Class frmPrincipal
     Private Sub frmPrincipal_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim AnchoAntiguo As Double
         Dim AltoAntiguo As Double
-        ' Only maximizing is handled here, because a drag is handled once in ResizeEnd. A plain
-        ' Resize event during a drag changes nothing.
-        If Me.WindowState = FormWindowState.Maximized Then
+        Static lastState As FormWindowState = FormWindowState.Normal
+        Dim restored As Boolean = Me.WindowState = FormWindowState.Normal AndAlso lastState = FormWindowState.Maximized
+        lastState = Me.WindowState
+        ' Only maximizing, and restoring from it, are handled here, because a drag is handled once in
+        ' ResizeEnd. A plain Resize event during a drag changes nothing.
+        If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             AnchoAntiguo = Me.Width
             AltoAntiguo = Me.Height
             Me.Width = AnchoForm
