@@ -47,6 +47,7 @@ Partial Public Class frm_Principal
     Private Sub GridCellClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grid_Productos.CellClick
         Dim y As Long
         y = e.RowIndex
+        If grid_Productos.Rows.Count = 0 Then Exit Sub
         ' A header click gives a RowIndex of -1, which falls back to the first row.
         If y < 0 Or y >= grid_Productos.Rows.Count Then
             y = 0

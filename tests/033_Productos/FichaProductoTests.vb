@@ -142,4 +142,13 @@ Public Class FichaProductoTests
         Assert.Equal(5.0, CDbl(Control(Of TextBox)("txtmargen").Text))
     End Sub
 
+    ' A shop with no products yet: a click on a column header of the empty list does nothing.
+    <Fact>
+    Public Sub UnClicEnLaCabeceraDeLaListaVaciaNoRompe()
+        Dim grid As DataGridView = Control(Of DataGridView)("grid_Productos")
+        Call New Principal().cargarGridProductos(_con, grid, CType(Campo("_bindingSource").GetValue(_f), BindingSource), False, False)
+        Llamar("GridCellClicked", grid, New DataGridViewCellEventArgs(0, -1))
+        Assert.Null(grid.CurrentCell)
+    End Sub
+
 End Class
