@@ -269,6 +269,7 @@ Partial Public Class frm_Principal
         ' Header clicks report RowIndex -1. This maps them, like any out-of-range index, to the
         ' first row.
         Dim siguiente As Long = e.RowIndex
+        If grid_Proveedores.Rows.Count = 0 Then Exit Sub
         If siguiente < 0 Or siguiente >= grid_Proveedores.Rows.Count Then
             siguiente = 0
         End If
