@@ -203,6 +203,7 @@ Partial Public Class frm_Principal
             If acepta = 1 Then
                 _mainForm.EliminarCodigoBarras(_dbConnection, _oleDbConnection, grid_Codigos.CurrentRow.Cells(Lit1401).Value, _codeNumber, grid_Codigos, _currentTable, _deleteBarcodesFlag)
             End If
+            fm.Dispose()
         End If
 
 
@@ -280,6 +281,7 @@ Partial Public Class frm_Principal
 
         frm = New CodigoBarras.frmImprimirProductos(_oleDbConnection, _diskPath, _editCode, tamCod, _databaseName, PtB, tambusSel, CInt(_codeNumber))
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
