@@ -37,6 +37,7 @@ Partial Public Class frm_ProdElaborado
                 _principal.EliminarCodigoBarras(_dbConnection, _connection, grid_Codigos.CurrentRow.Cells("CodBarras").Value, _productId, grid_Codigos, _barcodeKey, _confirmFlag)
 
             End If
+            frmBorrar.Dispose()
 
         End If
     End Sub
