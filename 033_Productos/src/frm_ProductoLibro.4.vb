@@ -137,17 +137,17 @@ Partial Public Class frm_ProductoLibro
         panelSecciones.MostrarLista(objListSeccion)
     End Sub
     ''' <summary>
-    ''' Only 0 to 3 map to a colour. Any other value returns the default Color.
+    ''' 0 to 18 cycle through the four colours. Any other value returns the default Color.
     ''' </summary>
     Private Function ObtenerColorCategoria(valor As Object) As Color
         Select Case valor
-            Case 0
+            Case 0, 4, 8, 12, 16
                 Return Color.Aquamarine
-            Case 1
+            Case 1, 5, 9, 13, 17
                 Return Color.Khaki
-            Case 2
+            Case 2, 6, 10, 14, 18
                 Return Color.Coral
-            Case 3
+            Case 3, 7, 11, 15
                 Return Color.Beige
         End Select
         Return Nothing
