@@ -123,17 +123,21 @@ Public Class frm_Incidencias
         Dim cad As String
         Dim oConex As Data.OleDb.OleDbConnection
         Dim conex As Utilidades.ConexionBD
-        Dim oDr As Data.DataTableReader
+        Dim oDr As Data.DataTableReader = Nothing
         cad = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\dbCOM.mdb"
         oConex = New Data.OleDb.OleDbConnection(cad)
         oConex.Open()
+        Try
         conex = New Utilidades.ConexionBD(oConex)
         oDr = conex.ConsultaBD_DataTableReader("Select * From Config")
         If oDr.Read Then
             disco = oDr("Disco")
             procesador = oDr("procesador")
         End If
-        oConex.Close()
+        Finally
+            If oDr IsNot Nothing Then oDr.Close()
+            oConex.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Se encarga de traducir el formulario al idioma de la empresa
