@@ -103,13 +103,18 @@ Partial Public Class frm_Precios
                             constantesSql.RUTA_BASEDATOS
         Dim conexionDatos As New OleDbConnection(strProveedor)
         conexionDatos.Open()
+        Dim dato As DataTableReader = Nothing
+        Try
         Dim c As New ConexionBD(conexionDatos)
-        Dim dato As DataTableReader = c.ConsultaBD_DataTableReader(constantesSql.SQL_OBTENER_DISCO_Y_PRO)
+        dato = c.ConsultaBD_DataTableReader(constantesSql.SQL_OBTENER_DISCO_Y_PRO)
         If dato.Read Then
             disco = dato("Disco_duro")
             procesador = dato("Procesador")
         End If
-        conexionDatos.Close()
+        Finally
+            If dato IsNot Nothing Then dato.Close()
+            conexionDatos.Close()
+        End Try
     End Sub
 
     Private Sub ApplyTranslation()
