@@ -198,15 +198,20 @@ Partial Public Class Listados_Caja
         End If
         Dim cone As New OleDb.OleDbConnection(ruta)
         cone.Open()
+        Dim n As OleDb.OleDbDataReader = Nothing
+        Try
         Dim con As New Utilidades.ConexionBD(cone)
-        Dim n As OleDb.OleDbDataReader = con.ConsultaBD(CajaData.StringTable.DecodeString(5141))
+        n = con.ConsultaBD(CajaData.StringTable.DecodeString(5141))
         If n.Read Then
             disco = n(CajaData.StringTable.DecodeString(5202))
             procesador = n(CajaData.StringTable.DecodeString(5213))
         End If
         ' The connection is closed before returning, so the values are copied out of the
         ' reader beforehand.
-        cone.Close()
+        Finally
+            If n IsNot Nothing Then n.Close()
+            cone.Close()
+        End Try
     End Sub
 
 
