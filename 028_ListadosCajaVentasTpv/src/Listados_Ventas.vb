@@ -182,13 +182,18 @@ Public Class Listados_Ventas
         End If
         Dim conexion2 As New OleDbConnection(conecta)
         conexion2.Open()
+        Dim datos As OleDbDataReader = Nothing
+        Try
         Dim bd2 As New ConexionBD(conexion2)
-        Dim datos As OleDbDataReader = bd2.ConsultaBD(StringTable.DecodeString(5141))
+        datos = bd2.ConsultaBD(StringTable.DecodeString(5141))
         If datos.Read Then
             disco = datos(StringTable.DecodeString(5202))
             procesador = datos(StringTable.DecodeString(5213))
         End If
-        conexion2.Close()
+        Finally
+            If datos IsNot Nothing Then datos.Close()
+            conexion2.Close()
+        End Try
 
     End Sub
 End Class
