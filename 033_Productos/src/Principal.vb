@@ -817,7 +817,8 @@ Partial Public Class Principal
         _conR.Open()
 
         Dim consultasR As New ConexionBD(_conR)
-        Dim drR As DataTableReader
+        Dim drR As DataTableReader = Nothing
+        Try
 
         drR = consultasR.ConsultaBD_DataTableReader("SELECT DiscoDuro,Procesador FROM UsuarioInstalador")
 
@@ -826,7 +827,10 @@ Partial Public Class Principal
             procesador = drR("Procesador")
         End If
 
-        _conR.Close()
+        Finally
+            If drR IsNot Nothing Then drR.Close()
+            _conR.Close()
+        End Try
     End Sub
     Public Sub QuitarBotonesConfiguracion(tipo_programa As String, panelbotones As Panel)
         ' Contains is case-sensitive, so only the upper-case text hides the panel. Nothing here
