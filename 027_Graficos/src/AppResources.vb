@@ -39,6 +39,15 @@ Namespace Global.App.Resources
             Return MonthName(mes)
         End Function
 
+        ''' <summary>First and last day of the chosen period: the month, or the whole year when the month is 0.</summary>
+        Public Function InicioPeriodo(anyo As Integer, mes As Integer) As Date
+            Return New Date(anyo, If(mes > 0, mes, 1), 1)
+        End Function
+
+        Public Function FinPeriodo(anyo As Integer, mes As Integer) As Date
+            Return InicioPeriodo(anyo, mes).AddMonths(If(mes > 0, 1, 12)).AddDays(-1)
+        End Function
+
         ''' <summary>The month as two digits, the key the chart tables sort by.</summary>
         Public Function NumeroMes(mes As Integer) As String
             Return Format(mes, "00")

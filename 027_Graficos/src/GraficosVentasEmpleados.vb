@@ -86,8 +86,8 @@ Partial Public Class GraficosVentasEmpleados
         DataWorker = New GraficosVentasEmpleados(WaitPosition, WaitSize, TranslationLanguage, IsMigration)
         DataWorker.SelectedYear = _anyo
         DataWorker.SelectedMonth = _mes
-        DataWorker.StartDate = New Date(_anyo, If(_mes > 0, _mes, 1), 1)
-        DataWorker.EndDate = If(_mes > 0, DataWorker.StartDate.AddMonths(1).AddDays(-1), New Date(_anyo, 12, 31))
+        DataWorker.StartDate = AppConfig.InicioPeriodo(_anyo, _mes)
+        DataWorker.EndDate = AppConfig.FinPeriodo(_anyo, _mes)
         DataWorker.ShowFullList = List_Completo
         DataWorker.Title = _titulo
         DataWorker.Employee = _empleado
@@ -144,8 +144,8 @@ Partial Public Class GraficosVentasEmpleados
         ' ComparisonYear is set only on this path, so the detailed report's worker leaves it at 0.
         DataWorker.ComparisonYear = _anyo2
         DataWorker.SelectedMonth = _mes
-        DataWorker.StartDate = New Date(_anyo1, If(_mes > 0, _mes, 1), 1)
-        DataWorker.EndDate = If(_mes > 0, DataWorker.StartDate.AddMonths(1).AddDays(-1), New Date(_anyo1, 12, 31))
+        DataWorker.StartDate = AppConfig.InicioPeriodo(_anyo1, _mes)
+        DataWorker.EndDate = AppConfig.FinPeriodo(_anyo1, _mes)
         DataWorker.ShowFullList = List_Completo
         DataWorker.Title = _titulo
         DataWorker.Employee = _emp

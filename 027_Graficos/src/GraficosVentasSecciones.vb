@@ -133,8 +133,8 @@ Public Class GraficosVentasSecciones
             .anyo = _anyo
             .anyo2 = _anyo2
             .mes = _mes
-            .fechaDesde = New Date(_anyo, If(_mes > 0, _mes, 1), 1)
-            .fechaHasta = If(_mes > 0, .fechaDesde.AddMonths(1).AddDays(-1), New Date(_anyo, 12, 31))
+            .fechaDesde = AppConfig.InicioPeriodo(_anyo, _mes)
+            .fechaHasta = AppConfig.FinPeriodo(_anyo, _mes)
             .List_Completo = List_Completo
             .titulo = _titulo
         End With

@@ -136,8 +136,8 @@ Public Class GraficosVentasXFormaPago
         _informe._mesInf = _mes
         'Parámetros ocultos
         _informe._listCompleto = List_Completo
-        _informe._fechaIni = New Date(_anyo, If(_mes > 0, _mes, 1), 1)
-        _informe._fechaFin = If(_mes > 0, _informe._fechaIni.AddMonths(1).AddDays(-1), New Date(_anyo, 12, 31))
+        _informe._fechaIni = AppConfig.InicioPeriodo(_anyo, _mes)
+        _informe._fechaFin = AppConfig.FinPeriodo(_anyo, _mes)
         ' These fields must be set before the thread starts, because the worker reads them without
         ' any locking.
         _informe._tituloInf = _titulo
