@@ -249,7 +249,7 @@ Partial Public Class frm_ProductoLibro
     ''' Only a change to the cost recalculates. Editing the price alone leaves the margin as it was.
     ''' </summary>
     Private Sub CalculateMargin(sender As Object, e As EventArgs) Handles txtCoste.TextChanged
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" And IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
             ' The margin is an amount, not a percentage: price 25 and cost 18.5 give 6.50,
             ' formatted in the current culture.
             txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), 2)

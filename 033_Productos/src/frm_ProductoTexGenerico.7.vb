@@ -195,7 +195,7 @@ Partial Public Class frm_ProductoTexGenerico
     End Sub
 
     Private Sub OnPriceOrCostChanged(sender As Object, e As EventArgs) Handles txtCoste.TextChanged
-        If (txtCoste.Text <> "" And txtPrecio.Text <> "" And IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text)) Then
+        If (IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text)) Then
 
             ' Margin is price minus cost with two decimals, so 25.5 and 10 give "15.50". It is
             ' recalculated only when the cost changes, and CDbl parses with the current culture.
