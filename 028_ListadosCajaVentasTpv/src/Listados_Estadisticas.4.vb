@@ -30,7 +30,8 @@ Partial Public Class Listados_Estadisticas
         Dim resultadoB As Integer = adaptador.Fill(TablaBenef)
 
         Dim sql1 As String = ""
-        Dim tablaOrigen As String = If(tipo_Programa.Contains("CajaVuelto") Or tipo_Programa.Contains("TactilVuelto"), "TicketsVentas", "RegistroCambios")
+        Dim esTicket As Boolean = tipo_Programa.Contains("CajaVuelto") Or tipo_Programa.Contains("TactilVuelto")
+        Dim tablaOrigen As String = If(esTicket, "TicketsVentas", "RegistroCambios")
         sql1 = "SELECT  RegistroCambios.Fecha, RegistroCambios.TipoOrigen, RegistroCambios.cod_Factura, RegistroCambios.TipoMov, RegistroCambios.idFactura, Facturas_Ventas.Ruta_Factura, RegistroCambios.cod_Linea, " &
             "RegistroCambios.cod_Articulo, RegistroCambios.Descrip, RegistroCambios.Cantidad, RegistroCambios.precioCompra, RegistroCambios.precio_compraSiva, RegistroCambios.precioVenta/RegistroCambios.Cantidad as precioVenta, RegistroCambios.precioVenta as precioVentasiva, RegistroCambios.Familia " &
             "FROM Facturas_Ventas INNER JOIN RegistroCambios ON Facturas_Ventas.Cod_Factura = RegistroCambios.cod_Factura where ((Facturas_Ventas.codProveedor 
@@ -109,7 +110,7 @@ Partial Public Class Listados_Estadisticas
 
         reader = bd_anterior.ConsultaBD(sql1)
 
-        While Not (tipo_Programa.Contains("CajaVuelto") Or tipo_Programa.Contains("TactilVuelto")) AndAlso reader.Read
+        While Not esTicket AndAlso reader.Read
             Dim rr As DataRow = TablaBenef.NewRow
             rr.Item("Fecha") = reader.Item("Fecha")
 
@@ -159,7 +160,7 @@ Partial Public Class Listados_Estadisticas
         ' Third pass, over returns. The query already returns the quantity as minus
         ' RegistroCambios.Cantidad.
         reader = bd_anterior.ConsultaBD(sql1)
-        While Not (tipo_Programa.Contains("CajaVuelto") Or tipo_Programa.Contains("TactilVuelto")) AndAlso reader.Read
+        While Not esTicket AndAlso reader.Read
             Dim rr As DataRow = TablaBenef.NewRow
             rr.Item("Fecha") = reader.Item("Fecha")
 
