@@ -196,8 +196,8 @@ Partial Public Class ConexionBD
             End If
             Dim sql As String = "INSERT INTO " + Tabla + " " + consulta + " VALUES " + consulta2
 
-            Dim quie5n_tabla = GrabacionBD(sql)
-            If Migracion And quie5n_tabla >= 0 Then GrabacionPendiente(sql, tienda)
+            Dim filasAfectadas = GrabacionBD(sql)
+            If Migracion And filasAfectadas >= 0 Then GrabacionPendiente(sql, tienda)
         End If
     End Sub
     Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "",
@@ -239,11 +239,11 @@ Partial Public Class ConexionBD
             consulta2 = optimizacion_SQL2_NoNum(Tabla, campos, valores)
             If tienda.Length > 0 Then consulta2 = consulta2 + " , bd_tienda='" + Replace(tienda, "'", "''") + "'"
             If condicion = "" Then
-                Dim campo5 = "[" + Tabla + "]"
-                sql = "UPDATE " + campo5 + " SET " + consulta2
+                Dim nombreTabla = "[" + Tabla + "]"
+                sql = "UPDATE " + nombreTabla + " SET " + consulta2
             Else
-                Dim campo5 = "[" + Tabla + "]"
-                sql = "UPDATE " + campo5 + " SET " + consulta2
+                Dim nombreTabla = "[" + Tabla + "]"
+                sql = "UPDATE " + nombreTabla + " SET " + consulta2
                 If LCase(condicion).Contains(" where ") Then
                     Dim sep_cond() As String = {" where "}
                     Dim cond() As String = condicion.Split(sep_cond, StringSplitOptions.RemoveEmptyEntries)
@@ -262,8 +262,8 @@ Partial Public Class ConexionBD
             End If
         End If
         If GeneraIncidencia Then GenerarIncidencia(Tabla, condicion, consulta2, DetalleModificacion, CodIncidencia, codEmpleado_autor, textolibreincidencia)
-        Dim quie5n_tabla = GrabacionBD(sql)
-        If Migracion And quie5n_tabla >= 0 Then GrabacionPendiente(sql, tienda)
+        Dim filasAfectadas = GrabacionBD(sql)
+        If Migracion And filasAfectadas >= 0 Then GrabacionPendiente(sql, tienda)
     End Sub
     Public Sub Delete_BD_Local(ByVal Tabla As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "")
         Dim Consulta As String
@@ -273,8 +273,8 @@ Partial Public Class ConexionBD
         Else
             Consulta = "DELETE FROM " + Tabla + " WHERE " + condicion
         End If
-        Dim quie5n_tabla = GrabacionBD(Consulta)
-        If Migracion And quie5n_tabla >= 0 Then GrabacionPendiente(Consulta, tienda)
+        Dim filasAfectadas = GrabacionBD(Consulta)
+        If Migracion And filasAfectadas >= 0 Then GrabacionPendiente(Consulta, tienda)
     End Sub
 #Region "OPTIMIZACION - NO SE INTRODUCEN DATOS > A LA CONDICION - NO SON CADENA CARACTER, NO SE INTRODUCEN DATOS VACIOS en las condiciones"
     Private Function optimizacion_SQL1(ByVal tabla As String, ByVal campos() As String, ByVal valores() As String) As String
@@ -445,15 +445,15 @@ Partial Public Class ConexionBD
     Public Sub GenerarIncidencia(ByVal Tabla As String, ByVal condicion As String _
                           , ByVal cadenaValores As String, ByVal DetalleModificacion As String, ByVal codigoIncidencia As String, ByVal codEmpleado_Autor As Long, Optional ByVal textolibreincidencia As String = "")
         Dim Consulta As String = ""
-        Dim nombre_tabla As String = ""
-        Dim num_reg As String = ""
-        Dim dato1 As String = ""
-        Dim dato2 As String = ""
-        Dim dato3 As String = ""
-        Dim dato4 As String = ""
-        Dim dato5 As String = ""
-        Dim dato6 As String = ""
-        Dim dato7 As String = ""
+        Dim dato1_anterior As String = ""
+        Dim dato1_nuevo As String = ""
+        Dim dato2_anterior As String = ""
+        Dim dato1_nombre As String = ""
+        Dim dato2_nuevo As String = ""
+        Dim dato2_nombre As String = ""
+        Dim dato3_anterior As String = ""
+        Dim dato3_nombre As String = ""
+        Dim dato3_nuevo As String = ""
         Consulta = ""
         If DetalleModificacion = "" Then
             Consulta = "Insert into Incidencia(fechaMsg,horaMsg,codigoIncidencia,tablaIncidencia,condIncidencia" +
@@ -467,10 +467,10 @@ Partial Public Class ConexionBD
                 Replace(condicion, "'", "´") + "','','','','','','','','','','" + Replace(textolibreincidencia, "'", "''") + "','" + CStr(codEmpleado_Autor) + "')"
             GrabacionBD(Consulta)
         Else
-            dato2 = Split(DetalleModificacion, ", ")(1)
-            If UBound(Split(DetalleModificacion, ", ")) >= 3 Then dato4 = Split(DetalleModificacion, ", ")(3)
-            If UBound(Split(DetalleModificacion, ", ")) >= 5 Then dato6 = Split(DetalleModificacion, ", ")(5)
-            If Descomponer_cadena(Tabla, condicion, cadenaValores, dato2, nombre_tabla, num_reg, dato4, dato1, dato3, dato6, dato5, dato7) Then
+            dato1_nombre = Split(DetalleModificacion, ", ")(1)
+            If UBound(Split(DetalleModificacion, ", ")) >= 3 Then dato2_nombre = Split(DetalleModificacion, ", ")(3)
+            If UBound(Split(DetalleModificacion, ", ")) >= 5 Then dato3_nombre = Split(DetalleModificacion, ", ")(5)
+            If Descomponer_cadena(Tabla, condicion, cadenaValores, dato1_nombre, dato1_anterior, dato1_nuevo, dato2_nombre, dato2_anterior, dato2_nuevo, dato3_nombre, dato3_anterior, dato3_nuevo) Then
                 Consulta = "Insert into Incidencia(fechaMsg,horaMsg,codigoIncidencia,tablaIncidencia,condIncidencia" +
                     ",dato1_nombre,dato1_anterior,dato1_nuevo" +
                     ",dato2_nombre,dato2_anterior,dato2_nuevo" +
@@ -480,9 +480,9 @@ Partial Public Class ConexionBD
                     Date.Now.ToShortDateString + "','" + Date.Now.ToShortTimeString + "','" +
                     Replace(codigoIncidencia, "'", "''") + "','" + Replace(Tabla, "'", "''") + "','" +
                     Replace(condicion, "'", "´") + "','" +
-                    Replace(dato2, "'", "''") + "','" + Replace(nombre_tabla, "'", "''") + "','" + Replace(num_reg, "'", "''") + "','" +
-                    Replace(dato4, "'", "''") + "','" + Replace(dato1, "'", "''") + "','" + Replace(dato3, "'", "''") + "','" +
-                    Replace(dato6, "'", "''") + "','" + Replace(dato5, "'", "''") + "','" + Replace(dato7, "'", "''") + "','" + Replace(textolibreincidencia, "'", "''") + "','" + CStr(codEmpleado_Autor) + "')"
+                    Replace(dato1_nombre, "'", "''") + "','" + Replace(dato1_anterior, "'", "''") + "','" + Replace(dato1_nuevo, "'", "''") + "','" +
+                    Replace(dato2_nombre, "'", "''") + "','" + Replace(dato2_anterior, "'", "''") + "','" + Replace(dato2_nuevo, "'", "''") + "','" +
+                    Replace(dato3_nombre, "'", "''") + "','" + Replace(dato3_anterior, "'", "''") + "','" + Replace(dato3_nuevo, "'", "''") + "','" + Replace(textolibreincidencia, "'", "''") + "','" + CStr(codEmpleado_Autor) + "')"
                 Dim n_inc = GrabacionBD(Consulta)
             End If
         End If
@@ -565,7 +565,7 @@ Partial Public Class ConexionBD
     Private Sub GrabacionPendiente(ByVal sql As String, tienda As String)
         'MODO 1.2
         sql = Replace(sql, "INSERT INTO ", "")
-        Dim direc As String = ObtenerRutaxPrecioaxNombre(True)
+        Dim direc As String = ObtenerRutaPrograma(True)
         direc = direc
         Dim fichero As Integer = FreeFile()
         Dim nombre_fich As String
@@ -589,7 +589,7 @@ Partial Public Class ConexionBD
         Return UCase(nombreBD)
     End Function
 
-    Private Function ObtenerRutaxPrecioaxNombre(Optional ByVal Host As Boolean = False) As String
+    Private Function ObtenerRutaPrograma(Optional ByVal Host As Boolean = False) As String
         Dim DirProgram As String = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly.Location)
 
         If Host Then DirProgram = DirProgram + "\"
