@@ -566,8 +566,6 @@ Partial Public Class ConexionBD
         'MODO 1.2
         sql = Replace(sql, "INSERT INTO ", "")
         Dim direc As String = ObtenerRutaPrograma(True)
-        direc = direc
-        Dim fichero As Integer = FreeFile()
         Dim nombre_fich As String
         If tienda = "CALL" Then
             nombre_fich = direc + "GESTTCAL.txt"
