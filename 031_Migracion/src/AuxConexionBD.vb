@@ -531,18 +531,16 @@ Public Class AuxConexionBD
 
         consultaParaGrabar = Replace(consultaParaGrabar, "NOT NULL", "")
 
-        Dim camposInsertaraOriginal As String = GetFolder(False)
-        Dim camposInsertaroriginal2 = camposInsertaraOriginal
-        Dim NumeroDeArchivoParaGrabar As Integer = FreeFile()
+        Dim carpetaPrograma As String = GetFolder(False)
         Dim nombreArchivoGrabar As String
 
         If (tienda = "") Then
 
-            nombreArchivoGrabar = Dir(camposInsertaroriginal2 + "Insert.txt", FileAttribute.Normal)
+            nombreArchivoGrabar = Dir(carpetaPrograma + "Insert.txt", FileAttribute.Normal)
 
         Else
 
-            nombreArchivoGrabar = Dir(camposInsertaroriginal2 + "Update.txt", FileAttribute.Normal)
+            nombreArchivoGrabar = Dir(carpetaPrograma + "Update.txt", FileAttribute.Normal)
 
         End If
 
