@@ -47,11 +47,10 @@ namespace EmbeddedResources
         private static string GetSimpleName(Assembly assembly)
         {
             string fullName = assembly.FullName;
-            int num = fullName.IndexOf(',');
-            bool flag = num >= 0;
-            if (flag)
+            int comma = fullName.IndexOf(',');
+            if (comma >= 0)
             {
-                fullName = fullName.Substring(0, num);
+                fullName = fullName.Substring(0, comma);
             }
             return fullName;
         }
@@ -66,15 +65,13 @@ namespace EmbeddedResources
             try
             {
                 string fullName = assembly.FullName;
-                int num = fullName.IndexOf("PublicKeyToken=");
-                bool flag = num < 0;
-                if (flag)
+                int index = fullName.IndexOf("PublicKeyToken=");
+                if (index < 0)
                 {
-                    num = fullName.IndexOf("publickeytoken=");
+                    index = fullName.IndexOf("publickeytoken=");
                 }
-                bool flag2 = num < 0;
                 byte[] result;
-                if (flag2)
+                if (index < 0)
                 {
                     result = EmptyBytesHolder.EmptyBytes;
                 }
@@ -82,19 +79,18 @@ namespace EmbeddedResources
                 {
                     // 15 is the length of "PublicKeyToken="; the 16 hex digits that follow hold
                     // eight bytes.
-                    num += 15;
-                    bool flag3 = fullName[num] == 'n' || fullName[num] == 'N';
-                    if (flag3)
+                    index += 15;
+                    if (fullName[index] == 'n' || fullName[index] == 'N')
                     {
                         result = EmptyBytesHolder.EmptyBytes;
                     }
                     else
                     {
-                        string text = fullName.Substring(num, 16);
-                        long value = long.Parse(text, System.Globalization.NumberStyles.HexNumber);
-                        byte[] array = BitConverter.GetBytes(value);
-                        Array.Reverse(array);
-                        result = array;
+                        string hexDigits = fullName.Substring(index, 16);
+                        long value = long.Parse(hexDigits, System.Globalization.NumberStyles.HexNumber);
+                        byte[] token = BitConverter.GetBytes(value);
+                        Array.Reverse(token);
+                        result = token;
                     }
                 }
                 return result;
@@ -132,8 +128,7 @@ namespace EmbeddedResources
         {
             try
             {
-                byte[] result = ResourceDecoder.DecodeSynchronized(stream);
-                return result;
+                return ResourceDecoder.DecodeSynchronized(stream);
             }
             catch (System.Security.HostProtectionException)
             {
@@ -152,42 +147,37 @@ namespace EmbeddedResources
             MemoryStream memoryStream = EmptyStreamHolder.EmptyStream;
             for (int i = 1; i < 4; i++)
             {
-                int num = source.ReadByte();
+                source.ReadByte();
             }
-            ushort num2 = (ushort)source.ReadByte();
-            num2 = (ushort)~num2;
-            bool flag = (num2 & 2) != 0;
-            if (flag)
+            ushort flags = (ushort)source.ReadByte();
+            flags = (ushort)~flags;
+            if ((flags & 2) != 0)
             {
                 // Encrypted layout: an 8-byte IV, then an 8-byte key. An all-zero key means the
                 // assembly's public key token is used instead.
                 DESCryptoServiceProvider descryptoServiceProvider = new DESCryptoServiceProvider();
-                byte[] array = ByteArrayFactory.NewByteArray(8);
-                int num = source.Read(array, 0, 8);
-                descryptoServiceProvider.IV = array;
-                byte[] array2 = ByteArrayFactory.NewByteArray(8);
-                int num3 = source.Read(array2, 0, 8);
-                bool flag2 = true;
-                foreach (byte b in array2)
+                byte[] iv = ByteArrayFactory.NewByteArray(8);
+                source.Read(iv, 0, 8);
+                descryptoServiceProvider.IV = iv;
+                byte[] desKey = ByteArrayFactory.NewByteArray(8);
+                source.Read(desKey, 0, 8);
+                bool keyIsZero = true;
+                foreach (byte b in desKey)
                 {
-                    bool flag3 = b != 0;
-                    if (flag3)
+                    if (b != 0)
                     {
-                        flag2 = false;
+                        keyIsZero = false;
                         break;
                     }
                 }
-                bool flag4 = flag2;
-                if (flag4)
+                if (keyIsZero)
                 {
-                    array2 = ResourceDecoder.GetPublicKeyToken(Assembly.GetExecutingAssembly());
+                    desKey = ResourceDecoder.GetPublicKeyToken(Assembly.GetExecutingAssembly());
                 }
-                descryptoServiceProvider.Key = array2;
-                bool flag5 = ResourceDecoder.decryptBuffer == null;
-                if (flag5)
+                descryptoServiceProvider.Key = desKey;
+                if (ResourceDecoder.decryptBuffer == null)
                 {
-                    bool flag6 = ResourceDecoder.decryptCapacity == int.MaxValue;
-                    if (flag6)
+                    if (ResourceDecoder.decryptCapacity == int.MaxValue)
                     {
                         ResourceDecoder.decryptBuffer.Capacity = (int)source.Length;
                     }
@@ -200,36 +190,32 @@ namespace EmbeddedResources
                 ResourceDecoder.decryptBuffer.Position = 0L;
                 ICryptoTransform cryptoTransform = descryptoServiceProvider.CreateDecryptor();
                 int inputBlockSize = cryptoTransform.InputBlockSize;
-                int num4 = cryptoTransform.OutputBlockSize;
-                byte[] array3 = ByteArrayFactory.NewByteArray(cryptoTransform.OutputBlockSize);
-                byte[] array4 = ByteArrayFactory.NewByteArray(cryptoTransform.InputBlockSize);
-                int num5 = (int)source.Position;
+                byte[] outputBlock = ByteArrayFactory.NewByteArray(cryptoTransform.OutputBlockSize);
+                byte[] inputBlock = ByteArrayFactory.NewByteArray(cryptoTransform.InputBlockSize);
+                int position = (int)source.Position;
                 // The strict less-than keeps at least one block back for TransformFinalBlock,
                 // which removes the padding.
-                while (num5 + inputBlockSize < source.Length)
+                while (position + inputBlockSize < source.Length)
                 {
-                    int num6 = source.Read(array4, 0, inputBlockSize);
-                    int num7 = cryptoTransform.TransformBlock(array4, 0, inputBlockSize, array3, 0);
-                    ResourceDecoder.decryptBuffer.Write(array3, 0, num7);
-                    num5 += inputBlockSize;
+                    source.Read(inputBlock, 0, inputBlockSize);
+                    int written = cryptoTransform.TransformBlock(inputBlock, 0, inputBlockSize, outputBlock, 0);
+                    ResourceDecoder.decryptBuffer.Write(outputBlock, 0, written);
+                    position += inputBlockSize;
                 }
-                int num8 = source.Read(array4, 0, (int)(source.Length - (long)num5));
-                byte[] array5 = cryptoTransform.TransformFinalBlock(array4, 0, (int)(source.Length - (long)num5));
-                ResourceDecoder.decryptBuffer.Write(array5, 0, array5.Length);
+                source.Read(inputBlock, 0, (int)(source.Length - position));
+                byte[] finalBlock = cryptoTransform.TransformFinalBlock(inputBlock, 0, (int)(source.Length - position));
+                ResourceDecoder.decryptBuffer.Write(finalBlock, 0, finalBlock.Length);
                 // When both flags are set, inflation reads the decrypted bytes, so decryption must
                 // run first.
                 stream = ResourceDecoder.decryptBuffer;
                 stream.Position = 0L;
                 memoryStream = ResourceDecoder.decryptBuffer;
             }
-            bool flag7 = (num2 & 8) != 0;
-            if (flag7)
+            if ((flags & 8) != 0)
             {
-                bool flag8 = ResourceDecoder.inflateBuffer == null;
-                if (flag8)
+                if (ResourceDecoder.inflateBuffer == null)
                 {
-                    bool flag9 = ResourceDecoder.inflateCapacity == int.MinValue;
-                    if (flag9)
+                    if (ResourceDecoder.inflateCapacity == int.MinValue)
                     {
                         ResourceDecoder.inflateBuffer.Capacity = (int)stream.Length * 2;
                     }
@@ -241,25 +227,23 @@ namespace EmbeddedResources
                 ResourceDecoder.inflateBuffer.Position = 0L;
                 // Reads in 1000-byte chunks; the loop stops at the first short read.
                 DeflateStream deflateStream = new DeflateStream(stream, CompressionMode.Decompress);
-                int num9 = 1000;
-                byte[] array6 = ByteArrayFactory.NewByteArray(num9);
-                int num10;
+                int chunkSize = 1000;
+                byte[] chunk = ByteArrayFactory.NewByteArray(chunkSize);
+                int read;
                 do
                 {
-                    num10 = deflateStream.Read(array6, 0, num9);
-                    bool flag10 = num10 > 0;
-                    if (flag10)
+                    read = deflateStream.Read(chunk, 0, chunkSize);
+                    if (read > 0)
                     {
-                        ResourceDecoder.inflateBuffer.Write(array6, 0, num10);
+                        ResourceDecoder.inflateBuffer.Write(chunk, 0, read);
                     }
-                } while (num10 >= num9);
+                } while (read >= chunkSize);
                 memoryStream = ResourceDecoder.inflateBuffer;
             }
             // Holds the buffer of the last stage that ran. If no stage ran, it holds the shared
             // EmptyStream value, and when that is null the raw remaining bytes are copied.
-            bool flag11 = memoryStream != null;
             byte[] result;
-            if (flag11)
+            if (memoryStream != null)
             {
                 result = memoryStream.ToArray();
             }
@@ -267,9 +251,9 @@ namespace EmbeddedResources
             {
                 // The checked cast throws OverflowException if the remaining length exceeds int
                 // range.
-                byte[] array7 = ByteArrayFactory.NewByteArray(checked((int)(unchecked(source.Length - source.Position))));
-                source.Read(array7, 0, array7.Length);
-                result = array7;
+                byte[] rest = ByteArrayFactory.NewByteArray(checked((int)(unchecked(source.Length - source.Position))));
+                source.Read(rest, 0, rest.Length);
+                result = rest;
             }
             return result;
         }
