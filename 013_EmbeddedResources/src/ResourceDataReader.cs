@@ -14,15 +14,14 @@ namespace EmbeddedResources
 
 		static ResourceDataReader()
 		{
-			bool flag = ResourceDataReader.embeddedData == null;
-			if (flag)
+			if (ResourceDataReader.embeddedData == null)
 			{
 				// The resource name is stored as Base64 and turned back into UTF-8 text before the
 				// lookup.
-				string a = "Q29waWFTZWd1cmlkYWQl";
-				byte[] bytes = Convert.FromBase64String(a);
-				a = System.Text.Encoding.UTF8.GetString(bytes, 0, bytes.Length);
-				System.IO.Stream manifestResourceStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(a);
+				string resourceName = "Q29waWFTZWd1cmlkYWQl";
+				byte[] bytes = Convert.FromBase64String(resourceName);
+				resourceName = System.Text.Encoding.UTF8.GetString(bytes, 0, bytes.Length);
+				System.IO.Stream manifestResourceStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(resourceName);
 				ResourceDataReader.embeddedData = ResourceDecoder.DecodeWithFallback(97L, manifestResourceStream);
 			}
 		}
@@ -60,37 +59,34 @@ namespace EmbeddedResources
 		/// </summary>
 		internal static void CopyPrefixedBytes(Array destination, int offset)
 		{
-			int num = 0;
-			bool flag = (ResourceDataReader.embeddedData[offset] & 128) == 0;
-			if (flag)
+			int length = 0;
+			if ((ResourceDataReader.embeddedData[offset] & 128) == 0)
 			{
-				num = (int)ResourceDataReader.embeddedData[offset];
+				length = ResourceDataReader.embeddedData[offset];
 				offset++;
 			}
 			else
 			{
-				bool flag2 = (ResourceDataReader.embeddedData[offset] & 64) == 0;
-				if (flag2)
+				if ((ResourceDataReader.embeddedData[offset] & 64) == 0)
 				{
-					num = ((int)ResourceDataReader.embeddedData[offset] & -129) << 8;
-					num |= (int)ResourceDataReader.embeddedData[offset + 1];
+					length = (ResourceDataReader.embeddedData[offset] & -129) << 8;
+					length |= ResourceDataReader.embeddedData[offset + 1];
 					offset += 2;
 				}
 				else
 				{
-					num = (((int)ResourceDataReader.embeddedData[offset] & -193) << 24);
-					num |= (int)ResourceDataReader.embeddedData[offset + 1] << 16;
-					num |= (int)ResourceDataReader.embeddedData[offset + 2] << 8;
-					num |= (int)ResourceDataReader.embeddedData[offset + 3];
+					length = ((ResourceDataReader.embeddedData[offset] & -193) << 24);
+					length |= ResourceDataReader.embeddedData[offset + 1] << 16;
+					length |= ResourceDataReader.embeddedData[offset + 2] << 8;
+					length |= ResourceDataReader.embeddedData[offset + 3];
 					offset += 4;
 				}
 			}
 			// A zero length copies nothing; the length counts bytes, so destination must hold that
 			// many bytes.
-			bool flag3 = num < 1;
-			if (!flag3)
+			if (length >= 1)
 			{
-				Buffer.BlockCopy(ResourceDataReader.embeddedData, offset, destination, 0, num);
+				Buffer.BlockCopy(ResourceDataReader.embeddedData, offset, destination, 0, length);
 			}
 		}
 	}

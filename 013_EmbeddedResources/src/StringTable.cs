@@ -13,13 +13,12 @@ namespace EmbeddedResources
 
 		static StringTable()
 		{
-			bool flag = StringTable.embeddedData == null;
-			if (flag)
+			if (StringTable.embeddedData == null)
 			{
-				string a = "Q29waWFTZWd1cmlkYWQk";
-				byte[] bytes = Convert.FromBase64String(a);
-				a = System.Text.Encoding.UTF8.GetString(bytes, 0, bytes.Length);
-				System.IO.Stream manifestResourceStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(a);
+				string resourceName = "Q29waWFTZWd1cmlkYWQk";
+				byte[] bytes = Convert.FromBase64String(resourceName);
+				resourceName = System.Text.Encoding.UTF8.GetString(bytes, 0, bytes.Length);
+				System.IO.Stream manifestResourceStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(resourceName);
 				StringTable.embeddedData = ResourceDecoder.DecodeWithFallback(97L, manifestResourceStream);
 			}
 		}
@@ -33,41 +32,38 @@ namespace EmbeddedResources
 		/// </summary>
 		internal static string ReadPrefixedString(int offset)
 		{
-			int num = 0;
-			bool flag = (StringTable.embeddedData[offset] & 128) == 0;
-			if (flag)
+			int length = 0;
+			if ((StringTable.embeddedData[offset] & 128) == 0)
 			{
-				num = (int)StringTable.embeddedData[offset];
+				length = StringTable.embeddedData[offset];
 				offset++;
 			}
 			else
 			{
-				bool flag2 = (StringTable.embeddedData[offset] & 64) == 0;
-				if (flag2)
+				if ((StringTable.embeddedData[offset] & 64) == 0)
 				{
-					num = ((int)StringTable.embeddedData[offset] & -129) << 8;
-					num |= (int)StringTable.embeddedData[offset + 1];
+					length = (StringTable.embeddedData[offset] & -129) << 8;
+					length |= StringTable.embeddedData[offset + 1];
 					offset += 2;
 				}
 				else
 				{
-					num = (((int)StringTable.embeddedData[offset] & -193) << 24);
-					num |= (int)StringTable.embeddedData[offset + 1] << 16;
-					num |= (int)StringTable.embeddedData[offset + 2] << 8;
-					num |= (int)StringTable.embeddedData[offset + 3];
+					length = ((StringTable.embeddedData[offset] & -193) << 24);
+					length |= StringTable.embeddedData[offset + 1] << 16;
+					length |= StringTable.embeddedData[offset + 2] << 8;
+					length |= StringTable.embeddedData[offset + 3];
 					offset += 4;
 				}
 			}
-			bool flag3 = num < 1;
 			string result;
-			if (flag3)
+			if (length < 1)
 			{
 				// A zero length returns the empty string without touching the bytes that follow.
 				result = string.Empty;
 			}
 			else
 			{
-				string s = System.Text.Encoding.Unicode.GetString(StringTable.embeddedData, offset, num);
+				string s = System.Text.Encoding.Unicode.GetString(StringTable.embeddedData, offset, length);
 				// Interning makes repeated reads of one offset return the same string instance.
 				result = string.Intern(s);
 			}
