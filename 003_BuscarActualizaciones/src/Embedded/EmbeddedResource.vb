@@ -44,18 +44,18 @@ Namespace Embedded
         ''' </summary>
         Friend Shared Sub CopyPrefixedBytes(target As System.Array, offset As Integer)
             Dim length As Integer = 0
-            If (CInt(_embeddedBytes(offset)) And 128) = 0 Then
+            If (_embeddedBytes(offset) And 128) = 0 Then
                 length = _embeddedBytes(offset)
                 offset += 1
-            ElseIf (CInt(_embeddedBytes(offset)) And 64) = 0 Then
+            ElseIf (_embeddedBytes(offset) And 64) = 0 Then
                 length = (CInt(_embeddedBytes(offset)) And -129) << 8
-                length = length Or CInt(_embeddedBytes(offset + 1))
+                length = length Or _embeddedBytes(offset + 1)
                 offset += 2
             Else
                 length = (CInt(_embeddedBytes(offset)) And -193) << 24
                 length = length Or (CInt(_embeddedBytes(offset + 1)) << 16)
                 length = length Or (CInt(_embeddedBytes(offset + 2)) << 8)
-                length = length Or CInt(_embeddedBytes(offset + 3))
+                length = length Or _embeddedBytes(offset + 3)
                 offset += 4
             End If
             ' An empty payload leaves target untouched; otherwise target must hold at least length
