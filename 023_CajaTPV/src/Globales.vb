@@ -15,7 +15,7 @@ Partial Public Module Globales
     Public s_idioma As String = "idiomas"
     Public s_slash As String = "\"
     Public gForzarFacturaCliente As String = ""
-    Public cc594f769789dd1d6768374f8429d0b1c As String = ""
+    Public filtroTop As String = ""
     Public wFormasPago As New List(Of Object)
     Public objGlobal As New DatosGlobales
 
@@ -231,7 +231,7 @@ Partial Public Module Globales
     Public bDatosTicketBaiObligatorio As Boolean
     Public bDatosVeriFactuObligatorio As Boolean
     Public bFueDeuda As Boolean
-    Public c43eaf6be8e833062c6cc0ac74d442551 As String = ""
+    Public modoNegocio As String = ""
     Public ReadOnly Property cArchivoRegistro As String
         Get
             Return _procconex

@@ -16,7 +16,7 @@ Partial Public Class frmAbonoVenta
 	''' the control fields below.
 	''' </summary>
 	Private Utilidades_Colorear1 As Utilidades.Colorear
-	Private objAuxiliar As A.c49847e630e7cf6c8a4b79b7faa1ee283.cc12efc7bed29f24a59d2f7bf958deaba
+	Private objAuxiliar As A.ModuloLineas.LineaAuxiliar
 	''' <summary>
 	''' Starts as False until the form sets it.
 	''' </summary>

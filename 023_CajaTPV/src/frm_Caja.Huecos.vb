@@ -505,7 +505,7 @@ Partial Public Class frm_Caja
     End Sub
 
     Private Sub cmdActualizarTop_Click(sender As Object, e As EventArgs) Handles cmdActualizarTop.Click
-        A.c49847e630e7cf6c8a4b79b7faa1ee283.cb9cc6b1d6caf1e80f9b9b5a4ee368acf(_conexion, tipoTop, dtpdesdeTop.Value, dtphastaTop.Value, gridTops)
+        A.ModuloLineas.RellenarGridTops(_conexion, tipoTop, dtpdesdeTop.Value, dtphastaTop.Value, gridTops)
     End Sub
 
     Private Sub cmdSalirTop_Click(sender As Object, e As EventArgs) Handles cmdSalirTop.Click

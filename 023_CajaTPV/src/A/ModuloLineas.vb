@@ -6,7 +6,7 @@ Imports LibPrintTicket
 Imports PanelTactil.UserControls
 
 Namespace Global.A
-Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
+Partial Module ModuloLineas
 
 #Region "LINEAS"
 
@@ -17,7 +17,7 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
     ''' narrowed to one table. When documents are picked by issue date, rows from the local history
     ''' database are merged in. Otherwise the query result is bound straight to the grid.
     ''' </summary>
-    Public Sub cb9cc6b1d6caf1e80f9b9b5a4ee368acf(ByVal cnx As OleDbConnection, ByVal tipo As String, ByVal fechaDesde As Date, ByVal fechaHasta As Date, ByVal grid As System.Windows.Forms.DataGridView)
+    Public Sub RellenarGridTops(ByVal cnx As OleDbConnection, ByVal tipo As String, ByVal fechaDesde As Date, ByVal fechaHasta As Date, ByVal grid As System.Windows.Forms.DataGridView)
         Dim sql As String = ""
         Dim cabecera As String = ""
 
@@ -38,7 +38,7 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
 
         ' In restaurant mode, a full timestamp in agenda forces the merge path whatever the
         ' setting says.
-        If c43eaf6be8e833062c6cc0ac74d442551 = GENERALES.Modo_Restaurante Then
+        If modoNegocio = GENERALES.Modo_Restaurante Then
 
             Dim lector As DataTableReader = Conexion.ConsultaBD_DataTableReader($"select max(c_hora) as valor from agenda")
 
@@ -72,8 +72,8 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                     ' When a table is selected, a different query is used that also filters on it.
                     ' Single quotes are doubled so the value cannot end the SQL string early, e.g.
                     ' A'1 becomes A''1.
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
                     End If
 
                     cabecera = "ENTREGADO"
@@ -81,8 +81,8 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(64921)
                     sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
 
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
                     End If
 
                     cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(795)
@@ -90,8 +90,8 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90119)
                     sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
 
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
                     End If
 
                     cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94699)
@@ -99,16 +99,16 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361)
                     sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
 
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
                     End If
 
                     cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27863)
 
             End Select
 
-            Dim lineasHistorico As New List(Of ce5b0ccef5d160dd09ea63af7cde7f593)
-            Dim lineasActuales As New List(Of ce5b0ccef5d160dd09ea63af7cde7f593)
+            Dim lineasHistorico As New List(Of LineaVenta)
+            Dim lineasActuales As New List(Of LineaVenta)
 
             ' Clears rows from a previous call so the merged lines do not pile up on old ones.
             grid.DataSource = Nothing
@@ -128,7 +128,7 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Dim conexionHistorico As New Utilidades.ConexionBD(cnxHistorico)
                 Dim lectorHistorico As DataTableReader = conexionHistorico.ConsultaBD_DataTableReader(sql)
                 While lectorHistorico.Read
-                    Dim lineaHistorico As New ce5b0ccef5d160dd09ea63af7cde7f593(CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
+                    Dim lineaHistorico As New LineaVenta(CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
                     lineasHistorico.Add(lineaHistorico)
                 End While
                 lectorHistorico.Close()
@@ -140,12 +140,12 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
 
             Dim lectorActual As DataTableReader = Conexion.ConsultaBD_DataTableReader(sql)
             While lectorActual.Read
-                Dim lineaActual As New ce5b0ccef5d160dd09ea63af7cde7f593(CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
+                Dim lineaActual As New LineaVenta(CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
                 lineasActuales.Add(lineaActual)
             End While
             lectorActual.Close()
 
-            Dim lineasResultado As New List(Of ce5b0ccef5d160dd09ea63af7cde7f593)
+            Dim lineasResultado As New List(Of LineaVenta)
 
             ' If either side returned nothing, the other side is used as it is and no amounts are
             ' added together.
@@ -154,18 +154,18 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
             ElseIf lineasActuales.Count = 0 Then
                 lineasResultado = lineasHistorico
             Else
-                Dim lineaUnida As ce5b0ccef5d160dd09ea63af7cde7f593
+                Dim lineaUnida As LineaVenta
                 Dim indice As Integer = -1
                 ' Each history line is matched against the first current line with the same key
-                ' (c1ad6a945ab087d7e3a180fe59931fc36). The merged line keeps the history values
+                ' (Codigo). The merged line keeps the history values
                 ' and adds the two amounts, e.g. 10.5 + 4.5 gives one row of 15.0.
-                For Each lineaHistorico As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasHistorico
+                For Each lineaHistorico As LineaVenta In lineasHistorico
                     indice = -1
                     lineaUnida = Nothing
-                    For Each lineaActual As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasActuales
-                        If lineaHistorico.c1ad6a945ab087d7e3a180fe59931fc36 = lineaActual.c1ad6a945ab087d7e3a180fe59931fc36 Then
+                    For Each lineaActual As LineaVenta In lineasActuales
+                        If lineaHistorico.Codigo = lineaActual.Codigo Then
                             indice = lineasActuales.IndexOf(lineaActual)
-                            lineaUnida = New ce5b0ccef5d160dd09ea63af7cde7f593(lineaHistorico.c1ad6a945ab087d7e3a180fe59931fc36, lineaHistorico.c4ed5d485639254c5d5d39b079dd65462, "", "", "", 0, lineaHistorico.c1d67d7ae6a90ae6dd8720f3e2e5c5025 + lineaActual.c1d67d7ae6a90ae6dd8720f3e2e5c5025, 0, 0, False, 0, 0)
+                            lineaUnida = New LineaVenta(lineaHistorico.Codigo, lineaHistorico.Nombre, "", "", "", 0, lineaHistorico.Unidades + lineaActual.Unidades, 0, 0, False, 0, 0)
                             Exit For
                         End If
                     Next
@@ -184,18 +184,18 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Next
                 ' Current lines left unmatched follow all history lines, so the grid lists history
                 ' order first.
-                For Each lineaActual As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasActuales
+                For Each lineaActual As LineaVenta In lineasActuales
                     lineasResultado.Add(lineaActual)
                 Next
             End If
 
             ' Cells are filled by column name, so the grid must already define these columns and
             ' have no DataSource when Rows.Add is called.
-            For Each linea As ce5b0ccef5d160dd09ea63af7cde7f593 In lineasResultado
+            For Each linea As LineaVenta In lineasResultado
                 Dim fila As Integer = grid.Rows.Add()
-                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96009)).Value = linea.c1d67d7ae6a90ae6dd8720f3e2e5c5025
-                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72341)).Value = linea.c4ed5d485639254c5d5d39b079dd65462
-                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72360)).Value = linea.c1ad6a945ab087d7e3a180fe59931fc36
+                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96009)).Value = linea.Unidades
+                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72341)).Value = linea.Nombre
+                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72360)).Value = linea.Codigo
             Next
 
         Else
@@ -205,8 +205,8 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90100)
                     sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90146) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
 
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
                     End If
 
                     cabecera = "ENTREGADO"
@@ -214,8 +214,8 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(64921)
                     sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
 
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
                     End If
 
                     cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(795)
@@ -223,8 +223,8 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90119)
                     sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
 
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
                     End If
 
                     cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94699)
@@ -232,8 +232,8 @@ Partial Module c49847e630e7cf6c8a4b79b7faa1ee283
                 Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361)
                     sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
 
-                    If cc594f769789dd1d6768374f8429d0b1c.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(cc594f769789dd1d6768374f8429d0b1c, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                    If filtroTop.Length > 0 Then
+                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
                     End If
 
                     cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27863)
