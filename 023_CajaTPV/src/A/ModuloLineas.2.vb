@@ -99,7 +99,7 @@ Partial Module ModuloLineas
             ' The Long is concatenated between two fixed fragments, so its text is only digits
             ' with an optional minus sign. For example, 42 contributes "42" and -7 contributes
             ' "-7".
-            strSQL = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(121737) & codigo & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(122665)
+            strSQL = TextosLineas.Texto(121737) & codigo & TextosLineas.Texto(122665)
 
             Dim adaptador As OleDbDataAdapter
             Dim ds As New DataSet
@@ -110,10 +110,10 @@ Partial Module ModuloLineas
             ds.Reset()
             ' The same table name is used here and on the next line. If the two ever differ,
             ' Tables() returns Nothing instead of the filled table.
-            adaptador.Fill(ds, c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(122746))
+            adaptador.Fill(ds, TextosLineas.Texto(122746))
             ' A query that matches no rows still yields the named table, with its columns and zero
             ' rows. Callers can test the row count rather than checking for Nothing.
-            Return ds.Tables(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(122746))
+            Return ds.Tables(TextosLineas.Texto(122746))
         End Function
 
     End Class

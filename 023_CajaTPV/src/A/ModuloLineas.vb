@@ -28,7 +28,7 @@ Partial Module ModuloLineas
         Dim btnDesglosar As Boolean = GENERALES_INI.GeneralesExt.chkDesglosarEnVentas
 
         'SQL
-        If LCase(Conexion._conexion.ConnectionString).Contains(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(13013)) Or LCase(Conexion._conexion.ConnectionString).Contains(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(13022)) Then
+        If LCase(Conexion._conexion.ConnectionString).Contains(TextosLineas.Texto(13013)) Or LCase(Conexion._conexion.ConnectionString).Contains(TextosLineas.Texto(13022)) Then
             btnDesglosar = GENERALES_INI.GeneralesExt.chkDesglosarEnVentasMSSQL
             formatoFecha = GENERALES.formatFecha_mm_dd_yyyy_HH_mm_ss
         End If
@@ -63,47 +63,47 @@ Partial Module ModuloLineas
 
             Select Case tipo
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90100)
+                Case TextosLineas.Texto(90100)
                     ' The "# AND #" between the two dates means both ends sit inside # literals
                     ' that the surrounding query pieces open and close. Changing formatoFecha
                     ' changes how those literals are read.
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90146) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                    sql = TextosLineas.Texto(90146) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(90839)
 
                     ' When a table is selected, a different query is used that also filters on it.
                     ' Single quotes are doubled so the value cannot end the SQL string early, e.g.
                     ' A'1 becomes A''1.
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                        sql = TextosLineas.Texto(90991) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(90839)
                     End If
 
                     cabecera = "ENTREGADO"
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(64921)
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                Case TextosLineas.Texto(64921)
+                    sql = TextosLineas.Texto(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(92433)
 
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                        sql = TextosLineas.Texto(92585) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(92433)
                     End If
 
-                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(795)
+                    cabecera = TextosLineas.Texto(795)
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90119)
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                Case TextosLineas.Texto(90119)
+                    sql = TextosLineas.Texto(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(93907)
 
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                        sql = TextosLineas.Texto(94055) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(93907)
                     End If
 
-                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94699)
+                    cabecera = TextosLineas.Texto(94699)
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361)
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                Case TextosLineas.Texto(41361)
+                    sql = TextosLineas.Texto(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(95246)
 
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                        sql = TextosLineas.Texto(95426) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(95246)
                     End If
 
-                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27863)
+                    cabecera = TextosLineas.Texto(27863)
 
             End Select
 
@@ -114,12 +114,12 @@ Partial Module ModuloLineas
             grid.DataSource = Nothing
             If grid.Rows.Count > 0 Then grid.Rows.Clear()
 
-            Dim ficheroHistorico As String = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29077)
+            Dim ficheroHistorico As String = TextosLineas.Texto(29077)
 
             ' If the history file is missing, only the current database is read. The same sql runs
             ' against both databases, so it must be valid on each.
-            If System.IO.File.Exists(Application.StartupPath & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29092) & ficheroHistorico) Then
-                Dim cadenaConexion As String = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29107) & Application.StartupPath & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29092) & ficheroHistorico & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(29200)
+            If System.IO.File.Exists(Application.StartupPath & TextosLineas.Texto(29092) & ficheroHistorico) Then
+                Dim cadenaConexion As String = TextosLineas.Texto(29107) & Application.StartupPath & TextosLineas.Texto(29092) & ficheroHistorico & TextosLineas.Texto(29200)
                 Dim cnxHistorico As New OleDbConnection(cadenaConexion)
                 Try
                 ' The history connection is opened here and closed and disposed below once its
@@ -128,7 +128,7 @@ Partial Module ModuloLineas
                 Dim conexionHistorico As New Utilidades.ConexionBD(cnxHistorico)
                 Dim lectorHistorico As DataTableReader = conexionHistorico.ConsultaBD_DataTableReader(sql)
                 While lectorHistorico.Read
-                    Dim lineaHistorico As New LineaVenta(CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorHistorico(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
+                    Dim lineaHistorico As New LineaVenta(CStr(lectorHistorico(TextosLineas.Texto(4735))), CStr(lectorHistorico(TextosLineas.Texto(5522))), "", "", "", 0, CDbl(lectorHistorico(TextosLineas.Texto(1126))), 0, 0, False, 0, 0)
                     lineasHistorico.Add(lineaHistorico)
                 End While
                 lectorHistorico.Close()
@@ -140,7 +140,7 @@ Partial Module ModuloLineas
 
             Dim lectorActual As DataTableReader = Conexion.ConsultaBD_DataTableReader(sql)
             While lectorActual.Read
-                Dim lineaActual As New LineaVenta(CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(4735))), CStr(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(5522))), "", "", "", 0, CDbl(lectorActual(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(1126))), 0, 0, False, 0, 0)
+                Dim lineaActual As New LineaVenta(CStr(lectorActual(TextosLineas.Texto(4735))), CStr(lectorActual(TextosLineas.Texto(5522))), "", "", "", 0, CDbl(lectorActual(TextosLineas.Texto(1126))), 0, 0, False, 0, 0)
                 lineasActuales.Add(lineaActual)
             End While
             lectorActual.Close()
@@ -193,50 +193,50 @@ Partial Module ModuloLineas
             ' have no DataSource when Rows.Add is called.
             For Each linea As LineaVenta In lineasResultado
                 Dim fila As Integer = grid.Rows.Add()
-                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96009)).Value = linea.Unidades
-                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72341)).Value = linea.Nombre
-                grid.Rows(fila).Cells(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72360)).Value = linea.Codigo
+                grid.Rows(fila).Cells(TextosLineas.Texto(96009)).Value = linea.Unidades
+                grid.Rows(fila).Cells(TextosLineas.Texto(72341)).Value = linea.Nombre
+                grid.Rows(fila).Cells(TextosLineas.Texto(72360)).Value = linea.Codigo
             Next
 
         Else
 
             Select Case tipo
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90100)
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90146) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                Case TextosLineas.Texto(90100)
+                    sql = TextosLineas.Texto(90146) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(90839)
 
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90991) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90839)
+                        sql = TextosLineas.Texto(90991) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(90839)
                     End If
 
                     cabecera = "ENTREGADO"
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(64921)
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                Case TextosLineas.Texto(64921)
+                    sql = TextosLineas.Texto(91755) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(92433)
 
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92585) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(92433)
+                        sql = TextosLineas.Texto(92585) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(92433)
                     End If
 
-                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(795)
+                    cabecera = TextosLineas.Texto(795)
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(90119)
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                Case TextosLineas.Texto(90119)
+                    sql = TextosLineas.Texto(93237) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(93907)
 
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94055) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(93907)
+                        sql = TextosLineas.Texto(94055) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(91643) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(93907)
                     End If
 
-                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94699)
+                    cabecera = TextosLineas.Texto(94699)
 
-                Case c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361)
-                    sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                Case TextosLineas.Texto(41361)
+                    sql = TextosLineas.Texto(94734) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(95246)
 
                     If filtroTop.Length > 0 Then
-                        sql = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95426) & Replace(filtroTop, "'", "''") & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(95246)
+                        sql = TextosLineas.Texto(95426) & Replace(filtroTop, "'", "''") & TextosLineas.Texto(95950) & Format(fechaDesde, formatoFecha) & "# AND #" & Format(fechaHasta, formatoFecha) & TextosLineas.Texto(95246)
                     End If
 
-                    cabecera = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27863)
+                    cabecera = TextosLineas.Texto(27863)
 
             End Select
 
@@ -244,20 +244,20 @@ Partial Module ModuloLineas
             ' used below must appear in that result.
             Dim tabla As DataTable = Conexion.ConsultaBD_DataTable(sql)
 
-            tabla.TableName = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96032)
+            tabla.TableName = TextosLineas.Texto(96032)
             grid.DataSource = tabla
 
         End If
 
         ' Set after either path, so the header follows tipo even when the grid is rebound.
-        grid.Columns(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72341)).HeaderText = cabecera
+        grid.Columns(TextosLineas.Texto(72341)).HeaderText = cabecera
 
         ' Only the tipo checked here gets a different header on the second column. All other tipos
         ' share the default one.
-        If tipo = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(41361) Then
-            grid.Columns(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72318)).HeaderText = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(27954)
+        If tipo = TextosLineas.Texto(41361) Then
+            grid.Columns(TextosLineas.Texto(72318)).HeaderText = TextosLineas.Texto(27954)
         Else
-            grid.Columns(c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(72318)).HeaderText = c8bc10cb5d25b7161c1a6f181b2f5607a.c2116125bdef47f9f4bdc5304693b00c1(96041)
+            grid.Columns(TextosLineas.Texto(72318)).HeaderText = TextosLineas.Texto(96041)
         End If
 
     End Sub

@@ -63,8 +63,8 @@ Namespace Caja_TPV
         End Function
     End Class
 
-    Public NotInheritable Class c8bc10cb5d25b7161c1a6f181b2f5607a
-        Public Shared Function c2116125bdef47f9f4bdc5304693b00c1(offset As Integer) As String
+    Public NotInheritable Class TextosLineas
+        Public Shared Function Texto(offset As Integer) As String
             Return StringPool.ReadString(offset)
         End Function
     End Class
