@@ -297,8 +297,6 @@ End Class
 
 Public NotInheritable Class GENERALES_INI
     Public NotInheritable Class GeneralesExt
-        Public Shared chkDesglosarEnVentas As Boolean
-        Public Shared chkDesglosarEnVentasMSSQL As Boolean
         Public Shared chkSeleccionarDocumentosPorFechaEmision As Boolean
     End Class
 End Class

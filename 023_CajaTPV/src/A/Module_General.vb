@@ -28,12 +28,9 @@ Partial Module Module_General
         Dim SQL As String
         Dim Cli_Actu As String = ""
         Dim CliNombre As String = ""
-        Dim Titulo As String
         Dim Contacto As String = ""
         Dim Referencia As String = ""
         Dim Dir As String = ""
-
-        Titulo = ""
 
         ' The filter ID is joined straight into the query text; in this branch the list title too,
         ' with its quotes doubled.

@@ -94,7 +94,6 @@ Partial Module ModuloLineas
         ''' </summary>
         Private Function CargarTabla(ByVal cnx As OleDbConnection, ByVal conexionBD As Utilidades.ConexionBD, ByVal codigo As Long) As Object
             Dim strSQL As String = ""
-            Dim strAux As String = ""
 
             ' The Long is concatenated between two fixed fragments, so its text is only digits
             ' with an optional minus sign. For example, 42 contributes "42" and -7 contributes

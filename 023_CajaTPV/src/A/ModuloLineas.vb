@@ -25,11 +25,8 @@ Partial Module ModuloLineas
         ' string contains either marker, so the literal matches what that server expects.
         Dim formatoFecha As String = "yyyy-MM-dd HH:mm:ss"
 
-        Dim btnDesglosar As Boolean = GENERALES_INI.GeneralesExt.chkDesglosarEnVentas
-
         'SQL
         If LCase(Conexion._conexion.ConnectionString).Contains(TextosLineas.Texto(13013)) Or LCase(Conexion._conexion.ConnectionString).Contains(TextosLineas.Texto(13022)) Then
-            btnDesglosar = GENERALES_INI.GeneralesExt.chkDesglosarEnVentasMSSQL
             formatoFecha = GENERALES.formatFecha_mm_dd_yyyy_HH_mm_ss
         End If
 

@@ -25,7 +25,7 @@ Namespace Global.A
                     numFacturaNoIniciada = dtrResultado("num_factura")
                 End If
             Else
-                Dim filasAfectadas As Integer = info_venta_contado.GrabacionBD("update FacturaA set num_factura = '" & numFacturaNoIniciada & "'")
+                info_venta_contado.GrabacionBD("update FacturaA set num_factura = '" & numFacturaNoIniciada & "'")
             End If
 
             dtrResultado.Close()
