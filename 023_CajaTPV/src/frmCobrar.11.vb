@@ -164,7 +164,7 @@ Partial Public Class frmCobrar
     Public Sub BorrarValeEnDatosImpresion()
         ' This clears every pending voucher, not just one.
         Dim strSQL As String = "DELETE from ValesItemSinImpreso"
-        Dim intFilasAfectadas As Integer = datos.GrabacionBD(strSQL)
+        datos.GrabacionBD(strSQL)
     End Sub
 
     Private Sub txtnumVale_TextChanged(sender As Object, e As EventArgs) Handles txtnumVale.TextChanged

@@ -106,7 +106,7 @@ Partial Public Class frmCobrar
         ' Deleting first keeps the table to one row, which is the row
         ' CargarComentariovaledescuento reads.
         _ConexionBD.GrabacionBD("DELETE FROM COMENTARIO_VALEDESC")
-        Dim Resultado As Integer = _ConexionBD.GrabacionBD("INSERT INTO COMENTARIO_VALEDESC (COMENTARIO1, COMENTARIO2) VALUES (" & IIf(Comentario1 = "", _VACIO, "'" & Replace(Comentario1, "'", "''") & "'") & "," & IIf(Comentario2 = "", _VACIO, "'" & Replace(Comentario2, "'", "''") & "'") & ")")
+        _ConexionBD.GrabacionBD("INSERT INTO COMENTARIO_VALEDESC (COMENTARIO1, COMENTARIO2) VALUES (" & IIf(Comentario1 = "", _VACIO, "'" & Replace(Comentario1, "'", "''") & "'") & "," & IIf(Comentario2 = "", _VACIO, "'" & Replace(Comentario2, "'", "''") & "'") & ")")
     End Sub
 
     Private Function CargarComentariovaledescuento() As String
@@ -151,7 +151,7 @@ Partial Public Class frmCobrar
             FacturacionElectronica.esBoleta = optBoleta.Checked
             ' One row tags this store and till under VENTASBOLETAYFACTURA. The next row stores the
             ' current timestamp with store, till and B or R.
-            Dim _cc As Integer = _ConexionBD.GrabacionBD("INSERT INTO VTS_MULTIVALOR (TIPO,MULTIVALOR) VALUES ('VENTASBOLETAYFACTURA', '" & _CodAlmacen & _NumCaja & "')")
+            _ConexionBD.GrabacionBD("INSERT INTO VTS_MULTIVALOR (TIPO,MULTIVALOR) VALUES ('VENTASBOLETAYFACTURA', '" & _CodAlmacen & _NumCaja & "')")
             _ConexionBD.GrabacionBD("INSERT INTO VTS_MULTIVALOR (TIPO, MULTIVALOR) VALUES " & "('" & FECHAHORA_SQL & "','" & _CodAlmacen & _NumCaja & "," & ValorRB & "')")
         End If
     End Sub

@@ -38,7 +38,7 @@ Partial Public Class frmCobrar
     Private Sub lblDisponibles_Click(sender As System.Object, e As System.EventArgs) Handles lblDisponibles.Click
         If correoPendiente = True Then
             Dim frmCorreo As New ServicioCorreos.frmPrincipal(_conexion, IdEmpresa, IdTerminal, UsuarioBD)
-            Dim resultado As DialogResult = frmCorreo.ShowDialog()
+            frmCorreo.ShowDialog()
             ' Reloads the mail data whatever result the dialog returns.
             CargarDatosCorreo()
         End If
@@ -184,7 +184,6 @@ Partial Public Class frmCobrar
             Dim err As Boolean = True
 
             Dim pTipoDoc As Long = 0
-            Dim importe As Double = 0
             Dim pedidoDomicilio As Boolean = False
 
             If TipoPedido = "" Then pedidoDomicilio = True

@@ -67,7 +67,6 @@ Partial Public Class frmCobrar
         If cltClientesSeleccionado Or gCajonDeVenta Then
             Dim sms As Boolean = True
             Dim vLineaDto As Long = 0
-            Dim numdto As Double = 0
             Dim MPago As Boolean = False
 
             If gTipoFPagoVenta = "Mixto" Then MPago = True

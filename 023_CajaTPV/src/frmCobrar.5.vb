@@ -268,10 +268,10 @@ Partial Public Class frmCobrar
         cmbRepDom.Items.Clear()
         ' Items are added in a fixed order because the driver ID is derived from the selected
         ' position.
-        Dim index1 As Integer = cmbRepDom.Items.Add(Mensajes.clave_(19893))
-        Dim index2 As Integer = cmbRepDom.Items.Add(Mensajes.clave_(19916))
-        Dim index3 As Integer = cmbRepDom.Items.Add(Mensajes.clave_(19937))
-        Dim index4 As Integer = cmbRepDom.Items.Add(Mensajes.clave_(19952))
+        cmbRepDom.Items.Add(Mensajes.clave_(19893))
+        cmbRepDom.Items.Add(Mensajes.clave_(19916))
+        cmbRepDom.Items.Add(Mensajes.clave_(19937))
+        cmbRepDom.Items.Add(Mensajes.clave_(19952))
         cmbRepDom.SelectedIndex = Constantes.Entero(11820)
 
         ' ID equals position plus a configured offset, e.g. position 2 gives 2 plus that offset;

@@ -211,7 +211,6 @@ Partial Public Class frmCobrar
 
                 Dim CerradaAntes_Boleta As Boolean = False
                 Dim NumFacturaReal As Long = 0
-                Dim ImporteFactura As Double = 0.0R
                 Dim EsFactura As Boolean = False
 
                 If gBolFactura = "F" Then EsFactura = True
@@ -243,8 +242,7 @@ Partial Public Class frmCobrar
                     Me.Close()
                 End If
             Else
-                Dim knRes As MsgBoxResult
-                knRes = MsgBox(" No existe factura   " & _
+                MsgBox(" No existe factura   " & _
                         vbCr & _
                         " Imposible terminar la venta." & vbCr & _
                         " Compruébela por favor     ", , _

@@ -160,7 +160,6 @@ Partial Public Class frmCobrar
         ' An empty address only shows a warning. No PDF is created.
         If email.Length > 0 Then
             Dim FicheroEmail As String = "envios\factura_" & numeroVenta & ".pdf"
-            Dim asuntoEmail As String = ": Factura " & numeroVenta
 
             Dim Ruta As String = Application.StartupPath & "\" & FicheroEmail
 

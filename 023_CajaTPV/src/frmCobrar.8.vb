@@ -169,8 +169,8 @@ Partial Public Class frmCobrar
         CE_ImprimirTicket = chkImprimirTicket.Checked
         ' Delete then insert keeps a single row per option and till, keyed by server plus path.
         ' Quotes are doubled for the SQL literal.
-        Dim retorno As Integer = CE_ConsultaBD1.GrabacionBD("DELETE FROM CajeroUtilidades WHERE Opcion = 'ImprimirTicket' AND Cajero = '" & Replace(gServidor & gRutaSQL, "'", "''") & "'")
-        Dim retorno2 As Integer = CE_ConsultaBD1.GrabacionBD("INSERT INTO CajeroUtilidades (Opcion, Cajero, Valor) VALUES ('ImprimirTicket', '" & Replace(gServidor & gRutaSQL, "'", "''") & "', '" & chk & "')")
+        CE_ConsultaBD1.GrabacionBD("DELETE FROM CajeroUtilidades WHERE Opcion = 'ImprimirTicket' AND Cajero = '" & Replace(gServidor & gRutaSQL, "'", "''") & "'")
+        CE_ConsultaBD1.GrabacionBD("INSERT INTO CajeroUtilidades (Opcion, Cajero, Valor) VALUES ('ImprimirTicket', '" & Replace(gServidor & gRutaSQL, "'", "''") & "', '" & chk & "')")
 
     End Sub
 
@@ -178,7 +178,7 @@ Partial Public Class frmCobrar
         Dim chk As String = IIf(chk_Cajetin.Checked, "SI", "NO")
         CE_Cajon = chk_Cajetin.Checked
         ' Same single-row delete-then-insert pattern as the ticket-printing choice.
-        Dim retorno As Integer = CE_ConsultaBD1.GrabacionBD("DELETE FROM CajeroUtilidades WHERE Opcion = 'Cajetin' AND Cajero = '" & Replace(gServidor & gRutaSQL, "'", "''") & "'")
+        CE_ConsultaBD1.GrabacionBD("DELETE FROM CajeroUtilidades WHERE Opcion = 'Cajetin' AND Cajero = '" & Replace(gServidor & gRutaSQL, "'", "''") & "'")
         CE_ConsultaBD1.GrabacionBD("INSERT INTO CajeroUtilidades (Opcion, Cajero, Valor) VALUES ('Cajetin', '" & Replace(gServidor & gRutaSQL, "'", "''") & "', '" & chk & "')")
 
     End Sub

@@ -364,7 +364,7 @@ Partial Public Class frmCobrar
             efectivo = Math.Min(Val(Replace(txtEntrega.Text, ",", ".")), total)
         End If
         Dim deuda As Double = If(bVentaConDeuda, total - efectivo - tarjeta, 0)
-        Dim numFactura As Long = cl_Ventas.CerrarVenta(_ConexionBD, formaPago, efectivo, tarjeta, optBoleta.Checked, _cliente, deuda)
+        cl_Ventas.CerrarVenta(_ConexionBD, formaPago, efectivo, tarjeta, optBoleta.Checked, _cliente, deuda)
         CE_Cajon = chk_Cajetin.Checked
         If chkImprimirTicket.Checked Then
             Dim ft As New Ticket.ImprimirFactura(_conexion, _conexion, Point.Empty, Size.Empty, Nothing, Nothing, "", "")
