@@ -83,7 +83,6 @@ Partial Public Class Venta
         Dim cantidad = 0
         Dim porcentaje_produccion As Double? = Nothing
         Dim COD_CLIENTE_PRODUCTO = codClienteProducto
-        Dim EsCestaPromocional As Boolean = False
         ' The default -1 and a 0 both keep the catalogue price; only a positive value overrides
         ' it.
         If precio > 0 Then

@@ -63,7 +63,7 @@ Public Class frmCajaInicial
             Me.Close()
         Else
             MsgBox("Debe introducir un importe a la caja inicial.", MsgBoxStyle.Exclamation, "Importe vacío")
-            Dim f = txtImporte.Focus
+            txtImporte.Focus()
         End If
     End Sub
     

@@ -203,10 +203,9 @@ Public Class frmEmpleados
         'GRABAMOS EL CAMBIO DE TARIFA EN EL CONFIG GENERAL
         'Actualizamos los valores en BD Local
 
-        Dim totalSQL As Integer
         ' Choosing "Sin tarifa" still sets TarifaPorCaja to 1, and then stores idTarifaCaja as 0.
-        totalSQL = gc_ConexionBDLocal.GrabacionBD("update ConfiguracionGeneral set TarifaPorCaja = 1 where SecuenciaConexionBD = '" & Secuencia_Conexion_BD & "'")
-        totalSQL = gc_ConexionBDLocal.GrabacionBD("update ConfiguracionGeneral set idTarifaCaja = '" & gb_idTarifa & "' where SecuenciaConexionBD = '" & Secuencia_Conexion_BD & "'")
+        gc_ConexionBDLocal.GrabacionBD("update ConfiguracionGeneral set TarifaPorCaja = 1 where SecuenciaConexionBD = '" & Secuencia_Conexion_BD & "'")
+        gc_ConexionBDLocal.GrabacionBD("update ConfiguracionGeneral set idTarifaCaja = '" & gb_idTarifa & "' where SecuenciaConexionBD = '" & Secuencia_Conexion_BD & "'")
 
 
     End Sub

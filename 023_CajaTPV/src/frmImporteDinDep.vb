@@ -86,7 +86,7 @@ Public Class frmImporteDinDep
 
     Private Sub frmImporteDinDep_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' Focus is set on Shown because a control that is not yet visible cannot take focus.
-        Dim i As Boolean = Me.txtImporte.Focus()
+        Me.txtImporte.Focus()
     End Sub
     ''' <summary>
     ''' All twelve keypad buttons share this handler; each button's Tag holds the key it stands for.

@@ -100,7 +100,7 @@ Partial Public Class frm_Caja
             Dim nNumVentasAct As Integer = cl_Ventas.ObtenerCantidadVentasActivas(_ConexionBD)
             ' Only warns. The close goes ahead whatever the answer is.
             If nNumVentasAct > (RecuperarValorDicPermisos(37160)) Then
-                Dim m As MsgBoxResult = MsgBox(RecuperarValorDicIdiomas(59566), RecuperarValorDicPermisos(37164), Nothing)
+                MsgBox(RecuperarValorDicIdiomas(59566), RecuperarValorDicPermisos(37164), Nothing)
             End If
             RespaldoDatosEnBD()
             ' Close raises FormClosing, which calls RespaldoDatosEnBD a second time.
@@ -151,7 +151,7 @@ Partial Public Class frm_Caja
             ' matches.
             If FuncionesComunes.claveCertificadoTicketbai.Length = RecuperarValorDicPermisos(37196) Or FuncionesComunes.NombrecertificadoTicketbai.Length = RecuperarValorDicPermisos(37200) Or FuncionesComunes.dniTicketbai.Length = RecuperarValorDicPermisos(37204) Or FuncionesComunes.tlfTicketbai.Length = RecuperarValorDicPermisos(37208) Or FuncionesComunes.RazonTicketbai.Length = RecuperarValorDicPermisos(37212) Or FuncionesComunes.CiudadTicketbai.Length = RecuperarValorDicPermisos(37216) Or FuncionesComunes.ProvinciaTicketbai.Length = RecuperarValorDicPermisos(37220) Then
                 Dim FrAvisoTicketbai = New frmAvisoTicketbai(New Point(RecuperarValorDicPermisos(37224), RecuperarValorDicPermisos(37228)), New Size(RecuperarValorDicPermisos(37232), RecuperarValorDicPermisos(37236)))
-                Dim dialogo As DialogResult = FrAvisoTicketbai.ShowDialog()
+                FrAvisoTicketbai.ShowDialog()
                 ' The dialog result is ignored. TicketBAI mode and its button are set from the
                 ' dictionary whatever the user chose.
                 _ticketBai = RecuperarValorDicPermisos(37240)
@@ -161,11 +161,10 @@ Partial Public Class frm_Caja
             ' The result is compared with a dictionary entry, so whether the offline panel opens
             ' depends on that configured value.
             If ComprobarSiHayTicketbaisPorFacturar() = CBool(RecuperarValorDicPermisos(37248)) Then
-                Dim sql As Integer
                 ' Clears both flags on every ticket marked in error, so they are all
                 ' handled again as pending. This must run before the next update, or it would
                 ' clear the error marks that update sets.
-                sql = _ConexionBD.GrabacionBD("Update ticketsbai " &
+                _ConexionBD.GrabacionBD("Update ticketsbai " &
                                             "Set creado=0, " &
                                             "error=0 " &
                                             "where error=1")
@@ -173,7 +172,7 @@ Partial Public Class frm_Caja
                 ' Marks pending TicketBAI tickets in error again for sales whose fpago contains a
                 ' 5 or an 8 anywhere. LIKE matches the digit inside longer codes too, such as
                 ' "15".
-                sql = _ConexionBD.GrabacionBD("Update ticketsbai " &
+                _ConexionBD.GrabacionBD("Update ticketsbai " &
                                             "Set error=1 " &
                                             "where idventa in (Select mtv.id from mventas_trabajo mtv " &
                                             "where fpago like '%5%' or fpago like '%8%') " &
