@@ -3,7 +3,7 @@ Imports Utilidades
 Partial Public Class Venta
 
     Dim idDispositivoBD As String
-    Dim idTiendaBD As Boolean
+    Dim migracion As Boolean
 
     Private Sub GenerarInsertGrid(ByVal bdTemporal As ConexionBD, ByVal fila As DataGridViewRow, ByVal esNuevaLinea As Boolean)
         '#2847. Sentencias INs siempre con campos explícitos
@@ -38,7 +38,7 @@ Partial Public Class Venta
         Valores = Valores & "idDependienta = " & fila.Cells("idDependienta").Value & ", "
 
         If esNuevaLinea Then
-            bdTemporal.Insert_BD_Local(Constantes.CONST_NombreTabla_LINEAS_VENTA, Valores, idDispositivoBD, idTiendaBD, "")
+            bdTemporal.Insert_BD_Local(Constantes.CONST_NombreTabla_LINEAS_VENTA, Valores, idDispositivoBD, migracion, "")
 
             Dim IdFormaVenta_a_Comprobar As Long = ID_DESCONOCIDO
             If VentaYaCerrada(bdTemporal, Estado.TiendaBD, IdFormaVenta_a_Comprobar, False) Then
@@ -49,7 +49,7 @@ Partial Public Class Venta
                                                                 Constantes.CONST_NombreCampo_LINEAS_VENTA & fila.Cells("Detalle").Value)
             End If
         Else
-            bdTemporal.Update_BD_Local(Constantes.CONST_NombreTabla_LINEAS_VENTA, Valores, idDispositivoBD, idTiendaBD, "idTiendaBD = " & Estado.TiendaBD & " AND idLinea = " & fila.Cells("idLinea").Value, False, "", "", "", 0)
+            bdTemporal.Update_BD_Local(Constantes.CONST_NombreTabla_LINEAS_VENTA, Valores, idDispositivoBD, migracion, "idTiendaBD = " & Estado.TiendaBD & " AND idLinea = " & fila.Cells("idLinea").Value, False, "", "", "", 0)
 
             Dim IdFormaVenta_a_Comprobar As Long = ID_DESCONOCIDO
             If VentaYaCerrada(bdTemporal, Estado.TiendaBD, IdFormaVenta_a_Comprobar, False) Then
