@@ -34,7 +34,7 @@ Partial Public Class frm_Principal
         End If
 
         Ventana_msgbox("1010")
-        llenargrid_resultados(consulta, My.Resources.c6dc8b6a6a19262d279af33c3564acc5)
+        llenargrid_resultados(consulta, My.Resources.producto)
     End Sub
     ''' <summary>
     ''' Binds the query result to the grid. The table name given here also decides which columns are
@@ -53,10 +53,10 @@ Partial Public Class frm_Principal
             End If
 
         Next
-        If str_nom_servicio_producto = My.Resources.cd2ade13472c9a4d50618c63b4cf16ad = True Or str_nom_servicio_producto = My.Resources.ea825e8b4e23ad2bebf16957322c9903 = True Or str_nom_servicio_producto = My.Resources.f2b3f3060859042e9a88f74ad26763eb = True Then
-            Me.grid_resultado.Columns(My.Resources.c926356b6e4eb5db29a94f82e3998321).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        If str_nom_servicio_producto = My.Resources.servicio = True Or str_nom_servicio_producto = My.Resources.pack = True Or str_nom_servicio_producto = My.Resources.arreglo = True Then
+            Me.grid_resultado.Columns(My.Resources.x_txt_producto).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         End If
-        Me.grid_resultado.Columns(My.Resources.e205801fd3cf875e238bb384efec692d).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        Me.grid_resultado.Columns(My.Resources.x_txt_pago).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
     End Sub
     ''' <summary>
     ''' Searches by the arrangement's name, code or price. It only returns early when all three
@@ -92,21 +92,21 @@ Partial Public Class frm_Principal
         End If
         consulta = consulta & consulta_arreglo & ")"
         Ventana_msgbox("1010")
-        llenargrid_resultados(consulta, My.Resources.c6dc8b6a6a19262d279af33c3564acc5)
+        llenargrid_resultados(consulta, My.Resources.producto)
     End Sub
 
     Private Sub llenar_componente(ByVal comboBox As ComboBox) 'Al momento de buscar un producto
 
-        Dim str_Consulta As String = My.Resources.c01639086c1596c4920598a5dd9e4ea5e
+        Dim str_Consulta As String = My.Resources.consulta_impuesto
         Dim adp_AdaptadorDatos As OleDbDataAdapter = New OleDbDataAdapter(str_Consulta, conex)
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
-        Dim dr_Fila As Integer = adp_AdaptadorDatos.Fill(ds_Datos, My.Resources.c6dc8b6a6a19262d279af33c3564acc5)
-        comboBox.DataSource = ds_Datos.Tables(My.Resources.c6dc8b6a6a19262d279af33c3564acc5)
+        Dim dr_Fila As Integer = adp_AdaptadorDatos.Fill(ds_Datos, My.Resources.producto)
+        comboBox.DataSource = ds_Datos.Tables(My.Resources.producto)
         ' Display and value use the same column, so SelectedValue equals the shown text.
-        comboBox.DisplayMember = My.Resources.f1e1f9d16834d52e2032902bf5a61a0b
-        comboBox.ValueMember = My.Resources.f1e1f9d16834d52e2032902bf5a61a0b
+        comboBox.DisplayMember = My.Resources.Valor
+        comboBox.ValueMember = My.Resources.Valor
         ' The query must return at least two rows, or setting this index throws.
         comboBox.SelectedIndex = 1
 
@@ -123,8 +123,8 @@ Partial Public Class frm_Principal
 
         Dim filas As Integer = adp_AdaptadorDatos.Fill(ds_Datos, "impuesto")
         comboBox.DataSource = ds_Datos.Tables("impuesto")
-        comboBox.DisplayMember = My.Resources.f1e1f9d16834d52e2032902bf5a61a0b
-        comboBox.ValueMember = My.Resources.f1e1f9d16834d52e2032902bf5a61a0b
+        comboBox.DisplayMember = My.Resources.Valor
+        comboBox.ValueMember = My.Resources.Valor
         ' The tax table needs at least four rows for this index.
         comboBox.SelectedIndex = 3
 
@@ -144,8 +144,8 @@ Partial Public Class frm_Principal
 
         Dim filas As Integer = adp_AdaptadorDatos.Fill(ds_Datos, "impuesto")
         comboBox.DataSource = ds_Datos.Tables("impuesto")
-        comboBox.DisplayMember = My.Resources.f1e1f9d16834d52e2032902bf5a61a0b
-        comboBox.ValueMember = My.Resources.f1e1f9d16834d52e2032902bf5a61a0b
+        comboBox.DisplayMember = My.Resources.Valor
+        comboBox.ValueMember = My.Resources.Valor
         comboBox.SelectedIndex = 0
 
     End Sub

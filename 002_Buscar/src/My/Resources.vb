@@ -16,15 +16,15 @@ Namespace My.Resources
         ' Lower-case pieces of a Firebird connection string.
         Friend Const FirebirdProvider As String = "firebirdsql"
         Friend Const FirebirdDriver As String = "ibprovider"
-        ' Results and combos of the product-table searches (frm_Principal.8).
-        Friend Const c6dc8b6a6a19262d279af33c3564acc5 As String = "producto"
-        Friend Const c01639086c1596c4920598a5dd9e4ea5e As String = "SELECT * FROM impuesto"
-        Friend Const f1e1f9d16834d52e2032902bf5a61a0b As String = "Valor"
-        Friend Const cd2ade13472c9a4d50618c63b4cf16ad As String = "servicio"
-        Friend Const ea825e8b4e23ad2bebf16957322c9903 As String = "pack"
-        Friend Const f2b3f3060859042e9a88f74ad26763eb As String = "arreglo"
-        Friend Const c926356b6e4eb5db29a94f82e3998321 As String = "x_txt_producto"
-        Friend Const e205801fd3cf875e238bb384efec692d As String = "x_txt_pago"
+        ' Results and combos of the product-table searches (frm_Principal.10).
+        Friend Const producto As String = "producto"
+        Friend Const consulta_impuesto As String = "SELECT * FROM impuesto"
+        Friend Const Valor As String = "Valor"
+        Friend Const servicio As String = "servicio"
+        Friend Const pack As String = "pack"
+        Friend Const arreglo As String = "arreglo"
+        Friend Const x_txt_producto As String = "x_txt_producto"
+        Friend Const x_txt_pago As String = "x_txt_pago"
     End Module
 
 End Namespace
