@@ -5,10 +5,6 @@ Public NotInheritable Class StringTable
     Public Shared Function GetString(offset As Integer) As String
         Return EmbeddedData.LectorRecursos.ReadString(offset)
     End Function
-
-    Public Shared Function c2116125bdef47f9f4bdc5304693b00c1(offset As Integer) As String
-        Return EmbeddedData.LectorRecursos.ReadString(offset)
-    End Function
 End Class
 
 Public NotInheritable Class EmbeddedBlob

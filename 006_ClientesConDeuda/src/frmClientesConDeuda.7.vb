@@ -48,8 +48,8 @@ Partial Public Class frmClientesConDeuda
 
         Dim consultaPagos As String = String.Concat(CONSULTA_dBase_SinMotivo, _clientId)
 
-        If SharedState.ShowDetails And SharedState.Notes = StringTable.c2116125bdef47f9f4bdc5304693b00c1(6417) Then
-            consultaPagos = String.Concat(consultaPagos, StringTable.c2116125bdef47f9f4bdc5304693b00c1(10934), SharedState.Notes, StringTable.c2116125bdef47f9f4bdc5304693b00c1(10999), SharedState.Notes, StringTable.c2116125bdef47f9f4bdc5304693b00c1(11060), SharedState.Notes, StringTable.c2116125bdef47f9f4bdc5304693b00c1(5165))
+        If SharedState.ShowDetails And SharedState.Notes = StringTable.GetString(6417) Then
+            consultaPagos = String.Concat(consultaPagos, StringTable.GetString(10934), SharedState.Notes, StringTable.GetString(10999), SharedState.Notes, StringTable.GetString(11060), SharedState.Notes, StringTable.GetString(5165))
         End If
 
         Dim dtb As DataTable = SharedState.Database.ConsultaBD_DataTable(consultaPagos)
@@ -179,7 +179,7 @@ Partial Public Class frmClientesConDeuda
         ' The formatted texts are converted back to numbers using the current culture. The new
         ' amount starts at the outstanding balance, e.g. 200 - 50 = 150.
         txtImporteNuevo.Text = txtImporte.Text - txtPagado.Text
-        lblNomClienteMod.Text = lin.Cells(StringTable.c2116125bdef47f9f4bdc5304693b00c1(6784)).Value
+        lblNomClienteMod.Text = lin.Cells(StringTable.GetString(6784)).Value
 
 
     End Sub
