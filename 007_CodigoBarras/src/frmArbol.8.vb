@@ -159,7 +159,7 @@ Friend Class StringTable
             Dim nameBytes As Byte() = Convert.FromBase64String(resourceName)
             resourceName = Encoding.UTF8.GetString(nameBytes, 0, nameBytes.Length)
             Dim resourceStream As Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(resourceName)
-            StringData = StreamBytesReader.cb1ff438a5f7ebec12bbd6a9fc53cb3db(97L, resourceStream)
+            StringData = EmbeddedData.LectorRecursos.Decode(resourceStream)
         End If
     End Sub
 
