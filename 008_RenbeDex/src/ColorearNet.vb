@@ -278,7 +278,7 @@ Public Class ColorearNet
         End If
         ' When the caller contains this marker, only the text before the first '-' is used as the
         ' name.
-        If _llam.Contains(Messages.c2116125bdef47f9f4bdc5304693b00c1(2782)) Then
+        If _llam.Contains(Messages.TextLookup(2782)) Then
             nombre = _llam.Split("-"c)(0)
         End If
         ' Nombre_Formulario is compared with both nombre and formulario, so a row can only match
@@ -298,7 +298,7 @@ Public Class ColorearNet
         Dim resulto As New List(Of String)
         Dim nombre As String
         nombre = _llam
-        If _llam.Contains(Messages.c2116125bdef47f9f4bdc5304693b00c1(2782)) Then
+        If _llam.Contains(Messages.TextLookup(2782)) Then
             nombre = _llam.Split("-"c)(0)
         End If
 
@@ -753,7 +753,7 @@ Public Class ColorearNet
         If controlesForm.Name = "Dgv_JA" Or controlesForm.Name = "Dgv_JA8" Or controlesForm.Name = "Dgv_JA4" Or
             controlesForm.Name = "Dgv_JA5" Or controlesForm.Name = "Dgv_JA13" Or controlesForm.Name = "Dgv_JA12" Or
             controlesForm.Name = "Dgv_UT1" Or controlesForm.Name = "Dgv_UT2" Or controlesForm.Name = "Dgv_UT3" Or
-            controlesForm.Name = "Dgv_UT4" Or controlesForm.Name = Messages.c2116125bdef47f9f4bdc5304693b00c1(4050) Then
+            controlesForm.Name = "Dgv_UT4" Or controlesForm.Name = Messages.TextLookup(4050) Then
             'Saltamos estas tablas
         Else
             If TypeOf (controlesForm) Is DataGridView Then

@@ -5,8 +5,4 @@ Friend NotInheritable Class Messages
     Friend Shared Function TextLookup(offset As Integer) As String
         Return EmbeddedData.LectorRecursos.ReadString(offset)
     End Function
-
-    Friend Shared Function c2116125bdef47f9f4bdc5304693b00c1(offset As Integer) As String
-        Return EmbeddedData.LectorRecursos.ReadString(offset)
-    End Function
 End Class
