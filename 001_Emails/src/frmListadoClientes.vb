@@ -43,7 +43,7 @@ Public Class frmListadoClientes
         ' Reset drops the old table and its schema, so Fill rebuilds the table instead of
         ' appending rows to it.
         dsClientes.Reset()
-        Dim contador As Integer = da.Fill(dsClientes, Campos.Clientes_Detalle)
+        da.Fill(dsClientes, Campos.Clientes_Detalle)
         grid_Clientes.DataSource = dsClientes.Tables(Campos.Clientes_Detalle)
         txtCantidad.Text = CStr(dsClientes.Tables(Campos.Clientes_Detalle).Rows.Count)
         Call ordenar_columnas()
@@ -66,7 +66,7 @@ Public Class frmListadoClientes
         ''quitamos los que tienen email nulo 
         Dim dad = New OleDbDataAdapter(sql, CNR)
         dsClientes.Reset()
-        Dim conta As Integer = dad.Fill(dsClientes, Campos.Clientes_Detalle)
+        dad.Fill(dsClientes, Campos.Clientes_Detalle)
         grid_Clientes.DataSource = dsClientes.Tables(Campos.Clientes_Detalle)
         txtCantidad.Text = CStr(dsClientes.Tables(Campos.Clientes_Detalle).Rows.Count)
         Call ordenar_columnas()
