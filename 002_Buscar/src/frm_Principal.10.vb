@@ -102,7 +102,7 @@ Partial Public Class frm_Principal
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
-        Dim dr_Fila As Integer = adp_AdaptadorDatos.Fill(ds_Datos, My.Resources.producto)
+        adp_AdaptadorDatos.Fill(ds_Datos, My.Resources.producto)
         comboBox.DataSource = ds_Datos.Tables(My.Resources.producto)
         ' Display and value use the same column, so SelectedValue equals the shown text.
         comboBox.DisplayMember = My.Resources.Valor
@@ -121,7 +121,7 @@ Partial Public Class frm_Principal
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
-        Dim filas As Integer = adp_AdaptadorDatos.Fill(ds_Datos, "impuesto")
+        adp_AdaptadorDatos.Fill(ds_Datos, "impuesto")
         comboBox.DataSource = ds_Datos.Tables("impuesto")
         comboBox.DisplayMember = My.Resources.Valor
         comboBox.ValueMember = My.Resources.Valor
@@ -142,7 +142,7 @@ Partial Public Class frm_Principal
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
-        Dim filas As Integer = adp_AdaptadorDatos.Fill(ds_Datos, "impuesto")
+        adp_AdaptadorDatos.Fill(ds_Datos, "impuesto")
         comboBox.DataSource = ds_Datos.Tables("impuesto")
         comboBox.DisplayMember = My.Resources.Valor
         comboBox.ValueMember = My.Resources.Valor
@@ -157,7 +157,7 @@ Partial Public Class frm_Principal
         Dim ds_Datos As DataSet = New DataSet()
         ds_Datos.Reset()
 
-        Dim filas As Integer = adp_AdaptadorDatos.Fill(ds_Datos, "grupo_producto")
+        adp_AdaptadorDatos.Fill(ds_Datos, "grupo_producto")
         comboBox.DataSource = ds_Datos.Tables("grupo_producto")
         comboBox.DisplayMember = "Campo"
         comboBox.ValueMember = "Campo"
