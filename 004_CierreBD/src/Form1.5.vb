@@ -188,7 +188,7 @@ Partial Public Class Form1
         Catch ex As Exception
             ' The exception is reported here and then rethrown, so the caller learns that the copy
             ' did not finish.
-            Dim iResult As DialogResult = MessageBox.Show(DatabaseStrings.GetString(9940) & ex.Message)
+            MessageBox.Show(DatabaseStrings.GetString(9940) & ex.Message)
             Throw
         Finally
             ' The connection is closed on every path after it opened, including after a failed

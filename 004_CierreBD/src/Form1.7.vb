@@ -155,7 +155,7 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
-            Dim _Respues As MsgBoxResult = MsgBox(ex.ToString)
+            MsgBox(ex.ToString)
             Exit Sub
         End Try
 
@@ -165,7 +165,7 @@ Partial Public Class Form1
         Try
         Dim daConsulta As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(sCadenaSql, Conexion)
         Dim dt As New DataTable
-        Dim i As Integer = daConsulta.Fill(dt)
+        daConsulta.Fill(dt)
         Dim dtr As DataTableReader = dt.CreateDataReader
 
         If dtr.Read Then
@@ -218,7 +218,7 @@ Partial Public Class Form1
 
         Catch ex As Exception
 
-            Dim _Respues As MsgBoxResult = MsgBox(ex.ToString)
+            MsgBox(ex.ToString)
             Exit Sub
 
         End Try
@@ -230,7 +230,7 @@ Partial Public Class Form1
 
         Dim daConsulta As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(sCadenaSql, Conexion)
         Dim dt As New DataTable
-        Dim i As Integer = daConsulta.Fill(dt)
+        daConsulta.Fill(dt)
         Dim dtr As DataTableReader = dt.CreateDataReader
 
         While dtr.Read
@@ -267,7 +267,7 @@ Partial Public Class Form1
 
         Else
 
-            Dim _respuesta As MsgBoxResult = MsgBox("No se permite el cierre en zona 20 años de cliente", MsgBoxStyle.OkOnly)
+            MsgBox("No se permite el cierre en zona 20 años de cliente", MsgBoxStyle.OkOnly)
 
         End If
 
@@ -295,7 +295,7 @@ Partial Public Class Form1
 
             Else
 
-                Dim _respuesta As MsgBoxResult = MsgBox("Clave incorrecta", MsgBoxStyle.OkOnly)
+                MsgBox("Clave incorrecta", MsgBoxStyle.OkOnly)
                 txtClave.Focus()
 
             End If
@@ -320,7 +320,6 @@ Partial Public Class Form1
 
         Dim p As Pen = New Pen(col, 1)
 
-        Dim cc As Color = Color.Blue ' or whatever you want the border to look like
 
         ' The top is moved down 7 and the height cut by 8 so the border sits under the caption.
         ' Width minus 1 keeps the right edge inside the client area.
@@ -334,7 +333,6 @@ Partial Public Class Form1
 
         Dim p As Pen = New Pen(col, 1)
 
-        Dim cc As Color = Color.Blue ' or whatever you want the border to look like
 
         e.Graphics.DrawRectangle(p, 0, 7, GroupBox2.ClientRectangle.Width - 1, GroupBox2.ClientRectangle.Height - 8)
 

@@ -66,12 +66,11 @@ Partial Public Class Form1
             End If
 
         Catch ex As System.Exception
-            Dim MsgB As MsgBoxResult = MsgBox(ex.ToString)
+            MsgBox(ex.ToString)
             conex.Dispose()
             Exit Sub
         End Try
 
-        Dim hoy As DateTime = DateTime.Now.Date
         Dim i As Integer
         Dim dtAdapta2 As OleDbDataAdapter
         Dim dt2 As Data.DataTable

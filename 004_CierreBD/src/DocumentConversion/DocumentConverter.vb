@@ -62,7 +62,7 @@ Friend Module DocumentConverter
             If Not appXls Is Nothing Then
                 ' Releases every reference held by the wrapper. Because this sits in Finally, it
                 ' runs even when the invoke throws.
-                Dim leftObjectCount As Integer = Marshal.FinalReleaseComObject(appXls)
+                Marshal.FinalReleaseComObject(appXls)
                 appXls = Nothing
             End If
         End Try
