@@ -148,7 +148,7 @@ Public Class frmBonos
 
                 End If
             Catch Ex As Exception
-                Dim r As DialogResult = MessageBox.Show(My.Resources.No_FichBD & Ex.Message)
+                MessageBox.Show(My.Resources.No_FichBD & Ex.Message)
             End Try
         End If
 
@@ -298,7 +298,7 @@ Public Class frmBonos
         Dim da As OleDbDataAdapter
         da = New OleDbDataAdapter(sql, conexion)
         ds.Reset()
-        Dim i As Integer = da.Fill(ds, My.Resources.List)
+        da.Fill(ds, My.Resources.List)
         gridConsumos.DataSource = ds.Tables(My.Resources.List)
         ' The used-sessions cell is overwritten with the number of consumption rows just loaded.
         ' Only the bound in-memory table changes; this form sends no update for it.

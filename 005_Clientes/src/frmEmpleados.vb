@@ -141,7 +141,6 @@ Public Class frmEmpleados
                 objPanel_Empleado.ColorBoton = Color.FromArgb(255, Color.FromArgb(CInt(SDRConsulta1.Item("ColorRGB_Boton"))))
             Else
                 ' Color Base ó "ColorPadre"
-                Dim densidad As Integer = xI Mod 7
                 objPanel_Empleado.ColorBoton = colorea.ObtenerColorPadre
             End If
             ' Siempre centrado

@@ -19,7 +19,7 @@ Public Class frmGrafico
         Me.InformesTableAdapter.Fill(Me.InformesDataSet.Informes)
         ' Filled before RefreshReport because the subreport handler reads this table when the
         ' report asks for its rows.
-        Dim infoInfdListado As Integer = Me.SubInformesTableAdapter.Fill(Me.InformesDataSet.SubInformes)
+        Me.SubInformesTableAdapter.Fill(Me.InformesDataSet.SubInformes)
         AddHandler ReportViewer1.LocalReport.SubreportProcessing,
           New Microsoft.Reporting.WinForms.SubreportProcessingEventHandler(AddressOf infoParametros)
 

@@ -40,7 +40,6 @@ Partial Public Class frmHistorial
 
         descripcion_Ofe = Replace(cadena, vbTab, " ")
         descripcion_Ofe = Replace(descripcion_Ofe, vbTab, " ")
-        Dim cad As String = ""
 
 
         ' Only text longer than 90 characters writes any rows. Shorter text leaves the table

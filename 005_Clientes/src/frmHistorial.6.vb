@@ -16,7 +16,6 @@ Partial Public Class frmHistorial
         _autoRefresh = App.IntConstants.ResolveInt(5760) <> 0
 
         Dim Historias As String = ""
-        Dim MensajePromociones As String = ""
 
         ' The grid is cleared only above this row count. At or below it, existing rows stay and
         ' new rows are appended after them.

@@ -31,12 +31,12 @@ Partial Public Class frm_Principal
         If lector.Read() Then configurado = True
         If configurado Then
             Dim frmCorreo As New ServicioCorreos.FrmEnvioCorreo(_accessConnection, _discountValue, _depositBalance, _connectionString2, _appDirectory, txtEmail.Text)
-            Dim resultadoCorreo As DialogResult = frmCorreo.ShowDialog()
+            frmCorreo.ShowDialog()
             frmCorreo.Dispose()
         Else
-            Dim respuesta As MsgBoxResult = MsgBox("", MsgBoxStyle.Information, "")
+            MsgBox("", MsgBoxStyle.Information, "")
             Dim frmConfig As New ServicioCorreos.frmPrincipal(_accessConnection, _connectionString2, _appDirectory, _codigoEmpresa)
-            Dim resultadoConfig As DialogResult = frmConfig.ShowDialog()
+            frmConfig.ShowDialog()
             frmConfig.Dispose()
         End If
     End Sub
