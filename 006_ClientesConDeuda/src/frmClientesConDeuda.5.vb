@@ -88,7 +88,7 @@ Partial Public Class frmClientesConDeuda
                 FillDeudaFields(grid_Deudas.Rows(e.RowIndex))
                 LoadPagosGrid()
                 frMotivos.Visible = True
-                Dim num As Integer = Filtrar_DataGridView(_clientCashId, StringTable.GetString(6805), grid_Deudas)
+                Filtrar_DataGridView(_clientCashId, StringTable.GetString(6805), grid_Deudas)
                 LoadMotivosGrid()
                 frPagos.Visible = True
                 cmdModificarDeuda.Visible = True

@@ -43,7 +43,7 @@ Partial Public Class frmClientesConDeuda
         importe = CERO
         ' The box shows the remaining amount even when nothing is owed, because importe starts at
         ' zero.
-        Dim blnok As Boolean = TieneDeuda(_clientCashId, importe)
+        TieneDeuda(_clientCashId, importe)
         txtPendientePago.Text = FormatNumber(importe, SharedState.MaxRows)
 
         Dim consultaPagos As String = String.Concat(CONSULTA_dBase_SinMotivo, _clientId)
@@ -111,7 +111,7 @@ Partial Public Class frmClientesConDeuda
             LoadDebts()
 
         End If
-        Dim n As Integer = Filtrar_DataGridView("", columnaBusqueda, grid_Deudas)
+        Filtrar_DataGridView("", columnaBusqueda, grid_Deudas)
     End Sub
 #End Region
 #Region "Boton Cobros"
@@ -154,7 +154,7 @@ Partial Public Class frmClientesConDeuda
         lblInfoModificar.Visible = True
         frNuevoImporte.Visible = True
         lblInfoEliminar.Visible = True
-        Dim foco As Boolean = txtImporteNuevo.Focus()
+        txtImporteNuevo.Focus()
 
     End Sub
 

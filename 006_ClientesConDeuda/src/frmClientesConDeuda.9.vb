@@ -81,7 +81,7 @@ Partial Public Class frmClientesConDeuda
         Dim nuevoProceso As New Process()
         nuevoProceso.StartInfo.FileName = rutaEjecutable
         nuevoProceso.StartInfo.Arguments = argumentos
-        Dim iniciado As Boolean = nuevoProceso.Start()
+        nuevoProceso.Start()
 
     End Sub
     Private Sub ShowAssemblyInfo(ByVal sender As Object, ByVal e As EventArgs) Handles ImagenTitulo.Click 'Muestra el nombre de la dll

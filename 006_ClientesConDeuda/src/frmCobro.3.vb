@@ -96,16 +96,16 @@ Partial Public Class frmCobro
     Private Sub HandlePrintCheckChanged(sender As Object, e As EventArgs) Handles chkImprimir.CheckedChanged
         ' Saved as the text flag "1" or "0".
         Dim imprimir As String = IIf(chkImprimir.Checked = True, "1", "0")
-        Dim resp As Integer = SharedState.Database.GrabacionBD("Update Config Set Imprimir=" & " '" & imprimir & "'")
+        SharedState.Database.GrabacionBD("Update Config Set Imprimir=" & " '" & imprimir & "'")
         Dim aRequest As Utilidades.ConexionBD = SharedState.Database
         aRequest.GrabacionBD("Update Config Set Imprimir=" & " '" & imprimir & "'")
     End Sub
 
     Private Sub HandleCashDrawerCheckChanged(sender As Object, e As EventArgs) Handles chkCajetin.CheckedChanged
         Dim imprimir As String = IIf(chkCajetin.Checked = True, "1", "0")
-        Dim resp As Integer = SharedState.Database.GrabacionBD("Update Config Set Cajetin=" & " '" & imprimir & "'")
+        SharedState.Database.GrabacionBD("Update Config Set Cajetin=" & " '" & imprimir & "'")
         Dim aRequest As Utilidades.ConexionBD = SharedState.Database
-        Dim z As Integer = aRequest.GrabacionBD("Update Config Set Cajetin=" & " '" & imprimir & "'")
+        aRequest.GrabacionBD("Update Config Set Cajetin=" & " '" & imprimir & "'")
     End Sub
 
 End Class
