@@ -63,7 +63,7 @@ Partial Public Class frmArbol
             Dim adaptador As New OleDb.OleDbDataAdapter(comando, conexion)
             _dataSet = New DataSet(StringTable.ReadString(14590))
             _dataSet.Reset()
-            Dim nRegistros As Integer = adaptador.Fill(_dataSet, StringTable.ReadString(14615))
+            adaptador.Fill(_dataSet, StringTable.ReadString(14615))
             conexion.Close()
         End If
     End Sub
@@ -106,7 +106,6 @@ Partial Public Class frmArbol
     ''' connection object and False.
     ''' </summary>
     Public Function AbrirConexionNuevo(ByRef conexion As OleDbConnection) As Boolean
-        Dim da As OleDb.OleDbDataAdapter = Nothing
         Dim cadenaconexion As String = StringTable.ReadString(14792)
         conexion = New OleDb.OleDbConnection(cadenaconexion)
         Dim resultado As Boolean = True

@@ -348,7 +348,7 @@ Partial Public Class frmArbol
         Dim url As String = "http://www.youtube.com/results?search_query="
 
         url += GetCodePattern()
-        Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(url)
+        System.Diagnostics.Process.Start(url)
 
     End Sub
 
@@ -523,7 +523,7 @@ Partial Public Class frmArbol
         Dim processInfo As New ProcessStartInfo(filenmeypath, ruta) With {
     .WindowStyle = ProcessWindowStyle.Normal
 }
-        Dim proceso As Process = Process.Start(processInfo)
+        Process.Start(processInfo)
 
     End Sub
 
@@ -534,7 +534,7 @@ Partial Public Class frmArbol
         Dim processInfo As New ProcessStartInfo(filenmeypath, ruta) With {
     .WindowStyle = ProcessWindowStyle.Normal
 }
-        Dim proceso As Process = Process.Start(processInfo)
+        Process.Start(processInfo)
     End Sub
 
 

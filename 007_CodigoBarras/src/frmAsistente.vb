@@ -223,7 +223,7 @@ Public Class frmAsistente
         ' Ruta de la aplicación a abrir
         Dim rutaAplicacion As String = Application.StartupPath & "\ventanaInicialChatGPT.exe"
         ' Abrir la aplicación .exe
-        Dim proceso As Process = Process.Start(rutaAplicacion)
+        Process.Start(rutaAplicacion)
     End Sub
 
     ''' <summary>

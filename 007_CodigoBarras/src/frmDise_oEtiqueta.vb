@@ -122,7 +122,7 @@ Public Class frmDiseñoEtiqueta
             Group_diseno.Visible = False
             cmdGuardarDiseño.Visible = False
             txt_nombreetiqueta.BackColor = ColorPalette.ObtenerColor_Foco
-            Dim bd As Boolean = txt_nombreetiqueta.Focus()
+            txt_nombreetiqueta.Focus()
         Else
             Group_impresora.Visible = True
             panelImpresoras.Visible = True
@@ -592,10 +592,8 @@ Public Class frmDiseñoEtiqueta
             cmdBuilderNOMBRE.QuotePrefix = "["
             cmdBuilderNOMBRE.QuoteSuffix = "]"
             adpNOMBRE.InsertCommand = cmdBuilderNOMBRE.GetInsertCommand(True)
-            Dim iNOMBRE As Integer = adpNOMBRE.Fill(rs_ticketNOMBRE)
+            adpNOMBRE.Fill(rs_ticketNOMBRE)
             Dim rNOMBRE As DataRow = rs_ticketNOMBRE.NewRow
-            Dim linea_enblanco_nl As Boolean = False
-            Dim mostrar_nlinea As Integer = 0
 
             rNOMBRE("Codigo_etiqueta") = cRegistro
 
@@ -722,12 +720,12 @@ Public Class frmDiseñoEtiqueta
             rNOMBRE("fechaCambioDiseno") = Today.ToShortDateString
             rNOMBRE("last modified") = "F"
             rs_ticketNOMBRE.Rows.Add(rNOMBRE)
-            Dim M As Integer = adpNOMBRE.Update(rs_ticketNOMBRE)
+            adpNOMBRE.Update(rs_ticketNOMBRE)
             rs_ticketNOMBRE.Dispose()
             cmdBuilderNOMBRE.Dispose()
             adpNOMBRE.Dispose()
 
-            Dim entrando As Integer = DatabaseAccess.GrabacionBD(StringTable.ReadString(20393))
+            DatabaseAccess.GrabacionBD(StringTable.ReadString(20393))
 
             cmdGuardarDiseño.Visible = False
         ElseIf (modoopería = "G") Then
@@ -1032,7 +1030,6 @@ Public Class frmDiseñoEtiqueta
         Dim yPos As Single = 5 'Cuando te mueves por la etiqueta
 
         Dim xPos As Single = 0
-        Dim contColum As Integer = 1
         Dim strcodigobarras As String = "83"
         Dim strnombre As String = "Nombre"
         Dim strPVP As String = "Precio"

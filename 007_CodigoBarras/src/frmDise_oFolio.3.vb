@@ -219,8 +219,8 @@ Partial Public Class frmDiseñoFolio
         ' string-table entry 19808, and focus goes back to the name box so it can be typed
         ' straight away.
         If txt_nombreetiqueta.Text.Length = 0 Then
-            Dim box As MsgBoxResult = MsgBox(BarcodeApp.StringTable.ReadString(19808), MsgBoxStyle.OkOnly)
-            Dim onto As Boolean = txt_nombreetiqueta.Focus
+            MsgBox(BarcodeApp.StringTable.ReadString(19808), MsgBoxStyle.OkOnly)
+            txt_nombreetiqueta.Focus()
         Else
             ' DialogResult is set both before and after saving, so the form reports OK when it
             ' closes.

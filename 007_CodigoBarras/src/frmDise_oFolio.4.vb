@@ -44,13 +44,11 @@ Partial Public Class frmDiseñoFolio
             OleDbDataAdapter1.InsertCommand = OleDbCmmandBuilder1.GetInsertCommand(True)
             OleDbDataAdapter1.Fill(DataTable)
             NewRowT = DataTable.NewRow
-            Dim band_existe As Boolean = False
-            Dim i_existe As Integer = 0
             NewRowT("Codigo") = numero_etiqueta
             ' An empty name stops the save before any row is added. The adapter objects are
             ' disposed and the form stays open for correction.
             If txt_nombreetiqueta.Text = "" Then
-                Dim XAccionMatriz As MsgBoxResult = MsgBox("NO PUEDE HABER UNA etiqueta VACIO, POR FAVOR INDIQUE UN NOMBRE", Microsoft.VisualBasic.MsgBoxStyle.OkOnly)
+                MsgBox("NO PUEDE HABER UNA etiqueta VACIO, POR FAVOR INDIQUE UN NOMBRE", Microsoft.VisualBasic.MsgBoxStyle.OkOnly)
                 DataTable.Dispose()
                 OleDbCmmandBuilder1.Dispose()
                 OleDbDataAdapter1.Dispose()

@@ -611,10 +611,8 @@ Public Class frmDiseñoGondola
             Cb1 = New OleDbCommandBuilder(Da1)
             Da1.InsertCommand = Cb1.GetInsertCommand(True)
 
-            Dim cant2 As Integer = Da1.Fill(Dt1)
+            Da1.Fill(Dt1)
             dr1 = Dt1.NewRow()
-            Dim grabacion_BD As Boolean = False
-            Dim insertado_codfamilia As Integer = 0
             dr1(My.Resources.StringMsgBox.Label_cod20057) = n_nuevocodfamilia
 
 
@@ -727,7 +725,7 @@ Public Class frmDiseñoGondola
             Cb1.Dispose()
             Da1.Dispose()
 
-            Dim f As Integer = DatabaseAccess.GrabacionBD(My.Resources.StringMsgBox.Label_cod20393)
+            DatabaseAccess.GrabacionBD(My.Resources.StringMsgBox.Label_cod20393)
             cmdGuardarDiseño.Visible = False
         ElseIf _nombre_diseno = My.Resources.StringMsgBox.Label_cod19378 Then
 
@@ -1011,7 +1009,6 @@ Public Class frmDiseñoGondola
         Dim arriba_etiqueta As Single = 5
         Dim abajo_etiqueta As Single = 0
 
-        Dim c1 As Integer = 1
         Dim labeltmp As String = My.Resources.StringMsgBox.Label_cod21130
         Dim EtiquetaN1 As String = My.Resources.StringMsgBox.Label_cod21157
         Dim etiquetPvp As String = My.Resources.StringMsgBox.Label_cod21184

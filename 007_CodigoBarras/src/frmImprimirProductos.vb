@@ -314,7 +314,7 @@ Public Class frmImprimirProductos
         Dim sentencia As String = "SELECT LineaComercial.Codigo, LineaComercial.Nombre FROM LineaComercial where codArticulo = " & codigoPadre & " AND TipoLinea = 2 Order by LineaComercial.Nombre"
         Dim adp As New System.Data.OleDb.OleDbDataAdapter(sentencia, conexion)
         ds.Reset()
-        Dim rows As Integer = adp.Fill(ds, "LineaComercial")
+        adp.Fill(ds, "LineaComercial")
         combo.DataSource = ds.Tables("LineaComercial")
         combo.DisplayMember = "Nombre"
         combo.ValueMember = "Codigo"
@@ -403,7 +403,7 @@ Public Class frmImprimirProductos
 
             ' Each item is a ComboBoxItem, so the combo shows Nombre through ToString while Valor
             ' keeps Codigo for CargarEtiqueta.
-            Dim indice As Integer = cmbEtiquetas.Items.Add(New ComboBoxItem(texto, valor))
+            cmbEtiquetas.Items.Add(New ComboBoxItem(texto, valor))
 
         Next
 
@@ -567,7 +567,7 @@ Public Class frmImprimirProductos
             If Not IsNothing(etiquetaSeleccionada) Then
                 If etiquetaSeleccionada.Impresora.Length > 0 Then
                 Else
-                    Dim result As MsgBoxResult = MsgBox("Debe seleccionar una impresora para las etiquetas", MsgBoxStyle.Information, titulo_app)
+                    MsgBox("Debe seleccionar una impresora para las etiquetas", MsgBoxStyle.Information, titulo_app)
                     Exit Sub
                 End If
             Else
@@ -583,7 +583,7 @@ Public Class frmImprimirProductos
         If esTallaColor Then
 
             If cbTallas.SelectedIndex < 0 Then
-                Dim resultTalla As MsgBoxResult = MsgBox("Debes seleccionar una talla.", MsgBoxStyle.Information, titulo_app)
+                MsgBox("Debes seleccionar una talla.", MsgBoxStyle.Information, titulo_app)
                 Exit Sub
             End If
             If cbColores.SelectedIndex < 0 Then
@@ -672,7 +672,6 @@ Public Class frmImprimirProductos
 
     Private Sub ImprimirPage_Simple(ByVal sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
 
-        Dim ValorImpresora As Integer = 0
 
         Dim nombreFuente_Normal As Font = New Font("Courier New", 10, FontStyle.Regular)
         Dim nombreFuente_Negrita As Font = New Font("Courier New", 20, FontStyle.Regular)
@@ -856,7 +855,6 @@ Public Class frmImprimirProductos
 
     Private Sub ImprimirPageDos_Columnas(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
 
-        Dim ValorImpresora As Integer = 0
 
         Dim nombreFuente_Normal As Font = New Font("Courier New", 9, FontStyle.Regular)
         Dim nombreFuente_Negrita As Font = New Font("Courier New", 9, FontStyle.Bold)
@@ -986,7 +984,6 @@ Public Class frmImprimirProductos
         Dim sf As New StringFormat
         sf.Alignment = StringAlignment.Center
 
-        Dim ValorImpresora As Integer = 0
 
         Dim nombreFuente_Normal As Font = New Font("Courier New", 10, FontStyle.Regular)
         Dim nombreFuente_Negrita As Font = New Font("Courier New", 10, FontStyle.Bold)

@@ -289,7 +289,7 @@ Public Class frmMenuAyuda
         ' chat text.
         mensaje = mensaje.Replace(vbCr, "%0A")
 
-        Dim p As Process = Process.Start("https://wa.me/" & numeroTelefono & "?text=" & mensaje)
+        Process.Start("https://wa.me/" & numeroTelefono & "?text=" & mensaje)
 
         ' Closing here also clears the shared instance through FormClosing.
         Me.Close()

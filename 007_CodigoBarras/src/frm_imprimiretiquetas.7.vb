@@ -13,8 +13,6 @@ Partial Public Class frm_imprimiretiquetas
         Dim tres As String
         Dim limit_item As Integer = 0 'controlar que no excede el numero de etiquetas
         Dim linea_vertical As Single = 0
-        Dim negritas As Boolean = True
-        Dim codigo_negrita As Boolean = True
         Dim punto As Single
 
         Dim punto_salto_linea As Single = 8
@@ -355,8 +353,6 @@ Partial Public Class frm_imprimiretiquetas
         Dim y As Single = 5
         Dim x As Single = 0
         Dim i As Integer = 1
-        Dim y1 As Single = 5
-        Dim y2 As Single = 5
         ' All copies are stacked down the same page by the growing y.
         Do While i <= _labelsPrinted
             Dim suma_cantidades As Integer = 0

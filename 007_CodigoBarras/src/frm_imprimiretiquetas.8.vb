@@ -22,8 +22,6 @@ Partial Public Class frm_imprimiretiquetas
         Dim cont As Single = 5
         Dim incremento As Single = 0
         Dim cont2 As Integer = 1
-        Dim contX As Single = 5
-        Dim contY As Single = 5
         Dim pos As Integer = 0
 
         Do While cont2 <= _labelsPrinted
@@ -170,8 +168,6 @@ Partial Public Class frm_imprimiretiquetas
         Dim colortalla As String
         Dim contAcum As Integer = 0 'acumula el total de etiqueta y el total de los numero de etiquetas
         Dim contX As Single = 0
-        Dim perm_impmeses As Boolean = True
-        Dim perm_impsexo As Boolean = True
 
 
         Dim altoCelda As Single

@@ -294,8 +294,6 @@ Partial Public Class frm_imprimiretiquetas
         Dim margensuperior As Single = 5
         Dim y1 As Single = 0
         Dim i As Integer = 1
-        Dim margenizquierdo As Single = 5
-        Dim y2 As Single = 5
 
         Do While i <= _labelsPrinted
 
