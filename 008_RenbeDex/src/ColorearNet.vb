@@ -234,7 +234,7 @@ Public Class ColorearNet
             lconsulta = "select * from color where idcolor  = " & colore
             Dim AdaptadorDatos As New OleDb.OleDbDataAdapter(lconsulta, _ConnBD)
             Dim Tbl As New DataTable
-            Dim Records As Integer = AdaptadorDatos.Fill(Tbl)
+            AdaptadorDatos.Fill(Tbl)
             drdatos = Tbl.CreateDataReader
             ' Only the first matching row is read. If no row is found, all colour fields stay
             ' unchanged.
@@ -723,7 +723,7 @@ Public Class ColorearNet
             lconsulta = "select max(indice) from color "
             Dim AdaptadorDatos As New OleDb.OleDbDataAdapter(lconsulta, _ConnBD)
             Dim Tbl As New DataTable
-            Dim Records As Integer = AdaptadorDatos.Fill(Tbl)
+            AdaptadorDatos.Fill(Tbl)
             drdatossel = Tbl.CreateDataReader
             If drdatossel.Read Then
                 ' This Select has only Case Else, so the assignment always runs.
@@ -741,7 +741,7 @@ Public Class ColorearNet
             ' indice and the same control value (_Usuario & _proc).
             lconsulta = "Update color set indice = " & (indicecol + 1) & " , control = '" & EscaparSql(_Usuario & _proc) & "'"
             ocomando = New OleDb.OleDbCommand(lconsulta, _ConnBD)
-            Dim records_aff As Integer = ocomando.ExecuteNonQuery
+            ocomando.ExecuteNonQuery()
 
         Catch ex As Exception
         End Try

@@ -18,7 +18,6 @@ Public Class ConexionNet
         Dim MostrarDatosConexion As Boolean = False
         Dim opt As String = InputBox("bd", "Cual es la base de datos", "")
         Dim strConexion As String = ""
-        Dim NumeroLinea As Long = -1
 
         Select Case Trim(opt)
             Case "bdcad"
@@ -61,7 +60,6 @@ Public Class ConexionNet
     ''' </summary>
     Public Shared Function AbrirConexionXTipoPrograma(ByVal tipoPrograma As String) As ConexionNet
         Dim strConexion As String = ""
-        Dim NumeroLinea As Long = -1
         If tipoPrograma.Length > 0 Then
             strConexion = "Provider = Microsoft.ACE.OLEDB.12.0;Data Source =" & Application.StartupPath & "\" & tipoPrograma & ".accdb;"
             Dim conexion As New OleDbConnection(strConexion)
@@ -111,7 +109,7 @@ Public Class ConexionNet
         Try
             Dim dataadapter As New OleDbDataAdapter(consulta, _conexion)
             Dim Dt As New DataTable
-            Dim numCampos As Integer = dataadapter.Fill(Dt)
+            dataadapter.Fill(Dt)
             resultado = Dt.CreateDataReader
         Catch ex As OleDbException
             If TranslateSQL Then
@@ -137,7 +135,7 @@ Public Class ConexionNet
         Try
             Dim dataadapter As New OleDbDataAdapter(consulta, _conexion)
             resultado = New DataTable
-            Dim numCampos As Integer = dataadapter.Fill(resultado)
+            dataadapter.Fill(resultado)
         Catch ex As OleDbException
         Catch ex As Exception
         End Try
@@ -199,7 +197,7 @@ Public Class ConexionNet
                 Valores_Seleccionados = Valores_Seleccionados & ",'" & tienda & "');"
             End If
             Dim queryInse As String = "INSERT INTO " & Tabla & " " & linea & " Values " & Valores_Seleccionados
-            Dim si As Integer = GrabacionBD(queryInse)
+            GrabacionBD(queryInse)
             If Migracion = True Then
                 ControlMigracion(queryInse, tienda)
             End If
@@ -305,7 +303,7 @@ Public Class ConexionNet
         Else
             linea = "DELETE FROM " & Tabla & " Where " & condicion
         End If
-        Dim si As Integer = GrabacionBD(linea)
+        GrabacionBD(linea)
         If Migracion = True Then
             ControlMigracion(linea, tienda)
         End If
@@ -359,7 +357,7 @@ Public Class ConexionNet
         Dim ds As DataSet = New DataSet
         Dim dt As OleDbDataAdapter = New OleDbDataAdapter("SELECT TOP 1 * FROM " & tabla, _conexion)
         ds.Reset()
-        Dim result As Integer = dt.Fill(ds, "Tabla")
+        dt.Fill(ds, "Tabla")
         For i = 0 To UBound(campos) - 1
             If Not campos(i) = "" Then
                 If Not valores(i) Is Nothing Then

@@ -201,7 +201,7 @@ Public Class RedimensionarNet
             sentenciaSQL = "SELECT * FROM Resoluciones WHERE  Disco='" & (mDisco & mProc).Replace("'", "''") & "';"
             Dim da As New OleDbDataAdapter(sentenciaSQL, mConexion)
             Dim dt As New DataTable
-            Dim i As Integer = da.Fill(dt)
+            da.Fill(dt)
             registroAux = dt.CreateDataReader()
             If registroAux.Read Then
                 ancho = IIf(IsDBNull(registroAux.Item("Ancho")), Screen.PrimaryScreen.WorkingArea.Width, registroAux.Item("Ancho"))
@@ -249,11 +249,11 @@ Public Class RedimensionarNet
         If urlVideo.Length > 0 AndAlso ExisteConexionInternet() Then
             System.Diagnostics.Process.Start(urlVideo)
         ElseIf AyudaHtml.Length > 0 AndAlso IO.File.Exists(AyudaHtml) Then
-            Dim objProceso As System.Diagnostics.Process = System.Diagnostics.Process.Start(AyudaHtml)
+            System.Diagnostics.Process.Start(AyudaHtml)
         Else
             Dim Titulo As String = "Ayuda"
             Dim Info As String = "No existe ayuda para este proceso."
-            Dim Result As MsgBoxResult = MsgBox(Info, MsgBoxStyle.Information, Titulo)
+            MsgBox(Info, MsgBoxStyle.Information, Titulo)
         End If
     End Sub
 

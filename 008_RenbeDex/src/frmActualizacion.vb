@@ -136,7 +136,7 @@ Public Class frmActualizacion
             url = "http://www.gestion-comercial.example/actualizacion/createmu.php?empresa=CLIENTE2&servidor=SERVIDOR1&AÑO=2018"
         End If
 
-        Dim p As Process = Process.Start(url)
+        Process.Start(url)
 
     End Sub
 
