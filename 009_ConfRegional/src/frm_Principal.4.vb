@@ -49,7 +49,6 @@ Partial Public Class frm_Principal
     Public Function guardar_datos() As Boolean
         Dim cadena As String = ""
         Dim mensaje As String
-        Dim DatosGuardados As Boolean = False
         Dim num_fiscal_actual As String
         Dim lResp As Integer
 

@@ -16,7 +16,7 @@ Partial Public Class frm_Principal
         ' Reset drops the tables of any earlier load, so calling LoadFlags again rebuilds the flag
         ' list rather than adding rows to it.
         Me._dataSet.Reset()
-        Dim numTablas As Integer = adapter.Fill(Me._dataSet, App.EmbeddedStringReader.ReadString(7779))
+        adapter.Fill(Me._dataSet, App.EmbeddedStringReader.ReadString(7779))
         For Each tabla As DataRow In Me._dataSet.Tables(App.EmbeddedStringReader.ReadString(7779)).Rows
             Dim unaBandera As New FormState(tabla.Item(App.EmbeddedStringReader.ReadString(3074)).ToString, tabla.Item(App.EmbeddedStringReader.ReadString(7779)).ToString)
             Me.objpanel_Bandera = New PanelTactil.ObjetoPanel
