@@ -126,9 +126,9 @@ Public Class frmCajaInicial
             Me.Close()
         Else
             'Muestra el diálogo:
-            Dim result As MsgBoxResult = MsgBox(Label1.Text.Replace(vbCrLf, ""), MsgBoxStyle.OkOnly, Me.Text)
+            MsgBox(Label1.Text.Replace(vbCrLf, ""), MsgBoxStyle.OkOnly, Me.Text)
 
-            Dim YaSelecciono = Me.txtCajaInicial.Focus()
+            Me.txtCajaInicial.Focus()
         End If
 
     End Sub

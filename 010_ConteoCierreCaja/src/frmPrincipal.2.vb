@@ -87,7 +87,7 @@ Partial Public Class frmPrincipal
 
     Private Sub cmd_Ayuda_Click(sender As Object, e As EventArgs) Handles cmd_Ayuda.Click
         If File.Exists(Application.StartupPath & "" & LCase(Replace(lblTitulo.Text, "", "")) & "") Then
-            Dim s As Process = Process.Start(Application.StartupPath & "" & LCase(Replace(lblTitulo.Text, "", "")) & "")
+            Process.Start(Application.StartupPath & "" & LCase(Replace(lblTitulo.Text, "", "")) & "")
         End If
     End Sub
 

@@ -125,7 +125,7 @@ Partial Public Class frmPrincipal
                 ContadorReal = ContadorReal + 1
 
             Else
-                Dim result As MsgBoxResult = MsgBox("Ingrese valores", , Principal.NombreBoxes)
+                MsgBox("Ingrese valores", , Principal.NombreBoxes)
                 numregistro = cn.GrabacionBD("DELETE CONCil_CierreCaja_Resumen")
                 Exit Sub
             End If
