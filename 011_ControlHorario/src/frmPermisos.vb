@@ -208,7 +208,7 @@ Partial Public Class frmPermisos
     ''' and boton of the permission, using pooled separators between them.
     ''' </summary>
     Private Sub SavePermission(ByVal cPermiso As Permisos, ByVal codigo As Long)
-        Dim grabadoPadre As Integer = _conexionBD.GrabacionBD(ResourceStringPool.ReadPooledString(12060) & codigo & ResourceStringPool.ReadPooledString(12210) & cPermiso.dll & ResourceStringPool.ReadPooledString(12215) & cPermiso.formulario & ResourceStringPool.ReadPooledString(12215) & cPermiso.boton & ResourceStringPool.ReadPooledString(7887))
+        _conexionBD.GrabacionBD(ResourceStringPool.ReadPooledString(12060) & codigo & ResourceStringPool.ReadPooledString(12210) & cPermiso.dll & ResourceStringPool.ReadPooledString(12215) & cPermiso.formulario & ResourceStringPool.ReadPooledString(12215) & cPermiso.boton & ResourceStringPool.ReadPooledString(7887))
     End Sub
 
     Private Sub MarkCheckedPermissions()
