@@ -58,19 +58,19 @@ Partial Public Class frm_Principal
             cadena = cadena & EmbeddedStringReader.ReadString(5323) & _invoiceNumbering.Second & EmbeddedStringReader.ReadString(4296)
         End If
 
-        cadena = cadena & EmbeddedStringReader.ReadString(5340) & CType(Me.divisa.SelectedItem & EmbeddedStringReader.ReadString(4296), String)
+        cadena = cadena & EmbeddedStringReader.ReadString(5340) & Me.divisa.SelectedItem & EmbeddedStringReader.ReadString(4296)
 
         cadena = cadena & EmbeddedStringReader.ReadString(5355) & Me.txtSimbolo.Text & EmbeddedStringReader.ReadString(4296)
 
         cadena = cadena & EmbeddedStringReader.ReadString(5372) & Me.txtNomImpuesto.Text & EmbeddedStringReader.ReadString(4296)
 
-        cadena = cadena & EmbeddedStringReader.ReadString(5405) & CType(num_fiscal_actual & EmbeddedStringReader.ReadString(4296), String)
+        cadena = cadena & EmbeddedStringReader.ReadString(5405) & num_fiscal_actual & EmbeddedStringReader.ReadString(4296)
 
         cadena = cadena & EmbeddedStringReader.ReadString(5450) & Me.txtFormatoNumFactura.Text & EmbeddedStringReader.ReadString(4296)
 
-        cadena = cadena & EmbeddedStringReader.ReadString(5489) & CType(optSi_SegundoImp.Checked & EmbeddedStringReader.ReadString(4296), String)
+        cadena = cadena & EmbeddedStringReader.ReadString(5489) & optSi_SegundoImp.Checked & EmbeddedStringReader.ReadString(4296)
 
-        cadena = cadena & EmbeddedStringReader.ReadString(5522) & CType(IIf(opt12h.Checked = True, EmbeddedStringReader.ReadString(3374), EmbeddedStringReader.ReadString(5547)) & EmbeddedStringReader.ReadString(4296), String)
+        cadena = cadena & EmbeddedStringReader.ReadString(5522) & IIf(opt12h.Checked = True, EmbeddedStringReader.ReadString(3374), EmbeddedStringReader.ReadString(5547)) & EmbeddedStringReader.ReadString(4296)
 
         _connection.Delete_BD_Local(EmbeddedStringReader.ReadString(5550), Me._userCode, True, "")
         _connection.Insert_BD_Local(EmbeddedStringReader.ReadString(5550), cadena, Me._userCode, True, "")
