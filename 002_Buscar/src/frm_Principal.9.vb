@@ -3,168 +3,168 @@ Partial Public Class frm_Principal
 
 #Region "PROVEEDORES"
     Private Sub fijarCriteriosBusquedaProveedores()
-        Dim mensaje As String = _P22
+        Dim mensaje As String = ConsultaProveedores
         If (txtNomProv.Text.Length = 0 And txtCodProv.Text.Length = 0 And txtTlfProv.Text.Length = 0 And txtNIFProv.Text.Length = 0 And txtContactoProv.Text.Length = 0) Then
             txtNomProv.Focus()
         Else
-            If txtNomProv.Text = _P6 Then txtNomProv.Text = ""
-            If (txtNomProv.Text <> "") Then mensaje += _P145 & txtNomProv.Text & _P144
+            If txtNomProv.Text = TextoGuiaNombre Then txtNomProv.Text = ""
+            If (txtNomProv.Text <> "") Then mensaje += FiltroNombre & txtNomProv.Text & CierreLike
             If (txtContactoProv.Text <> "") Then
-                Dim tmp() As String = {mensaje, _P19, txtContactoProv.Text, _P20, txtContactoProv.Text, _P21}
+                Dim tmp() As String = {mensaje, FiltroContacto, txtContactoProv.Text, FiltroOEmail, txtContactoProv.Text, CierreLikeGrupo}
                 mensaje = String.Concat(tmp)
             End If
             If (txtTlfProv.Text <> "") Then
-                Dim tmp() As String = {mensaje, _P23, txtTlfProv.Text, _P16, txtTlfProv.Text, _P21}
+                Dim tmp() As String = {mensaje, FiltroTelefono, txtTlfProv.Text, FiltroOMovil, txtTlfProv.Text, CierreLikeGrupo}
                 mensaje = String.Concat(tmp)
             End If
-            If (txtCodProv.Text <> "") Then mensaje += _P7 & txtCodProv.Text & _P9
-            If (txtNIFProv.Text <> "") Then mensaje += _P4 & txtNIFProv.Text & _P144
-            mensaje += _P137
+            If (txtCodProv.Text <> "") Then mensaje += FiltroCodigo & txtCodProv.Text & CierreIgual
+            If (txtNIFProv.Text <> "") Then mensaje += FiltroNIF & txtNIFProv.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P25)
+        buscarRegistros(mensaje, TipoProveedor)
     End Sub
 #End Region
 
 #Region "MARCAS"
     Private Sub fijarCriteriosBusquedaMarcas()
-        Dim mensaje As String = _P26
+        Dim mensaje As String = ConsultaMarcas
         If (txtNomMarca.Text.Length = 0 And txtCodMarca.Text.Length = 0) Then
             txtNomMarca.Focus()
         Else
-            If txtNomMarca.Text = _P6 Then txtNomMarca.Text = ""
-            If (txtNomMarca.Text <> "") Then mensaje += _P145 & txtNomMarca.Text & _P144
-            If (txtCodMarca.Text <> "") Then mensaje += _P7 & txtCodMarca.Text & _P9
-            mensaje += _P137
+            If txtNomMarca.Text = TextoGuiaNombre Then txtNomMarca.Text = ""
+            If (txtNomMarca.Text <> "") Then mensaje += FiltroNombre & txtNomMarca.Text & CierreLike
+            If (txtCodMarca.Text <> "") Then mensaje += FiltroCodigo & txtCodMarca.Text & CierreIgual
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P27)
+        buscarRegistros(mensaje, TipoMarca)
     End Sub
 #End Region
 
 #Region "TALLAS"
     Private Sub fijarCriteriosBusquedaTallas()
-        Dim mensaje As String = _P28
+        Dim mensaje As String = ConsultaTallas
         If (txtNombreTalla.Text.Length = 0 And txtDescCortaTalla.Text.Length = 0) Then
             txtNombreTalla.Focus()
         Else
-            If txtNombreTalla.Text = _P6 Then txtNombreTalla.Text = ""
-            If (txtNombreTalla.Text <> "") Then mensaje += _P145 & txtNombreTalla.Text & _P144
-            If (txtDescCortaTalla.Text <> "") Then mensaje += _P64 & txtDescCortaTalla.Text & _P9
-            mensaje += _P137
+            If txtNombreTalla.Text = TextoGuiaNombre Then txtNombreTalla.Text = ""
+            If (txtNombreTalla.Text <> "") Then mensaje += FiltroNombre & txtNombreTalla.Text & CierreLike
+            If (txtDescCortaTalla.Text <> "") Then mensaje += FiltroDescCorta & txtDescCortaTalla.Text & CierreIgual
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P29)
+        buscarRegistros(mensaje, TipoTallaTextil)
     End Sub
 #End Region
 
 #Region "COLORES_TEXTIL"
     Private Sub fijarCriteriosBusquedaColoresTextil()
-        Dim mensaje As String = _P30
+        Dim mensaje As String = ConsultaColoresTextil
         If (txtColoresTextil.Text.Length = 0) Then
             txtColoresTextil.Focus()
         Else
-            If txtColoresTextil.Text = _P6 Then txtColoresTextil.Text = ""
-            If (txtColoresTextil.Text <> "") Then mensaje += _P145 & txtColoresTextil.Text & _P144
-            mensaje += _P137
+            If txtColoresTextil.Text = TextoGuiaNombre Then txtColoresTextil.Text = ""
+            If (txtColoresTextil.Text <> "") Then mensaje += FiltroNombre & txtColoresTextil.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P31)
+        buscarRegistros(mensaje, TipoColor)
     End Sub
 #End Region
 
 #Region "SECCIONES"
     Private Sub fijarCriteriosBusquedaSecciones()
-        Dim mensaje As String = _P32
+        Dim mensaje As String = ConsultaSecciones
         If (txtNomSeccion.Text.Length = 0) Then
             txtNomSeccion.Focus()
         Else
-            If txtNomSeccion.Text = _P6 Then txtNomSeccion.Text = ""
-            If (txtNomSeccion.Text <> "") Then mensaje += _P145 & txtNomSeccion.Text & _P144
-            mensaje += _P137
+            If txtNomSeccion.Text = TextoGuiaNombre Then txtNomSeccion.Text = ""
+            If (txtNomSeccion.Text <> "") Then mensaje += FiltroNombre & txtNomSeccion.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P33)
+        buscarRegistros(mensaje, TipoSeccion)
     End Sub
 #End Region
 
 #Region "TEMPORADAS"
     Private Sub fijarCriteriosBusquedaTemporadas()
-        Dim mensaje As String = _P34
+        Dim mensaje As String = ConsultaTemporadas
         If txtNomTemporada.Text.Length = 0 Then
             txtNomTemporada.Focus()
         Else
-            If txtNomTemporada.Text = _P6 Then txtNomTemporada.Text = ""
-            If (txtNomTemporada.Text <> "") Then mensaje += _P145 & txtNomTemporada.Text & _P144
-            mensaje += _P137
+            If txtNomTemporada.Text = TextoGuiaNombre Then txtNomTemporada.Text = ""
+            If (txtNomTemporada.Text <> "") Then mensaje += FiltroNombre & txtNomTemporada.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P35)
+        buscarRegistros(mensaje, TipoTemporada)
     End Sub
 #End Region
 
 #Region "AUTORES"
     Private Sub fijarCriteriosBusquedaAutores()
-        Dim mensaje As String = _P36
+        Dim mensaje As String = ConsultaAutores
         If (txtNomAutor.Text.Length = 0 And txtApeAutor.Text.Length = 0) Then
             txtNomAutor.Focus()
         Else
-            If txtNomAutor.Text = _P6 Then txtNomAutor.Text = ""
-            If (txtNomAutor.Text <> "") Then mensaje += _P145 & txtNomAutor.Text & _P144
-            If (txtApeAutor.Text <> "") Then mensaje += _P150 & txtApeAutor.Text & _P144
-            mensaje += _P137
+            If txtNomAutor.Text = TextoGuiaNombre Then txtNomAutor.Text = ""
+            If (txtNomAutor.Text <> "") Then mensaje += FiltroNombre & txtNomAutor.Text & CierreLike
+            If (txtApeAutor.Text <> "") Then mensaje += FiltroApellidos & txtApeAutor.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P37)
+        buscarRegistros(mensaje, TipoAutor)
     End Sub
 #End Region
 
 #Region "EDITORIALES"
     Private Sub fijarCriteriosBusquedaEditoriales()
-        Dim mensaje As String = _P38
+        Dim mensaje As String = ConsultaEditoriales
         If (txtNomEditorial.Text.Length = 0) Then
             txtNomEditorial.Focus()
         Else
-            If txtNomEditorial.Text = _P6 Then txtNomEditorial.Text = ""
-            If (txtNomEditorial.Text <> "") Then mensaje += _P145 & txtNomEditorial.Text & _P144
-            mensaje += _P137
+            If txtNomEditorial.Text = TextoGuiaNombre Then txtNomEditorial.Text = ""
+            If (txtNomEditorial.Text <> "") Then mensaje += FiltroNombre & txtNomEditorial.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P39)
+        buscarRegistros(mensaje, TipoEditorial)
     End Sub
 #End Region
 
 #Region "GENEROS"
     Private Sub fijarCriteriosBusquedaGeneros()
-        Dim mensaje As String = _P40
+        Dim mensaje As String = ConsultaGeneros
         If (txtNomGenero.Text.Length = 0) Then
             txtNomGenero.Focus()
         Else
-            If txtNomGenero.Text = _P6 Then txtNomGenero.Text = ""
-            If (txtNomGenero.Text <> "") Then mensaje += _P145 & txtNomGenero.Text & _P144
-            mensaje += _P137
+            If txtNomGenero.Text = TextoGuiaNombre Then txtNomGenero.Text = ""
+            If (txtNomGenero.Text <> "") Then mensaje += FiltroNombre & txtNomGenero.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P41)
+        buscarRegistros(mensaje, TipoGenero)
     End Sub
 #End Region
 
 #Region "LENGUAS"
     Private Sub fijarCriteriosBusquedaLenguas()
-        Dim mensaje As String = _P42
+        Dim mensaje As String = ConsultaLenguas
         If (txtNomLengua.Text.Length = 0) Then
             txtNomLengua.Focus()
         Else
-            If txtNomLengua.Text = _P6 Then txtNomLengua.Text = ""
-            If (txtNomLengua.Text <> "") Then mensaje += _P145 & txtNomLengua.Text & _P144
-            mensaje += _P137
+            If txtNomLengua.Text = TextoGuiaNombre Then txtNomLengua.Text = ""
+            If (txtNomLengua.Text <> "") Then mensaje += FiltroNombre & txtNomLengua.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P43)
+        buscarRegistros(mensaje, TipoLengua)
     End Sub
 #End Region
 
 #Region "RAZAS"
     Private Sub fijarCriteriosBusquedaRazas()
-        Dim mensaje As String = _P44
+        Dim mensaje As String = ConsultaRazas
         If (txtNomRaza.Text.Length = 0) Then
             txtNomRaza.Focus()
         Else
-            If txtNomRaza.Text = _P6 Then txtNomRaza.Text = ""
-            If (txtNomRaza.Text <> "") Then mensaje += _P145 & txtNomRaza.Text & _P144
-            mensaje += _P137
+            If txtNomRaza.Text = TextoGuiaNombre Then txtNomRaza.Text = ""
+            If (txtNomRaza.Text <> "") Then mensaje += FiltroNombre & txtNomRaza.Text & CierreLike
+            mensaje += OrdenPorNombre
         End If
-        buscarRegistros(mensaje, _P45)
+        buscarRegistros(mensaje, TipoRaza)
     End Sub
 #End Region
 
