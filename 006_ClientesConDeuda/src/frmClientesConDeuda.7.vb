@@ -14,11 +14,11 @@ Partial Public Class frmClientesConDeuda
             End If
             ' The sale codes are pasted straight into the query text, so each cell value must be a
             ' plain code.
-            str_mot = str_mot & lin.Cells("CodVenta").Value & Saltolinea
+            str_mot = str_mot & lin.Cells("CodVenta").Value & SeparadorCodigos
         Next
 
 
-        ' Each sale code is followed by Saltolinea, so the joined list ends with a separator; Mid
+        ' Each sale code is followed by SeparadorCodigos, so the joined list ends with a separator; Mid
         ' trims it with ComienzoTexto and LongitudIgualTexto before the list goes inside the
         ' query's closing bracket.
         If str_mot.Length = 0 Then

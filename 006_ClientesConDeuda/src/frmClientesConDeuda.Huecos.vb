@@ -4,7 +4,7 @@ Partial Public Class frmClientesConDeuda
 
     Private Const CERO As Integer = 0
     ' The sale codes are joined with a comma, the last one taken off, and the list closed with ")".
-    Private Const Saltolinea As String = ","
+    Private Const SeparadorCodigos As String = ","
     Private Const ComienzoTexto As Integer = 1
     Private Const LongitudIgualTexto As Integer = 1
 
