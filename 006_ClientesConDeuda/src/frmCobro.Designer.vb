@@ -60,7 +60,7 @@ Partial Class frmCobro
     Friend WithEvents objFPago As PanelTactil.ObjetoPanel
     Private _displayMode As Integer = EmbeddedBlob.ReadInt32(7628)
     Private _lastEmployeePanel As System.Windows.Forms.Panel
-    Private _notesBox As System.Windows.Forms.TextBox
+    Private _focusedAmountBox As System.Windows.Forms.TextBox
     Private _autoPrint As Boolean = EmbeddedBlob.ReadInt32(7632) <> 0
     Private _mixedInputChanged As Boolean = EmbeddedBlob.ReadInt32(7636) <> 0
     Private _rowIndex As Integer = EmbeddedBlob.ReadInt32(7640)

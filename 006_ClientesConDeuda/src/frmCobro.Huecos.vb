@@ -6,15 +6,15 @@ Partial Public Class frmCobro
 
     ''' <summary>A keypad key types its text into the amount box that last had focus; "BC" takes off the last character.</summary>
     Private Sub EscribirTeclado(tecla As Object)
-        If _notesBox Is Nothing Then Exit Sub
+        If _focusedAmountBox Is Nothing Then Exit Sub
         Dim texto As String = DirectCast(tecla, Button).Text
         If texto = "BC" Then
-            If _notesBox.Text.Length > 0 Then _notesBox.Text = _notesBox.Text.Substring(0, _notesBox.Text.Length - 1)
+            If _focusedAmountBox.Text.Length > 0 Then _focusedAmountBox.Text = _focusedAmountBox.Text.Substring(0, _focusedAmountBox.Text.Length - 1)
         Else
-            If _notesBox.SelectionLength = _notesBox.Text.Length Then _notesBox.Text = ""
-            _notesBox.Text &= texto
+            If _focusedAmountBox.SelectionLength = _focusedAmountBox.Text.Length Then _focusedAmountBox.Text = ""
+            _focusedAmountBox.Text &= texto
         End If
-        _notesBox.Focus()
+        _focusedAmountBox.Focus()
     End Sub
 
     ''' <summary>Shows the control and puts the focus on it (the finish button once a card or deposit pays the total).</summary>

@@ -250,12 +250,12 @@ Partial Public Class frmCobro
     End Sub
 
     ''' <summary>
-    ''' _notesBox remembers the numeric box that last had focus.
+    ''' _focusedAmountBox remembers the numeric box that last had focus.
     ''' </summary>
     Private Sub TextBox_Enter(sender As Object, e As EventArgs) Handles txtEntrega.GotFocus, txtMixtoEfectivo.GotFocus, txtMixtoTarjeta.GotFocus
-        _notesBox = sender
-        _notesBox.BackColor = _formColorizer.ObtenerColor_Foco
-        _notesBox.SelectAll()
+        _focusedAmountBox = sender
+        _focusedAmountBox.BackColor = _formColorizer.ObtenerColor_Foco
+        _focusedAmountBox.SelectAll()
     End Sub
 
     Private Sub InvokeSenderMethod(sender As Object, e As EventArgs) Handles txtEntrega.Click, txtMixtoEfectivo.Click, txtMixtoTarjeta.Click
