@@ -235,7 +235,7 @@ Partial Public Class frm_Principal
 
     Private Function ObtenerEmailEmpleado(codEmpleado As String) As String
         Dim emailEmp As String = ""
-        Dim dtr2 = conexionInformes.ConsultaBD_DataTableReader(SELECT_price_email & codEmpleado)
+        Dim dtr2 = conexionInformes.ConsultaBD_DataTableReader(SELECT_EMAIL_EMPLEADO & codEmpleado)
         If dtr2.Read Then
             If Not IsDBNull(dtr2!email_empleado) Then emailEmp = CStr(dtr2!email_empleado)
         End If

@@ -19,7 +19,7 @@ Partial Public Class frm_Principal
     Private Const ERR_APELLIDOS As String = "Faltan los apellidos del empleado."
     Private Const COD_VACIO As String = "Falta el código del empleado."
     Private Const VERSION_PROFESIONAL_Y_RED As String = "3"
-    Private Const SELECT_price_email As String = "SELECT email_empleado FROM EMPLEADOS WHERE Codigo = "
+    Private Const SELECT_EMAIL_EMPLEADO As String = "SELECT email_empleado FROM EMPLEADOS WHERE Codigo = "
     Private Const ActivarTiempos As Boolean = False
 
     Private V_AnchoForm As Double
