@@ -45,9 +45,8 @@ Partial Public Class frm_Principal
     Sub AbrirTablaEmpleados()
 
         Dim sqlcadena As String = Textos.Obtener(1792)
-        Dim ordenar As String = sqlcadena
 
-        Dim dtr As DataTableReader = db.ConsultaBD_DataTableReader(ordenar)
+        Dim dtr As DataTableReader = db.ConsultaBD_DataTableReader(sqlcadena)
         If dtr.Read Then
             Dim codigo As Long
             ' A null column falls back to a configured number; any other non-numeric text makes
@@ -257,7 +256,7 @@ Partial Public Class frm_Principal
 
                     End If
                 Else
-                    Dim cod = MsgBox(Textos.Obtener(2576) + FormatoCodigo(Str(codigo)), CType(Valores.Obtener(768), MsgBoxStyle), Textos.Obtener(2685))
+                    MsgBox(Textos.Obtener(2576) + FormatoCodigo(Str(codigo)), CType(Valores.Obtener(768), MsgBoxStyle), Textos.Obtener(2685))
                 End If
             Case Textos.Obtener(2540)
                 If codigo = Valores.Obtener(772) Then

@@ -113,8 +113,7 @@ Partial Public Class frm_Principal
             Dim TextoABuscar2 = Split(resultado, SEPARADOR_LISTA)(APELLIDO_GRD_EMP)
 
             'REALIZAR BÚSQUEDA
-            Dim lResultado As Boolean
-            lResultado = BuscarEnGrid(TextoABuscar, TextoABuscar2, CAMPO_CODIGO, CAMPO_NOMBRE, grid_Empleados)
+            BuscarEnGrid(TextoABuscar, TextoABuscar2, CAMPO_CODIGO, CAMPO_NOMBRE, grid_Empleados)
 
             MostrarEmpleado()
 
@@ -178,7 +177,7 @@ Partial Public Class frm_Principal
                 Dim TextoABuscar = Split(resultado, SEPARADOR_LISTA)(COD_GRD_EMP)
                 Dim TextoABuscar2 = Split(resultado, SEPARADOR_LISTA)(APELLIDO_GRD_EMP)
 
-                Dim lResultado As Boolean = BuscarEnGrid(TextoABuscar, TextoABuscar2, CAMPO_CODIGO, CAMPO_NOMBRE, grid_Empleados)
+                BuscarEnGrid(TextoABuscar, TextoABuscar2, CAMPO_CODIGO, CAMPO_NOMBRE, grid_Empleados)
                 MostrarEmpleado()
             End If
 
@@ -214,8 +213,7 @@ Partial Public Class frm_Principal
                 If Trim(txtapellidos.Text).Length > 0 Then
                     Return True
                 Else
-                    Dim resultado1 As MsgBoxResult
-                    resultado1 = MsgBox(ERR_APELLIDOS, MsgBoxStyle.Critical, MENSAJES)
+                    MsgBox(ERR_APELLIDOS, MsgBoxStyle.Critical, MENSAJES)
                     txtapellidos.Focus()
                     Return False
                 End If
@@ -225,8 +223,7 @@ Partial Public Class frm_Principal
                 Return False
             End If
         Else
-            Dim resultado1 As MsgBoxResult
-            resultado1 = MsgBox(COD_VACIO, MsgBoxStyle.Critical, MENSAJES)
+            MsgBox(COD_VACIO, MsgBoxStyle.Critical, MENSAJES)
             txtcodigo.Focus()
             Return False
         End If
