@@ -46,8 +46,7 @@ Public Class ConsultaFacturaCH
     Sub Consultar()
         Try
             If clave.Trim.Length = 0 Then
-                Dim midg As MsgBoxResult
-                midg = MsgBox(StringResources.ReadString(6660), vbOKOnly, vbNullString)
+                MsgBox(StringResources.ReadString(6660), vbOKOnly, vbNullString)
                 Exit Sub
             End If
 
@@ -91,8 +90,7 @@ Public Class ConsultaFacturaCH
             AppGlobals.Database.Update_BD_Local(StringResources.ReadString(6869), mensajeRespuesta, "", False, comentario, False, "", "", "", -1L)
 
         Catch ex As Exception
-            Dim midg As MsgBoxResult
-            midg = MsgBox(ex.Message, vbOKOnly, vbNullString)
+            MsgBox(ex.Message, vbOKOnly, vbNullString)
         End Try
     End Sub
 

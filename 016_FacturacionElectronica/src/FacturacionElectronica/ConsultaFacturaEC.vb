@@ -43,8 +43,6 @@ Public Class ConsultaFacturaEC
                 MsgBox("Clave consultada está vacia")
             Else
 
-                Dim nombreArcivo_log As String = carpetaFacturas_logs & "\log.txt"
-
                 Dim numeroConsecutivo As String = ""
                 If _NumeroConsecutivoReceptor.Length = 0 Then
                     numeroConsecutivo = Me._clave
@@ -78,7 +76,6 @@ Public Class ConsultaFacturaEC
         End Try
     End Function
     Private Sub ConsultaLlaves()
-        Dim emisor As EmisorCR = Nothing
         Dim sql As String = "Select * From fe_Configuracion;"
         Dim reader As System.Data.DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
         If reader.Read Then

@@ -143,7 +143,7 @@ Public Class EnviarFacturaCH
             Procesa(xmlFactura)
 
         Catch ex As Exception
-            Dim msgCorreo As MsgBoxResult = MsgBox(ex.Message)
+            MsgBox(ex.Message)
             Throw
         End Try
     End Sub
@@ -187,7 +187,6 @@ Public Class EnviarFacturaCH
         Dim firmaSeed As New FirmarSemillaCH()
         Dim seedFirmado As String = firmaSeed.FirmarSemilla(token, rutaFirmaDigital, False, passfirma)
         firmaSeed.EnviarSemilla(seedFirmado)
-        Dim seedAccess As String = firmaSeed.accessSeed
         Dim envioFactura As New ComunicacionCH
         envioFactura.EnvioDatos(token, objRecepcion)
         Dim strJsonRecepcion As String = ""
@@ -287,21 +286,21 @@ Public Class EnviarFacturaCH
         End If
         Dim dsdetallefactura As New DataSet()
         Dim dtdetallefactura As DataTable = dsdetallefactura.Tables.Add(StringResources.ReadString(4481))
-        Dim Numerolinea As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4530))
-        Dim TipoCodigo As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4589))
-        Dim Codigo As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4635))
-        Dim Cantidad As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4781))
-        Dim Unidad_Medida As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4691))
-        Dim Detalle As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4733))
-        Dim Precio As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4813))
-        Dim MontoTotal As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(4863))
-        Dim MontoDescuento As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(5778))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4530))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4589))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4635))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4781))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4691))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4733))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4813))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(4863))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(5778))
         dtdetallefactura.Columns.Add(StringResources.ReadString(5877))
         dtdetallefactura.Columns.Add(StringResources.ReadString(5935))
-        Dim CodigoImpuesto As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(5971))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(5971))
         dtdetallefactura.Columns.Add(StringResources.ReadString(6028))
-        Dim MontoImpuesto As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(6070))
-        Dim MontoTotalLinea As DataColumn = dtdetallefactura.Columns.Add(StringResources.ReadString(6130))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(6070))
+        dtdetallefactura.Columns.Add(StringResources.ReadString(6130))
 
         'CALCULO DE IMPUESTOS
         Dim indLinea As Integer = 1

@@ -187,7 +187,7 @@ Public Class EnviarFacturaEC
         x.Load(pathxmlToSign & nombrexml & StringResources.ReadString(990))
 
         Dim ec As New ComunicacionEC
-        Dim resp As String = ec.EnvioDatosEC(x)
+        ec.EnvioDatosEC(x)
 
         Dim valores As String = StringResources.ReadString(7476)
         valores = valores & StringResources.ReadString(7497) & pathxmlToSign & StringResources.ReadString(7512)
@@ -296,21 +296,21 @@ Public Class EnviarFacturaEC
         Dim rowdtdt As DataTable
         rowdtdt = detallesFacdt.Tables.Add(StringResources.ReadString(4481))
         rowdtdt.Columns.Add(StringResources.ReadString(4530))
-        Dim CodigoTipoProducto = rowdtdt.Columns.Add(StringResources.ReadString(4589))
-        Dim Codigo = rowdtdt.Columns.Add(StringResources.ReadString(4635))
+        rowdtdt.Columns.Add(StringResources.ReadString(4589))
+        rowdtdt.Columns.Add(StringResources.ReadString(4635))
         rowdtdt.Columns.Add(StringResources.ReadString(4781))
-        Dim UnidadMedida = rowdtdt.Columns.Add(StringResources.ReadString(4691))
+        rowdtdt.Columns.Add(StringResources.ReadString(4691))
         rowdtdt.Columns.Add(StringResources.ReadString(4733))
         rowdtdt.Columns.Add(StringResources.ReadString(4813))
-        Dim MontoTotal = rowdtdt.Columns.Add(StringResources.ReadString(4863))
+        rowdtdt.Columns.Add(StringResources.ReadString(4863))
         rowdtdt.Columns.Add(StringResources.ReadString(5778))
-        Dim naturalezaDescuento = rowdtdt.Columns.Add(StringResources.ReadString(5877))
-        Dim SubTotal = rowdtdt.Columns.Add(StringResources.ReadString(5935))
-        Dim CodigoImpuesto = rowdtdt.Columns.Add(StringResources.ReadString(5971))
-        Dim tarifaPorcentaje = rowdtdt.Columns.Add(StringResources.ReadString(6028))
-        Dim montoImpuesto = rowdtdt.Columns.Add(StringResources.ReadString(6070))
+        rowdtdt.Columns.Add(StringResources.ReadString(5877))
+        rowdtdt.Columns.Add(StringResources.ReadString(5935))
+        rowdtdt.Columns.Add(StringResources.ReadString(5971))
+        rowdtdt.Columns.Add(StringResources.ReadString(6028))
+        rowdtdt.Columns.Add(StringResources.ReadString(6070))
         rowdtdt.Columns.Add(StringResources.ReadString(6130))
-        Dim codigoTarifa = rowdtdt.Columns.Add(StringResources.ReadString(12365))
+        rowdtdt.Columns.Add(StringResources.ReadString(12365))
 
         Dim conta As Integer = 1
         Dim sql As String = StringResources.ReadString(7111) & tipoDocValor & StringResources.ReadString(8098) & numeroF

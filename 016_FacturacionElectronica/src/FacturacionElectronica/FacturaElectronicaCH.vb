@@ -104,9 +104,8 @@ Public Class FacturaElectronicaCH
             CrearDocumentoXMLFacturaElectronica(xmltw)
 
             ' XmlTextWriter leaves the stream positioned at its end, and Load reads from the
-            ' current position. Without this rewind Load finds no content and throws. The returned
-            ' position is not used.
-            Dim SeekArchivoSalida As Long = msArchivoSalida.Seek(0, System.IO.SeekOrigin.Begin)
+            ' current position. Without this rewind Load finds no content and throws.
+            msArchivoSalida.Seek(0, System.IO.SeekOrigin.Begin)
             'XXX XMLDocument DE PRUEBA
             xmlDoc.Load(msArchivoSalida)
 

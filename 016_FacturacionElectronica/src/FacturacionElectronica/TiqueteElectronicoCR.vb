@@ -139,7 +139,7 @@ Public Class TiqueteElectronicoCR
             ' Rewind the stream before loading, or Load starts at the end of what was written and
             ' finds no root element. The writer was flushed at the end of CreaEstructuraXML, so
             ' every byte is already in the stream.
-            Dim p As Long = _xmlFacturaElectronicaMemoria.Seek(0, SeekOrigin.Begin)
+            _xmlFacturaElectronicaMemoria.Seek(0, SeekOrigin.Begin)
             xmlDocument.Load(_xmlFacturaElectronicaMemoria)
             ' Closing an XmlTextWriter also closes its underlying stream, so this must stay after
             ' Load.
