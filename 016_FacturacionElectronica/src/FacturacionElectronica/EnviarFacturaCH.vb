@@ -103,13 +103,13 @@ Public Class EnviarFacturaCH
     End Sub
 
     Sub CrearFactura()
-        Dim comprobante As EmisorCH = ObtenerDatosEmisor()
+        Dim emisor As EmisorCH = ObtenerDatosEmisor()
         Dim receptor As ReceptorCH = ObtenerDatosReceptor()
         Dim dsFacturaElectronica As DataSet = DetalleFactura()
 
         NumeroConsecutivo = NumeroFactura
         Dim classFactura As FacturaElectronicaCH =
-        New FacturaElectronicaCH(NumeroConsecutivo, Clave, comprobante, receptor,
+        New FacturaElectronicaCH(NumeroConsecutivo, Clave, emisor, receptor,
                                TipoDocumento, sec, TipoDocReferencia, dsFacturaElectronica,
                                StringResources.ReadString(7252), CDec(StringResources.ReadString(7259)), _totalServGravados, _totalServExentos, _totalMercGravadas,
                                _totalMercExentas, _totalGravado, _totalExento, _totalVenta,
@@ -122,7 +122,7 @@ Public Class EnviarFacturaCH
 
     Sub CrearTicket()
         Try
-            Dim comprobante As EmisorCH = ObtenerDatosEmisor()
+            Dim emisor As EmisorCH = ObtenerDatosEmisor()
             Dim dsFacturaElectronica As DataSet = DetalleFactura()
 
             NumeroConsecutivo = CheckCodeBuilder.BuildTwentyDigitCode(StringResources.ReadString(4886), StringResources.ReadString(4886), StringResources.ReadString(7295), NumeroFactura)
@@ -132,7 +132,7 @@ Public Class EnviarFacturaCH
                                                           FechaEmision.ToString(StringResources.ReadString(7317)), _Emisor_numero_identificacion, _
                                                           NumeroConsecutivo, StringResources.ReadString(4886), CodSeguridad)
 
-            Dim classTicket As New TiqueteElectronicoCH(NumeroConsecutivo, Clave, comprobante,
+            Dim classTicket As New TiqueteElectronicoCH(NumeroConsecutivo, Clave, emisor,
                                                         TipoDocumento, sec, TipoDocReferencia,
                                                         dsFacturaElectronica, StringResources.ReadString(7252),
                                                         CDec(StringResources.ReadString(7259)), _totalServGravados, _totalServExentos, _totalMercGravadas,

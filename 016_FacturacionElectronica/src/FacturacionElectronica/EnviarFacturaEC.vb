@@ -116,21 +116,21 @@ Public Class EnviarFacturaEC
 
 
     Public Sub CrearFactura()
-        Dim emisorActivtyC As EmisorEC
-        Dim receptorActivtyC As ReceptorEC
+        Dim emisor As EmisorEC
+        Dim receptor As ReceptorEC
         Dim dtlin As DataSet
 
-        emisorActivtyC = EncuentraEmisor()
+        emisor = EncuentraEmisor()
 
-        receptorActivtyC = EncuentraReceptor()
+        receptor = EncuentraReceptor()
 
         dtlin = GeneraLineas()
 
-        clave = AccessKeyBuilder.BuildAccessKey(emisorActivtyC.Identificacion_Numero, StringResources.ReadString(12236), StringResources.ReadString(7237),
+        clave = AccessKeyBuilder.BuildAccessKey(emisor.Identificacion_Numero, StringResources.ReadString(12236), StringResources.ReadString(7237),
                                             numeroF, fechaFactura.ToString(StringResources.ReadString(12249)))
 
         ''Crea factura
-        Dim factura As New FacturaElectronicaEC(clave, consecutivo, emisorActivtyC, receptorActivtyC, tipoDocPersona, IDPersonaHacienda, condicionVenta, dtlin, StringResources.ReadString(7252), CDec(StringResources.ReadString(7259)), totalServGravados, totalServExentos, totalMercanciasGravadas, totalMercanciasExentas, totalGravado, totalExento, totalVenta, totalDescuentos, totalVentaNeta, totalImpuestos, totalComprobante, StringResources.ReadString(9588), StringResources.ReadString(9615))
+        Dim factura As New FacturaElectronicaEC(clave, consecutivo, emisor, receptor, tipoDocPersona, IDPersonaHacienda, condicionVenta, dtlin, StringResources.ReadString(7252), CDec(StringResources.ReadString(7259)), totalServGravados, totalServExentos, totalMercanciasGravadas, totalMercanciasExentas, totalGravado, totalExento, totalVenta, totalDescuentos, totalVentaNeta, totalImpuestos, totalComprobante, StringResources.ReadString(9588), StringResources.ReadString(9615))
         Dim xmlFactura As XmlDocument = factura.CreaXMLFacturaElectronica()
         xmlFactura.Save(Application.StartupPath & StringResources.ReadString(6717) & clave & StringResources.ReadString(969))
 
@@ -141,18 +141,18 @@ Public Class EnviarFacturaEC
 
     Public Sub CrearTicket()
         Try
-            Dim emisorActivtyC As EmisorEC
+            Dim emisor As EmisorEC
             Dim dtlin As DataSet
 
-            emisorActivtyC = EncuentraEmisor()
+            emisor = EncuentraEmisor()
 
             dtlin = GeneraLineas()
 
-            clave = AccessKeyBuilder.BuildAccessKey(emisorActivtyC.Identificacion_Numero, StringResources.ReadString(12236), StringResources.ReadString(7237),
+            clave = AccessKeyBuilder.BuildAccessKey(emisor.Identificacion_Numero, StringResources.ReadString(12236), StringResources.ReadString(7237),
                                                 numeroF, fechaFactura.ToString(StringResources.ReadString(12249)))
 
             ''Crea tiquete
-            Dim tiquete As New TiqueteElectronicoEC(clave, consecutivo, emisorActivtyC, tipoDocPersona, IDPersonaHacienda, condicionVenta, dtlin, StringResources.ReadString(7252), CDec(StringResources.ReadString(7259)), totalServGravados, totalServExentos, totalMercanciasGravadas, totalMercanciasExentas, totalGravado, totalExento, totalVenta, totalDescuentos, totalVentaNeta, totalImpuestos, totalComprobante, StringResources.ReadString(9588), StringResources.ReadString(9615))
+            Dim tiquete As New TiqueteElectronicoEC(clave, consecutivo, emisor, tipoDocPersona, IDPersonaHacienda, condicionVenta, dtlin, StringResources.ReadString(7252), CDec(StringResources.ReadString(7259)), totalServGravados, totalServExentos, totalMercanciasGravadas, totalMercanciasExentas, totalGravado, totalExento, totalVenta, totalDescuentos, totalVentaNeta, totalImpuestos, totalComprobante, StringResources.ReadString(9588), StringResources.ReadString(9615))
             Dim xmlTiquete As XmlDocument = tiquete.CreaXMLFacturaElectronica()
 
             Procesa(xmlTiquete)
@@ -293,31 +293,31 @@ Public Class EnviarFacturaEC
         End If
 
         Dim detallesFacdt As New DataSet
-        Dim rowdtdt As DataTable
-        rowdtdt = detallesFacdt.Tables.Add(StringResources.ReadString(4481))
-        rowdtdt.Columns.Add(StringResources.ReadString(4530))
-        rowdtdt.Columns.Add(StringResources.ReadString(4589))
-        rowdtdt.Columns.Add(StringResources.ReadString(4635))
-        rowdtdt.Columns.Add(StringResources.ReadString(4781))
-        rowdtdt.Columns.Add(StringResources.ReadString(4691))
-        rowdtdt.Columns.Add(StringResources.ReadString(4733))
-        rowdtdt.Columns.Add(StringResources.ReadString(4813))
-        rowdtdt.Columns.Add(StringResources.ReadString(4863))
-        rowdtdt.Columns.Add(StringResources.ReadString(5778))
-        rowdtdt.Columns.Add(StringResources.ReadString(5877))
-        rowdtdt.Columns.Add(StringResources.ReadString(5935))
-        rowdtdt.Columns.Add(StringResources.ReadString(5971))
-        rowdtdt.Columns.Add(StringResources.ReadString(6028))
-        rowdtdt.Columns.Add(StringResources.ReadString(6070))
-        rowdtdt.Columns.Add(StringResources.ReadString(6130))
-        rowdtdt.Columns.Add(StringResources.ReadString(12365))
+        Dim tablaLineas As DataTable
+        tablaLineas = detallesFacdt.Tables.Add(StringResources.ReadString(4481))
+        tablaLineas.Columns.Add(StringResources.ReadString(4530))
+        tablaLineas.Columns.Add(StringResources.ReadString(4589))
+        tablaLineas.Columns.Add(StringResources.ReadString(4635))
+        tablaLineas.Columns.Add(StringResources.ReadString(4781))
+        tablaLineas.Columns.Add(StringResources.ReadString(4691))
+        tablaLineas.Columns.Add(StringResources.ReadString(4733))
+        tablaLineas.Columns.Add(StringResources.ReadString(4813))
+        tablaLineas.Columns.Add(StringResources.ReadString(4863))
+        tablaLineas.Columns.Add(StringResources.ReadString(5778))
+        tablaLineas.Columns.Add(StringResources.ReadString(5877))
+        tablaLineas.Columns.Add(StringResources.ReadString(5935))
+        tablaLineas.Columns.Add(StringResources.ReadString(5971))
+        tablaLineas.Columns.Add(StringResources.ReadString(6028))
+        tablaLineas.Columns.Add(StringResources.ReadString(6070))
+        tablaLineas.Columns.Add(StringResources.ReadString(6130))
+        tablaLineas.Columns.Add(StringResources.ReadString(12365))
 
         Dim conta As Integer = 1
         Dim sql As String = StringResources.ReadString(7111) & tipoDocValor & StringResources.ReadString(8098) & numeroF
         Dim ds_detalles As DataTableReader
         ds_detalles = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
         While ds_detalles.Read
-            Dim row = rowdtdt.NewRow
+            Dim row = tablaLineas.NewRow
             row(StringResources.ReadString(4530)) = conta
             row(StringResources.ReadString(4589)) = ObtenerTipoProducto(ds_detalles(StringResources.ReadString(8137)))
             row(StringResources.ReadString(4635)) = ds_detalles(StringResources.ReadString(8137))
@@ -367,7 +367,7 @@ Public Class EnviarFacturaEC
             totalDescuentos = totalDescuentos + ds_detalles(StringResources.ReadString(8216))
             totalImpuestos = totalImpuestos + ds_detalles(StringResources.ReadString(8320))
 
-            rowdtdt.Rows.Add(row)
+            tablaLineas.Rows.Add(row)
             conta = conta + 1
         End While
         ds_detalles.Close()
