@@ -112,7 +112,7 @@ Public Class PanelTactil
             tlp.RowStyles.RemoveAt(0)
         End While
         For i = 0 To NumFilasPanelInterno - 1
-            Dim index = tlp.RowStyles.Add(New RowStyle(SizeType.Percent, porcentaje))
+            tlp.RowStyles.Add(New RowStyle(SizeType.Percent, porcentaje))
         Next
     End Sub
     Public Property NumColumnasPanelInterno As Integer
@@ -137,7 +137,7 @@ Public Class PanelTactil
             tlp.ColumnStyles.RemoveAt(0)
         End While
         For i = 0 To NumColumnasPanelInterno - 1
-            Dim index = tlp.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, porcentaje))
+            tlp.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, porcentaje))
         Next
     End Sub
     Private Sub lbl_SelMovimiento_Click(sender As Object, e As EventArgs) Handles lbl_SelMovimiento.Click
