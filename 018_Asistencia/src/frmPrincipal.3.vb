@@ -52,7 +52,6 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Async Sub dgvConsultasAzure_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvConsultasAzure.CellContentClick
-        Dim codTrabajadorAzure As Long = 758
 
     End Sub
 
@@ -226,7 +225,6 @@ Partial Public Class frmPrincipal
         openDialog.Filter = "Base de datos Microsoft ACCESS (*.MDB)|*.mdb;*.accdb"
         openDialog.FilterIndex = 1
         openDialog.RestoreDirectory = True
-        Dim mensaje As DialogResult
 
         If openDialog.ShowDialog() = DialogResult.OK Then
 
@@ -243,13 +241,13 @@ Partial Public Class frmPrincipal
                         Me.conBD.Open()
                     Catch ex As Exception
                         'Entramos para ver si hay errores en conexion
-                        mensaje = MessageBox.Show("No está disponible la conexión: " & ex.Message)
+                        MessageBox.Show("No está disponible la conexión: " & ex.Message)
                     End Try
 
                 End If
 
             Catch ex As Exception
-                mensaje = MessageBox.Show("No está disponible la conexión: " & ex.Message)
+                MessageBox.Show("No está disponible la conexión: " & ex.Message)
             End Try
 
         Else
@@ -300,7 +298,7 @@ Partial Public Class frmPrincipal
         ' Only spaces are encoded; any other character goes into the URL as it is.
         mensaje = mensaje.Replace(" ", "%20")
 
-        Dim envio As Process = Process.Start("https://api.whatsapp.com/send?phone=" & numero & "&text=" & mensaje)
+        Process.Start("https://api.whatsapp.com/send?phone=" & numero & "&text=" & mensaje)
         Me.Close()
     End Sub
 

@@ -14,7 +14,7 @@ Partial Public Class frmPrincipal
             Exit Function
         End If
         If consulta.Length = 0 Then
-            Dim dr As DialogResult = MessageBox.Show(My.Resources.FalloConsulta, My.Resources.Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(My.Resources.FalloConsulta, My.Resources.Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtConsulta.Focus()
             Exit Function
         End If
@@ -22,7 +22,7 @@ Partial Public Class frmPrincipal
         Dim rutFuncionario As String = ObtenerRut().Trim
         Dim IpLocal As String = (ipLocalParte1 & ipLocalParte2).Trim
         If rutFuncionario.Length = 0 Then
-            Dim dr As DialogResult = MessageBox.Show(My.Resources.SinRutFuncionario, My.Resources.Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(My.Resources.SinRutFuncionario, My.Resources.Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Function
         End If
 
@@ -69,7 +69,7 @@ Partial Public Class frmPrincipal
         Catch ex As Net.WebException
             lblEstadoAzure.ForeColor = Color.Firebrick
             lblEstadoAzure.Text = My.Resources.FalloConsulta
-            Dim dr As DialogResult = MessageBox.Show(ConsultarCallCenterTecnico(ex), My.Resources.Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ConsultarCallCenterTecnico(ex), My.Resources.Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Catch ex As Exception
             lblEstadoAzure.ForeColor = Color.Firebrick

@@ -41,7 +41,7 @@ Partial Public Class frmPrincipal
             Await ConsultarUltimaActualizacion(True)
 
         Catch ex As Exception
-            Dim dg = MessageBox.Show("Error al actualizar las contraseñas: " & ex.Message, "Admin Pass Asistencia", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error al actualizar las contraseñas: " & ex.Message, "Admin Pass Asistencia", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
