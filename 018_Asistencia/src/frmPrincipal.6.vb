@@ -1,7 +1,7 @@
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    'Estado Callcenter REQ-16632
+    'Estado Callcenter
     Private Async Function EnviarConsultaAzure() As Task
         lblEmailNoValido.Visible = False
         Dim email As String = txtEmail.Text.Trim
