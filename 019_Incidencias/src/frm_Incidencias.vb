@@ -499,7 +499,7 @@ Public Class frm_Incidencias
         ' '3' and operator 01. It runs inside lanzarPrincipal, so conbddef must already be set and
         ' _formatoFecha still has its initial value.
         Dim fechaProceso As System.DateTime = DateTime.Now.AddYears(-1)
-        Dim resultado As Integer = Me.conbddef.GrabacionBD("insert into incidencias (Fecha,Hora,Programa,CodIncidencia,Operario,Dato1,Dato2,Dato3,Descripcion) values (#" & Format(fechaProceso, _formatoFecha) & "#,#12:00:00 AM#,'frm_Incidencias','3',01,null,null,null,'Se inicia el programa de control de incidencias.')")
+        Me.conbddef.GrabacionBD("insert into incidencias (Fecha,Hora,Programa,CodIncidencia,Operario,Dato1,Dato2,Dato3,Descripcion) values (#" & Format(fechaProceso, _formatoFecha) & "#,#12:00:00 AM#,'frm_Incidencias','3',01,null,null,null,'Se inicia el programa de control de incidencias.')")
     End Sub
     ''' <summary>
     ''' Al cerrar el formulario se anula la instancia unica de la ventana
