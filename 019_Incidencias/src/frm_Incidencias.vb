@@ -12,7 +12,7 @@ Public Class frm_Incidencias
     Dim alturaForm As Double
     Dim proc_to_exec As String
     Dim nombre_bd As String
-    Dim aliasBD As String
+    Dim idiomaEmpresa As String
     Dim _idioma As Utilidades.Idiomas
     Dim _formatoFecha As String = "MM/dd/yyyy"
     Dim usuario_windows As Boolean = False
@@ -33,11 +33,11 @@ Public Class frm_Incidencias
         Me.disco = disco
         Me.procesador = proc
         redimensionar = tamaño
-        aliasBD = idiomaTrad
+        idiomaEmpresa = idiomaTrad
         proc_to_exec = Me.disco & Me.procesador
         ' Must follow the assignment of datConex, because obtenerNombreBD reads it.
         nombre_bd = obtenerNombreBD()
-        ' InitializeComponent runs here, so no control exists before this call. aliasBD must
+        ' InitializeComponent runs here, so no control exists before this call. idiomaEmpresa must
         ' already be set, because translation reads it.
         lanzarPrincipal()
         ' The connection string is lower-cased, so sellerix or demo match in any case.
@@ -57,15 +57,15 @@ Public Class frm_Incidencias
         nombre_bd = obtenerNombreBD()
         ' This default holds when Empresas has no row. It also stands in for a null idioma, and it
         ' skips translation.
-        aliasBD = "Ninguno"
+        idiomaEmpresa = "Ninguno"
 
         Dim drEmpresa As Data.DataTableReader
         proc_to_exec = Me.disco & Me.procesador
         drEmpresa = conbddef.ConsultaBD_DataTableReader("Select * From Empresas")
         If drEmpresa.Read Then
-            aliasBD = IIf(IsDBNull(drEmpresa("idioma")), "Ninguno", drEmpresa("idioma"))
+            idiomaEmpresa = IIf(IsDBNull(drEmpresa("idioma")), "Ninguno", drEmpresa("idioma"))
         End If
-        ' Called only after aliasBD has its final value from Empresas.
+        ' Called only after idiomaEmpresa has its final value from Empresas.
         lanzarPrincipal()
         If (LCase(conbddef._conexion.ConnectionString).Contains("sellerix") Or LCase(conbddef._conexion.ConnectionString).Contains("demo")) Then
             usuario_windows = True
@@ -143,7 +143,7 @@ Public Class frm_Incidencias
     ''' Se encarga de traducir el formulario al idioma de la empresa
     ''' </summary>
     Private Sub TraducirTextosFormulario()
-        If aliasBD <> "Ninguno" Then
+        If idiomaEmpresa <> "Ninguno" Then
             _idioma = New Utilidades.Idiomas
             _idioma.TraducirFormulario(datConex, Me)
         End If
@@ -288,7 +288,7 @@ Public Class frm_Incidencias
     ''' <summary>
     ''' Cambia la combinacion de colores del formulario
     ''' </summary>
-    Private Sub DatosClienteForm_BackColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom2.Click
+    Private Sub fr_Zoom2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom2.Click
         ' The colour index is advanced before repainting, so each click moves to the next scheme.
         colorear.AumentarIndicecol()
         Me.colorear.ColorearFormulario(Me)
@@ -296,7 +296,7 @@ Public Class frm_Incidencias
     ''' <summary>
     ''' Pulsacion del tercer boton de zoom
     ''' </summary>
-    Private Sub cntDatos_BackColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom3.Click
+    Private Sub fr_Zoom3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom3.Click
     End Sub
     ''' <summary>
     ''' Detiene el temporizador y ajusta la altura del panel de idiomas
@@ -354,7 +354,7 @@ Public Class frm_Incidencias
     ''' </summary>
     Private Sub Bandera_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bandera.Click
         Dim seleccionarIdioma As ConfRegional.frm_Principal
-        seleccionarIdioma = New ConfRegional.frm_Principal(Me.datConex, Me.disco, Me.procesador, redimensionar, Me.aliasBD)
+        seleccionarIdioma = New ConfRegional.frm_Principal(Me.datConex, Me.disco, Me.procesador, redimensionar, Me.idiomaEmpresa)
         seleccionarIdioma.Show()
     End Sub
     ''' <summary>
@@ -509,7 +509,7 @@ Public Class frm_Incidencias
         _instancia = Nothing
     End Sub
 
-    Private Sub Image3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImagenTitulo.Click
+    Private Sub ImagenTitulo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImagenTitulo.Click
         ' Shows the running assembly's name when the title image is clicked.
         Me.lblDll.Text = Reflection.Assembly.GetExecutingAssembly.GetName.Name
         Me.lblDll.Visible = True
