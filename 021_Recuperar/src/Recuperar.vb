@@ -8,7 +8,7 @@ Public Class Generos
         ' This empty default is what the caller gets whenever the dialog ends other than with
         ' OK, so an empty result means cancelled or nothing picked.
         Recuperar = ""
-        ' The table name must match a Case in frm_Principal.lanzarGreaterStatusOK_KO exactly. A name with no
+        ' The table name must match a Case in frm_Principal.CargarListado exactly. A name with no
         ' match opens with an empty list.
         Dim frm As frm_Principal = New frm_Principal(con, "Generos")
         Select Case frm.ShowDialog()
@@ -43,7 +43,7 @@ Public Class PackServicios
     Public Function Recuperar(con As OleDbConnection) As String
         Recuperar = ""
         ' The table name is the plural "PacksServicios", not the class name. It must stay in
-        ' step with the Case in lanzarGreaterStatusOK_KO.
+        ' step with the Case in CargarListado.
         Dim frm As frm_Principal = New frm_Principal(con, "PacksServicios")
         Select Case frm.ShowDialog()
             Case DialogResult.OK
@@ -55,7 +55,7 @@ Public Class PackSpa
     Public Function Recuperar(con As OleDbConnection) As String
         Recuperar = ""
         ' Likewise "PacksSPA" must keep the same spelling and capitals as its Case in
-        ' lanzarGreaterStatusOK_KO.
+        ' CargarListado.
         Dim frm As frm_Principal = New frm_Principal(con, "PacksSPA")
         Select Case frm.ShowDialog()
             Case DialogResult.OK

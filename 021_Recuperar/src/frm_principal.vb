@@ -76,7 +76,7 @@ Public Class frm_Principal
     End Sub
 
     Private _resultadoSeleccion As String
-    Private tiempoM2Repa As Long = 0
+    Private codEmpleadoAutor As Long = 0
 
     Public ReadOnly Property MyResultado() As String
         Get
@@ -97,14 +97,14 @@ Public Class frm_Principal
     Private Sub frm_Principal_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         _conexionBD = New ConexionBD(_ConexionGlobal)
 
-        cargar_TiemposM2Repa()
+        cargar_CodEmpleadoAutor()
 
         CargarDatosMigracion()
 
-        lanzarGreaterStatusOK_KO()
+        CargarListado()
     End Sub
 
-    Private Sub lanzarGreaterStatusOK_KO()
+    Private Sub CargarListado()
         lblTitulo.Text &= My.Resources.form8 & LCase(queRecupera) & My.Resources.form9
 
         Dim sql As String = ""
@@ -301,7 +301,7 @@ Public Class frm_Principal
 
                 Close()
 
-            ElseIf ObtenerStatusIn_A_NUEVO(Cod_Aux, Descripcion) Then
+            ElseIf ExisteRegistro(Cod_Aux, Descripcion) Then
                 MsgBox(My.Resources.form5952 & Cod_Aux & My.Resources.form5973 & Campo & My.Resources.form5984 & Campo & My.Resources.form6035 & Campo & My.Resources.form6106 & Campo & My.Resources.form6157 & Cod_Aux & My.Resources.form6202, MsgBoxStyle.Exclamation, My.Resources.form6205)
             Else
                 Actualizar_BD_Local(Codigo, Descripcion)
@@ -315,12 +315,12 @@ Public Class frm_Principal
     End Sub
 
     Private Sub Actualizar_BD_Local(codigo As String, aux_fich As String)
-        Dim ErrCommand As String = ""
+        Dim camposValores As String = ""
 
         If queRecupera = My.Resources.form189 Then
-            ErrCommand = My.Resources.form6252 & 1 & " - "
+            camposValores = My.Resources.form6252 & 1 & " - "
         Else
-            ErrCommand = My.Resources.form6263 & 1 & " - "
+            camposValores = My.Resources.form6263 & 1 & " - "
         End If
 
         Dim CampoIn As String = ""
@@ -371,17 +371,17 @@ Public Class frm_Principal
         End Select
 
         If queRecupera = My.Resources.form115 Or queRecupera = My.Resources.form748 Or queRecupera = My.Resources.form170 Or queRecupera = My.Resources.form735 Or queRecupera = My.Resources.form761 Then
-            _conexionBD.Update_BD_Local(queRecupera, ErrCommand, aux_fich, Nuevo, My.Resources.form6346 & codigo, True, "", "", "", 0)
+            _conexionBD.Update_BD_Local(queRecupera, camposValores, aux_fich, Nuevo, My.Resources.form6346 & codigo, True, "", "", "", 0)
         Else
             If aux_fich.Length > 0 Then
-                _conexionBD.Update_BD_Local(queRecupera, ErrCommand, aux_fich, Nuevo, My.Resources.form6346 & codigo & My.Resources.form6365 & Replace(aux_fich, "'", "''") & My.Resources.form352, True, CampoIn, "", "", tiempoM2Repa)
+                _conexionBD.Update_BD_Local(queRecupera, camposValores, aux_fich, Nuevo, My.Resources.form6346 & codigo & My.Resources.form6365 & Replace(aux_fich, "'", "''") & My.Resources.form352, True, CampoIn, "", "", codEmpleadoAutor)
             Else
-                _conexionBD.Update_BD_Local(queRecupera, ErrCommand, aux_fich, Nuevo, My.Resources.form6346 & codigo, True, CampoIn, "", "", tiempoM2Repa)
+                _conexionBD.Update_BD_Local(queRecupera, camposValores, aux_fich, Nuevo, My.Resources.form6346 & codigo, True, CampoIn, "", "", codEmpleadoAutor)
             End If
         End If
     End Sub
 
-    Private Function ObtenerStatusIn_A_NUEVO(codigo As String, aux_fich As String) As Boolean
+    Private Function ExisteRegistro(codigo As String, aux_fich As String) As Boolean
         Dim Existe As Boolean = False
 
         codigo = Replace(codigo, "'", "''")
@@ -557,9 +557,9 @@ Public Class frm_Principal
     Private cDisco, cProcesador As String
     Private ID_PROCESADOR As String
 
-    Private Sub cargar_TiemposM2Repa()
+    Private Sub cargar_CodEmpleadoAutor()
         Dim NewRs As DataTableReader = _conexionBD.ConsultaBD_DataTableReader(My.Resources.form227 & ID_PROCESADOR & My.Resources.form352)
-        If NewRs.Read Then tiempoM2Repa = NewRs(My.Resources.form355)
+        If NewRs.Read Then codEmpleadoAutor = NewRs(My.Resources.form355)
     End Sub
 
 End Class
