@@ -32,13 +32,13 @@ Partial Public Class frm_Principal
     Public Sub lanzarPrincipal()
         cargando = True
         InitializeComponent()
-        objcolores = New Colorear(conexion, strClave1, strClave2, Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType.ToString)
+        objcolores = New Colorear(conexion, strDisco, strProcesador, Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType.ToString)
         objcolores.ColorearFormulario(CType(Me, Form))
         Dim ancho, alto As Integer
         objTamaño_objetos.ObtenerDimensiones(ancho, alto)
         objTamaño_objetos.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto, True)
-        dblHistorico = Me.Width
-        dblDatoLoco = Me.Height
+        dblAnchoForm = Me.Width
+        dblAltoForm = Me.Height
         cargando = False
     End Sub
 
@@ -234,7 +234,7 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub Bandera_Click(sender As Object, e As EventArgs) Handles Bandera.Click
-        ConfRegional.frm_Principal.Instance(conexion, strClave1, strClave2, objTamaño_objetos, strIdiomaDefecto).Show()
+        ConfRegional.frm_Principal.Instance(conexion, strDisco, strProcesador, objTamaño_objetos, strIdiomaDefecto).Show()
     End Sub
 
     Private Sub Bandera_MouseMove(sender As Object, e As MouseEventArgs) Handles Bandera.MouseMove
@@ -272,11 +272,11 @@ Partial Public Class frm_Principal
         lastState = Me.WindowState
         If Me.WindowState = FormWindowState.Maximized OrElse restored Then
             Dim W As Double = Me.Width, h As Double = Me.Height
-            Me.Width = dblHistorico
-            Me.Height = dblDatoLoco
-            objTamaño_objetos.CambiarTamaño(Me, dblHistorico, dblDatoLoco, W, h, True)
-            dblHistorico = Me.Width
-            dblDatoLoco = Me.Height
+            Me.Width = dblAnchoForm
+            Me.Height = dblAltoForm
+            objTamaño_objetos.CambiarTamaño(Me, dblAnchoForm, dblAltoForm, W, h, True)
+            dblAnchoForm = Me.Width
+            dblAltoForm = Me.Height
         End If
     End Sub
 #End Region

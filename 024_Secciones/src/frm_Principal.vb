@@ -40,10 +40,10 @@ Partial Public Class frm_Principal
     Private objTamaño_objetos As Utilidades.Redimensionar
     Private objcolores As Utilidades.Colorear
     Private objConstantes As New Utilidades.VariablesIniciales
-    Private strClave1 As String
-    Private strClave2 As String
-    Private dblHistorico As Double
-    Private dblDatoLoco As Double
+    Private strDisco As String
+    Private strProcesador As String
+    Private dblAnchoForm As Double
+    Private dblAltoForm As Double
     Private strIdiomaDefecto As String
     Private strBd As String
     Private strbdadmitida As String
@@ -117,14 +117,14 @@ Partial Public Class frm_Principal
     ''' </summary>
     Public Sub New(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String)
         Me.conexion = conexion
-        strClave1 = disco
-        strClave2 = proc
+        strDisco = disco
+        strProcesador = proc
         objTamaño_objetos = tamaño
         strIdiomaDefecto = idiomaTrad
 
         ' The key is the two strings joined with no separator, e.g. disco "D1" and proc "P7" give
         ' "D1P7".
-        strBd = strClave1 & strClave2
+        strBd = strDisco & strProcesador
 
         AbroConexionInformes()
         strbdadmitida = obtenerNombreBD()
@@ -142,10 +142,10 @@ Partial Public Class frm_Principal
     ''' object instead of receiving them.
     ''' </summary>
     Public Sub New()
-        ' strClave1 and strClave2 are passed as the fields themselves, and everything below reads
+        ' strDisco and strProcesador are passed as the fields themselves, and everything below reads
         ' them, so this call must stay first.
-        ObtenerDisco_Procesador(strClave1, strClave2)
-        strBd = strClave1 & strClave2
+        ObtenerDisco_Procesador(strDisco, strProcesador)
+        strBd = strDisco & strProcesador
 
         AbroConexionInformes()
         ' Unlike the other constructor, this path closes the connection straight after opening it,
@@ -154,7 +154,7 @@ Partial Public Class frm_Principal
 
         strbdadmitida = obtenerNombreBD()
 
-        objTamaño_objetos = New Utilidades.Redimensionar(conexion, strClave1, strClave2)
+        objTamaño_objetos = New Utilidades.Redimensionar(conexion, strDisco, strProcesador)
 
         lanzarPrincipal()
         'Carga de Iniciación de Objetos
