@@ -8,23 +8,23 @@ Partial Public Class frm_Principal
     ''' Records the size at drag start so ResizeEnd has the pre-drag dimensions to scale from.
     ''' </summary>
     Private Sub frm_Principal_ResizeBegin(sender As System.Object, e As System.EventArgs) Handles Me.ResizeBegin
-        월_간격_너비 = Me.Width
-        월_간격_높이 = Me.Height
+        anchoForm = Me.Width
+        altoForm = Me.Height
     End Sub
 
     Private Sub frm_Principal_ResizeEnd(sender As System.Object, e As System.EventArgs) Handles Me.ResizeEnd
         ' The new size must be read before the lines below put back the stored size, because the
         ' helper receives both the old and the new dimensions.
-        Dim 너비 As Double = Me.Width
-        Dim 높이 As Double = Me.Height
+        Dim anchoNuevo As Double = Me.Width
+        Dim altoNuevo As Double = Me.Height
 
-        Me.Width = Me.월_간격_너비
-        Me.Height = Me.월_간격_높이
+        Me.Width = Me.anchoForm
+        Me.Height = Me.altoForm
 
         ' Whatever size the helper leaves the form at becomes the baseline for the next resize.
-        Call 화면.CambiarTamaño(Me, Me.월_간격_너비, Me.월_간격_높이, 너비, 높이, Me.cZoom = 1)
-        월_간격_너비 = Me.Width
-        월_간격_높이 = Me.Height
+        Call redimensionar.CambiarTamaño(Me, Me.anchoForm, Me.altoForm, anchoNuevo, altoNuevo, Me.cZoom = 1)
+        anchoForm = Me.Width
+        altoForm = Me.Height
 
     End Sub
 
@@ -35,19 +35,19 @@ Partial Public Class frm_Principal
         ' Only maximizing, and restoring from it, are rescaled here (drags are left to ResizeEnd): in
         ' any other state the size set below raises Resize again, without end.
         If Me.WindowState <> FormWindowState.Maximized AndAlso Not restored Then Exit Sub
-        Dim 너비 As Double = Me.Width
-        Dim 높이 As Double = Me.Height
+        Dim anchoNuevo As Double = Me.Width
+        Dim altoNuevo As Double = Me.Height
 
-        Me.Width = Me.월_간격_너비
-        Me.Height = Me.월_간격_높이
+        Me.Width = Me.anchoForm
+        Me.Height = Me.altoForm
 
-        Call 화면.CambiarTamaño(Me, Me.월_간격_너비, Me.월_간격_높이, 너비, 높이, Me.Maximized)
-        월_간격_너비 = Me.Width
-        월_간격_높이 = Me.Height
+        Call redimensionar.CambiarTamaño(Me, Me.anchoForm, Me.altoForm, anchoNuevo, altoNuevo, Me.Maximized)
+        anchoForm = Me.Width
+        altoForm = Me.Height
     End Sub
 
     Private Sub frm_Principal_Load(sender As System.Object, e As System.EventArgs)
-        Call 화면.ReducirResolucion(Me)
+        Call redimensionar.ReducirResolucion(Me)
     End Sub
 
     Private Sub LblInfo_Zoom1_MouseHover(sender As Object, e As System.Windows.Forms.MouseEventArgs)

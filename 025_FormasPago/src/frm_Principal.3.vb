@@ -11,8 +11,8 @@ Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     ' The size the window keeps between resizes, and the zoom state the resize handlers pass on.
-    Private 월_간격_너비 As Double
-    Private 월_간격_높이 As Double
+    Private anchoForm As Double
+    Private altoForm As Double
     Private cZoom As Integer
     Private cargando As Boolean
     Private blnNuevo, blnEliminar As Boolean
@@ -23,11 +23,6 @@ Partial Public Class frm_Principal
         End Get
     End Property
 
-    Private ReadOnly Property 화면 As Redimensionar
-        Get
-            Return redimensionar
-        End Get
-    End Property
 
     Private ReadOnly Property oColorear As Colorear
         Get
@@ -80,8 +75,8 @@ Partial Public Class frm_Principal
         Dim ancho, alto As Integer
         redimensionar.ObtenerDimensiones(ancho, alto)
         redimensionar.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto, True)
-        월_간격_너비 = Me.Width
-        월_간격_높이 = Me.Height
+        anchoForm = Me.Width
+        altoForm = Me.Height
         cargando = False
     End Sub
 
