@@ -59,7 +59,6 @@ Partial Public Class frm_Precios
         Dim pvp As Double = IIf(txtPrecio.Text = "", "0", txtPrecio.Text)
         Dim margen_precio As Double = pvp / 100
         Dim mg As Double = IIf(txtMargen.Text = "", "0", txtMargen.Text)
-        Dim margen = mg / 100
 
         ' The cost column name depends on the system. Any other system leaves coste_life empty.
         Select Case Sistema

@@ -249,7 +249,7 @@ Partial Public Class frm_Precios
         End If
 
         'Refrescamos los datos
-        Dim respuesta As MsgBoxResult = MsgBox("Se han actualizado los registros.", MsgBoxStyle.Information, Nothing)
+        MsgBox("Se han actualizado los registros.", MsgBoxStyle.Information, Nothing)
         LoadTaxGrid()
         frProgreso.Visible = False
 
