@@ -48,7 +48,7 @@ Friend Class FormHolder
 End Class
 
 ' What a supplier's button holds: its values in the order they are given (First, Second, ...).
-Friend Class LicenseData
+Friend Class DatosProveedor
     Public ReadOnly First As String, Second As String, Third As String, Fourth As String, Fifth As String
     Public Sub New(first As String, second As String, third As String, fourth As String, fifth As String)
         Me.First = first : Me.Second = second : Me.Third = third : Me.Fourth = fourth : Me.Fifth = fifth

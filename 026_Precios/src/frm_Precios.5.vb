@@ -210,7 +210,7 @@ Partial Public Class frm_Precios
             objpanel_Prov.FuenteTextoBoton = New Font("Tahoma", 14, FontStyle.Bold)
             objpanel_Prov.TextoBoton = rdoCargarProv("fondoletra")
             objpanel_Prov.Anchor = AnchorStyles.Top
-            Dim Prov As New LicenseData(rdoCargarProv("Nombre").ToString, rdoCargarProv("fondoletra").ToString, rdoCargarProv("fondo").ToString, "", rdoCargarProv("IdProveedor").ToString)
+            Dim Prov As New DatosProveedor(rdoCargarProv("Nombre").ToString, rdoCargarProv("fondoletra").ToString, rdoCargarProv("fondo").ToString, "", rdoCargarProv("IdProveedor").ToString)
             objpanel_Prov.Valor = Prov
             AddHandler objpanel_Prov.ClickBoton, AddressOf OnProviderButtonClick
             lista.Add(objpanel_Prov)
@@ -248,7 +248,7 @@ Partial Public Class frm_Precios
             Me.lblProv.Tag = ""
             Me.lblProv.Text = ""
         Else
-            Dim miProv = DirectCast(objProveedor.Valor, LicenseData)
+            Dim miProv = DirectCast(objProveedor.Valor, DatosProveedor)
             Me.lblProv.Tag = miProv.First
             Me.lblProv.Text = miProv.Second
             Me.lblProv.Visible = True
