@@ -147,7 +147,7 @@ Partial Public Class frm_Precios
     Public Function obtenerNombreBD() As String
         Dim nombreBD As String = ""
         ' The name is the file name up to the first separator and is returned in upper case.
-        nombreBD = Split(System.IO.Path.GetFileName(CType(_dbConnection.DataSource, String)),
+        nombreBD = Split(System.IO.Path.GetFileName(_dbConnection.DataSource),
                          constantesSql.ACTUALIZAR_APLICACION_PUNTO)(0)
         ' For these connection types the Database property is used instead of the file name.
         If LCase(_database._conexion.ConnectionString).Contains(constantesSql.ACCESSCONF) Or
