@@ -41,7 +41,7 @@ Partial Public Class GraficosCaja
                                            EmbeddedData.ReadInt32At(14632) <> 0)
 
         ' ShowDialog blocks, so the chart window opens only after this dialog closes.
-        Dim dr As DialogResult = p.ShowDialog()
+        p.ShowDialog()
 
         Dim f As New frmGrafico
         ' The name must match a report embedded in the assembly, or the viewer cannot load it.
@@ -72,7 +72,7 @@ Partial Public Class GraficosCaja
 
         Dim p As New frmEspera(OleConnection, Location, FormSize, _colorizer, _resizer, Subtitle)
 
-        Dim dr As DialogResult = p.ShowDialog()
+        p.ShowDialog()
 
         Dim f As New frmGrafico
         f.ReportViewer1.LocalReport.ReportEmbeddedResource = StringTable.Lookup(50899)

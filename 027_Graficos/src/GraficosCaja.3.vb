@@ -22,7 +22,7 @@ Partial Public Class GraficosCaja
         ' Only an insert command is set. Every row reaches the table through t.Rows.Add in the
         ' Added state, so Update issues INSERTs only.
         adap.InsertCommand = comand.GetInsertCommand(True)
-        Dim cuantos As Integer = adap.Fill(t)
+        adap.Fill(t)
 
         ' Formatting to "short date" and assigning back to a Date drops the time of day, so the
         ' loop below counts whole days. A period from day 1 at 10:00 to day 3 gives three days and
@@ -318,7 +318,7 @@ Partial Public Class GraficosCaja
         End If
 
         'GRABACION DE LOS DATOS EN LA BASE DE DATOS MDB
-        Dim afectadas As Integer = adap.Update(t)
+        adap.Update(t)
 
         'Insertamos la orden de proyección y grafico de caja
         RegAfectados = RecordingDb.GrabacionBD("Insert into DESCRIPCIONES (TABLA,CLAVE,CONCEPTO,NOMCAMPO,DATO) " _

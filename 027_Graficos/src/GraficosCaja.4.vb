@@ -18,7 +18,7 @@ Partial Public Class GraficosCaja
 
         ' This deletes every TablasInf row, so no row from an earlier run is loaded again by the
         ' Fill below. On an empty table nothing is deleted.
-        Dim stBj As Integer = RecordingDb.GrabacionBD("DELETE FROM TablasInf")
+        RecordingDb.GrabacionBD("DELETE FROM TablasInf")
 
         Dim drEU As DataTableReader
         Dim dtEU As New DataTable
@@ -29,7 +29,7 @@ Partial Public Class GraficosCaja
         MyAdaptEU.InsertCommand = MyCBEU.GetInsertCommand(True)
         ' The Fill loads every row left after the delete. Those rows only mirror TablasInf and are
         ' never modified here, so the Update below ignores them.
-        Dim MyReEU As Integer = MyAdaptEU.Fill(dtEU)
+        MyAdaptEU.Fill(dtEU)
         Dim drRowEU As DataRow
 
         'Creamos intervalo para poder iniciar bucle y recorrer intervalos
@@ -658,7 +658,7 @@ Partial Public Class GraficosCaja
         ' just this run's placeholders and query rows. Rows loaded by the Fill stay Unchanged and
         ' are not sent again. No transaction wraps it, so a failing insert raises an error and
         ' leaves the rows already sent in the table.
-        Dim aD As Integer = MyAdaptEU.Update(dtEU)
+        MyAdaptEU.Update(dtEU)
 
         'Insertamos en la tabla de "Actualizaciones", esta misma tabla para con la ejecucion
         'de GraficosEvoluciones de a sumar con los valores de las facturas de contado
@@ -676,7 +676,7 @@ Partial Public Class GraficosCaja
                                            _toDate.ToShortDateString & "')")
 
         'Guardamos las observaciones de la actualizacion
-        Dim stObs As Integer = RecordingDb.GrabacionBD("UPDATE Actualizaciones SET [COLUMN_FLAGS] = '" & Replace(Observations, "'", "''") &
+        RecordingDb.GrabacionBD("UPDATE Actualizaciones SET [COLUMN_FLAGS] = '" & Replace(Observations, "'", "''") &
                                                        "' WHERE [COLUMN_FLAGS] IS NULL")
 
     End Sub

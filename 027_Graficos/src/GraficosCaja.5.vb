@@ -16,7 +16,7 @@ Partial Public Class GraficosCaja
 
         ' This insert runs before any chart rows are read or written, and its result is never
         ' passed to the rows built below.
-        Dim IDGrafico As Integer = RecordingDb.GrabacionBD(My.Resources.Resources.InsertarIDGrabacion)
+        RecordingDb.GrabacionBD(My.Resources.Resources.InsertarIDGrabacion)
 
 
         '------------------------------------------------------------
@@ -311,13 +311,13 @@ Partial Public Class GraficosCaja
         ' literal; "O'Neil" becomes "O''Neil". The from and to dates each appear twice, paired
         ' with different fragments. ToShortDateString follows the machine's regional settings, so
         ' the stored text changes with them.
-        Dim res As Integer = RecordingDb.GrabacionBD(My.Resources.Resources.InsertarGraficoCaja & Replace(Description, "'", "''") &
+        RecordingDb.GrabacionBD(My.Resources.Resources.InsertarGraficoCaja & Replace(Description, "'", "''") &
                                             My.Resources.Resources.ImplantoGraficoTotalCobroTipoPago & _fromDate.ToShortDateString & My.Resources.Resources.ImplantoGraficoTotalCobroTipoPago2 & _toDate.ToShortDateString &
                                             My.Resources.Resources.ImplantoGraficoTotalDevueltoTipoPago & _fromDate.ToShortDateString & My.Resources.Resources.ImplantoGraficoTotalDevueltoTipoPago2 & _toDate.ToShortDateString &
                                             My.Resources.Resources.Insertar2ValoresGrafico2)
         ' This is a separate statement run after the chart insert, with Observations escaped in
         ' the same way. If it fails, the chart record and its rows are already written.
-        Dim resObservaciones As Integer = RecordingDb.GrabacionBD(My.Resources.Resources.ActualizarObservacionesGrafico & Replace(Observations, "'", "''") &
+        RecordingDb.GrabacionBD(My.Resources.Resources.ActualizarObservacionesGrafico & Replace(Observations, "'", "''") &
                                                                   My.Resources.Resources.FinActualizarObservacionesGrafico)
     End Sub
 

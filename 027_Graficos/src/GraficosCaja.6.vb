@@ -13,7 +13,7 @@ Partial Public Class GraficosCaja
 
         ' This runs before the table is read, so Fill sees whatever this command leaves in the
         ' database.
-        Dim res As Integer = RecordingDb.GrabacionBD(StringTable.GetString(487))
+        RecordingDb.GrabacionBD(StringTable.GetString(487))
 
         Dim reader As DataTableReader
         Dim dt As New DataTable
@@ -26,7 +26,7 @@ Partial Public Class GraficosCaja
 
         ' Fill also creates the columns from the select's result. The row(...) assignments below
         ' therefore find those columns even when the query returns no rows.
-        Dim registros As Integer = da.Fill(dt)
+        da.Fill(dt)
 
         ' BoxNumber is the year argument here and in the first-month labels, paired with _month1.
         ' The second month pairs _year2 with _month2 in the same way. The DateTime constructor
@@ -593,7 +593,7 @@ Partial Public Class GraficosCaja
         ct1(EmbeddedData.ReadInt32At(17620)) = StringTable.GetString(39354)
         RecordingDb.GrabacionBD(String.Concat(ct1))
         ' Observations are recorded in a separate statement, after the run record above.
-        Dim res2 As Integer = RecordingDb.GrabacionBD(StringTable.GetString(6359) & _
+        RecordingDb.GrabacionBD(StringTable.GetString(6359) & _
                                                       Replace(Observations, "'", "''") & _
                                                       StringTable.GetString(58232))
 

@@ -129,7 +129,7 @@ Partial Public Class GraficosCaja
 
         frme = New frmEspera(Me.OleConnection, Location, FormSize, Me._colorizer, Me._resizer, Me.Subtitle)
 
-        Dim result As DialogResult = frme.ShowDialog()
+        frme.ShowDialog()
 
         Dim frm As New frmGrafico
 

@@ -179,7 +179,7 @@ Partial Public Class GraficosCaja
         ' after it.
         espera = New frmEspera(OleConnection, Location, FormSize, _colorizer, _resizer, Subtitle)
 
-        Dim r As DialogResult = espera.ShowDialog
+        espera.ShowDialog
 
         Dim tituloGrafico As New frmGrafico
 
@@ -250,7 +250,7 @@ Partial Public Class GraficosCaja
 
         espera = New frmEspera(OleConnection, Location, FormSize, _colorizer, _resizer, Subtitle)
 
-        Dim r As DialogResult = espera.ShowDialog
+        espera.ShowDialog
 
         Dim tituloGrafico As New frmGrafico
 
@@ -386,7 +386,7 @@ Partial Public Class GraficosCaja
         ' Unlike the other three methods, this wait screen receives an extra True argument.
         espera = New frmEspera(OleConnection, Location, FormSize, _colorizer, _resizer, Subtitle, True)
 
-        Dim r As DialogResult = espera.ShowDialog
+        espera.ShowDialog
 
         Dim tituloGrafico As New frmGrafico
 

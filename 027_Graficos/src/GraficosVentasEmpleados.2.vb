@@ -13,7 +13,7 @@ Partial Public Class GraficosVentasEmpleados
     ''' </summary>
     Private Sub LoadSalesReportData()
         Dim consulta As String = ""
-        Dim nRegistro As Int32 = SecondaryConnection.GrabacionBD(
+        SecondaryConnection.GrabacionBD(
             "SELECT *" &
             " FROM ResumenVentasMensualesEmpleado" &
             " WHERE IdEmpleado=0")
@@ -680,7 +680,7 @@ Partial Public Class GraficosVentasEmpleados
         ' Rows loaded by Fill stay Unchanged and are not rewritten. This method removes no
         ' existing summary rows, so a second run over the same years adds another full set of rows
         ' beside the first.
-        Dim rowsAfected As Integer = daResumen.Update(dtResumenes)
+        daResumen.Update(dtResumenes)
 
         ' ToShortDateString follows the current culture's short date pattern. The database must
         ' read that pattern the same way, or day and month can swap. This update runs even when

@@ -6,13 +6,13 @@ Partial Public Class GraficosVentasEmpleados
 
     Private Sub FillMonthlySalesTable()
         Dim sql As String = ""
-        Dim logResult As Integer = SecondaryConnection.GrabacionBD(StringTable.GetString(487))
+        SecondaryConnection.GrabacionBD(StringTable.GetString(487))
         Dim reader As DataTableReader
         Dim table As New DataTable
         Dim adapter As New OleDbDataAdapter(StringTable.GetString(532), AppConfig.ConnectionString)
         Dim builder As New OleDbCommandBuilder(adapter)
         adapter.InsertCommand = builder.GetInsertCommand(EmbeddedData.ReadInt32At(316) <> 0)
-        Dim fillCount As Integer = adapter.Fill(table)
+        adapter.Fill(table)
 
         'Empty rows for every day of the selected month
         If SelectedMonth > EmbeddedData.ReadInt32At(320) Then
@@ -454,7 +454,7 @@ Partial Public Class GraficosVentasEmpleados
         End If
 
         'Save table
-        Dim updateCount As Integer = adapter.Update(table)
+        adapter.Update(table)
         SecondaryConnection.GrabacionBD(StringTable.GetString(6165) & Replace(EmployeeName, "'", "''") & StringTable.GetString(6226) & StartDate.ToShortDateString() & StringTable.GetString(6291) & EndDate.ToShortDateString() & StringTable.GetString(6356))
 
         'Chart title
@@ -465,7 +465,7 @@ Partial Public Class GraficosVentasEmpleados
         Else
             Title &= StringTable.GetString(11624) & Employee.nombre & StringTable.GetString(11624) & Mid(Employee.apellidos, EmbeddedData.ReadInt32At(916), EmbeddedData.ReadInt32At(920)) & StringTable.GetString(6420) & SelectedYear & StringTable.GetString(11627)
         End If
-        Dim finalLog As Integer = SecondaryConnection.GrabacionBD(StringTable.GetString(6359) & Replace(Title, "'", "''") & StringTable.GetString(11630))
+        SecondaryConnection.GrabacionBD(StringTable.GetString(6359) & Replace(Title, "'", "''") & StringTable.GetString(11630))
     End Sub
 
 End Class

@@ -20,7 +20,7 @@ Partial Public Class GraficosVentasEmpleados
 
         ' Runs on SecondaryConnection before the adapter loads the table, so any change this
         ' statement makes is already in the rows Fill reads.
-        Dim conGES As Integer = SecondaryConnection.GrabacionBD(StringTable.GetStr(487))
+        SecondaryConnection.GrabacionBD(StringTable.GetStr(487))
 
         Dim dr As DataTableReader
         Dim tablaVentasEmpelados As New DataTable
@@ -491,7 +491,7 @@ Partial Public Class GraficosVentasEmpleados
         ' Update sends one INSERT per added row and returns how many rows were written. If an
         ' insert fails, Update throws by default, rows already inserted stay in the table, and the
         ' final statements below do not run.
-        Dim afectados As Integer = adaptador.Update(tablaVentasEmpelados)
+        adaptador.Update(tablaVentasEmpelados)
 
         '/////////////////////////////////////////////////////////////////
         '                      ACTUALIZAR DATOS FINALES PROCESO
@@ -510,11 +510,11 @@ Partial Public Class GraficosVentasEmpleados
         VectorFinal(EmbeddedData.ReadInt32At(1356)) = StringTable.GetStr(6356)
         ' This runs only after the statistics rows are written, so the recorded period and
         ' employee never describe rows that were not saved.
-        Dim conBDGES As Integer = SecondaryConnection.GrabacionBD(String.Concat(VectorFinal))
+        SecondaryConnection.GrabacionBD(String.Concat(VectorFinal))
 
         ' The title has its single quotes doubled for the same reason as the employee name, and it
         ' is recorded last, after the period.
-        Dim conBDESTAD As Integer = SecondaryConnection.GrabacionBD(StringTable.GetStr(6359) _
+        SecondaryConnection.GrabacionBD(StringTable.GetStr(6359) _
                                                             & Replace(Title, "'", "''") _
                                                             & StringTable.GetStr(11630))
 

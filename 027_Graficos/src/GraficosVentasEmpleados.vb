@@ -124,7 +124,7 @@ Partial Public Class GraficosVentasEmpleados
         ' closed.
         frmesperar = New frmEspera(ReportConnection, WaitPosition, WaitSize, ColorScheme, ResizeSettings, TranslationLanguage, False)
 
-        Dim err As DialogResult = frmesperar.ShowDialog()
+        frmesperar.ShowDialog()
         Dim frmG As New frmGrafico
 
         ' Both formats pick the same layout. Any other value leaves ReportEmbeddedResource unset.
@@ -177,7 +177,7 @@ Partial Public Class GraficosVentasEmpleados
 
         frmesperar = New frmEspera(ReportConnection, WaitPosition, WaitSize, ColorScheme, ResizeSettings, TranslationLanguage, False)
 
-        Dim err As DialogResult = frmesperar.ShowDialog()
+        frmesperar.ShowDialog()
         Dim frmG As New frmGrafico
 
         Select Case formato

@@ -173,7 +173,7 @@ Public Class GraficosVentasSecciones
         ' Shown modally after the worker has finished. ShowDialog blocks, so the report form below
         ' opens only after this dialog is closed.
         MiEsperaDlg = New frmEspera(m_OleDbConnectionStock, m_PosicionEsperaDlg, m_TamanyoEsperaDlg, Colores, Dimension, _idiomaTrad)
-        Dim frmRes As DialogResult = MiEsperaDlg.ShowDialog()
+        MiEsperaDlg.ShowDialog()
 
         ' The report layout depends on the output format and on whether a second year was
         ' requested. _anyo2 is the same value the worker received, so the layout matches the rows

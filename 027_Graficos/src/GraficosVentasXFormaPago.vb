@@ -168,7 +168,7 @@ Public Class GraficosVentasXFormaPago
         ' A second wait form is then shown modally, with its last flag False and _conexionOle as
         ' the connection. The chart opens only after this form closes.
         Espera = New frmEspera(_conexionOle, _posEspera, _tamEspera, Me._colorear, Me._redimensionar, _idioma, False)
-        Dim rslt As DialogResult = Espera.ShowDialog
+        Espera.ShowDialog
 
         Dim temp As New frmGrafico
         ' The report resource depends only on whether a second year was given.
@@ -191,7 +191,7 @@ Public Class GraficosVentasXFormaPago
         ' Emptying the temporary table first means every run starts with no rows. Fill then brings
         ' back only the schema, and the single Update at the end inserts just the rows added
         ' during this run.
-        Dim _borrados As Integer = cnE.GrabacionBD("DELETE FROM " & TEMPORAL)
+        cnE.GrabacionBD("DELETE FROM " & TEMPORAL)
         Dim _iDRow As DataTableReader
         Dim _dt As New DataTable
         Dim _dataSetCom As New OleDbDataAdapter(SELECT___FROM & TEMPORAL, AppConfig.OLECONEXION2)
