@@ -92,7 +92,7 @@ Partial Public Class Listados_Agenda_Bonos
         Dim dt As New DataTable
         ' Fill gives dt the table's columns, so NewRow has every field. The table is empty after
         ' the delete.
-        Dim num As Integer = da.Fill(dt)
+        da.Fill(dt)
         ' # marks a Jet date literal, so the text must follow formatoFecha.
         Filtro = "SELECT *,'' as empresa,'' as descripcion From Seguimientos_Bonos where desde >= #" & Format(desde, formatoFecha) & "# And hasta <= #" & Format(hasta, formatoFecha) & "#"
         If tiendaSel.Length > 0 Then
@@ -147,7 +147,7 @@ Partial Public Class Listados_Agenda_Bonos
         End While
         tabla.Close()
         ' All rows added above are inserted in this single call.
-        Dim num2 As Integer = da.Update(dt)
+        da.Update(dt)
         ' Date() is evaluated by the database. The filter dates use Varios.FormatoFecha, not
         ' formatoFecha.
         Dim Registro As Integer = conexionInformes.GrabacionBD("insert into Listados (Fecha_Listado,Nombre,Contador_Tiendas,Empresa,Tipo_Filtro,Filtro_Fecha_Desde,Filtro_Fecha_Hasta) Values(Date(),'Agenda_Bonos','" & Replace(tienda, "'", "''") & "','" & Replace(espacio, "'", "''") & "','" & tipoFiltro & "','" & Format(desde, Varios.FormatoFecha) & "','" & Format(hasta, Varios.FormatoFecha) & "')")
@@ -171,7 +171,7 @@ Partial Public Class Listados_Agenda_Bonos
         Dim cb As New OleDb.OleDbCommandBuilder(da)
         da.InsertCommand = cb.GetInsertCommand(True)
         Dim dt As New DataTable
-        Dim num As Integer = da.Fill(dt)
+        da.Fill(dt)
         Filtro = "SELECT * From Seguimientos_Bonos where desde >= #" & Format(DateTime.Now.AddDays(-365), formatoFecha) & "# And hasta <= #" & Format(Date.Now, formatoFecha) & "#"
         If tiendaSel <> "" Then
             Filtro = Filtro & " And Tienda = '" & Replace(tiendaSel, "'", "''") & "'"
@@ -232,7 +232,7 @@ Partial Public Class Listados_Agenda_Bonos
             End If
         End While
         tabla.Close()
-        Dim num2 As Integer = da.Update(dt)
+        da.Update(dt)
         ' The logged range is the computed 365-day window, not desde and hasta.
         conexionInformes.GrabacionBD("insert into Listados (Fecha_Listado,Nombre,Contador_Tiendas,Empresa,Tipo_Filtro,Filtro_Fecha_Desde,Filtro_Fecha_Hasta) Values(Date(),'Agenda_Bonos','" & Replace(tienda, "'", "''") & "','" & Replace(espacio, "'", "''") & "','" & tipoFiltro & "','" & Format(DateTime.Now.AddDays(-365), Varios.FormatoFecha) & "','" & Format(Date.Now, Varios.FormatoFecha) & "')")
         If migrar Then

@@ -23,7 +23,7 @@ Partial Public Class Listados_Ventas
         Dim adpTemporal As OleDbDataAdapter = New OleDbDataAdapter(StringTable.DecodeString(166), conexionInformes)
         Dim cbTemporal As OleDbCommandBuilder = New OleDbCommandBuilder(adpTemporal)
         adpTemporal.InsertCommand = cbTemporal.GetInsertCommand(True)
-        Dim num As Integer = adpTemporal.Fill(tblTemporal)
+        adpTemporal.Fill(tblTemporal)
 
         sql = StringTable.DecodeString(203502) & Format(Desde, DateFormat) & StringTable.DecodeString(1021) & Format(Hasta, DateFormat) & StringTable.DecodeString(199482)
 
@@ -313,7 +313,7 @@ Partial Public Class Listados_Ventas
 
 
         '-------------
-        num = adpTemporal.Update(tblTemporal)
+        adpTemporal.Update(tblTemporal)
 
 
 
