@@ -56,8 +56,8 @@ Partial Public Class Listados_Caja
         TextoTexto = TextoTexto & espacio & StringTable.DecodeString(73421)
 
         TextoTexto = TextoTexto & StringTable.DecodeString(73421)
-        TextoTexto = TextoTexto & TextoCentro(StringTable.DecodeString(71818), Me.DecimalPlaces) & StringTable.DecodeString(73421)
-        TextoTexto = (TextoTexto & (TextoCentro(StringTable.DecodeString(78466) & Me.StartDate.ToShortDateString & StringTable.DecodeString(78479) & Me.EndDate.ToShortDateString, Me.DecimalPlaces) & StringTable.DecodeString(73421)))
+        TextoTexto = TextoTexto & TextoCentro(StringTable.DecodeString(71818), Me.LineWidth) & StringTable.DecodeString(73421)
+        TextoTexto = (TextoTexto & (TextoCentro(StringTable.DecodeString(78466) & Me.StartDate.ToShortDateString & StringTable.DecodeString(78479) & Me.EndDate.ToShortDateString, Me.LineWidth) & StringTable.DecodeString(73421)))
         TextoTexto = TextoTexto & StringTable.DecodeString(73421)
 
         Dim lineaguiones As String = ""
@@ -65,9 +65,9 @@ Partial Public Class Listados_Caja
         TextoTexto = TextoTexto & StringTable.DecodeString(78496)
 
 
-        ' This runs DecimalPlaces + 1 times, so 40 yields 41 copies. The same value is also the
+        ' This runs LineWidth + 1 times, so 40 yields 41 copies. The same value is also the
         ' size argument passed to TextoCentro, textoDerecha and TextoDetalle.
-        For i = 0 To Me.DecimalPlaces
+        For i = 0 To Me.LineWidth
             lineaguiones = lineaguiones & StringTable.DecodeString(78531)
         Next
 
@@ -80,7 +80,7 @@ Partial Public Class Listados_Caja
             TextoVentas = ObtenerVentas()
         End If
 
-        TextoCajaInicial = TextoDetalle("0", StringTable.DecodeString(5843), TotalCajaInicial, Me.DecimalPlaces, True)
+        TextoCajaInicial = TextoDetalle("0", StringTable.DecodeString(5843), TotalCajaInicial, Me.LineWidth, True)
 
         ' The boletas sales block appears only when one of these two numbering modes is on.
         ' Otherwise sales go straight to debt collections.
@@ -99,16 +99,16 @@ Partial Public Class Listados_Caja
         ' CashIncome is read only after the sales, boletas and debt collection texts are built.
         ' Example: 100 opening + 250.5 income = 350.5.
         TotalCaja = TotalCajaInicial + CashIncome
-        TextoTexto = TextoTexto & textoDerecha(StringTable.DecodeString(78534), Me.DecimalPlaces) & StringTable.DecodeString(73421)
-        TextoTexto = TextoTexto & TextoDetalle("0", StringTable.DecodeString(78555), TotalCaja, Me.DecimalPlaces, False) & StringTable.DecodeString(73421)
+        TextoTexto = TextoTexto & textoDerecha(StringTable.DecodeString(78534), Me.LineWidth) & StringTable.DecodeString(73421)
+        TextoTexto = TextoTexto & TextoDetalle("0", StringTable.DecodeString(78555), TotalCaja, Me.LineWidth, False) & StringTable.DecodeString(73421)
 
         TextoTexto = TextoTexto & StringTable.DecodeString(78574)
         TextoTexto = TextoTexto & lineaguiones & StringTable.DecodeString(73421)
 
         ' Expenses and withdrawals are negated here only for display. The totals below use them as
         ' positive amounts.
-        TextoGastos = TextoDetalle("0", StringTable.DecodeString(71710), -TotalGastos, Me.DecimalPlaces, False)
-        TextoRetirada = TextoDetalle("0", StringTable.DecodeString(71723), -TotalRetiradas, Me.DecimalPlaces, False)
+        TextoGastos = TextoDetalle("0", StringTable.DecodeString(71710), -TotalGastos, Me.LineWidth, False)
+        TextoRetirada = TextoDetalle("0", StringTable.DecodeString(71723), -TotalRetiradas, Me.LineWidth, False)
         TextoTexto = TextoTexto & TextoGastos & StringTable.DecodeString(73421) & TextoRetirada
         TextoDevoluciones = ObtenerDevoluciones()
         TextoTexto = TextoTexto & StringTable.DecodeString(73421) & TextoDevoluciones
@@ -118,8 +118,8 @@ Partial Public Class Listados_Caja
         TotalControlEfectivo = TotalGastos + TotalRetiradas + OtherOutflows
 
 
-        TextoTexto = TextoTexto & textoDerecha(StringTable.DecodeString(78534), Me.DecimalPlaces) & StringTable.DecodeString(73421)
-        TextoTexto = TextoTexto & TextoDetalle("0", StringTable.DecodeString(78609), TotalControlEfectivo, Me.DecimalPlaces, False) & StringTable.DecodeString(73421)
+        TextoTexto = TextoTexto & textoDerecha(StringTable.DecodeString(78534), Me.LineWidth) & StringTable.DecodeString(73421)
+        TextoTexto = TextoTexto & TextoDetalle("0", StringTable.DecodeString(78609), TotalControlEfectivo, Me.LineWidth, False) & StringTable.DecodeString(73421)
 
         TextoTexto = TextoTexto & lineaguiones & StringTable.DecodeString(73421)
 
@@ -127,7 +127,7 @@ Partial Public Class Listados_Caja
         ' Example: 350.5 - 55 = 295.5 net cash for the period.
         TotalEfectivoPorDias = TotalCaja - TotalControlEfectivo
 
-        TextoTexto = TextoTexto & TextoDetalle("0", StringTable.DecodeString(78626), TotalEfectivoPorDias, Me.DecimalPlaces, False)
+        TextoTexto = TextoTexto & TextoDetalle("0", StringTable.DecodeString(78626), TotalEfectivoPorDias, Me.LineWidth, False)
 
 
         TextoTexto = TextoTexto & lineaguiones & StringTable.DecodeString(73421)
@@ -139,7 +139,7 @@ Partial Public Class Listados_Caja
         ' AdditionalConcepts must not be Nothing here. Its entries print in the dictionary's
         ' enumeration order.
         For Each keyValuePair As KeyValuePair(Of String, Double) In AdditionalConcepts
-            TextoTexto = TextoTexto & TextoDetalle("0", keyValuePair.Key, keyValuePair.Value, Me.DecimalPlaces, True) & StringTable.DecodeString(73421)
+            TextoTexto = TextoTexto & TextoDetalle("0", keyValuePair.Key, keyValuePair.Value, Me.LineWidth, True) & StringTable.DecodeString(73421)
         Next
         Dim TextoVale_descuento As String
         Dim TextoTRegalo As String
@@ -147,14 +147,14 @@ Partial Public Class Listados_Caja
 
         Dim DeudasPendientes As String
 
-        DeudasPendientes = TextoDetalle("0", StringTable.DecodeString(78682), Obtenerdeudaspendientes(), Me.DecimalPlaces, True)
+        DeudasPendientes = TextoDetalle("0", StringTable.DecodeString(78682), Obtenerdeudaspendientes(), Me.LineWidth, True)
         TextoTexto = TextoTexto & DeudasPendientes & StringTable.DecodeString(73421)
 
         TextoVale_descuento = ObtenerCobrosValesDescuento()
-        TextoTRegalo = TextoDetalle("0", StringTable.DecodeString(78717), ObtenerCobrosTRegalo(), Me.DecimalPlaces, True)
+        TextoTRegalo = TextoDetalle("0", StringTable.DecodeString(78717), ObtenerCobrosTRegalo(), Me.LineWidth, True)
         TextoTexto = TextoTexto & TextoVale_descuento & TextoTRegalo & StringTable.DecodeString(73421)
 
-        TextoEmisionVale = TextoDetalle("0", StringTable.DecodeString(78736), totalemisiondevale, Me.DecimalPlaces, True)
+        TextoEmisionVale = TextoDetalle("0", StringTable.DecodeString(78736), totalemisiondevale, Me.LineWidth, True)
         TextoTexto = TextoTexto & TextoEmisionVale & StringTable.DecodeString(73421)
 
         ' A CashClosureId of -1 or lower leaves out the whole counted cash section.
@@ -166,7 +166,7 @@ Partial Public Class Listados_Caja
             TotalCierreCaja = ObtenerConteoCierreCaja()
 
             Dim textocierrecaja As String
-            textocierrecaja = TextoDetalle("0", StringTable.DecodeString(78810), TotalCierreCaja, Me.DecimalPlaces, True)
+            textocierrecaja = TextoDetalle("0", StringTable.DecodeString(78810), TotalCierreCaja, Me.LineWidth, True)
             TextoTexto = TextoTexto & textocierrecaja & StringTable.DecodeString(73421)
         End If
         TextoTexto = TextoTexto & StringTable.DecodeString(78825)

@@ -18,14 +18,14 @@ Partial Public Class Listados_Caja
         cadenaMostrar = cadenaMostrar & espacio & StringTable.DecodeString(73421)
         cadenaMostrar = cadenaMostrar & StringTable.DecodeString(73421)
 
-        cadenaMostrar = cadenaMostrar + TextoCentro(StringTable.DecodeString(71818), DecimalPlaces) + StringTable.DecodeString(73421)
-        cadenaMostrar = cadenaMostrar + TextoCentro(StringTable.DecodeString(78466) + StartDate.ToShortDateString + StringTable.DecodeString(78479) + EndDate.ToShortDateString, DecimalPlaces) + StringTable.DecodeString(73421)
+        cadenaMostrar = cadenaMostrar + TextoCentro(StringTable.DecodeString(71818), LineWidth) + StringTable.DecodeString(73421)
+        cadenaMostrar = cadenaMostrar + TextoCentro(StringTable.DecodeString(78466) + StartDate.ToShortDateString + StringTable.DecodeString(78479) + EndDate.ToShortDateString, LineWidth) + StringTable.DecodeString(73421)
         cadenaMostrar = cadenaMostrar + StringTable.DecodeString(73421)
 
         Dim cadena As String = StringTable.DecodeString(78957)
-        ' Pads until the text plus the suffix reaches the DecimalPlaces length; a start already
+        ' Pads until the text plus the suffix reaches the LineWidth length; a start already
         ' that long gets no padding.
-        While cadena.Length < DecimalPlaces - StringTable.DecodeString(79000).Length
+        While cadena.Length < LineWidth - StringTable.DecodeString(79000).Length
             cadena &= StringTable.DecodeString(4295)
         End While
         cadena &= StringTable.DecodeString(79000)
@@ -61,14 +61,14 @@ Partial Public Class Listados_Caja
         Dim codigo As String
         Dim base_dev As Double
         While reader2.Read = True
-            cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(66438), (reader2(StringTable.DecodeString(37752))), DecimalPlaces, False) + StringTable.DecodeString(73421)
+            cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(66438), (reader2(StringTable.DecodeString(37752))), LineWidth, False) + StringTable.DecodeString(73421)
             total = total + (reader2(StringTable.DecodeString(37752)))
             cobrado = 0
 
             ' A row adds its amount and, when a collected amount is found, subtracts it again, so
             ' an invoice of 120 with 50 collected raises total by 70.
             If DbLookups.TryGetAmount(Database, CLng(reader2(StringTable.DecodeString(7899))), cobrado, False) Then
-                cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(66468), -cobrado, DecimalPlaces, False) + StringTable.DecodeString(73421)
+                cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(66468), -cobrado, LineWidth, False) + StringTable.DecodeString(73421)
                 total = total - cobrado
 
             End If
@@ -135,7 +135,7 @@ Partial Public Class Listados_Caja
         Dim fact As String
         ' Every row here is shown negated and subtracted from total.
         While reader2.Read = True
-            cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(68062), -(reader2(StringTable.DecodeString(37752))), DecimalPlaces, False) + StringTable.DecodeString(73421)
+            cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(68062), -(reader2(StringTable.DecodeString(37752))), LineWidth, False) + StringTable.DecodeString(73421)
             total = total - reader2(StringTable.DecodeString(37752))
 
             If reader2(StringTable.DecodeString(66959)) > 0 Then
@@ -178,7 +178,7 @@ Partial Public Class Listados_Caja
         ' the plain amount is used instead of an adjusted base.
         While reader2.Read = True
 
-            cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(68899), (reader2(StringTable.DecodeString(37752))), DecimalPlaces, False) + StringTable.DecodeString(73421)
+            cadenaMostrar = cadenaMostrar + TextoDetalle(CStr(reader2(StringTable.DecodeString(8320))), StringTable.DecodeString(68899), (reader2(StringTable.DecodeString(37752))), LineWidth, False) + StringTable.DecodeString(73421)
 
             total = total + (reader2(StringTable.DecodeString(37752)))
 
@@ -222,8 +222,8 @@ Partial Public Class Listados_Caja
 
             ' A null sum prints no row and leaves total and the saved opening row unchanged.
             If Not IsDBNull(reader2(StringTable.DecodeString(37752))) Then
-                cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(80344), IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752))), DecimalPlaces, False) + StringTable.DecodeString(73421)
-                cadenaMostrar_auxiliar = TextoDetalle("0", StringTable.DecodeString(80344), IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752))), DecimalPlaces, False) + StringTable.DecodeString(73421)
+                cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(80344), IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752))), LineWidth, False) + StringTable.DecodeString(73421)
+                cadenaMostrar_auxiliar = TextoDetalle("0", StringTable.DecodeString(80344), IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752))), LineWidth, False) + StringTable.DecodeString(73421)
                 total = total + IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752)))
             End If
         End If
@@ -240,7 +240,7 @@ Partial Public Class Listados_Caja
         If reader2.Read = True Then
 
             If Not IsDBNull(reader2(StringTable.DecodeString(37752))) Then
-                cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(78717), IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752))), DecimalPlaces, False) + StringTable.DecodeString(73421)
+                cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(78717), IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752))), LineWidth, False) + StringTable.DecodeString(73421)
                 total = total + IIf(IsDBNull(reader2(StringTable.DecodeString(37752))), 0, reader2(StringTable.DecodeString(37752)))
             End If
         End If
@@ -293,7 +293,7 @@ Partial Public Class Listados_Caja
         End If
 
         reader2 = Database.ConsultaBD(cadenaSql)
-        ' Product lines are joined with a bare carriage return and wrapped at the DecimalPlaces
+        ' Product lines are joined with a bare carriage return and wrapped at the LineWidth
         ' length at the end.
         While reader2.Read
             lineas_producto = lineas_producto & reader2(StringTable.DecodeString(31867)) & StringTable.DecodeString(70331) & reader2(StringTable.DecodeString(70338)) & ControlChars.Cr
@@ -318,13 +318,13 @@ Partial Public Class Listados_Caja
             End If
         End If
 
-        cadenaMostrar = cadenaMostrar + textoDerecha(StringTable.DecodeString(80459), DecimalPlaces) + StringTable.DecodeString(73421)
-        cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(80480), total, DecimalPlaces, False) + StringTable.DecodeString(73421)
+        cadenaMostrar = cadenaMostrar + textoDerecha(StringTable.DecodeString(80459), LineWidth) + StringTable.DecodeString(73421)
+        cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(80480), total, LineWidth, False) + StringTable.DecodeString(73421)
 
         guion = ""
-        ' The loop runs from 0 to DecimalPlaces inclusive, so the rule is DecimalPlaces + 1 pieces
+        ' The loop runs from 0 to LineWidth inclusive, so the rule is LineWidth + 1 pieces
         ' long.
-        For i As Integer = 0 To DecimalPlaces
+        For i As Integer = 0 To LineWidth
             guion = guion & StringTable.DecodeString(80499)
         Next
         cadenaMostrar = cadenaMostrar & guion & StringTable.DecodeString(73421)
@@ -334,20 +334,20 @@ Partial Public Class Listados_Caja
         ' Rows print in Dictionary enumeration order, which the type does not promise to be
         ' insertion order.
         For Each par As KeyValuePair(Of String, Double) In dicOperacionCliente
-            cadenaMostrar = cadenaMostrar + TextoDetalle("0", par.Key, par.Value, DecimalPlaces, False) + StringTable.DecodeString(73421)
+            cadenaMostrar = cadenaMostrar + TextoDetalle("0", par.Key, par.Value, LineWidth, False) + StringTable.DecodeString(73421)
         Next
 
         ' B1 adds deliveries and subtracts both pending balances, so with total 500, TotalEntregas
         ' 100, earlier pending 30 and range pending 20 it gives 550; the two pending rows in the
         ' breakdown are added negated to carry the same signs.
         B1 = total + TotalEntregas - pendienteAcumuladoAnteriores - pendiente_acumulado_desde_hasta
-        cadenaMostrar = cadenaMostrar + textoDerecha(StringTable.DecodeString(80459), DecimalPlaces) + StringTable.DecodeString(73421)
+        cadenaMostrar = cadenaMostrar + textoDerecha(StringTable.DecodeString(80459), LineWidth) + StringTable.DecodeString(73421)
 
-        cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(32499), B1, DecimalPlaces, False) + StringTable.DecodeString(73421)
+        cadenaMostrar = cadenaMostrar + TextoDetalle("0", StringTable.DecodeString(32499), B1, LineWidth, False) + StringTable.DecodeString(73421)
 
         cadenaMostrar = cadenaMostrar + StringTable.DecodeString(73421)
 
-        cadenaMostrar = cadenaMostrar + CortarTextoLargo(DecimalPlaces, lineas_producto) + StringTable.DecodeString(73421)
+        cadenaMostrar = cadenaMostrar + CortarTextoLargo(LineWidth, lineas_producto) + StringTable.DecodeString(73421)
 
         ' The assembled text is the only output; it replaces whatever Notes held.
         Notes = cadenaMostrar

@@ -77,7 +77,7 @@ Partial Public Class Listados_Caja
         ' The amount is right-aligned in whatever width the ticket and concept leave.
         Dim restoCaracteres = Math.Max(numCaracteres - l_resultado.Length, 0)
 
-        l_resultado &= textoDerecha(FormatNumber(importe, DecimalPlaces2), restoCaracteres)
+        l_resultado &= textoDerecha(FormatNumber(importe, DecimalPlaces), restoCaracteres)
 
         Return l_resultado
     End Function

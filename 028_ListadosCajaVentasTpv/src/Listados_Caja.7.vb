@@ -87,12 +87,12 @@ Partial Public Class Listados_Caja
             'La lineas sin pagos, llevaran linea porque es una descripcion. Despues la linea de descripcion llevaran linea en blanco.
             'Las lineas de pagos no llevan linea en blanco pero la primera lleva linea.
             If impuestoincluido Then
-                totder += TextoDetalle(dr(StringTable.DecodeString(8320)), IIf(FacturasPeruChile Or Doblenumeracion, StringTable.DecodeString(73406), StringTable.DecodeString(66438)), dr(StringTable.DecodeString(37752)), DecimalPlaces, False) & StringTable.DecodeString(73421)   'Importelinea
+                totder += TextoDetalle(dr(StringTable.DecodeString(8320)), IIf(FacturasPeruChile Or Doblenumeracion, StringTable.DecodeString(73406), StringTable.DecodeString(66438)), dr(StringTable.DecodeString(37752)), LineWidth, False) & StringTable.DecodeString(73421)   'Importelinea
                 ' CashIncome is a field and is not reset in this method, so each call keeps
                 ' adding to the earlier total.
                 CashIncome += dr(StringTable.DecodeString(37752))
             Else
-                totder += TextoDetalle(dr(StringTable.DecodeString(8320)), IIf(FacturasPeruChile Or Doblenumeracion, StringTable.DecodeString(73406), StringTable.DecodeString(66438)), dr(StringTable.DecodeString(73426)), DecimalPlaces, False) & StringTable.DecodeString(73421)   'Importelinea
+                totder += TextoDetalle(dr(StringTable.DecodeString(8320)), IIf(FacturasPeruChile Or Doblenumeracion, StringTable.DecodeString(73406), StringTable.DecodeString(66438)), dr(StringTable.DecodeString(73426)), LineWidth, False) & StringTable.DecodeString(73421)   'Importelinea
                 CashIncome += dr(StringTable.DecodeString(73426))
             End If
 
@@ -101,7 +101,7 @@ Partial Public Class Listados_Caja
             If DbLookups.TryGetAmount(Database, dr(StringTable.DecodeString(7899)), impcliente, False) Then
                 ' A customer advance is shown as a negative line and taken off CashIncome. For
                 ' a 50 line with a 20 advance, CashIncome rises by 30.
-                totder += TextoDetalle(dr(StringTable.DecodeString(8320)), StringTable.DecodeString(66468), -impcliente, DecimalPlaces, False) & StringTable.DecodeString(73421) 'signo menos para cobros anticticipados
+                totder += TextoDetalle(dr(StringTable.DecodeString(8320)), StringTable.DecodeString(66468), -impcliente, LineWidth, False) & StringTable.DecodeString(73421) 'signo menos para cobros anticticipados
                 CashIncome -= impcliente
             End If
             lineaactual = dr(StringTable.DecodeString(8083))

@@ -42,12 +42,12 @@ Partial Public Class Listados_Caja
 
                 ' Rate lines use the Impuestos label when either FacturasPeruChile or
                 ' Doblenumeracion is set.
-                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("base"), DecimalPlaces, False) & vbCrLf
+                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("base"), LineWidth, False) & vbCrLf
 
                 CashIncome = CashIncome + ConsultaBD("base")
 
             Else
-                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("importeventas"), DecimalPlaces, False) & vbCrLf
+                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("importeventas"), LineWidth, False) & vbCrLf
 
                 CashIncome = CashIncome + ConsultaBD("importeventas")
 
@@ -56,7 +56,7 @@ Partial Public Class Listados_Caja
             Dim desumaiva As Double = 0
             ' Refunds for this rate are shown as a negative line and subtracted from CashIncome.
             If (DbLookups.TryGetAmount(Database, ConsultaBD("Num_ventas"), desumaiva, False)) Then
-                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), My.Resources.Listados.devoluciontasa, -desumaiva, DecimalPlaces, False) & vbCrLf
+                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), My.Resources.Listados.devoluciontasa, -desumaiva, LineWidth, False) & vbCrLf
                 CashIncome -= desumaiva
 
             End If
@@ -141,7 +141,7 @@ Partial Public Class Listados_Caja
             ConsultaBD.Close()
         End Try
 
-        textorecuperado = TextoDetalle("", My.Resources.Listados.totalimpuestos, CashIncome, DecimalPlaces, False)
+        textorecuperado = TextoDetalle("", My.Resources.Listados.totalimpuestos, CashIncome, LineWidth, False)
 
 
         Return textorecuperado
@@ -175,7 +175,7 @@ Partial Public Class Listados_Caja
             If Not impuestoincluido Then
                 importeimp += baseimp
             End If
-            textorecuperado += TextoDetalle(cadenatasa, consultadatos("sum(importe)"), importeimp, DecimalPlaces, False) & vbCrLf
+            textorecuperado += TextoDetalle(cadenatasa, consultadatos("sum(importe)"), importeimp, LineWidth, False) & vbCrLf
 
         Loop
         consultadatos.Close()
@@ -207,16 +207,16 @@ Partial Public Class Listados_Caja
         Do While ConsultaBD.Read
             If impuestoincluido Then
 
-                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("base"), DecimalPlaces, False) & vbCrLf
+                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("base"), LineWidth, False) & vbCrLf
                 CashIncome = CashIncome + ConsultaBD("base")
 
             Else
-                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("importeventas"), DecimalPlaces, False) & vbCrLf
+                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), IIf(FacturasPeruChile, My.Resources.Listados.Impuestos, My.Resources.Listados.Impuestosincl), ConsultaBD("importeventas"), LineWidth, False) & vbCrLf
                 CashIncome = CashIncome + ConsultaBD("importeventas")
             End If
             Dim desumaiva As Double = 0
             If (DbLookups.TryGetAmount(Database, ConsultaBD("Num_ventas"), desumaiva, False)) Then
-                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), My.Resources.Listados.devoluciontasa, -desumaiva, DecimalPlaces, False) & vbCrLf
+                textorecuperado += TextoDetalle(ConsultaBD("Tasaimp"), My.Resources.Listados.devoluciontasa, -desumaiva, LineWidth, False) & vbCrLf
                 CashIncome -= desumaiva
 
             End If

@@ -32,14 +32,14 @@ Partial Public Class Listados_Caja
             If impuestoincluido = True Then
                 ' With tax included, the row text shows the amount negated, while OtherOutflows
                 ' adds it as read.
-                textodetalle = (textodetalle + Me.TextoDetalle(reader.Item(StringTable.DecodeString(8320)), StringTable.DecodeString(68062), -reader.Item(StringTable.DecodeString(37752)), DecimalPlaces, False) + StringTable.DecodeString(73421))
+                textodetalle = (textodetalle + Me.TextoDetalle(reader.Item(StringTable.DecodeString(8320)), StringTable.DecodeString(68062), -reader.Item(StringTable.DecodeString(37752)), LineWidth, False) + StringTable.DecodeString(73421))
                 OtherOutflows += reader.Item(StringTable.DecodeString(37752))
             Else
                 dejar = reader.Item(StringTable.DecodeString(37752))
                 ' Without tax included, the shown amount is the second column minus the first. For
                 ' example, 121 and 21 give -100.
                 dejar2 = -dejar + reader.Item(StringTable.DecodeString(77594))
-                textodetalle = (textodetalle + Me.TextoDetalle(reader.Item(StringTable.DecodeString(8320)), StringTable.DecodeString(68062), dejar2, DecimalPlaces, False) + StringTable.DecodeString(73421))
+                textodetalle = (textodetalle + Me.TextoDetalle(reader.Item(StringTable.DecodeString(8320)), StringTable.DecodeString(68062), dejar2, LineWidth, False) + StringTable.DecodeString(73421))
                 OtherOutflows += dejar2
             End If
 
@@ -107,11 +107,11 @@ Partial Public Class Listados_Caja
         ' emits nothing.
         If reader.Read = True Then
             If IsDBNull(reader.Item(StringTable.DecodeString(37752))) = False Then
-                textodetalle = (textodetalle + Me.TextoDetalle(0, StringTable.DecodeString(69172), IIf(IsDBNull(reader.Item(StringTable.DecodeString(37752))) = True, 0, reader.Item(StringTable.DecodeString(37752))), DecimalPlaces, True) + StringTable.DecodeString(73421))
+                textodetalle = (textodetalle + Me.TextoDetalle(0, StringTable.DecodeString(69172), IIf(IsDBNull(reader.Item(StringTable.DecodeString(37752))) = True, 0, reader.Item(StringTable.DecodeString(37752))), LineWidth, True) + StringTable.DecodeString(73421))
                 CashIncome += IIf(IsDBNull(reader.Item(StringTable.DecodeString(37752))) = True, 0, reader.Item(StringTable.DecodeString(37752)))
             End If
         Else
-            textodetalle = (textodetalle + Me.TextoDetalle(0, StringTable.DecodeString(69172), 0, DecimalPlaces, True) + StringTable.DecodeString(73421))
+            textodetalle = (textodetalle + Me.TextoDetalle(0, StringTable.DecodeString(69172), 0, LineWidth, True) + StringTable.DecodeString(73421))
         End If
         reader.Close()
         Return textodetalle
@@ -183,7 +183,7 @@ Partial Public Class Listados_Caja
         reader = Database.ConsultaBD(sentencia)
 
         While reader.Read
-            textodetalle = (textodetalle + Me.TextoDetalle(reader.Item(StringTable.DecodeString(8320)), StringTable.DecodeString(68899), reader.Item(StringTable.DecodeString(37752)), DecimalPlaces, False) + StringTable.DecodeString(73421))
+            textodetalle = (textodetalle + Me.TextoDetalle(reader.Item(StringTable.DecodeString(8320)), StringTable.DecodeString(68899), reader.Item(StringTable.DecodeString(37752)), LineWidth, False) + StringTable.DecodeString(73421))
 
             ' Every collected debt adds to CashIncome, whatever breakdown follows.
             CashIncome += reader.Item(StringTable.DecodeString(37752))

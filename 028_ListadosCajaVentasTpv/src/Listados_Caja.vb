@@ -13,10 +13,10 @@ Partial Public Class Listados_Caja
     Private SeriesFilter As Integer = -1
     Dim Serial As String = ""
     Dim SecondarySerial As String = ""
-    Dim DecimalPlaces As Integer = 38
+    Dim LineWidth As Integer = 38
     Dim Footer As String = ""
     Dim Header As String = ""
-    Dim DecimalPlaces2 As Integer = 2
+    Dim DecimalPlaces As Integer = 2
     Dim Notes As String = ""
     Dim Parent As Listados_Caja
 
@@ -129,7 +129,7 @@ Partial Public Class Listados_Caja
 
             ' A null value falls back to a text default converted to Integer. Without a row,
             ' the field initializer of 38 stays.
-            DecimalPlaces = IIf(IsDBNull(n(CajaData.StringTable.DecodeString(83012))), CajaData.StringTable.DecodeString(83039), n(CajaData.StringTable.DecodeString(83012)))
+            LineWidth = IIf(IsDBNull(n(CajaData.StringTable.DecodeString(83012))), CajaData.StringTable.DecodeString(83039), n(CajaData.StringTable.DecodeString(83012)))
 
 
             Footer = IIf(IsDBNull(n(CajaData.StringTable.DecodeString(83044))), "", n(CajaData.StringTable.DecodeString(83044)))
