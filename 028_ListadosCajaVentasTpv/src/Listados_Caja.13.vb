@@ -23,7 +23,7 @@ Partial Public Class Listados_Caja
         EndDate = _hasta
         FullListing = _List_Completo
         GroupTotals = _Resumido
-        MostrarListado.Lanzar(AddressOf CrearListadoCajaDiariaGeneralFormatoTicket, Connection2, Connection, "informes",
+        MostrarListado.Lanzar(AddressOf CrearListadoCajaDiariaGeneralFormatoTicket, DataConnection, ReportConnection, "informes",
                               "Listados_Caja_Ventas_Tpv.CajaDiariaFormatoTicket.rdlc", Location, Dimensions, Coloring, Resizing, Language, IsMigration)
     End Sub
 

@@ -23,7 +23,7 @@ Partial Public Class Listados_Caja
         ReportAccess.GrabacionBD(StringTable.DecodeString(121))
 
         Dim dtDatos As New DataTable
-        Dim daDatos As New OleDbDataAdapter(StringTable.DecodeString(166), Connection)
+        Dim daDatos As New OleDbDataAdapter(StringTable.DecodeString(166), ReportConnection)
         Dim cbDatos As New OleDbCommandBuilder(daDatos)
         daDatos.InsertCommand = cbDatos.GetInsertCommand(True)
         daDatos.Fill(dtDatos)
@@ -665,7 +665,7 @@ Partial Public Class Listados_Caja
         ReportAccess.GrabacionBD(StringTable.DecodeString(22378))
 
         dtDatos.Reset()
-        daDatos = New OleDbDataAdapter(StringTable.DecodeString(22429), Connection)
+        daDatos = New OleDbDataAdapter(StringTable.DecodeString(22429), ReportConnection)
         cbDatos = New OleDbCommandBuilder(daDatos)
         daDatos.InsertCommand = cbDatos.GetInsertCommand(True)
         daDatos.Fill(dtDatos)

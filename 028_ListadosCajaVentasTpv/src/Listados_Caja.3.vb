@@ -22,7 +22,7 @@ Partial Public Class Listados_Caja
         ReportAccess.GrabacionBD(StringTable.DecodeString(121))
 
         Dim TablaInsertar As New DataTable
-        Dim Adap As New OleDbDataAdapter(StringTable.DecodeString(166), Connection)
+        Dim Adap As New OleDbDataAdapter(StringTable.DecodeString(166), ReportConnection)
         Dim Cad As New OleDbCommandBuilder(Adap)
 
         Adap.InsertCommand = Cad.GetInsertCommand(True)
@@ -563,7 +563,7 @@ Partial Public Class Listados_Caja
 
         TablaInsertar.Reset()
 
-        Adap = New OleDbDataAdapter(StringTable.DecodeString(22429), Connection)
+        Adap = New OleDbDataAdapter(StringTable.DecodeString(22429), ReportConnection)
         Cad = New OleDbCommandBuilder(Adap)
 
         Adap.InsertCommand = Cad.GetInsertCommand(True)

@@ -115,7 +115,7 @@ Partial Public Class Listados_Caja
         Dim cadena As String
         'creamos el datatable con informacion de la tabla
         Dim tDatos As New DataTable
-        Dim aDat As New OleDbDataAdapter("select * from temptabla", Me.Connection)
+        Dim aDat As New OleDbDataAdapter("select * from temptabla", Me.ReportConnection)
         Dim cmdDat As New OleDb.OleDbCommandBuilder(aDat)
         aDat.InsertCommand = cmdDat.GetInsertCommand(True)
         aDat.Fill(tDatos)

@@ -25,7 +25,7 @@ Partial Public Class Listados_Caja
         'DataTable que guardará los datos del listado
         Dim TCajas As New DataTable
         'Creación del dataadapter
-        Dim DCajas As New OleDbDataAdapter(StringTable.DecodeString(166), Connection)
+        Dim DCajas As New OleDbDataAdapter(StringTable.DecodeString(166), ReportConnection)
         'Creación del command builder que crea automáticamente las instrucciones para actualizar los datos
         Dim CBCajas As New OleDbCommandBuilder(DCajas)
         'se define la instrucción de inserción de elementos en la tabla

@@ -19,7 +19,7 @@ Partial Public Class Listados_Caja
         Dim IdAsiento As Integer = ReportAccess.GrabacionBD(StringTable.DecodeString(65094))
         Dim myreaderCaja As OleDbDataReader
         Dim tabla As New DataTable
-        Dim Adaptador As New OleDbDataAdapter(StringTable.DecodeString(166), Connection)
+        Dim Adaptador As New OleDbDataAdapter(StringTable.DecodeString(166), ReportConnection)
         Dim BldCaja As New OleDbCommandBuilder(Adaptador)
         Adaptador.InsertCommand = BldCaja.GetInsertCommand(True)
         Adaptador.Fill(tabla)

@@ -23,7 +23,7 @@ Partial Public Class Listados_Caja
     Dim WorkerThread As Thread
     Dim DateFormat As String = CajaData.StringTable.DecodeString(4531)
 #Region "Variables"
-    Private Connection As OleDb.OleDbConnection
+    Private ReportConnection As OleDb.OleDbConnection
 
     Dim DataAccess As Utilidades.ConexionBD
     Dim ReportAccess As Utilidades.ConexionBD
@@ -31,7 +31,7 @@ Partial Public Class Listados_Caja
     Private IsMigration As Boolean
 
 
-    Private Connection2 As OleDb.OleDbConnection
+    Private DataConnection As OleDb.OleDbConnection
 
 
     Private Location As System.Drawing.Point
@@ -72,10 +72,10 @@ Partial Public Class Listados_Caja
     Public Sub New(_conexion As OleDb.OleDbConnection, _conexionInformes As OleDb.OleDbConnection, _idiomaTrad As String, _tipo_programa As String, _migracion As Boolean, _desde As Date, _hasta As Date, Optional _List_Completo As Boolean = False, Optional _tiendaSel As String = "", Optional _Resumido As Boolean = False, Optional _formato_tipo As String = "", Optional _Terminal As String = "", Optional _numCierre As Long = -1, Optional _TerminalListado As Integer = -1)
         DataAccess = New Utilidades.ConexionBD(_conexion)
         ReportAccess = New Utilidades.ConexionBD(_conexionInformes)
-        Connection = _conexionInformes
+        ReportConnection = _conexionInformes
         ProgramType = _tipo_programa
         IsMigration = _migracion
-        Connection2 = _conexion
+        DataConnection = _conexion
         StartDate = _desde
         EndDate = _hasta
 
@@ -193,7 +193,7 @@ Partial Public Class Listados_Caja
         disco = ""
         procesador = ""
         Dim ruta As String = CajaData.StringTable.DecodeString(4776) & Application.StartupPath & CajaData.StringTable.DecodeString(4984)
-        If LCase(Connection2.ConnectionString).Contains(CajaData.StringTable.DecodeString(5015)) Then
+        If LCase(DataConnection.ConnectionString).Contains(CajaData.StringTable.DecodeString(5015)) Then
             ruta = CajaData.StringTable.DecodeString(5028) & ProgramType & CajaData.StringTable.DecodeString(4984)
         End If
         Dim cone As New OleDb.OleDbConnection(ruta)
