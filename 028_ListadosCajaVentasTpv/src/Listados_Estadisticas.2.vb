@@ -16,7 +16,7 @@ Partial Public Class Listados_Estadisticas
         Dim da As New OleDb.OleDbDataAdapter("select * from Estadisticas_tiendas where false", conexionInformes)
         Dim dc As New OleDb.OleDbCommandBuilder(da)
         da.InsertCommand = dc.GetInsertCommand(True)
-        Dim result As Integer = da.Fill(datos)
+        da.Fill(datos)
         listintro = "SELECT distinct art_hlp.Tienda, Ventas.nombre, art_hlp.numfact, art_hlp.Total, art_hlp.liq " +
                       "FROM (select * from [ventas] where (fecha>=" + Format(desde, DateFormat) + " AND Fecha<=" + Format(hasta, DateFormat) + ")"
         ' An empty tiendaSel leaves the query without a store filter.

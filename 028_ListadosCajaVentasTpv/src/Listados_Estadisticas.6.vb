@@ -120,7 +120,7 @@ Partial Public Class Listados_Estadisticas
             rsInf.Rows.Add(fila)
         End While
 
-        Dim f0 As Integer = dataAdapterInf.Update(rsInf)
+        dataAdapterInf.Update(rsInf)
         Dim f As Integer = bdInformes.GrabacionBD(StringTable.DecodeString(37763) & Emp_Nombre & StringTable.DecodeString(103988) & espacio & StringTable.DecodeString(1098))
         If migracion = True Then
             Dim f1 As Integer = bdInformes.GrabacionBD(StringTable.DecodeString(70749) & tiendaSel & StringTable.DecodeString(1098))

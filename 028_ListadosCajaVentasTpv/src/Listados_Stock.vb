@@ -151,7 +151,7 @@ Public Class Listados_Stock
         da = New OleDbDataAdapter(CajaData.StringTable.DecodeString(166), miConexion)
         cb = New OleDbCommandBuilder(da)
         da.InsertCommand = cb.GetInsertCommand(True)
-        Dim ar As Integer = da.Fill(dt)
+        da.Fill(dt)
 
         ' The range bounds are formatted with formatoMoneda, so they follow whichever format the
         ' constructor chose.

@@ -15,7 +15,7 @@ Partial Public Class Listados_Ventas
         ' Passing True makes the insert parameters take the column names, so the generated command
         ' lines up with each column of the report table.
         daListado_Ventas.InsertCommand = cbListado_Ventas.GetInsertCommand(True)
-        Dim n As Integer = daListado_Ventas.Fill(tablaListado_Ventas)
+        daListado_Ventas.Fill(tablaListado_Ventas)
 
         instruccion = StringTable.DecodeString(183465) & Format(Desde, DateFormat) & StringTable.DecodeString(1021) & Format(Hasta, DateFormat) & StringTable.DecodeString(184785)
 

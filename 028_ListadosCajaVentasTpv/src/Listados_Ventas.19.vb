@@ -11,7 +11,7 @@ Partial Public Class Listados_Ventas
         Dim talon As Double = 0
         Dim otros As Double = 0
         Dim anticipo As Double = 0
-        Dim result = bdInformes.GrabacionBD(StringTable.DecodeString(38531))
+        bdInformes.GrabacionBD(StringTable.DecodeString(38531))
         Dim dt As New DataTable
         Dim da As New OleDbDataAdapter(StringTable.DecodeString(166), conexionInformes)
         Dim cb As New OleDbCommandBuilder(da)

@@ -332,7 +332,7 @@ Partial Public Class Listados_Ventas
             End If
         End If
 
-        Dim Ok As Integer = olddadap.Update(data)
+        olddadap.Update(data)
 
         bdInformes.GrabacionBD(StringTable.DecodeString(21795) & Replace(sumaTotalDescuento, StringTable.DecodeString(21792), StringTable.DecodeString(4528)))
         Dim xx As Integer = bdInformes.GrabacionBD(StringTable.DecodeString(21988) & Replace(sumatotal, StringTable.DecodeString(21792), StringTable.DecodeString(4528)))

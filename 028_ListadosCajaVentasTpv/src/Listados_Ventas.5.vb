@@ -314,7 +314,7 @@ Partial Public Class Listados_Ventas
 
         Loop
 
-        Dim w1 As Integer = dbAdapter.Update(dbTabla)
+        dbAdapter.Update(dbTabla)
 
         sSql = StringTable.DecodeString(61315) & Format(Desde, DateFormat) & StringTable.DecodeString(1021) & Format(Hasta, DateFormat) & StringTable.DecodeString(1036)
         If tiendaSel <> "" Then sSql = sSql & StringTable.DecodeString(40327) & tiendaSel & StringTable.DecodeString(16924) & tiendaSel & StringTable.DecodeString(1098)
