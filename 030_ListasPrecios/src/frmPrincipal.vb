@@ -149,10 +149,10 @@ Public Class frmPrincipal
     Private Sub cmdNueva_Click(sender As Object, e As EventArgs) Handles cmdNueva.Click
 
         ' 0 asks frmAltaTarifa for a new promotion; Modify passes the row's identificador. The
-        ' grid reloads only when the dialog returns 1 (OK).
+        ' grid reloads only when the dialog returns OK.
         Dim frm As New frmAltaTarifa(0)
 
-        If frm.ShowDialog = 1 Then
+        If frm.ShowDialog = DialogResult.OK Then
             Call CargaGridDatos()
         End If
     End Sub
@@ -173,7 +173,7 @@ Public Class frmPrincipal
 
         da = New OleDbDataAdapter(sConsulta, gConexion)
         ds.Reset()
-        Dim numRows As Integer = da.Fill(ds, "Tabla")
+        da.Fill(ds, "Tabla")
 
         gridPromosDescuentos.DataSource = ds.Tables("Tabla")
 
@@ -234,7 +234,7 @@ Public Class frmPrincipal
         ' CLng fails if the row's identificador is empty.
         Dim frm As New frmAltaTarifa(CLng(gridPromosDescuentos.Rows(posicionGrid).Cells("identificador").Value))
 
-        If frm.ShowDialog = 1 Then
+        If frm.ShowDialog = DialogResult.OK Then
             Call CargaGridDatos()
         End If
 
