@@ -52,9 +52,9 @@ Partial Public Class frm_ProductoTexGenerico
             Punto.X = Me.Left + (fr_NuevoCodigo.Left) + (fr_NuevoCodigo_2.Left)
 
             Dim Eliminar_Cbarras As New frmEliminarCBarras(_connection, Punto, fr_NuevoCodigo_2.Size, _resizer, _colorer, CStr(grid_Codigos.CurrentRow.Cells("Codigo_Barras").Value))
-            ' A result of 1 is DialogResult.OK; any other way of closing the dialog leaves the
+            ' Any way of closing the dialog but OK leaves the
             ' barcode in place.
-            If Eliminar_Cbarras.ShowDialog() = 1 Then
+            If Eliminar_Cbarras.ShowDialog() = DialogResult.OK Then
                 ' The barcode is read again from CurrentRow, so the row selected when the dialog
                 ' closes is the one deleted.
                 PrincipalLogic.EliminarCodigoBarras(_conexionBD, _connection, CStr(grid_Codigos.CurrentRow.Cells("Codigo_Barras").Value), _lastInsertId, grid_Codigos, _barcodeSource, _allowEdit)
