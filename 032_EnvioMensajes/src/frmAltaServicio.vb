@@ -12,7 +12,7 @@ Public Class frmAltaServicio
     Public CodCliente As Integer = -1
     Public Mensaje As String = ""
 
-    Dim posx, posy As Double
+    Dim ancho, alto As Double
 
     Public Sub New()
 
@@ -61,8 +61,8 @@ Public Class frmAltaServicio
         'Colorear el formulario
         clscolor.ColorearFormulario(Me) 'Poner los colores al formulario
         'Redimensionar el formulario
-        ClsRedim.ObtenerDimensiones(posx, posy)
-        ClsRedim.CambiarTamaño(Me, Me.Width, Me.Height, posx, posy, False)
+        ClsRedim.ObtenerDimensiones(ancho, alto)
+        ClsRedim.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto, False)
 
         TraducirFormulario(_idioma)
 
