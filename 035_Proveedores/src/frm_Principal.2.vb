@@ -9,15 +9,15 @@ Partial Public Class frm_Principal
     Dim _advancedOptions As Boolean = BlobReader.ReadInt32(2124) <> 0
 
     Dim _dataSet As DataSet = New DataSet
-    Dim _esNuevo As Boolean = BlobReader.ReadInt32(2128) <> 0
-    Dim _defaultPortes As String = ""
+    Dim _migracion As Boolean = BlobReader.ReadInt32(2128) <> 0
+    Dim _tiendaMigracion As String = ""
     Dim _idObservacion As Long = 0
     Dim _lastFilter As String = ""
 
     Dim _canModify As Boolean = BlobReader.ReadInt32(2136) <> 0
     Dim _cambiosPermitidos As Boolean = BlobReader.ReadInt32(2140) <> 0
     Private _pendingAction As String = ""
-    Private _languageCode As String = StringResources.ReadString(7412)
+    Private _textoIdentificacion As String = StringResources.ReadString(7412)
     Private _initialVariables As Utilidades.VariablesIniciales = New Utilidades.VariablesIniciales
 
     Public Sub New(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, _
@@ -76,27 +76,27 @@ Partial Public Class frm_Principal
         Dim dtrRecuperoregistro As DataTableReader
         Dim miSql As String
         ' Both values are reset first. So a missing row, a null code or any code other than the
-        ' two below leaves _esNuevo False and _defaultPortes empty.
-        _defaultPortes = ""
-        _esNuevo = False
+        ' two below leaves _migracion False and _tiendaMigracion empty.
+        _tiendaMigracion = ""
+        _migracion = False
         miSql = "SELECT * FROM Adherencias where Adherencia = 'NOTAS_DEVENGO'"
         dtrRecuperoregistro = _conexionBd.ConsultaBD_DataTableReader(miSql)
         If dtrRecuperoregistro.Read Then
             If IsDBNull(dtrRecuperoregistro("Codigo_estructura")) = True Then
-                _esNuevo = False
-                _defaultPortes = ""
+                _migracion = False
+                _tiendaMigracion = ""
             Else
                 If dtrRecuperoregistro("Codigo_estructura") = "" Then
-                    _esNuevo = False
-                    _defaultPortes = ""
+                    _migracion = False
+                    _tiendaMigracion = ""
                 End If
                 If dtrRecuperoregistro("Codigo_estructura") = "RELFACTURAS" Then
-                    _esNuevo = True
-                    _defaultPortes = dtrRecuperoregistro("Codigo_estructura")
+                    _migracion = True
+                    _tiendaMigracion = dtrRecuperoregistro("Codigo_estructura")
                 End If
                 If dtrRecuperoregistro("Codigo_estructura") = "FACTU_RECTI" Then
-                    _esNuevo = True
-                    _defaultPortes = dtrRecuperoregistro("Codigo_estructura")
+                    _migracion = True
+                    _tiendaMigracion = dtrRecuperoregistro("Codigo_estructura")
                 End If
             End If
         End If
@@ -113,11 +113,11 @@ Partial Public Class frm_Principal
         If dtrRecupero.Read Then
             ' Falls back to "Identificación" both when the column is null and when con_regional
             ' has no rows. Only the first row is read.
-            _languageCode = IIf(IsDBNull(dtrRecupero("lg_Identificacion")) = True, "Identificación", dtrRecupero("lg_Identificacion"))
+            _textoIdentificacion = IIf(IsDBNull(dtrRecupero("lg_Identificacion")) = True, "Identificación", dtrRecupero("lg_Identificacion"))
         Else
-            _languageCode = "Identificación"
+            _textoIdentificacion = "Identificación"
         End If
-        Label22.Text = _languageCode
+        Label22.Text = _textoIdentificacion
     End Sub
 
 

@@ -141,8 +141,8 @@ Partial Public Class frm_Principal
         Me.lblPos.Text = StringResources.ReadString(1328)
 
         Me.txtObservaciones.Text = ""
-        ' Resets _pendingAction to the form's default freight value.
-        _pendingAction = Me._defaultPortes
+        ' Resets _pendingAction to the migration's shop value.
+        _pendingAction = Me._tiendaMigracion
         Me.txtTelefono2.Text = ""
 
     End Sub
