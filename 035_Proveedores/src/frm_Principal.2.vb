@@ -130,7 +130,7 @@ Partial Public Class frm_Principal
     End Sub
 
 
-    Private Sub OnFormLoad2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Load always rebuilds _conexionBd from _accessConnection, so each constructor only has to
         ' supply _accessConnection. Every step after this line queries through _conexionBd, and

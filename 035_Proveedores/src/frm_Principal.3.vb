@@ -60,14 +60,14 @@ Partial Public Class frm_Principal
 
         ' Probe upward until a code is free. For example, if 15 and 16 are taken and 17 is not,
         ' the field ends at 17. Each probe is one database query.
-        Codigo_disponible = ParseCode(txtcodigo.Text)
+        Codigo_disponible = FindCodeInUse(txtcodigo.Text)
         If Codigo_disponible > 0 Then
             ' Writes the number back, so text such as "015" is normalised before the next lookups.
             txtcodigo.Text = Codigo_disponible
-            If ParseCode(txtcodigo.Text) > 0 Then
+            If FindCodeInUse(txtcodigo.Text) > 0 Then
                 Dim varTemp As Long = Codigo_disponible + 1
                 txtcodigo.Text = varTemp
-                Do While ParseCode(txtcodigo.Text) > 0
+                Do While FindCodeInUse(txtcodigo.Text) > 0
                     varTemp += 1
                     txtcodigo.Text = varTemp
                 Loop
@@ -80,7 +80,7 @@ Partial Public Class frm_Principal
     ''' Callers treat any value above 0 as "code already taken". Single quotes are doubled before
     ''' the text goes into the SQL string, and _idProveedor is passed in as well.
     ''' </summary>
-    Private Function ParseCode(cadena As String) As Long
+    Private Function FindCodeInUse(cadena As String) As Long
         With _conexionBd
             Dim Reg As DataTableReader
             Dim Codigo As Long = 0
@@ -188,7 +188,7 @@ Partial Public Class frm_Principal
     ''' <summary>
     ''' Cancel redisplays the record and re-reads the modify restriction for this form.
     ''' </summary>
-    Private Sub OnLoadRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
+    Private Sub OnCancelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
         ShowEmployeeState()
         Me._canModify = _colorizer.ObtenerRestriccionModificar(Me.Name)
     End Sub
@@ -206,7 +206,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnLeaveRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_portes.SelectedIndexChanged
+    Private Sub OnPortesChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_portes.SelectedIndexChanged
         If Me._canModify = True Then
             If Me._cambiosPermitidos = True Then
                 ModoCambios()
@@ -223,10 +223,10 @@ Partial Public Class frm_Principal
     End Sub
 
 
-    Private Sub OnSaveClick2(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAceptar.Click
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAceptar.Click
         ' Looked up once, before the branch. A nonzero value means the code belongs to another
         ' supplier, so nothing is saved and the owner is reported.
-        Dim CodigoEnlazado As Long = ParseCode(txtcodigo.Text)
+        Dim CodigoEnlazado As Long = FindCodeInUse(txtcodigo.Text)
 
         Select Case Me._statusMessage
 
@@ -255,7 +255,7 @@ Partial Public Class frm_Principal
 
             ' The delete branch runs without checking CodigoEnlazado.
             Case StringResources.ReadString(2354)
-                GuardarProveedor()
+                EliminarProveedor()
                 ShowEmployeeState()
 
 

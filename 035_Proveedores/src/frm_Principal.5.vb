@@ -58,12 +58,12 @@ Partial Public Class frm_Principal
         _instance = Nothing
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles ImagenTitulo.Click
+    Private Sub OnTitleImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles ImagenTitulo.Click
         lblDll.Text = Assembly.GetExecutingAssembly().GetName().Name
         lblDll.Visible = BlobReader.ReadInt32(1312) <> 0
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles imgWA.Click
+    Private Sub OnWhatsAppClick(ByVal sender As Object, ByVal e As EventArgs) Handles imgWA.Click
         ' The name is checked before the phone; focus goes to the first field that fails.
         If txtnombre.Text.Length = BlobReader.ReadInt32(1316) Then
             MsgBox(StringResources.ReadString(3969), CType(BlobReader.ReadInt32(1320), MsgBoxStyle), StringResources.ReadString(3769))
