@@ -43,7 +43,7 @@ Partial Public Class frm_Retiradas
     Private Function AsignarDiaVenta() As Date
         Dim apertura As Integer = 0, cierre As Integer = 0
         Dim fecha As Date = Date.Now
-        Dim dr As DataTableReader = ConexionBD.ConsultaBD_DataTableReader("SELECT * FROM CierresCajaTurnos WHERE idTurno = '" & Replace(strRuta, "'", "''") & "'")
+        Dim dr As DataTableReader = ConexionBD.ConsultaBD_DataTableReader("SELECT * FROM CierresCajaTurnos WHERE idTurno = '" & Replace(strIdentificadorPC, "'", "''") & "'")
         If dr.Read Then
             If Not IsDBNull(dr("fechaHoraApertura")) Then apertura = CDate(dr("fechaHoraApertura")).Hour
             If Not IsDBNull(dr("fechaHoraCierre")) Then cierre = CDate(dr("fechaHoraCierre")).Hour

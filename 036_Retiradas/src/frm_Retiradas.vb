@@ -16,7 +16,7 @@ Partial Class frm_Retiradas
     Private dblTotal As Double
     Private dblPuedeRetirar As Double
     Private strIdiomaTrad As String
-    Private strRuta As String
+    Private strIdentificadorPC As String
     Private strNombreBD As String
     Private oIdiomas As Utilidades.Idiomas
     Private strFormatoBD As String = ""
@@ -111,11 +111,11 @@ Partial Class frm_Retiradas
         strProc = proc
         oRedimensionar = tamaño
         strIdiomaTrad = idiomaTrad
-        ' Disco and proc are joined with nothing between them, so any path separator must already
-        ' be at the end of disco or the start of proc.
-        strRuta = strDisco & strProc
+        ' Disco and proc (the disk and processor ids) are joined with nothing between them: the
+        ' terminal's identifier.
+        strIdentificadorPC = strDisco & strProc
         strNombreBD = obtenerNombreBD()
-        ' Disco, proc, strRuta and strNombreBD are all set before this call. The server-mode check
+        ' Disco, proc, strIdentificadorPC and strNombreBD are all set before this call. The server-mode check
         ' runs after it, so during lanzarPrincipal blnModoServidor is still False and strFormatoBD
         ' still holds its initial value.
         lanzarPrincipal()
