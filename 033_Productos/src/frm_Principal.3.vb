@@ -98,7 +98,7 @@ Partial Public Class frm_Principal
         objpanel_Prov.TextoBoton = StringResourceReader.ReadString(4187)
         objpanel_Prov.Anchor = CType(BinaryResourceReader.ReadInt32(2356), AnchorStyles)
         objpanel_Prov.Valor = ObjectSlot.Item
-        AddHandler objpanel_Prov.ClickBoton, AddressOf ApplyPrimaryFilter
+        AddHandler objpanel_Prov.ClickBoton, AddressOf FiltrarPorProveedor
         listaProveedores.Add(objpanel_Prov)
         intContador += BinaryResourceReader.ReadInt32(2360)
         While dtrProveedores.Read()
@@ -117,9 +117,9 @@ Partial Public Class frm_Principal
             objpanel_Prov.FuenteTextoBoton = New Font(StringResourceReader.ReadString(212), BinaryResourceReader.ReadSingle(2388), CType(BinaryResourceReader.ReadInt32(2392), FontStyle))
             objpanel_Prov.TextoBoton = CStr(dtrProveedores.Item(StringResourceReader.ReadString(931)))
             objpanel_Prov.Anchor = CType(BinaryResourceReader.ReadInt32(2396), AnchorStyles)
-            Dim objDatos As New FilterPanelItem(dtrProveedores.Item(StringResourceReader.ReadString(1128)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(931)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(1446)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(1510)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(1141)).ToString)
+            Dim objDatos As New Proveedor(dtrProveedores.Item(StringResourceReader.ReadString(1128)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(931)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(1446)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(1510)).ToString, dtrProveedores.Item(StringResourceReader.ReadString(1141)).ToString)
             objpanel_Prov.Valor = objDatos
-            AddHandler objpanel_Prov.ClickBoton, AddressOf ApplyPrimaryFilter
+            AddHandler objpanel_Prov.ClickBoton, AddressOf FiltrarPorProveedor
             listaProveedores.Add(objpanel_Prov)
             intContador += BinaryResourceReader.ReadInt32(2400)
         End While

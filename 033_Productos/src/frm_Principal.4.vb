@@ -28,7 +28,7 @@ Partial Class frm_Principal
         ' "all" button by reference identity.
         objpanel_Secc.Valor = TextoBotonTodos
 
-        AddHandler objpanel_Secc.ClickBoton, AddressOf ApplySecondaryFilter
+        AddHandler objpanel_Secc.ClickBoton, AddressOf FiltrarPorSeccion
         l.Add(objpanel_Secc)
 
         ' inicio advances once per button, so each button without a stored colour gets the next
@@ -59,11 +59,11 @@ Partial Class frm_Principal
             objpanel_Secc.TextoBoton = CStr(dr(1))
 
             objpanel_Secc.Anchor = AnchorStyles.None
-            ' The first five columns are copied as strings for ApplySecondaryFilter to read.
-            Dim item As New PriceTagCopy(dr(0).ToString, dr(1).ToString, dr(2).ToString, dr(3).ToString, dr(4).ToString)
+            ' The first five columns are copied as strings for FiltrarPorSeccion to read.
+            Dim item As New Seccion(dr(0).ToString, dr(1).ToString, dr(2).ToString, dr(3).ToString, dr(4).ToString)
             objpanel_Secc.Valor = item
 
-            AddHandler objpanel_Secc.ClickBoton, AddressOf ApplySecondaryFilter
+            AddHandler objpanel_Secc.ClickBoton, AddressOf FiltrarPorSeccion
             l.Add(objpanel_Secc)
             inicio += IncrColores
 
@@ -82,43 +82,43 @@ Partial Class frm_Principal
         End Select
     End Function
 
-    Private Sub ApplyPrimaryFilter(ByVal lb As System.Object, ByVal p As System.Object)
+    Private Sub FiltrarPorProveedor(ByVal lb As System.Object, ByVal p As System.Object)
         Dim seleccion As New PanelTactil.ObjetoPanel
         seleccion = CType(p, PanelTactil.ObjetoPanel)
         Dim textofiltro As String
         ' Is compares references, so only the very TextoBotonTodos object stored in Valor selects
-        ' "all". Any other value must be a FilterPanelItem or the cast throws.
+        ' "all". Any other value must be a Proveedor or the cast throws.
         If seleccion.Valor Is TextoBotonTodos Then
             textofiltro = s_Filtro_Secciones
             lblFiltro.Text = ""
 
         Else
-            Dim filtro As FilterPanelItem = CType(seleccion.Valor, FilterPanelItem)
-            textofiltro = filtro.FirstValue
-            lblFiltro.Text = filtro.SecondValue
+            Dim filtro As Proveedor = CType(seleccion.Valor, Proveedor)
+            textofiltro = filtro.codigo
+            lblFiltro.Text = filtro.nombre
         End If
 
         Dim res As Integer = _mainForm.Filtrar_DataGridView(s_Filtro_Secciones, textofiltro, _bindingSource, grid_Productos)
     End Sub
 
-    Private Sub ApplySecondaryFilter(ByVal lb As System.Object, ByVal p As System.Object)
+    Private Sub FiltrarPorSeccion(ByVal lb As System.Object, ByVal p As System.Object)
         Dim seleccion As New PanelTactil.ObjetoPanel
         seleccion = CType(p, PanelTactil.ObjetoPanel)
         Dim textoseccion As String
-        ' Same reference test as in ApplyPrimaryFilter. Section buttons must carry a PriceTagCopy,
+        ' Same reference test as in FiltrarPorProveedor. Section buttons must carry a Seccion,
         ' or the cast below throws InvalidCastException.
         If seleccion.Valor Is TextoBotonTodos Then
             textoseccion = s_Filtro_Secciones
             lblFiltro.Text = ""
 
         Else
-            Dim secc As PriceTagCopy = CType(seleccion.Valor, PriceTagCopy)
-            textoseccion = secc.FirstItem
-            lblFiltro.Text = secc.SecondItem
+            Dim secc As Seccion = CType(seleccion.Valor, Seccion)
+            textoseccion = secc.codigo
+            lblFiltro.Text = secc.nombre
         End If
 
         ' The section value goes in the first argument and s_Filtro_Secciones in the second, the
-        ' reverse of ApplyPrimaryFilter.
+        ' reverse of FiltrarPorProveedor.
         Dim res As Integer = _mainForm.Filtrar_DataGridView(textoseccion, s_Filtro_Secciones, _bindingSource, grid_Productos)
     End Sub
 

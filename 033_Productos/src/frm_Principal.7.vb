@@ -2,10 +2,10 @@ Partial Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' It has the same shape as PriceTagCopy but is a separate type, so neither can be passed where
+    ''' It has the same shape as Seccion but is a separate type, so neither can be passed where
     ''' the other is expected.
     ''' </summary>
-    Private Class FilterPanelItem
+    Private Class Proveedor
         Private _firstValue As String
         Private _secondValue As String
         Private _thirdValue As String
@@ -13,7 +13,7 @@ Partial Class frm_Principal
         Private _fifthValue As String
 
         ''' <summary>
-        ''' Arguments are positional, unchecked and read-only afterwards, as in PriceTagCopy.
+        ''' Arguments are positional, unchecked and read-only afterwards, as in Seccion.
         ''' </summary>
         Public Sub New(first As String, second As String, third As String, fourth As String, fifth As String)
             _firstValue = first
@@ -23,13 +23,13 @@ Partial Class frm_Principal
             _fifthValue = fifth
         End Sub
 
-        Public ReadOnly Property FirstValue As String
+        Public ReadOnly Property codigo As String
             Get
                 Return _firstValue
             End Get
         End Property
 
-        Public ReadOnly Property SecondValue As String
+        Public ReadOnly Property nombre As String
             Get
                 Return _secondValue
             End Get
@@ -57,7 +57,7 @@ Partial Class frm_Principal
     ''' <summary>
     ''' There are no setters, so the five values never change after New returns.
     ''' </summary>
-    Private Class PriceTagCopy
+    Private Class Seccion
         Private _firstField As String
         Private _secondField As String
         Private _thirdField As String
@@ -77,13 +77,13 @@ Partial Class frm_Principal
             _fifthField = fifth
         End Sub
 
-        Public ReadOnly Property FirstItem As String
+        Public ReadOnly Property codigo As String
             Get
                 Return _firstField
             End Get
         End Property
 
-        Public ReadOnly Property SecondItem As String
+        Public ReadOnly Property nombre As String
             Get
                 Return _secondField
             End Get

@@ -115,7 +115,7 @@ Public Class FichaProductoTests
         Call New Principal().cargarGridProductos(_con, grid, CType(Campo("_bindingSource").GetValue(_f), BindingSource), False, False)
         Llamar("LoadPanels")
         ' The last button made is the last section, COMIDA.
-        Llamar("ApplySecondaryFilter", Nothing, Control(Of PanelTactil.ObjetoPanel)("objpanel_Secc"))
+        Llamar("FiltrarPorSeccion", Nothing, Control(Of PanelTactil.ObjetoPanel)("objpanel_Secc"))
         Assert.Equal("COMIDA", Control(Of Label)("lblFiltro").Text)
         Assert.Equal(1, grid.Rows.Count)
         Assert.Equal("Bocadillo", CStr(grid.Rows(0).Cells("Familia").Value))
