@@ -88,7 +88,7 @@ Partial Public Class frm_ProductoTexTallaColor
 #Region "Cargar Tallas"
 
     Private Sub CargarTallasAsignadas()
-        _colorItems2.Clear()
+        _sizeItems.Clear()
         Dim c1_lectordatos As System.Data.DataTableReader = _database.ConsultaBD_DataTableReader(
                         My.Resources.Prendas.TextileFormacionTallasAsignadasSQL.Replace(gc_Campo_Id, CStr(_productId)))
         While c1_lectordatos.Read
@@ -98,10 +98,10 @@ Partial Public Class frm_ProductoTexTallaColor
                                   "",
                                   c1_lectordatos(NOM_ID_ELEMENTO))
             AddHandler objpanel_TallaAsignada.ClickBoton, AddressOf QuitarTallaAsignada
-            _colorItems2.Add(objpanel_TallaAsignada)
+            _sizeItems.Add(objpanel_TallaAsignada)
         End While
 
-        panelTallasAsignadas.MostrarLista(_colorItems2)
+        panelTallasAsignadas.MostrarLista(_sizeItems)
     End Sub
 
     Private Sub CargarTallas()
@@ -289,10 +289,10 @@ Partial Public Class frm_ProductoTexTallaColor
         If (c1_ObjetoPanel.Valor Is gc_DBNull_Value) = Const_F Then
             ' Same order as QuitarColorAsignado: remove the panel, prune the variants with
             ' KeepVariantsWithValue, then redraw.
-            Dim c1_Eliminado As Boolean = _colorItems2.Remove(c1_ObjetoPanel)
+            Dim c1_Eliminado As Boolean = _sizeItems.Remove(c1_ObjetoPanel)
             KeepVariantsWithValue(CLng(c1_ObjetoPanel.Valor))
 
-            panelTallasAsignadas.MostrarLista(_colorItems2)
+            panelTallasAsignadas.MostrarLista(_sizeItems)
             If _isLoaded Then
                 If _changesEnabled Then
                     ModoCambios()
@@ -312,7 +312,7 @@ Partial Public Class frm_ProductoTexTallaColor
         Dim c1_EstaEnLista As Boolean = Const_F
         c1_ObjetoPanel = DirectCast(obj, ObjetoPanel)
         If (c1_ObjetoPanel.Valor Is gc_DBNull_Value) = Const_F Then
-            For Each object_panel As ObjetoPanel In _colorItems2
+            For Each object_panel As ObjetoPanel In _sizeItems
                 If object_panel.Valor = c1_ObjetoPanel.Valor Then
                     c1_EstaEnLista = Const_V
                 End If
@@ -320,11 +320,11 @@ Partial Public Class frm_ProductoTexTallaColor
             If c1_EstaEnLista = Const_F Then
                 ConfigurarObjetoPanel(objpanel_TallaAsignada, "", c1_ObjetoPanel.TextoBoton, "", c1_ObjetoPanel.Valor)
                 AddHandler objpanel_TallaAsignada.ClickBoton, AddressOf QuitarTallaAsignada
-                _colorItems2.Add(objpanel_TallaAsignada)
+                _sizeItems.Add(objpanel_TallaAsignada)
                 ' Adding a size builds variants through BuildColorVariants, after the panel is
-                ' already in _colorItems2.
+                ' already in _sizeItems.
                 BuildColorVariants(CLng(c1_ObjetoPanel.Valor))
-                panelTallasAsignadas.MostrarLista(_colorItems2)
+                panelTallasAsignadas.MostrarLista(_sizeItems)
 
                 If _isLoaded Then
                     If _changesEnabled Then

@@ -29,7 +29,7 @@ Partial Public Class frm_ProductoTexTallaColor
 #Region "Form Load"
     Dim _bindingSource As New BindingSource()
     Dim _colorItems As New List(Of Object)
-    Dim _colorItems2 As New List(Of Object)
+    Dim _sizeItems As New List(Of Object)
     Dim _editingPrice As Boolean = BinaryResourceReader.ReadInt32(34152) <> 0
 
     Dim _entries As New List(Of VariantEntry)

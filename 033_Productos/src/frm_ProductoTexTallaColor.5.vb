@@ -53,8 +53,8 @@ Partial Public Class frm_ProductoTexTallaColor
     End Sub
 
     Private Sub RefreshTallas()
-        _colorItems2.Clear()
-        panelTallasAsignadas.MostrarLista(_colorItems2)
+        _sizeItems.Clear()
+        panelTallasAsignadas.MostrarLista(_sizeItems)
     End Sub
 
     Private Sub RefreshColores()

@@ -81,12 +81,12 @@ Partial Public Class frm_ProductoTexTallaColor
     Public Sub MuestraGridListaTallasColores(Optional Precio As Boolean = True)
         gridPrecios.Rows.Clear()
         gridPrecios.Columns.Clear()
-        ' With no items in _colorItems2 there are no columns to place variants in, so the user is
+        ' With no items in _sizeItems there are no columns to place variants in, so the user is
         ' told and sent to the frTallas panel at step 2.
-        If _colorItems2.Count > 0 Then
+        If _sizeItems.Count > 0 Then
             Dim OC As ObjetoPanel
 
-            For Each OT In _colorItems2
+            For Each OT In _sizeItems
                 OC = OT
                 ' Column Name is the item's Valor; obtenerPosicionGrid matches a variant's
                 ' Supplier against this name.

@@ -68,7 +68,7 @@ Partial Public Class frm_ProductoTexTallaColor
     ''' repeated calls add repeated rows. Prices, tax, margin, cost and quantity start at zero.
     ''' </summary>
     Private Sub BuildSizeVariants(_codColor As Long)
-        For Each objeto As ObjetoPanel In _colorItems2
+        For Each objeto As ObjetoPanel In _sizeItems
             Dim fila As New VariantEntry
             fila.Name = ""
             fila.Code = darcodigoHijo(objeto.Valor.ToString, _codColor.ToString)
