@@ -29,7 +29,7 @@ Partial Public Class frm_ProdElaborado
     Public Sub PantallaInicial()
 
         'si hay que migrar los datos de access
-        Call _principal.CargarDatosMigracion(_dbConnection, _barcodeKey, _confirmFlag)
+        Call _principal.CargarDatosMigracion(_dbConnection, _nomTienda, _migracion)
 
         ' This fills _flagFour, which the tax visibility block below tests, so this call has to
         ' run first.

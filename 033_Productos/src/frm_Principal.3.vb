@@ -27,7 +27,7 @@ Partial Public Class frm_Principal
         Else
             strValores &= StringResourceReader.ReadString(3509) & CStr(Val(txtStock.Text)) & StringResourceReader.ReadString(2462)
         End If
-        _dbConnection.Insert_BD_Local(StringResourceReader.ReadString(3528), strValores, _currentTable, _deleteBarcodesFlag, "")
+        _dbConnection.Insert_BD_Local(StringResourceReader.ReadString(3528), strValores, _nomTienda, _migracion, "")
     End Sub
 
     Public Function ObtenerCodEmpleado() As String
@@ -63,8 +63,8 @@ Partial Public Class frm_Principal
 
     Private Sub UpdateAndReloadProduct()
         Dim strValores As String = StringResourceReader.ReadString(3893) & CStr(BinaryResourceReader.ReadInt32(2268)) & StringResourceReader.ReadString(2462)
-        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), strValores, _currentTable, _deleteBarcodesFlag, StringResourceReader.ReadString(3032) & CStr(_codeNumber), BinaryResourceReader.ReadInt32(2272) <> 0, StringResourceReader.ReadString(3908), "", "", _lastRecordId)
-        _dbConnection.Delete_BD_Local(StringResourceReader.ReadString(3911), _currentTable, _deleteBarcodesFlag, StringResourceReader.ReadString(3956) & CStr(_codeNumber))
+        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), strValores, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_codeNumber), BinaryResourceReader.ReadInt32(2272) <> 0, StringResourceReader.ReadString(3908), "", "", _lastRecordId)
+        _dbConnection.Delete_BD_Local(StringResourceReader.ReadString(3911), _nomTienda, _migracion, StringResourceReader.ReadString(3956) & CStr(_codeNumber))
         _mainForm.cargarGridProductos(_oleDbConnection, grid_Productos, _bindingSource, BinaryResourceReader.ReadInt32(2276) <> 0, BinaryResourceReader.ReadInt32(2280) <> 0, BinaryResourceReader.ReadInt32(2284) <> 0, BinaryResourceReader.ReadInt32(2288) <> 0, BinaryResourceReader.ReadInt32(2292) <> 0)
         MostrarProducto()
     End Sub

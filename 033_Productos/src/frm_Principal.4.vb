@@ -298,7 +298,7 @@ Partial Class frm_Principal
             If res > Num0 Then
                 MsgBox(TextoCodigoEnOtro & _mainForm.obtenernomProdXCodigo(_dbConnection, Str(res)), NumCuatro, mensaje1)
             Else
-                _mainForm.AñadirCodigoBarras(_dbConnection, _oleDbConnection, txtNuevoCodigo.Text, _codeNumber, grid_Codigos, _currentTable, _deleteBarcodesFlag)
+                _mainForm.AñadirCodigoBarras(_dbConnection, _oleDbConnection, txtNuevoCodigo.Text, _codeNumber, grid_Codigos, _nomTienda, _migracion)
                 ' The box is cleared only after a successful add, so a rejected code stays visible
                 ' for correction.
                 txtNuevoCodigo.Text = ""

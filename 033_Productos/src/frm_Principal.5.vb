@@ -201,7 +201,7 @@ Partial Public Class frm_Principal
             acepta = fm.ShowDialog
             ' Only a result of 1 (OK) deletes the barcode; any other result leaves it unchanged.
             If acepta = 1 Then
-                _mainForm.EliminarCodigoBarras(_dbConnection, _oleDbConnection, grid_Codigos.CurrentRow.Cells(Lit1401).Value, _codeNumber, grid_Codigos, _currentTable, _deleteBarcodesFlag)
+                _mainForm.EliminarCodigoBarras(_dbConnection, _oleDbConnection, grid_Codigos.CurrentRow.Cells(Lit1401).Value, _codeNumber, grid_Codigos, _nomTienda, _migracion)
             End If
             fm.Dispose()
         End If

@@ -12,8 +12,8 @@ Partial Public Class frm_Principal
     Private _isNewRecord As Boolean = False
     Private _currentIndex As Integer = 0
     Private _dataSet As New DataSet
-    Private _deleteBarcodesFlag As Boolean = False
-    Private _currentTable As String = ""
+    Private _migracion As Boolean = False
+    Private _nomTienda As String = ""
     Private _languageCode As String = ""
     Private _canModify As Boolean = False
     Private _autoSaveEnabled As Boolean = False
@@ -103,7 +103,7 @@ Partial Public Class frm_Principal
 
         _borderColor = _colorizer.ObtenerColor_MarcoBoton
 
-        _mainForm.CargarDatosMigracion(_dbConnection, _currentTable, _deleteBarcodesFlag)
+        _mainForm.CargarDatosMigracion(_dbConnection, _nomTienda, _migracion)
         _mainForm.CargarDatosIniciales(_dbConnection, _sectionName, _currentIndex, _isDirty, _selectedCode, _lastRecordId)
 
 

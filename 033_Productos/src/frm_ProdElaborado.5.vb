@@ -77,9 +77,9 @@ Partial Public Class frm_ProdElaborado
             If _editMode = StringResourceReader.ReadString(2188) Then
                 sSql = sSql & StringResourceReader.ReadString(16049)
                 sSql = sSql & StringResourceReader.ReadString(2965) & DateTime.Now.ToShortDateString & StringResourceReader.ReadString(2462)
-                _dbConnection.Insert_BD_Local(StringResourceReader.ReadString(2994), sSql, _barcodeKey, _confirmFlag, "")
+                _dbConnection.Insert_BD_Local(StringResourceReader.ReadString(2994), sSql, _nomTienda, _migracion, "")
             ElseIf _editMode = StringResourceReader.ReadString(2262) Then
-                _dbConnection.Update_BD_Local(StringResourceReader.ReadString(3013), sSql, _barcodeKey, _confirmFlag, StringResourceReader.ReadString(3032) & CStr(_productId) & IIf(_confirmFlag, StringResourceReader.ReadString(3051) & _imagePath & StringResourceReader.ReadString(3082), ""), BinaryResourceReader.ReadInt32(12188) <> 0, CStr(BinaryResourceReader.ReadInt32(12192)), StringResourceReader.ReadString(3085), "", _lastInsertId)
+                _dbConnection.Update_BD_Local(StringResourceReader.ReadString(3013), sSql, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_productId) & IIf(_migracion, StringResourceReader.ReadString(3051) & _imagePath & StringResourceReader.ReadString(3082), ""), BinaryResourceReader.ReadInt32(12188) <> 0, CStr(BinaryResourceReader.ReadInt32(12192)), StringResourceReader.ReadString(3085), "", _lastInsertId)
             End If
 
             GuardarIngredientes()
@@ -96,8 +96,8 @@ Partial Public Class frm_ProdElaborado
         Dim sSql As String
         sSql = StringResourceReader.ReadString(3893) & CStr(BinaryResourceReader.ReadInt32(12200)) & StringResourceReader.ReadString(2462)
 
-        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), sSql, _barcodeKey, _confirmFlag, StringResourceReader.ReadString(3032) & CStr(_productId), BinaryResourceReader.ReadInt32(12204) <> 0, StringResourceReader.ReadString(3908), "", "", _lastInsertId)
-        _dbConnection.Delete_BD_Local(StringResourceReader.ReadString(3911), _barcodeKey, _confirmFlag, StringResourceReader.ReadString(3956) & CStr(_productId))
+        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), sSql, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_productId), BinaryResourceReader.ReadInt32(12204) <> 0, StringResourceReader.ReadString(3908), "", "", _lastInsertId)
+        _dbConnection.Delete_BD_Local(StringResourceReader.ReadString(3911), _nomTienda, _migracion, StringResourceReader.ReadString(3956) & CStr(_productId))
         _principal.cargarGridProductosElaboradosPanaderia(_connection, grid_Productos, _bindingSourceMain)
         MostrarProducto()
 

@@ -77,7 +77,7 @@ Partial Public Class frm_ProdElaborado
             If productoExiste > 0 Then ' Comprobamos si el codigo ya está dado de alta
                 MsgBox(ExisteCodigoBarras & _principal.obtenernomProdXCodigo(_dbConnection, Str(productoExiste)), MsgBoxStyle.Critical, Mensaje)
             Else
-                _principal.AñadirCodigoBarras(_dbConnection, _connection, txtNuevoCodigo.Text, _productId, grid_Codigos, _barcodeKey, _confirmFlag)
+                _principal.AñadirCodigoBarras(_dbConnection, _connection, txtNuevoCodigo.Text, _productId, grid_Codigos, _nomTienda, _migracion)
                 ' The box is cleared only after a successful add, so a rejected code stays visible
                 ' for correction.
                 txtNuevoCodigo.Text = ""

@@ -34,7 +34,7 @@ Partial Public Class frm_ProdElaborado
 
                 ' Removal runs only when the dialog returns OK, and reads the barcode from the
                 ' current row again at that point.
-                _principal.EliminarCodigoBarras(_dbConnection, _connection, grid_Codigos.CurrentRow.Cells("CodBarras").Value, _productId, grid_Codigos, _barcodeKey, _confirmFlag)
+                _principal.EliminarCodigoBarras(_dbConnection, _connection, grid_Codigos.CurrentRow.Cells("CodBarras").Value, _productId, grid_Codigos, _nomTienda, _migracion)
 
             End If
             frmBorrar.Dispose()

@@ -13,8 +13,8 @@ Partial Public Class frm_ProdElaborado
 
     Dim _canModify As Boolean = BinaryResourceReader.ReadInt32(12548) <> 0
     Dim _flagTwo As Boolean = BinaryResourceReader.ReadInt32(12552) <> 0
-    Dim _confirmFlag As Boolean = BinaryResourceReader.ReadInt32(12556) <> 0
-    Dim _barcodeKey As String = ""
+    Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(12556) <> 0
+    Dim _nomTienda As String = ""
     Dim _intValue1 As Integer = BinaryResourceReader.ReadInt32(12560)
     Dim _lastInsertId As Long = BinaryResourceReader.ReadInt32(12564)
     Dim _imagePath As String = ""

@@ -10,8 +10,8 @@ Partial Public Class frm_ProductoLibro
     Private Shared _activeInstance As frm_ProductoLibro
     Dim _allowChangeMode As Boolean = BinaryResourceReader.ReadInt32(19180) <> 0
     Dim _canModify As Boolean = BinaryResourceReader.ReadInt32(19184) <> 0
-    Dim _barcodeFlag As Boolean = BinaryResourceReader.ReadInt32(19188) <> 0
-    Dim _barcodeReference As String = ""
+    Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(19188) <> 0
+    Dim _nomTienda As String = ""
     Dim _currentIndex As Integer = BinaryResourceReader.ReadInt32(19192)
     Dim _titleText As String = CStr(BinaryResourceReader.ReadInt32(19196))
     Dim _previousCode As String = CStr(BinaryResourceReader.ReadInt32(19200))

@@ -4,7 +4,7 @@ Partial Public Class frm_ProductoLibro
     Public Sub PantallaInicial()
         ' Migration data is loaded before the initial data, and both fill form fields that the
         ' steps below read.
-        _principal.CargarDatosMigracion(_database, _barcodeReference, _barcodeFlag)
+        _principal.CargarDatosMigracion(_database, _nomTienda, _migracion)
         _principal.CargarDatosIniciales(_database, _initialDataKey, _currentIndex, _hasChanges, _initialSelection, _colorId)
 
         CargarProveedores()

@@ -116,7 +116,7 @@ Partial Public Class frm_ProductoLibro
       ' ExisteCodigo gives 0 when the code is free. Otherwise it gives the id of the product that
       ' owns it, which is used to name that product.
       If i = 0 Then
-        _principal.AñadirCodigoBarras(_database, _connection, txtNuevoCodigo.Text, _currentProductId, grid_Codigos, _barcodeReference, _barcodeFlag)
+        _principal.AñadirCodigoBarras(_database, _connection, txtNuevoCodigo.Text, _currentProductId, grid_Codigos, _nomTienda, _migracion)
         ' The text is cleared only after a successful add, so a rejected code stays in the box to
         ' be corrected.
         txtNuevoCodigo.Text = ""

@@ -143,11 +143,11 @@ Partial Public Class frm_ProductoLibro
 
         Dim IMGPROD As String = Idioma.RetDato("CarpImgProd") & "" & Idioma.RetDato("CarpImgProdMin")
 
-        _database.Update_BD_Local("prod_insert", IMGPROD, _barcodeReference, Me._barcodeFlag, Idioma.RetDato("Imagen") & Me._currentProductId, Me._barcodeFlag, Utilidades.Constantes.terminoNO, "", "", _colorId)
+        _database.Update_BD_Local("prod_insert", IMGPROD, _nomTienda, Me._migracion, Idioma.RetDato("Imagen") & Me._currentProductId, Me._migracion, Utilidades.Constantes.terminoNO, "", "", _colorId)
 
         ' The filter is built from the localized ID column name, giving a condition of the form
         ' "<ID> = 42".
-        _database.Delete_BD_Local("producto_libro_textil", _barcodeReference, Me._barcodeFlag, Idioma.RetDato("ID") & " = " & Me._currentProductId)
+        _database.Delete_BD_Local("producto_libro_textil", _nomTienda, Me._migracion, Idioma.RetDato("ID") & " = " & Me._currentProductId)
         _principal.cargarGridProductos(_connection, grid_Productos, _productBindingSource, True, True, True, True, True)
         MostrarProducto()
     End Sub

@@ -116,7 +116,7 @@ Partial Public Class frm_ProductoLibro
             ' resource value.
             If CInt(ventana.ShowDialog()) = BinaryResourceReader.ReadInt32(19176) Then
 
-                _principal.EliminarCodigoBarras(_database, _connection, grid_Codigos.CurrentRow.Cells(StringResourceReader.ReadString(4413)).Value, _currentProductId, grid_Codigos, _barcodeReference, _barcodeFlag)
+                _principal.EliminarCodigoBarras(_database, _connection, grid_Codigos.CurrentRow.Cells(StringResourceReader.ReadString(4413)).Value, _currentProductId, grid_Codigos, _nomTienda, _migracion)
 
             End If
             ventana.Dispose()

@@ -23,8 +23,8 @@ Partial Public Class frm_ProductoTexGenerico
 
     Dim _isEditing As Boolean = BinaryResourceReader.ReadInt32(25308) <> 0
     Dim _isEditing2 As Boolean = BinaryResourceReader.ReadInt32(25312) <> 0
-    Dim _allowEdit As Boolean = BinaryResourceReader.ReadInt32(25316) <> 0
-    Dim _barcodeSource As String = ""
+    Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(25316) <> 0
+    Dim _nomTienda As String = ""
     Dim _currentIndex As Integer = BinaryResourceReader.ReadInt32(25320)
     Dim _reportTitle As String = CStr(BinaryResourceReader.ReadInt32(25324))
     Dim _reportSubtitle As String = CStr(BinaryResourceReader.ReadInt32(25328))

@@ -18,7 +18,7 @@ Partial Public Class frm_ProductoTexGenerico
     ''' second-tax block reads _hasChanges only after the loading calls above have run.
     ''' </summary>
     Public Sub PantallaInicial()
-        Call PrincipalLogic.CargarDatosMigracion(_conexionBD, _barcodeSource, _allowEdit)
+        Call PrincipalLogic.CargarDatosMigracion(_conexionBD, _nomTienda, _migracion)
         Call PrincipalLogic.CargarDatosIniciales(_conexionBD, ProcessorInfo, _currentIndex, _hasChanges, _selectedSection, _recordCount)
 
 

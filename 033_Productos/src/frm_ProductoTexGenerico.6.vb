@@ -105,7 +105,7 @@ Partial Public Class frm_ProductoTexGenerico
             ' product's id.
             articulo = PrincipalLogic.ExisteCodigo(_conexionBD, txtNuevoCodigo.Text, _lastInsertId)
             If articulo = 0 Then
-                Call PrincipalLogic.AñadirCodigoBarras(_conexionBD, _connection, txtNuevoCodigo.Text, _lastInsertId, grid_Codigos, _barcodeSource, _allowEdit)
+                Call PrincipalLogic.AñadirCodigoBarras(_conexionBD, _connection, txtNuevoCodigo.Text, _lastInsertId, grid_Codigos, _nomTienda, _migracion)
                 txtNuevoCodigo.Text = ""
             Else
                 Dim rtn As MsgBoxResult = MsgBox("El codigo ya existe en el producto: " & PrincipalLogic.obtenernomProdXCodigo(_conexionBD, Str(articulo)), MsgBoxStyle.OkOnly, "Aviso")

@@ -89,8 +89,8 @@ Partial Public Class frm_ProductoTexGenerico
         ' Deletion is logical: the product row stays with estado=1, and only its productos_textil
         ' row is removed.
         Dim Campos As String = "estado=" & 1 & "#"
-        _conexionBD.Update_BD_Local("productos", Campos, _barcodeSource, _allowEdit, "id_prod = " & _lastInsertId, True, "U", "", "", _recordCount)
-        _conexionBD.Delete_BD_Local("productos_textil", _barcodeSource, _allowEdit, "id_prod = " & _lastInsertId)
+        _conexionBD.Update_BD_Local("productos", Campos, _nomTienda, _migracion, "id_prod = " & _lastInsertId, True, "U", "", "", _recordCount)
+        _conexionBD.Delete_BD_Local("productos_textil", _nomTienda, _migracion, "id_prod = " & _lastInsertId)
         ' The grid is reloaded after both writes so the deleted product no longer shows and
         ' MostrarProducto reads fresh rows.
         Call PrincipalLogic.cargarGridProductos(_connection, grid_Productos, _bindingSource, True, False, False, False, False)

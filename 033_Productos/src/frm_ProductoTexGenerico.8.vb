@@ -57,7 +57,7 @@ Partial Public Class frm_ProductoTexGenerico
             If Eliminar_Cbarras.ShowDialog() = DialogResult.OK Then
                 ' The barcode is read again from CurrentRow, so the row selected when the dialog
                 ' closes is the one deleted.
-                PrincipalLogic.EliminarCodigoBarras(_conexionBD, _connection, CStr(grid_Codigos.CurrentRow.Cells("Codigo_Barras").Value), _lastInsertId, grid_Codigos, _barcodeSource, _allowEdit)
+                PrincipalLogic.EliminarCodigoBarras(_conexionBD, _connection, CStr(grid_Codigos.CurrentRow.Cells("Codigo_Barras").Value), _lastInsertId, grid_Codigos, _nomTienda, _migracion)
             End If
             Eliminar_Cbarras.Dispose()
 

@@ -31,7 +31,7 @@ Partial Public Class frm_ProductoTexTallaColor
         lblInfoModificacion.Location = lblInfoNuevo.Location
 
 
-        _mainForm.CargarDatosMigracion(_database, _barcodeFilter, _isReadOnly)
+        _mainForm.CargarDatosMigracion(_database, _nomTienda, _migracion)
         _mainForm.CargarDatosIniciales(_database, _processorKey, _decimalDigits, _isCancelled, _selectedSupplierName, _selectedSupplierId)
         CargarProveedores()
         CargarSecciones()

@@ -149,7 +149,7 @@ Partial Public Class frm_ProductoTexTallaColor
             ' Zero means no product owns the code yet. Otherwise the value identifies the owner,
             ' whose name is shown instead of adding the code.
             If cod = 0 Then
-                _mainForm.AñadirCodigoBarras(_database, _dbConnection, txtNuevoCodigo.Text, _productId, grid_Codigos, _barcodeFilter, _isReadOnly)
+                _mainForm.AñadirCodigoBarras(_database, _dbConnection, txtNuevoCodigo.Text, _productId, grid_Codigos, _nomTienda, _migracion)
 
                 ' The panel stays open after a code is added, so several barcodes can be entered
                 ' in a row.

@@ -157,7 +157,7 @@ Partial Public Class frm_ProductoTexTallaColor
             combinac = combinac & StringResourceReader.ReadString(2547) & s.Price & StringResourceReader.ReadString(2462)
             combinac = combinac & StringResourceReader.ReadString(23264) & s.Margin & StringResourceReader.ReadString(2462)
 
-            _database.Insert_BD_Local(StringResourceReader.ReadString(23279), combinac, _barcodeFilter, _isReadOnly, "")
+            _database.Insert_BD_Local(StringResourceReader.ReadString(23279), combinac, _nomTienda, _migracion, "")
         Next
     End Sub
 
@@ -166,10 +166,10 @@ Partial Public Class frm_ProductoTexTallaColor
 
         ' The product row is updated before its old size and colour rows are deleted. The grid
         ' reloads only after both.
-        _database.Update_BD_Local(StringResourceReader.ReadString(2994), condicion, _barcodeFilter, _isReadOnly, StringResourceReader.ReadString(3032) & _productId, BinaryResourceReader.ReadInt32(33080) <> 0, StringResourceReader.ReadString(3908), "", "", _selectedSupplierId)
+        _database.Update_BD_Local(StringResourceReader.ReadString(2994), condicion, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & _productId, BinaryResourceReader.ReadInt32(33080) <> 0, StringResourceReader.ReadString(3908), "", "", _selectedSupplierId)
 
         'Eliminar Antigua Talla/Color
-        _database.Delete_BD_Local(StringResourceReader.ReadString(3911), _barcodeFilter, _isReadOnly, StringResourceReader.ReadString(3956) & _productId)
+        _database.Delete_BD_Local(StringResourceReader.ReadString(3911), _nomTienda, _migracion, StringResourceReader.ReadString(3956) & _productId)
 
         _mainForm.cargarGridProductos(_dbConnection, grid_Productos, _bindingSource, BinaryResourceReader.ReadInt32(33084) <> 0, BinaryResourceReader.ReadInt32(33088) <> 0, BinaryResourceReader.ReadInt32(33092) <> 0, BinaryResourceReader.ReadInt32(33096) <> 0, BinaryResourceReader.ReadInt32(33100) <> 0)
         MostrarProducto()

@@ -28,7 +28,7 @@ Partial Public Class frm_ProductoTexTallaColor
             If FrEliminarCodigo.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' The barcode is deleted only after the dialog returns OK. The code is read again
                 ' from the current row.
-                _mainForm.EliminarCodigoBarras(_database, _dbConnection, CStr(grid_Codigos.CurrentRow.Cells("copia codigo original").Value), _productId, grid_Codigos, _barcodeFilter, _isReadOnly)
+                _mainForm.EliminarCodigoBarras(_database, _dbConnection, CStr(grid_Codigos.CurrentRow.Cells("copia codigo original").Value), _productId, grid_Codigos, _nomTienda, _migracion)
             End If
             FrEliminarCodigo.Dispose()
         End If
