@@ -63,7 +63,7 @@ Partial Public Class frm_Principal
 
     Private Sub UpdateAndReloadProduct()
         Dim strValores As String = StringResourceReader.ReadString(3893) & CStr(BinaryResourceReader.ReadInt32(2268)) & StringResourceReader.ReadString(2462)
-        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), strValores, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_codeNumber), BinaryResourceReader.ReadInt32(2272) <> 0, StringResourceReader.ReadString(3908), "", "", _lastRecordId)
+        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), strValores, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_codeNumber), BinaryResourceReader.ReadInt32(2272) <> 0, StringResourceReader.ReadString(3908), "", "", _empleadoQueAbrioPrograma)
         _dbConnection.Delete_BD_Local(StringResourceReader.ReadString(3911), _nomTienda, _migracion, StringResourceReader.ReadString(3956) & CStr(_codeNumber))
         _mainForm.cargarGridProductos(_oleDbConnection, grid_Productos, _bindingSource, BinaryResourceReader.ReadInt32(2276) <> 0, BinaryResourceReader.ReadInt32(2280) <> 0, BinaryResourceReader.ReadInt32(2284) <> 0, BinaryResourceReader.ReadInt32(2288) <> 0, BinaryResourceReader.ReadInt32(2292) <> 0)
         MostrarProducto()

@@ -208,7 +208,7 @@ Partial Class frm_Principal
         Dim c As New Utilidades.Comprobaciones
         ' The typed character is replaced with whatever textoNumerico returns, so that call
         ' decides which keys get through.
-        e.KeyChar = c.textoNumerico(e.KeyChar, sender, _currentIndex)
+        e.KeyChar = c.textoNumerico(e.KeyChar, sender, _numDecimales)
 
     End Sub
 

@@ -3,8 +3,8 @@ Partial Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     Private _licenseChecker As Utilidades.Utilidades1
-    Private _isDirty As Boolean
-    Private _selectedCode As String
+    Private _segundoImpuesto As Boolean
+    Private _nomPrimerImpuesto As String
     Private _dbConnection As Utilidades.ConexionBD
     Private _codeNumber As Long
     Private _currentAction As String
@@ -20,7 +20,7 @@ Partial Class frm_Principal
     Private _formWidth As Double
     Private _basePrice As Double
     Private _databaseName As String
-    Private _sectionName As String
+    Private _idTerminal As String
     Private _categoryFilter As String
     Private _translator As Utilidades.Idiomas
     Private Shared _formInstance As frm_Principal

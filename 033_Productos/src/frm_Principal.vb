@@ -10,7 +10,7 @@ Partial Public Class frm_Principal
     Private _isBusy As Boolean = False
     Private _isEditing As Boolean = False
     Private _isNewRecord As Boolean = False
-    Private _currentIndex As Integer = 0
+    Private _numDecimales As Integer = 0
     Private _dataSet As New DataSet
     Private _migracion As Boolean = False
     Private _nomTienda As String = ""
@@ -23,7 +23,7 @@ Partial Public Class frm_Principal
     ''' </summary>
     Private _selectedSupplier As String = 0
     Private _imagePath As String = 0
-    Private _lastRecordId As Integer = 0
+    Private _empleadoQueAbrioPrograma As Integer = 0
     Private _isSaving As Boolean = False
     Private _bindingSource As New BindingSource
     Private _isConfirmingDelete As Boolean = True
@@ -37,7 +37,7 @@ Partial Public Class frm_Principal
     ''' </summary>
     Sub New()
         _mainForm.ObtenerDisco_Procesador(_diskPath, _editCode)
-        _sectionName = _diskPath & _editCode
+        _idTerminal = _diskPath & _editCode
         _secondaryConnection = _mainForm.AbroConexionInformes()
         _oleDbConnection = _mainForm.ObtenerConexionManual()
         _categoryFilter = _mainForm.obtenerNombreBD(_oleDbConnection)
@@ -71,7 +71,7 @@ Partial Public Class frm_Principal
         _resizer = tamaño
         _databaseName = idiomaTrad
 
-        _sectionName = _diskPath & _editCode
+        _idTerminal = _diskPath & _editCode
         _secondaryConnection = _mainForm.AbroConexionInformes()
         _categoryFilter = _mainForm.obtenerNombreBD(_oleDbConnection)
 
@@ -104,7 +104,7 @@ Partial Public Class frm_Principal
         _borderColor = _colorizer.ObtenerColor_MarcoBoton
 
         _mainForm.CargarDatosMigracion(_dbConnection, _nomTienda, _migracion)
-        _mainForm.CargarDatosIniciales(_dbConnection, _sectionName, _currentIndex, _isDirty, _selectedCode, _lastRecordId)
+        _mainForm.CargarDatosIniciales(_dbConnection, _idTerminal, _numDecimales, _segundoImpuesto, _nomPrimerImpuesto, _empleadoQueAbrioPrograma)
 
 
         LoadProductPanels()
@@ -116,7 +116,7 @@ Partial Public Class frm_Principal
         _mainForm.cargarGridProductos(_oleDbConnection, grid_Productos, _bindingSource, False, False, (_categoryFilter = "TELSAFEN" Or _categoryFilter = "POSTGRES" Or _categoryFilter = "LANNORIA"), False, False)
         MostrarProducto()
 
-        If _isDirty Then
+        If _segundoImpuesto Then
             Me.Label8.Visible = False
             Me.txtSegundoImpuesto.Visible = False
             Me.Label7.Visible = False
