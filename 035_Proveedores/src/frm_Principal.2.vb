@@ -10,8 +10,8 @@ Partial Public Class frm_Principal
 
     Dim _dataSet As DataSet = New DataSet
     Dim _migracion As Boolean = BlobReader.ReadInt32(2128) <> 0
-    Dim _tiendaMigracion As String = ""
-    Dim _idObservacion As Long = 0
+    Dim _nomTienda As String = ""
+    Dim _empleadoQueAbrioPrograma As Long = 0
     Dim _lastFilter As String = ""
 
     Dim _canModify As Boolean = BlobReader.ReadInt32(2136) <> 0
@@ -29,7 +29,7 @@ Partial Public Class frm_Principal
         Me._resizer = tamaño
         Me._translationLanguage = idiomaTrad
 
-        ' The key is the two licence strings joined with nothing in between. LoadProviderId later
+        ' The key is the two licence strings joined with nothing in between. LoadOpeningEmployee later
         ' puts it straight into its query text.
         _hardwareKey = _claveLicencia & _licenseCode
         AbroConexionInformes()
@@ -61,14 +61,14 @@ Partial Public Class frm_Principal
 #Region "AlleZo"
 
     ''' <summary>
-    ''' Reads only the first row. If no row comes back, _idObservacion keeps its previous value,
+    ''' Reads only the first row. If no row comes back, _empleadoQueAbrioPrograma keeps its previous value,
     ''' which is 0 on a fresh form. This must run after _conexionBd is created in Load.
     ''' </summary>
-    Private Sub LoadProviderId()
+    Private Sub LoadOpeningEmployee()
         Dim dtrRecupero As DataTableReader
         dtrRecupero = _conexionBd.ConsultaBD_DataTableReader(StringResources.ReadString(203) & _hardwareKey & StringResources.ReadString(328))
         If dtrRecupero.Read Then
-            _idObservacion = CLng(dtrRecupero(StringResources.ReadString(331)))
+            _empleadoQueAbrioPrograma = CLng(dtrRecupero(StringResources.ReadString(331)))
         End If
     End Sub
 
@@ -76,27 +76,27 @@ Partial Public Class frm_Principal
         Dim dtrRecuperoregistro As DataTableReader
         Dim miSql As String
         ' Both values are reset first. So a missing row, a null code or any code other than the
-        ' two below leaves _migracion False and _tiendaMigracion empty.
-        _tiendaMigracion = ""
+        ' two below leaves _migracion False and _nomTienda empty.
+        _nomTienda = ""
         _migracion = False
         miSql = "SELECT * FROM Adherencias where Adherencia = 'NOTAS_DEVENGO'"
         dtrRecuperoregistro = _conexionBd.ConsultaBD_DataTableReader(miSql)
         If dtrRecuperoregistro.Read Then
             If IsDBNull(dtrRecuperoregistro("Codigo_estructura")) = True Then
                 _migracion = False
-                _tiendaMigracion = ""
+                _nomTienda = ""
             Else
                 If dtrRecuperoregistro("Codigo_estructura") = "" Then
                     _migracion = False
-                    _tiendaMigracion = ""
+                    _nomTienda = ""
                 End If
                 If dtrRecuperoregistro("Codigo_estructura") = "RELFACTURAS" Then
                     _migracion = True
-                    _tiendaMigracion = dtrRecuperoregistro("Codigo_estructura")
+                    _nomTienda = dtrRecuperoregistro("Codigo_estructura")
                 End If
                 If dtrRecuperoregistro("Codigo_estructura") = "FACTU_RECTI" Then
                     _migracion = True
-                    _tiendaMigracion = dtrRecuperoregistro("Codigo_estructura")
+                    _nomTienda = dtrRecuperoregistro("Codigo_estructura")
                 End If
             End If
         End If
@@ -139,7 +139,7 @@ Partial Public Class frm_Principal
         ' _backupText must already be set by the constructor, because it is passed in here and
         ' read again below.
         _licencia = New Utilidades.Utilidades1(_conexionBd, _claveLicencia, _licenseCode, _backupText, Windows.Forms.Application.StartupPath)
-        LoadProviderId()
+        LoadOpeningEmployee()
         CargarDatosMigracion()
 
         ' The grid is filled before MostrarEmpleado is called.

@@ -142,7 +142,7 @@ Partial Public Class frm_Principal
 
         Me.txtObservaciones.Text = ""
         ' Resets _pendingAction to the migration's shop value.
-        _pendingAction = Me._tiendaMigracion
+        _pendingAction = Me._nomTienda
         Me.txtTelefono2.Text = ""
 
     End Sub

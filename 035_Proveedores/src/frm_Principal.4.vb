@@ -111,7 +111,7 @@ Partial Public Class frm_Principal
     Private Sub EliminarProveedor()
         ' Integer.Parse throws if the code box is not a whole number.
         Dim genero As String = Generador_Delete("Ficha_Proveedores", Integer.Parse(txtcodigo.Text), "Código Proveedor")
-        _conexionBd.Update_BD_Local("Cod_Prov", genero, _tiendaMigracion, _migracion, "Cod.Local=" & _idProveedor, True, 0, "", "", _idObservacion)
+        _conexionBd.Update_BD_Local("Cod_Prov", genero, _nomTienda, _migracion, "Cod.Local=" & _idProveedor, True, 0, "", "", _empleadoQueAbrioPrograma)
 
         'Refrescar grid
         cargarGridProveedores()
