@@ -31,9 +31,9 @@ Partial Public Class frm_ProdElaborado
         'si hay que migrar los datos de access
         Call _principal.CargarDatosMigracion(_dbConnection, _nomTienda, _migracion)
 
-        ' This fills _flagFour, which the tax visibility block below tests, so this call has to
+        ' This fills _segundoImpuesto, which the tax visibility block below tests, so this call has to
         ' run first.
-        _principal.CargarDatosIniciales(_dbConnection, _diskProcessorId, _intValue1, _flagFour, _stringValue7, _lastInsertId)
+        _principal.CargarDatosIniciales(_dbConnection, _diskProcessorId, _numDecimales, _segundoImpuesto, _nomPrimerImpuesto, _empleadoQueAbrioPrograma)
         _principal.CargarComboSecciones(_connection, cbSeccion, _flagTwo)
         _principal.cargarGridProductosElaboradosPanaderia(_connection, grid_Productos, _bindingSourceMain)
         CargarIngredientesDisponibles()
@@ -41,7 +41,7 @@ Partial Public Class frm_ProdElaborado
 
 
         'Visibilidad de los impuestos
-        If _flagFour Then
+        If _segundoImpuesto Then
             Label8.Visible = (gVerSegundoImpuesto = 1)
             txtSegundoImpuesto.Visible = (gVerSegundoImpuesto = 1)
             Label7.Visible = (gVerSegundoImpuesto = 1)

@@ -26,16 +26,16 @@ Partial Public Class frm_ProdElaborado
             txtnombre.Text = IIf(IsDBNull(grid_Productos.Rows(P).Cells(c_nombre).Value), "", grid_Productos.Rows(P).Cells(c_nombre).Value)
             txtCodigoBarras.Text = _principal.ObtenerCodigoExtra(_productId, _dbConnection)
 
-            ' For example, 0.5 with _intValue1 = 2 shows as ".50", because the leading zero is
+            ' For example, 0.5 with _numDecimales = 2 shows as ".50", because the leading zero is
             ' dropped, and 1234.5 shows as "1,234.50".
-            txtPrecio.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_precio).Value), 0, grid_Productos.Rows(p).Cells(c_precio).Value), _intValue1, vbFalse, vbFalse, vbTrue)
+            txtPrecio.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_precio).Value), 0, grid_Productos.Rows(p).Cells(c_precio).Value), _numDecimales, vbFalse, vbFalse, vbTrue)
             cbSeccion.SelectedValue = IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_seccion).Value), 0, grid_Productos.Rows(p).Cells(c_seccion).Value)
-            txtImpuesto.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_impuesto).Value), 0, grid_Productos.Rows(p).Cells(c_impuesto).Value), _intValue1, vbFalse, vbFalse, vbTrue)
+            txtImpuesto.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_impuesto).Value), 0, grid_Productos.Rows(p).Cells(c_impuesto).Value), _numDecimales, vbFalse, vbFalse, vbTrue)
             ' The second tax, the stock movements, the stock values and CI are shown
             ' unformatted.
             txtSegundoImpuesto.Text = IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_impuesto2).Value), 0, grid_Productos.Rows(p).Cells(c_impuesto2).Value)
-            txtCoste.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_coste).Value), 0, grid_Productos.Rows(p).Cells(c_coste).Value), _intValue1, vbFalse, vbFalse, vbTrue)
-            txtmargen.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_margen).Value), 0, grid_Productos.Rows(p).Cells(c_margen).Value), _intValue1, vbFalse, vbFalse, vbTrue)
+            txtCoste.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_coste).Value), 0, grid_Productos.Rows(p).Cells(c_coste).Value), _numDecimales, vbFalse, vbFalse, vbTrue)
+            txtmargen.Text = FormatNumber(IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_margen).Value), 0, grid_Productos.Rows(p).Cells(c_margen).Value), _numDecimales, vbFalse, vbFalse, vbTrue)
             txtEntrada.Text = IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_entrada).Value), 0, grid_Productos.Rows(p).Cells(c_entrada).Value)
             txtSalida.Text = IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_salida).Value), 0, grid_Productos.Rows(p).Cells(c_salida).Value)
             txtStockMinimo.Text = IIf(IsDBNull(grid_Productos.Rows(p).Cells(c_stockMinimo).Value), 0, grid_Productos.Rows(p).Cells(c_stockMinimo).Value)

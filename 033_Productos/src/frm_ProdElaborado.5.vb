@@ -79,7 +79,7 @@ Partial Public Class frm_ProdElaborado
                 sSql = sSql & StringResourceReader.ReadString(2965) & DateTime.Now.ToShortDateString & StringResourceReader.ReadString(2462)
                 _dbConnection.Insert_BD_Local(StringResourceReader.ReadString(2994), sSql, _nomTienda, _migracion, "")
             ElseIf _editMode = StringResourceReader.ReadString(2262) Then
-                _dbConnection.Update_BD_Local(StringResourceReader.ReadString(3013), sSql, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_productId) & IIf(_migracion, StringResourceReader.ReadString(3051) & _imagePath & StringResourceReader.ReadString(3082), ""), BinaryResourceReader.ReadInt32(12188) <> 0, CStr(BinaryResourceReader.ReadInt32(12192)), StringResourceReader.ReadString(3085), "", _lastInsertId)
+                _dbConnection.Update_BD_Local(StringResourceReader.ReadString(3013), sSql, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_productId) & IIf(_migracion, StringResourceReader.ReadString(3051) & _imagePath & StringResourceReader.ReadString(3082), ""), BinaryResourceReader.ReadInt32(12188) <> 0, CStr(BinaryResourceReader.ReadInt32(12192)), StringResourceReader.ReadString(3085), "", _empleadoQueAbrioPrograma)
             End If
 
             GuardarIngredientes()
@@ -96,7 +96,7 @@ Partial Public Class frm_ProdElaborado
         Dim sSql As String
         sSql = StringResourceReader.ReadString(3893) & CStr(BinaryResourceReader.ReadInt32(12200)) & StringResourceReader.ReadString(2462)
 
-        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), sSql, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_productId), BinaryResourceReader.ReadInt32(12204) <> 0, StringResourceReader.ReadString(3908), "", "", _lastInsertId)
+        _dbConnection.Update_BD_Local(StringResourceReader.ReadString(2994), sSql, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & CStr(_productId), BinaryResourceReader.ReadInt32(12204) <> 0, StringResourceReader.ReadString(3908), "", "", _empleadoQueAbrioPrograma)
         _dbConnection.Delete_BD_Local(StringResourceReader.ReadString(3911), _nomTienda, _migracion, StringResourceReader.ReadString(3956) & CStr(_productId))
         _principal.cargarGridProductosElaboradosPanaderia(_connection, grid_Productos, _bindingSourceMain)
         MostrarProducto()

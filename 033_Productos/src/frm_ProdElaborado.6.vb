@@ -104,7 +104,7 @@ Partial Public Class frm_ProdElaborado
             If sender.Name = txtCantidad.Name Then 'si estoy editando la cantidad del ingrediente
                 e.KeyChar = fc.textoNumerico(e.KeyChar, sender, True)
             Else
-                e.KeyChar = fc.textoNumerico(e.KeyChar, sender, _intValue1)
+                e.KeyChar = fc.textoNumerico(e.KeyChar, sender, _numDecimales)
             End If
         End If
     End Sub

@@ -156,8 +156,8 @@ Partial Class frm_ProdElaborado
 
 #Region "Variables de instancia"
 
-    Private _flagFour As Boolean
-    Private _stringValue7 As String
+    Private _segundoImpuesto As Boolean
+    Private _nomPrimerImpuesto As String
     Private _productId As Int64
     Private _editMode As String
 

@@ -15,8 +15,8 @@ Partial Public Class frm_ProdElaborado
     Dim _flagTwo As Boolean = BinaryResourceReader.ReadInt32(12552) <> 0
     Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(12556) <> 0
     Dim _nomTienda As String = ""
-    Dim _intValue1 As Integer = BinaryResourceReader.ReadInt32(12560)
-    Dim _lastInsertId As Long = BinaryResourceReader.ReadInt32(12564)
+    Dim _numDecimales As Integer = BinaryResourceReader.ReadInt32(12560)
+    Dim _empleadoQueAbrioPrograma As Long = BinaryResourceReader.ReadInt32(12564)
     Dim _imagePath As String = ""
     Dim _bindingSourceMain As BindingSource = New BindingSource()
     Dim _bindingSourceAux As BindingSource = New BindingSource()

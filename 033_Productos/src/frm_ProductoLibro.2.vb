@@ -12,12 +12,12 @@ Partial Public Class frm_ProductoLibro
     Dim _canModify As Boolean = BinaryResourceReader.ReadInt32(19184) <> 0
     Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(19188) <> 0
     Dim _nomTienda As String = ""
-    Dim _currentIndex As Integer = BinaryResourceReader.ReadInt32(19192)
+    Dim _numDecimales As Integer = BinaryResourceReader.ReadInt32(19192)
     Dim _titleText As String = CStr(BinaryResourceReader.ReadInt32(19196))
     Dim _previousCode As String = CStr(BinaryResourceReader.ReadInt32(19200))
     Dim _filterText As String = ""
     Dim _sizeText As String = ""
-    Dim _colorId As Long = BinaryResourceReader.ReadInt32(19204)
+    Dim _empleadoQueAbrioPrograma As Long = BinaryResourceReader.ReadInt32(19204)
     Dim _productBindingSource As New BindingSource()
     Dim _itemsList As New List(Of Object)
     Dim _pendingItems As New List(Of Object)

@@ -5,7 +5,7 @@ Partial Public Class frm_ProductoLibro
         ' Migration data is loaded before the initial data, and both fill form fields that the
         ' steps below read.
         _principal.CargarDatosMigracion(_database, _nomTienda, _migracion)
-        _principal.CargarDatosIniciales(_database, _initialDataKey, _currentIndex, _hasChanges, _initialSelection, _colorId)
+        _principal.CargarDatosIniciales(_database, _initialDataKey, _numDecimales, _segundoImpuesto, _nomPrimerImpuesto, _empleadoQueAbrioPrograma)
 
         CargarProveedores()
         CargarEditoriales()
@@ -27,7 +27,7 @@ Partial Public Class frm_ProductoLibro
 
         MostrarProducto()
 
-        If _hasChanges Then
+        If _segundoImpuesto Then
             lblImpuesto2.Visible = True
             txtSegundoImpuesto.Visible = True
             lblPorcentajeImpuesto2.Visible = True

@@ -143,7 +143,7 @@ Partial Public Class frm_ProductoLibro
 
         Dim IMGPROD As String = Idioma.RetDato("CarpImgProd") & "" & Idioma.RetDato("CarpImgProdMin")
 
-        _database.Update_BD_Local("prod_insert", IMGPROD, _nomTienda, Me._migracion, Idioma.RetDato("Imagen") & Me._currentProductId, Me._migracion, Utilidades.Constantes.terminoNO, "", "", _colorId)
+        _database.Update_BD_Local("prod_insert", IMGPROD, _nomTienda, Me._migracion, Idioma.RetDato("Imagen") & Me._currentProductId, Me._migracion, Utilidades.Constantes.terminoNO, "", "", _empleadoQueAbrioPrograma)
 
         ' The filter is built from the localized ID column name, giving a condition of the form
         ' "<ID> = 42".
@@ -274,7 +274,7 @@ Partial Public Class frm_ProductoLibro
         Dim oC As New Utilidades.Comprobaciones
         ' The typed character is replaced by whatever textoNumerico returns for this box and the
         ' current index.
-        e.KeyChar = oC.textoNumerico(e.KeyChar, sender, Me._currentIndex)
+        e.KeyChar = oC.textoNumerico(e.KeyChar, sender, Me._numDecimales)
     End Sub
 
     Private Sub DigitsOnlyKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNroPag.KeyPress, txtStockMinimo.KeyPress

@@ -55,8 +55,8 @@ Partial Public Class frm_ProductoLibro
 
     Dim _licenseHelper As Utilidades.Utilidades1
     Dim _database As ConexionBD
-    Dim _hasChanges As Boolean
-    Dim _initialSelection As String
+    Dim _segundoImpuesto As Boolean
+    Dim _nomPrimerImpuesto As String
     ''' <summary>
     ''' This is 0 until a product id is assigned.
     ''' </summary>

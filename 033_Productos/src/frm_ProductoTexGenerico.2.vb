@@ -25,12 +25,12 @@ Partial Public Class frm_ProductoTexGenerico
     Dim _isEditing2 As Boolean = BinaryResourceReader.ReadInt32(25312) <> 0
     Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(25316) <> 0
     Dim _nomTienda As String = ""
-    Dim _currentIndex As Integer = BinaryResourceReader.ReadInt32(25320)
+    Dim _numDecimales As Integer = BinaryResourceReader.ReadInt32(25320)
     Dim _reportTitle As String = CStr(BinaryResourceReader.ReadInt32(25324))
     Dim _reportSubtitle As String = CStr(BinaryResourceReader.ReadInt32(25328))
     Dim _searchText As String = ""
     Dim _previousName As String = ""
-    Dim _recordCount As Long = BinaryResourceReader.ReadInt32(25332)
+    Dim _empleadoQueAbrioPrograma As Long = BinaryResourceReader.ReadInt32(25332)
     Dim _bindingSource As New BindingSource
     Dim _loadedRows As New List(Of Object)
     Dim _changedRows As New List(Of Object)

@@ -15,11 +15,11 @@ Partial Public Class frm_ProductoTexGenerico
 
     ''' <summary>
     ''' Runs once to fill the screen. The grid must be loaded before MostrarProducto runs. The
-    ''' second-tax block reads _hasChanges only after the loading calls above have run.
+    ''' second-tax block reads _segundoImpuesto only after the loading calls above have run.
     ''' </summary>
     Public Sub PantallaInicial()
         Call PrincipalLogic.CargarDatosMigracion(_conexionBD, _nomTienda, _migracion)
-        Call PrincipalLogic.CargarDatosIniciales(_conexionBD, ProcessorInfo, _currentIndex, _hasChanges, _selectedSection, _recordCount)
+        Call PrincipalLogic.CargarDatosIniciales(_conexionBD, ProcessorInfo, _numDecimales, _segundoImpuesto, _nomPrimerImpuesto, _empleadoQueAbrioPrograma)
 
 
         _selectedColor = _colorer.ObtenerColor_MarcoBoton
@@ -51,7 +51,7 @@ Partial Public Class frm_ProductoTexGenerico
 
         MostrarProducto()
 
-        If _hasChanges = True Then
+        If _segundoImpuesto = True Then
             lblImpuesto2.Visible = BinaryResourceReader.ReadInt32(23728) <> 0
             txtSegundoImpuesto.Visible = BinaryResourceReader.ReadInt32(23732) <> 0
             lblPorcentajeImpuesto2.Visible = BinaryResourceReader.ReadInt32(23736) <> 0

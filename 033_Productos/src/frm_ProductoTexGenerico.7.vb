@@ -89,7 +89,7 @@ Partial Public Class frm_ProductoTexGenerico
         ' Deletion is logical: the product row stays with estado=1, and only its productos_textil
         ' row is removed.
         Dim Campos As String = "estado=" & 1 & "#"
-        _conexionBD.Update_BD_Local("productos", Campos, _nomTienda, _migracion, "id_prod = " & _lastInsertId, True, "U", "", "", _recordCount)
+        _conexionBD.Update_BD_Local("productos", Campos, _nomTienda, _migracion, "id_prod = " & _lastInsertId, True, "U", "", "", _empleadoQueAbrioPrograma)
         _conexionBD.Delete_BD_Local("productos_textil", _nomTienda, _migracion, "id_prod = " & _lastInsertId)
         ' The grid is reloaded after both writes so the deleted product no longer shows and
         ' MostrarProducto reads fresh rows.
@@ -186,7 +186,7 @@ Partial Public Class frm_ProductoTexGenerico
     Private Sub OnNumericKeyPress(sender As Object, e As KeyPressEventArgs) Handles txtImpuesto.KeyPress, _
         txtPrecio.KeyPress, txtmargen.KeyPress, txtSegundoImpuesto.KeyPress, txtCoste.KeyPress
         Dim Comprobar As New Utilidades.Comprobaciones
-        e.KeyChar = Comprobar.textoNumerico(e.KeyChar, sender, _currentIndex)
+        e.KeyChar = Comprobar.textoNumerico(e.KeyChar, sender, _numDecimales)
     End Sub
 
     Private Sub OnDigitsOnlyKeyPress(sender As Object, e As KeyPressEventArgs) Handles txtStockMinimo.KeyPress

@@ -103,8 +103,8 @@ Partial Public Class frm_ProductoTexGenerico
 
     Dim _licenseUtils As Utilidades.Utilidades1
     Dim _conexionBD As Utilidades.ConexionBD
-    Dim _hasChanges As Boolean
-    Dim _selectedSection As String
+    Dim _segundoImpuesto As Boolean
+    Dim _nomPrimerImpuesto As String
     Dim _lastInsertId As Long
     ''' <summary>
     ''' Color is a structure, so until it is assigned this holds Color.Empty, which is not the same

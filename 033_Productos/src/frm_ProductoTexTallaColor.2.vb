@@ -22,7 +22,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Dim _selectedColorName As String = CStr(BinaryResourceReader.ReadInt32(34144))
     Dim _filterText As String = ""
     Dim _barcodeValue As String = ""
-    Dim _selectedSupplierId As Long = BinaryResourceReader.ReadInt32(34148)
+    Dim _empleadoQueAbrioPrograma As Long = BinaryResourceReader.ReadInt32(34148)
 
 #End Region
 

@@ -166,7 +166,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
         ' The product row is updated before its old size and colour rows are deleted. The grid
         ' reloads only after both.
-        _database.Update_BD_Local(StringResourceReader.ReadString(2994), condicion, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & _productId, BinaryResourceReader.ReadInt32(33080) <> 0, StringResourceReader.ReadString(3908), "", "", _selectedSupplierId)
+        _database.Update_BD_Local(StringResourceReader.ReadString(2994), condicion, _nomTienda, _migracion, StringResourceReader.ReadString(3032) & _productId, BinaryResourceReader.ReadInt32(33080) <> 0, StringResourceReader.ReadString(3908), "", "", _empleadoQueAbrioPrograma)
 
         'Eliminar Antigua Talla/Color
         _database.Delete_BD_Local(StringResourceReader.ReadString(3911), _nomTienda, _migracion, StringResourceReader.ReadString(3956) & _productId)

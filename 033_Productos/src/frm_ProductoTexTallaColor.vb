@@ -34,8 +34,8 @@ Partial Public Class frm_ProductoTexTallaColor
     Private _components As System.ComponentModel.IContainer
 
     Private _licenseManager As Utilidades.Utilidades1
-    Private _isCancelled As Boolean
-    Private _selectedSupplierName As String
+    Private _segundoImpuesto As Boolean
+    Private _nomPrimerImpuesto As String
     Private _selectedCodeText As String
 
     Friend WithEvents objpanel_Prov As PanelTactil.ObjetoPanel
