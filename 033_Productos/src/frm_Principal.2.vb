@@ -61,7 +61,7 @@ Partial Public Class frm_Principal
 
         If _licenseChecker.ComprobarLimiteItems("0") = True Then
             ' Set before the fields are cleared, so those clears can already bring up the change
-            ' buttons when auto-save is on.
+            ' buttons when changes are permitted.
             _canModify = True
             lblMensajeEliminar.Visible = False
             ClearProductFields()
@@ -144,7 +144,7 @@ Partial Public Class frm_Principal
             txtmargen.Text = FormatNumber(txtPrecio.Text - txtCoste.Text, 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         End If
         If _canModify = True Then
-            If _autoSaveEnabled = True Then
+            If _cambiosPermitidos = True Then
                 ModoCambios()
             End If
         End If

@@ -50,7 +50,7 @@ Partial Public Class frm_Principal
                     sender.BackColor = dlgColor.Color
                     lblEjemploColor.BackColor = dlgColor.Color
                     If _canModify Then
-                        If _autoSaveEnabled Then
+                        If _cambiosPermitidos Then
                             ModoCambios()
                         End If
                     End If

@@ -159,10 +159,10 @@ Partial Class frm_Principal
     End Sub
 
     Private Sub ModoCambiosOnClick(sender As Object, e As EventArgs) Handles cbSeccion.SelectedIndexChanged
-        ' Changes mode is entered only when editing is allowed and automatic saving is on. The
+        ' Changes mode is entered only when editing is allowed and changes are permitted. The
         ' handlers below repeat this rule.
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If
@@ -172,7 +172,7 @@ Partial Class frm_Principal
 
     Private Sub ModoCambiosOnTextChanged(sender As Object, e As EventArgs) Handles cbProveedor.SelectedIndexChanged
         If _canModify = True Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If
@@ -181,7 +181,7 @@ Partial Class frm_Principal
 
     Private Sub ModoCambiosOnEnter(sender As Object, e As EventArgs) Handles chMostrarEnCaja.CheckedChanged
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If
@@ -224,7 +224,7 @@ Partial Class frm_Principal
 
     Private Sub ModoCambiosOnLeave(sender As Object, e As EventArgs) Handles optA.CheckedChanged, optI.CheckedChanged, optV.CheckedChanged
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If
@@ -232,7 +232,7 @@ Partial Class frm_Principal
 
     Private Sub ModoCambiosOnValueChanged(sender As Object, e As EventArgs) Handles lblPos.TextChanged
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If
@@ -241,7 +241,7 @@ Partial Class frm_Principal
 
     Private Sub ModoCambiosOnSelected(sender As Object, e As EventArgs) Handles optPeso.CheckedChanged, optUnidades.CheckedChanged
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If

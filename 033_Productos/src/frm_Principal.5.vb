@@ -27,29 +27,29 @@ Partial Public Class frm_Principal
     Public Sub lanzarPrincipal()
         ' The controls are already built by New (InitializeComponent); a second build would leave the
         ' first set, unwired, on top of the second.
-        _autoSaveEnabled = False
-        _autoSaveEnabled = True
+        _cambiosPermitidos = False
+        _cambiosPermitidos = True
 
         ' set theme colors
         _colorizer = New Colorear(_oleDbConnection, _diskPath, _editCode, Assembly.GetExecutingAssembly().GetName().Name & ".frm_Principal")
         _colorizer.ColorearFormulario(Me)
 
         'Tamaño
-        _resizer.ObtenerDimensiones(_formWidth, _basePrice)
-        _resizer.CambiarTamaño(Me, Me.Width, Me.Height, _formWidth, _basePrice,)
+        _resizer.ObtenerDimensiones(_formWidth, _formHeight)
+        _resizer.CambiarTamaño(Me, Me.Width, Me.Height, _formWidth, _formHeight,)
         ' Keep the size after resizing as the reference pair for the next resize.
         _formWidth = Me.Width
-        _basePrice = Me.Height
+        _formHeight = Me.Height
     End Sub
 
     Public Sub CargarIdiomaSeleccionado()
         ' Traducir control
         If _databaseName <> LITerror Then
             ' Translation is skipped when the database name equals LITerror.
-            _autoSaveEnabled = False ' para que no tenga encuenta los posibles cambios que salten al cargar los combos y así mantenga el botón aceptar desactivado
+            _cambiosPermitidos = False ' para que no tenga encuenta los posibles cambios que salten al cargar los combos y así mantenga el botón aceptar desactivado
             _translator = New Idiomas()
             _translator.TraducirFormulario(_oleDbConnection, Me)
-            _autoSaveEnabled = True
+            _cambiosPermitidos = True
         End If
     End Sub
 
@@ -62,7 +62,7 @@ Partial Public Class frm_Principal
         ' Changes are flagged only when editing is allowed and no load or translation is in
         ' progress.
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If
@@ -98,7 +98,7 @@ Partial Public Class frm_Principal
                                             If anterior IsNot Nothing Then anterior.Dispose()
                                         End Sub)
                     If _canModify Then
-                        If _autoSaveEnabled Then
+                        If _cambiosPermitidos Then
                             ModoCambios()
                         End If
                     End If
@@ -168,7 +168,7 @@ Partial Public Class frm_Principal
     Private Sub OnUnitChanged(sender As Object, e As EventArgs) Handles cmbUnidad.SelectedIndexChanged
 
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 If _isConfirmingDelete Then
                     ' Drops the first 9 characters of the unit text, so the unit text must be at
                     ' least 9 characters long. The price-per-measure panel is shown only when the
@@ -215,7 +215,7 @@ Partial Public Class frm_Principal
 
     Private Sub OnFieldChanged(sender As Object, e As EventArgs) Handles cmbCodImpCR.TextChanged, cmbTipoProdCR.TextChanged, txtCodCabys.TextChanged, cmbCodTarifaImpuesto.TextChanged
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 ModoCambios()
             End If
         End If
@@ -248,7 +248,7 @@ Partial Public Class frm_Principal
     Private Sub ClearImage(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
 
         If _canModify Then
-            If _autoSaveEnabled Then
+            If _cambiosPermitidos Then
                 picImagenTPV.Image = My.Resources.noimage
                 ' An empty Tag marks that the product has no picture file, only the default image.
                 picImagenTPV.Tag = ""

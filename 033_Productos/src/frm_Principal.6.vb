@@ -5,12 +5,12 @@ Partial Public Class frm_Principal
 
     ''' <summary>
     ''' Runs once at the start of a drag. It records the size that ResizeEnd treats as the old size;
-    ''' the height goes into _basePrice.
+    ''' the height goes into _formHeight.
     ''' </summary>
     Private Sub SaveFormSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
         'Guardo el ancho y el alto
         _formWidth = Me.Width
-        _basePrice = Me.Height
+        _formHeight = Me.Height
     End Sub
 
     ''' <summary>
@@ -25,13 +25,13 @@ Partial Public Class frm_Principal
         ' old size and gets both sizes. For example, dragging 800x600 to 1000x750 passes 800, 600,
         ' 1000, 750.
         Me.Width = _formWidth
-        Me.Height = _basePrice
+        Me.Height = _formHeight
 
-        Call _resizer.CambiarTamaño(Me, _formWidth, _basePrice, W, h, ActivarZoom)
+        Call _resizer.CambiarTamaño(Me, _formWidth, _formHeight, W, h, ActivarZoom)
 
         'Guardo el ancho y el alto
         _formWidth = Me.Width
-        _basePrice = Me.Height
+        _formHeight = Me.Height
 
     End Sub
 
@@ -51,13 +51,13 @@ Partial Public Class frm_Principal
             W = Me.Width
             h = Me.Height
             Me.Width = _formWidth
-            Me.Height = _basePrice
+            Me.Height = _formHeight
 
-            Call _resizer.CambiarTamaño(Me, _formWidth, _basePrice, W, h, ActivarZoom)
+            Call _resizer.CambiarTamaño(Me, _formWidth, _formHeight, W, h, ActivarZoom)
 
             'Guardo el ancho y el alto
             _formWidth = Me.Width
-            _basePrice = Me.Height
+            _formHeight = Me.Height
 
         End If
     End Sub

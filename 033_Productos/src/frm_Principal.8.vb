@@ -6,8 +6,8 @@ Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     Public Sub MostrarProducto()
-        Dim cambios As Boolean = _autoSaveEnabled
-        _autoSaveEnabled = False
+        Dim cambios As Boolean = _cambiosPermitidos
+        _cambiosPermitidos = False
         ClearProductFields()
         If grid_Productos.Rows.Count > 0 Then
             Dim p As Integer = If(grid_Productos.CurrentRow Is Nothing, 0, grid_Productos.CurrentRow.Index)
@@ -52,7 +52,7 @@ Partial Public Class frm_Principal
         End If
         _currentAction = ""
         ShowActionLabels(_currentAction)
-        _autoSaveEnabled = cambios
+        _cambiosPermitidos = cambios
     End Sub
 
     Private Function Valor(fila As DataGridViewRow, columna As String, nulo As Object) As Object

@@ -18,7 +18,7 @@ Partial Class frm_Principal
     Private _diskPath As String
     Private _editCode As String
     Private _formWidth As Double
-    Private _basePrice As Double
+    Private _formHeight As Double
     Private _databaseName As String
     Private _idTerminal As String
     Private _categoryFilter As String

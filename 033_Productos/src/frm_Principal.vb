@@ -16,7 +16,7 @@ Partial Public Class frm_Principal
     Private _nomTienda As String = ""
     Private _languageCode As String = ""
     Private _canModify As Boolean = False
-    Private _autoSaveEnabled As Boolean = False
+    Private _cambiosPermitidos As Boolean = False
     Private _selectedSection As String = ""
     ''' <summary>
     ''' The Integer 0 converts to the string "0".
@@ -110,8 +110,8 @@ Partial Public Class frm_Principal
         LoadProductPanels()
 
         LoadPanels()
-        _mainForm.CargarComboSecciones(_oleDbConnection, cbSeccion, _autoSaveEnabled)
-        _mainForm.CargarComboProveedores(_oleDbConnection, cbProveedor, _autoSaveEnabled)
+        _mainForm.CargarComboSecciones(_oleDbConnection, cbSeccion, _cambiosPermitidos)
+        _mainForm.CargarComboProveedores(_oleDbConnection, cbProveedor, _cambiosPermitidos)
         ' The fifth argument is True only for TELSAFEN, POSTGRES and LANNORIA.
         _mainForm.cargarGridProductos(_oleDbConnection, grid_Productos, _bindingSource, False, False, (_categoryFilter = "TELSAFEN" Or _categoryFilter = "POSTGRES" Or _categoryFilter = "LANNORIA"), False, False)
         MostrarProducto()
