@@ -8,8 +8,8 @@ Partial Class frm_ProdElaborado
     Dim _colorizer As Utilidades.Colorear
     Dim _currentUser As String
     Dim _companyName As String
-    Dim _doubleValue1 As Double
-    Dim _doubleValue2 As Double
+    Dim _formWidth As Double
+    Dim _formHeight As Double
     Dim _appVersion As String
     Dim _diskProcessorId As String
     Dim _databaseName As String

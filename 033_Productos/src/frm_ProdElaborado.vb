@@ -108,12 +108,12 @@ Partial Public Class frm_ProdElaborado
         Dim frmControlPrincipal As Form = Me
         _colorizer.ColorearFormulario(frmControlPrincipal)
 
-        _resizer.ObtenerDimensiones(_doubleValue1, _doubleValue2)
+        _resizer.ObtenerDimensiones(_formWidth, _formHeight)
         ' The form is scaled from its current Width and Height using the two stored dimensions.
-        _resizer.CambiarTamaño(Me, Width, Height, _doubleValue1, _doubleValue2, BinaryResourceReader.ReadInt32(6320) <> 0)
+        _resizer.CambiarTamaño(Me, Width, Height, _formWidth, _formHeight, BinaryResourceReader.ReadInt32(6320) <> 0)
         ' From here on the two values hold the scaled size, not the stored dimensions.
-        _doubleValue1 = Me.Width
-        _doubleValue2 = Me.Height
+        _formWidth = Me.Width
+        _formHeight = Me.Height
 
     End Sub
 
