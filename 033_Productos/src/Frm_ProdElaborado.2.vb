@@ -16,7 +16,7 @@ Partial Public Class frm_ProdElaborado
 
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
 
         'Creación de la conexión BD
         _dbConnection = New ConexionBD(_connection)

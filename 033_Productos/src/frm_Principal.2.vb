@@ -166,7 +166,7 @@ Partial Public Class frm_Principal
     ''' <summary>
     ''' Cancel restores the read-only view and reloads whether this form may enter change mode.
     ''' </summary>
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         ShowReadOnlyState()
         _canModify = _colorizer.ObtenerRestriccionModificar(Me.Name)
 

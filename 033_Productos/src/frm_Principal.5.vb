@@ -260,7 +260,7 @@ Partial Public Class frm_Principal
     ''' <summary>
     ''' Clicking the title shows the assembly name in a label.
     ''' </summary>
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
+    Private Sub OnTitleImageClick(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
         Dim NomDll As String
 
         NomDll = Assembly.GetExecutingAssembly().GetName().Name

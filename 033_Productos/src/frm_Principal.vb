@@ -87,7 +87,7 @@ Partial Public Class frm_Principal
         Me.Close()
     End Sub
 
-    Private Sub OnFormLoad3(eventSender As System.Object, eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(eventSender As System.Object, eventArgs As System.EventArgs) Handles MyBase.Load
         ' Both objects must exist before PantallaInicial, because it and estaEnCR query through
         ' _dbConnection.
         _dbConnection = New Utilidades.ConexionBD(_oleDbConnection)

@@ -112,7 +112,7 @@ Partial Public Class frm_ProdElaborado
         frIngredientes.Visible = False
         MostrarProducto()
     End Sub
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         ResetVisibility()
         ' Cancelling hides the edit controls, reloads the current product and reapplies the form's
         ' modify restriction.

@@ -45,7 +45,7 @@ Partial Public Class frm_ProdElaborado
 #End Region
 
 #Region "Modificaciones"
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCantidad.TextChanged
+    Private Sub OnCantidadChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCantidad.TextChanged
 
 
     End Sub

@@ -5,12 +5,12 @@ Partial Public Class frm_ProductoLibro
     ''' <summary>
     ''' This handler is wired to cmd_Salir. cmdCancelar is not handled here.
     ''' </summary>
-    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Salir.Click
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Salir.Click
         _activeInstance = App.ResourceData.ProductoLibroFormSlot.Form
         Me.Close()
     End Sub
 
-    Private Sub OnFormLoad2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' This must come before the Utilidades1 constructor below, which takes _database as an
         ' argument.

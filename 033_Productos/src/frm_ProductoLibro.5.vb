@@ -42,7 +42,7 @@ Partial Public Class frm_ProductoLibro
   End Sub
 
 #Region "Cancelar Formulario"
-  Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
+  Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
     ApplyButtonVisibility()
     ' OnAddProductClick clears _canModify, so it is restored here. It is read after
     ' MostrarProducto, so text changes made by that refill still see the old value.

@@ -38,7 +38,7 @@ Partial Public Class frm_ProductoTexGenerico
     ''' Runs on Cancel: reloads the shown product to drop unsaved edits, then reads the edit
     ''' permission for this form.
     ''' </summary>
-    Private Sub OnLoadInitialize(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         ConfigureControlVisibility()
         _isEditing2 = _colorer.ObtenerRestriccionModificar(Me.Name)
     End Sub

@@ -78,7 +78,7 @@ Partial Public Class frm_ProductoTexTallaColor
         End If
     End Sub
 
-    Private Sub OnFormLoad2(sender As System.Object, e As System.EventArgs) Handles cmdCancelar.Click
+    Private Sub OnCancelClick(sender As System.Object, e As System.EventArgs) Handles cmdCancelar.Click
         ApplyInitialVisibility()
         ' The restriction result for this form's name is stored in _isLoaded. That decides whether
         ' later edits can enter change mode.

@@ -44,7 +44,7 @@ Partial Public Class frm_ProductoTexTallaColor
         End If
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As System.EventArgs) Handles txtPrecioTC.TextChanged
+    Private Sub OnPrecioTCChanged(sender As Object, e As System.EventArgs) Handles txtPrecioTC.TextChanged
     End Sub
 
 #Region "FORMATEO DEL FORMULARIO"
