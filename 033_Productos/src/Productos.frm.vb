@@ -230,7 +230,7 @@ Partial Public Class frm_ProductoTexTallaColor
             panelColoresAsignados.MostrarLista(_colorItems)
             ' ModoCambios runs only once the form is loaded and changes are enabled, so filling
             ' the lists during load does not count as a user change.
-            If _isLoaded Then
+            If _canModify Then
                 If _changesEnabled Then
                     ModoCambios()
                 End If
@@ -270,7 +270,7 @@ Partial Public Class frm_ProductoTexTallaColor
                 BuildSizeVariants(CLng(c1_ObjetoPanel.Valor))
 
                 panelColoresAsignados.MostrarLista(_colorItems)
-                If _isLoaded Then
+                If _canModify Then
                     If _changesEnabled Then
                         ModoCambios()
                     End If
@@ -293,7 +293,7 @@ Partial Public Class frm_ProductoTexTallaColor
             KeepVariantsWithValue(CLng(c1_ObjetoPanel.Valor))
 
             panelTallasAsignadas.MostrarLista(_sizeItems)
-            If _isLoaded Then
+            If _canModify Then
                 If _changesEnabled Then
                     ModoCambios()
                 End If
@@ -326,7 +326,7 @@ Partial Public Class frm_ProductoTexTallaColor
                 BuildColorVariants(CLng(c1_ObjetoPanel.Valor))
                 panelTallasAsignadas.MostrarLista(_sizeItems)
 
-                If _isLoaded Then
+                If _canModify Then
                     If _changesEnabled Then
                         ModoCambios()
                     End If

@@ -14,7 +14,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
     Dim _accessLevel As Integer = BinaryResourceReader.ReadInt32(34120)
     Dim _changesEnabled As Boolean = BinaryResourceReader.ReadInt32(34124) <> 0
-    Dim _isLoaded As Boolean = BinaryResourceReader.ReadInt32(34128) <> 0
+    Dim _canModify As Boolean = BinaryResourceReader.ReadInt32(34128) <> 0
     Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(34132) <> 0
     Dim _nomTienda As String = ""
     Dim _decimalDigits As Integer = BinaryResourceReader.ReadInt32(34136)

@@ -76,7 +76,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
 
         ' Read last so the edit restriction applies to controls already set up above.
-        _isLoaded = _colorizer.ObtenerRestriccionModificar(Name)
+        _canModify = _colorizer.ObtenerRestriccionModificar(Name)
         _mainForm.QuitarBotonesConfiguracion(_currentCode, Frame4)
 
     End Sub

@@ -31,7 +31,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Private Sub RefreshChangeMode(sender As System.Object, e As System.EventArgs) Handles txtCodProveedor.TextChanged, txtcodigo.TextChanged
         ' Text also changes while a product is being loaded. These flags make only later edits
         ' switch the screen to change mode.
-        If _isLoaded AndAlso _changesEnabled Then
+        If _canModify AndAlso _changesEnabled Then
             ModoCambios()
         End If
     End Sub
@@ -41,7 +41,7 @@ Partial Public Class frm_ProductoTexTallaColor
         ' The colour and size tabs mirror the name on every change, even during loading.
         lblNomProdColorInfo.Text = txtnombre.Text
         lblNomProdTallaInfo.Text = txtnombre.Text
-        If _isLoaded AndAlso _changesEnabled Then
+        If _canModify AndAlso _changesEnabled Then
             ModoCambios()
         End If
 
@@ -80,9 +80,9 @@ Partial Public Class frm_ProductoTexTallaColor
 
     Private Sub OnCancelClick(sender As System.Object, e As System.EventArgs) Handles cmdCancelar.Click
         ApplyInitialVisibility()
-        ' The restriction result for this form's name is stored in _isLoaded. That decides whether
+        ' The restriction result for this form's name is stored in _canModify. That decides whether
         ' later edits can enter change mode.
-        _isLoaded = _colorizer.ObtenerRestriccionModificar(Me.Name)
+        _canModify = _colorizer.ObtenerRestriccionModificar(Me.Name)
     End Sub
 
     Private Sub ApplyInitialVisibility()
@@ -126,7 +126,7 @@ Partial Public Class frm_ProductoTexTallaColor
     End Sub
 
     Private Sub OnTextChangedRefresh(sender As System.Object, e As System.EventArgs) Handles cbMarca.SelectedIndexChanged, cbTemporada.SelectedIndexChanged
-        If _isLoaded AndAlso _changesEnabled Then
+        If _canModify AndAlso _changesEnabled Then
             ModoCambios()
         End If
     End Sub
@@ -214,8 +214,8 @@ Partial Public Class frm_ProductoTexTallaColor
         If _licenseManager.ComprobarLimiteItems(limite) = True Then
             'todo right
             _selectedCodeText = "NUEVO"
-            ' Setting _isLoaded lets edits to the new product trigger ModoCambios.
-            _isLoaded = True
+            ' Setting _canModify lets edits to the new product trigger ModoCambios.
+            _canModify = True
             lblMensajeEliminar.Visible = False
             ResetForm()
             _mainForm.darcodigo(_database, _productId, txtcodigo)

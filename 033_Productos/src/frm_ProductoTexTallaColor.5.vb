@@ -113,8 +113,8 @@ Partial Public Class frm_ProductoTexTallaColor
                     If guardar_datos() Then
                         ApplyInitialVisibility()
 
-                        ' Only this branch recomputes _isLoaded after a successful save.
-                        _isLoaded = _colorizer.ObtenerRestriccionModificar(Me.Name)
+                        ' Only this branch recomputes _canModify after a successful save.
+                        _canModify = _colorizer.ObtenerRestriccionModificar(Me.Name)
                     End If
                 Else
                     ' Str puts a leading space before non-negative numbers, so Str(42) gives "
@@ -199,7 +199,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
                     ' Changes made while loading, or while changes are disabled, do not switch the
                     ' form into edit mode.
-                    If _isLoaded AndAlso _changesEnabled Then ModoCambios()
+                    If _canModify AndAlso _changesEnabled Then ModoCambios()
                 End If
             Case Else
         End Select
@@ -235,7 +235,7 @@ Partial Public Class frm_ProductoTexTallaColor
                         picImagen.Tag = fraImagen
                         picImagen.Load(fraImagen)
 
-                        If _isLoaded AndAlso _changesEnabled Then ModoCambios()
+                        If _canModify AndAlso _changesEnabled Then ModoCambios()
                     Else
                         Dim resp As MsgBoxResult = MsgBox(StringResourceReader.ReadString(3702), CType(BinaryResourceReader.ReadInt32(33224), MsgBoxStyle), StringResourceReader.ReadString(3848))
                         Exit Sub
@@ -289,6 +289,6 @@ Partial Public Class frm_ProductoTexTallaColor
 #End Region
 
     Private Sub OnFieldChanged(sender As Object, e As EventArgs) Handles chMostrarEnCaja.CheckedChanged
-        If _isLoaded AndAlso _changesEnabled Then ModoCambios()
+        If _canModify AndAlso _changesEnabled Then ModoCambios()
     End Sub
 End Class

@@ -72,7 +72,7 @@ Partial Public Class frm_ProductoTexTallaColor
             gridPrecios.Item(IndexColumna, IndexFila).Value = txtStockTC.Text
         End If
         ' ModoCambios runs only once the form is loaded and changes are enabled.
-        If _isLoaded Then If _changesEnabled Then ModoCambios()
+        If _canModify Then If _changesEnabled Then ModoCambios()
     End Sub
     Sub PreguntaTC_temporal(ByVal Cambio As String)
         Dim msg As String

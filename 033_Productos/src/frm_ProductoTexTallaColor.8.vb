@@ -220,7 +220,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
     Private Sub RefreshEditMode(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblNomSeccion.TextChanged, lblNomProveedor.TextChanged
         ' Edit mode starts only after loading, and only when changes are enabled.
-        If _isLoaded Then
+        If _canModify Then
             If _changesEnabled Then
                 ModoCambios()
             End If

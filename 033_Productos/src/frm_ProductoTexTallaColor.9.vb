@@ -54,7 +54,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
     Private Sub RefreshImage(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
         'Quitar imagen
-        If _isLoaded Then
+        If _canModify Then
             ' Both flags must be set, otherwise the click leaves the picture unchanged.
             If _changesEnabled Then
                 'añado la imagen por defecto
