@@ -22,7 +22,7 @@ Partial Public Class frm_ProductoTexGenerico
     ' instancia al formulario private
 
     Dim _isEditing As Boolean = BinaryResourceReader.ReadInt32(25308) <> 0
-    Dim _isEditing2 As Boolean = BinaryResourceReader.ReadInt32(25312) <> 0
+    Dim _canModify As Boolean = BinaryResourceReader.ReadInt32(25312) <> 0
     Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(25316) <> 0
     Dim _nomTienda As String = ""
     Dim _numDecimales As Integer = BinaryResourceReader.ReadInt32(25320)

@@ -62,7 +62,7 @@ Partial Public Class frm_ProductoTexGenerico
         End If
 
         'conprueba si tiene restriciones para modificar
-        _isEditing2 = _colorer.ObtenerRestriccionModificar(Me.Name)
+        _canModify = _colorer.ObtenerRestriccionModificar(Me.Name)
         Call PrincipalLogic.QuitarBotonesConfiguracion(DatabaseName, Frame4)
     End Sub
 

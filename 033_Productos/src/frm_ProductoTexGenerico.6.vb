@@ -15,7 +15,7 @@ Partial Public Class frm_ProductoTexGenerico
     Private Sub RefreshModeIfEditable(sender As Object, e As EventArgs) Handles txtnombre.TextChanged, txtcodigo.TextChanged, txtImpuesto.TextChanged, txtPrecio.TextChanged, txtmargen.TextChanged, txtCodProveedor.TextChanged, txtStockMinimo.TextChanged, txtSegundoImpuesto.TextChanged, txtCodigoBarras.TextChanged
         ' Change mode is entered only when both flags are set. Cost and stock are missing from the
         ' handler list, so editing them alone does not show the save buttons.
-        If _isEditing2 Then
+        If _canModify Then
             If _isEditing Then
                 ModoCambios()
             End If
@@ -40,7 +40,7 @@ Partial Public Class frm_ProductoTexGenerico
     ''' </summary>
     Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         ConfigureControlVisibility()
-        _isEditing2 = _colorer.ObtenerRestriccionModificar(Me.Name)
+        _canModify = _colorer.ObtenerRestriccionModificar(Me.Name)
     End Sub
 
     Private Sub ConfigureControlVisibility()
@@ -77,7 +77,7 @@ Partial Public Class frm_ProductoTexGenerico
     End Sub
 
     Private Sub RefreshModeIfEditableOnShow(sender As Object, e As EventArgs) Handles cbSeccion.SelectedIndexChanged, cbTemporada.SelectedIndexChanged, cbProveedor.SelectedIndexChanged, cbMarca.SelectedIndexChanged
-        If _isEditing2 Then
+        If _canModify Then
             If _isEditing Then
                 ModoCambios()
             End If
@@ -163,7 +163,7 @@ Partial Public Class frm_ProductoTexGenerico
     Private Sub OnNewProductClick(sender As Object, e As EventArgs) Handles cmdNuevo.Click
         ' False means the item limit has not been reached yet.
         If _licenseUtils.ComprobarLimiteItems("productostext") = False Then
-            _isEditing2 = True
+            _canModify = True
             lblMensajeEliminar.Visible = False
             ClearProductFields()
             ' This must come after ClearProductFields, which blanks txtcodigo.

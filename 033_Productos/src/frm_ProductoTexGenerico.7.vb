@@ -61,7 +61,7 @@ Partial Public Class frm_ProductoTexGenerico
                 If (conter = -2) Then
                     If guardar_datos() Then
                         ConfigureControlVisibility()
-                        _isEditing2 = _colorer.ObtenerRestriccionModificar(Me.Name)
+                        _canModify = _colorer.ObtenerRestriccionModificar(Me.Name)
                     End If
                 Else
                     'NO DEJAR PASAR
@@ -114,9 +114,9 @@ Partial Public Class frm_ProductoTexGenerico
                 picColor.BackColor = mostrarcolor.Color
                 lblEjemploColor.BackColor = mostrarcolor.Color
 
-                ' Change mode starts only when both _isEditing2 and _isEditing are set; the same
+                ' Change mode starts only when both _canModify and _isEditing are set; the same
                 ' check follows every field edit.
-                If _isEditing2 Then
+                If _canModify Then
                     'COMPROBRAR SI TIENE MODOS PARA MODIFICAR
                     If _isEditing Then
                         'ESTÁ DISPONIBLE EL MODO
@@ -147,7 +147,7 @@ Partial Public Class frm_ProductoTexGenerico
                 If IsFileSizeValid(strFileName) Then
                     picImagen.Tag = strFileName
                     picImagen.Load(strFileName)
-                    If _isEditing2 Then
+                    If _canModify Then
                         'COMPROBRAR SI TIENE MODOS PARA MODIFICAR
                         If _isEditing Then
                             'ESTÁ DISPONIBLE EL MODO
@@ -202,7 +202,7 @@ Partial Public Class frm_ProductoTexGenerico
             txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), 2, False, False, True)
         End If
 
-        If _isEditing2 Then
+        If _canModify Then
             'COMPROBRAR SI TIENE MODOS PARA MODIFICAR
             If _isEditing Then
                 'ESTÁ DISPONIBLE EL MODO
@@ -213,7 +213,7 @@ Partial Public Class frm_ProductoTexGenerico
 
 
     Private Sub OnFieldChanged(sender As Object, e As EventArgs) Handles chMostrarEnCaja.CheckedChanged
-        If _isEditing2 Then
+        If _canModify Then
             'COMPROBRAR SI TIENE MODOS PARA MODIFICAR
             If _isEditing Then
                 'ESTÁ DISPONIBLE EL MODO

@@ -77,7 +77,7 @@ Partial Public Class frm_ProductoTexGenerico
     Private Sub ResetImageField(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
         ' The image is cleared only when both edit flags are set; otherwise the click does
         ' nothing.
-        If _isEditing2 AndAlso _isEditing Then
+        If _canModify AndAlso _isEditing Then
             picImagen.Image = Nothing
             picImagen.Tag = ""
             ModoCambios()
