@@ -9,7 +9,7 @@ Imports App.ResourceData
 Partial Public Class frm_ProductoTexTallaColor
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnShowSizesClick(sender As Object, e As EventArgs) Handles btcolores.Click
+    Private Sub OnShowColorsClick(sender As Object, e As EventArgs) Handles btcolores.Click
         frTallas.Visible = False
         frColores.Visible = True
         UpdatePanelVisibility(btCerrarPrecios, EventArgsSlot.Args)
@@ -19,7 +19,7 @@ Partial Public Class frm_ProductoTexTallaColor
         SetCurrentStep(5)
     End Sub
 
-    Private Sub OnShowColorsClick(sender As Object, e As EventArgs) Handles btTallas.Click
+    Private Sub OnShowSizesClick(sender As Object, e As EventArgs) Handles btTallas.Click
         frTallas.Visible = False
         frColores.Visible = False
         UpdatePanelVisibility(btCerrarPrecios, EventArgsSlot.Args)
