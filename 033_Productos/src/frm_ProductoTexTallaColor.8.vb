@@ -52,12 +52,12 @@ Partial Public Class frm_ProductoTexTallaColor
         End If
     End Sub
 
-    Private Sub ShowSizePanel(sender As Object, e As EventArgs) Handles btCerrarTallas.Click
+    Private Sub HideSizePanel(sender As Object, e As EventArgs) Handles btCerrarTallas.Click
         frTallas.Visible = False
         Panel1.Visible = False
     End Sub
 
-    Private Sub ShowColorPanel(sender As Object, e As EventArgs) Handles btCerrarColor.Click
+    Private Sub HideColorPanel(sender As Object, e As EventArgs) Handles btCerrarColor.Click
         frColores.Visible = False
         Panel1.Visible = False
     End Sub
