@@ -171,7 +171,7 @@ Partial Public Class frm_ProdElaborado
         End If
     End Sub
 
-    Private Sub OpenMainForm(ByVal sender As Object, ByVal e As EventArgs) Handles Bandera.Click
+    Private Sub OnRegionalConfigClick(ByVal sender As Object, ByVal e As EventArgs) Handles Bandera.Click
         ' Each click opens another non-modal instance.
         Dim frm As New ConfRegional.frm_Principal(_connection, _currentUser, _companyName, _resizer, _appVersion)
         frm.Show()

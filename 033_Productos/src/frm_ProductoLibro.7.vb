@@ -49,11 +49,11 @@ Partial Public Class frm_ProductoLibro
         End While
     End Sub
 
-    Private Sub HandleControlAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles cmdBuscar.ControlRemoved
+    Private Sub OnControlRemoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles cmdBuscar.ControlRemoved
 
     End Sub
 
-    Private Sub OpenMainWindow(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bandera.Click
+    Private Sub OnRegionalConfigClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bandera.Click
 
         Dim lConfRegional = New ConfRegional.frm_Principal(_connection, _userName, _authCode, _resizer, _authToken)
         lConfRegional.Show()

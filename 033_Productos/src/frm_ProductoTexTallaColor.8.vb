@@ -171,7 +171,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
     End Sub
 
-    Private Sub OpenMainForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bandera.Click
+    Private Sub OnRegionalConfigClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bandera.Click
         Dim f As New ConfRegional.frm_Principal(_dbConnection, _diskId, _loginPassword, _resizer, _companyCode)
         f.Show()
     End Sub
