@@ -1,4 +1,4 @@
-' The selection windows the till opens and no file of the repository holds, written from their callers: each one
+' The selection windows the till opens: each one
 ' lists rows of the sale tables and hands the chosen one back (Valor) with DialogResult OK.
 
 ''' <summary>A list window placed where the caller says: a grid of rows, Aceptar and Cancelar.</summary>

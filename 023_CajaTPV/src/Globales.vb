@@ -1,4 +1,4 @@
-' Globals of the till that its files use and no file of the repository declares, written from their callers.
+' Globals of the till that its files use.
 ' Several names stand for one thing (the data connection, the resizer, the sale object, this machine's disk and
 ' processor codes that Colorear keys its settings on): they are properties that hand on to the one the till
 ' holds, so every caller works on the same value.

@@ -1,5 +1,4 @@
-' Data classes, holders and constants the till's files use and no file of the repository holds, written from
-' their callers (only the members they call).
+' Data classes, holders and constants the till's files use (only the members they call).
 
 Public Class Cliente
     Public _unicoCodigo As Long

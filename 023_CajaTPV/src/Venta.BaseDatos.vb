@@ -1,6 +1,6 @@
-' Members of Venta that its callers use and no file holds, written from the callers and the Venta files beside them.
-' The open ticket's lines live in Detalle_Factura_Temp (one row a grid line, keyed by the user and the line index),
-' its header in Factura_Temp; a closed sale goes to Ventas, FacturasEntregadas and FacturasDetalle.
+' Venta's work on the database: the open ticket's lines live in Detalle_Factura_Temp (one row a grid line, keyed by
+' the user and the line index), its header in Factura_Temp; a closed sale goes to Ventas,
+' FacturasEntregadas and FacturasDetalle.
 Imports System.Data.OleDb
 
 Public Enum Modificacion

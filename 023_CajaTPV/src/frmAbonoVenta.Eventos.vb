@@ -1,4 +1,4 @@
-' frmAbonoVenta's handlers and the members its files call that no file holds (written from their callers):
+' frmAbonoVenta's handlers and the members its files call:
 ' the lines of a closed sale are shown, moved to the return grid and saved as a new (negative) sale.
 Partial Public Class frmAbonoVenta
 

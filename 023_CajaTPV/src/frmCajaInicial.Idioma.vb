@@ -1,4 +1,4 @@
-' frmCajaInicial: the till's language, which its translation step compares (from its caller).
+' frmCajaInicial: the till's language, which its translation step compares.
 Partial Public Class frmCajaInicial
 
     Private Idioma As String = _idiomaTrad

@@ -1,4 +1,4 @@
-' frmCobrar's layout and the members its files call that no file holds (written from their callers).
+' frmCobrar's layout and the members its files call.
 Partial Public Class frmCobrar
 
     Friend WithEvents fr_ImpTickets As System.Windows.Forms.Panel

@@ -1,4 +1,4 @@
-' frmEmpleados: the employee buttons and their alternating colours (from its callers).
+' frmEmpleados: the employee buttons and their alternating colours.
 Partial Public Class frmEmpleados
 
     ''' <summary>The active employees (mpersonal) as panel buttons holding an objetoEmpleado.</summary>

@@ -1,4 +1,4 @@
-' frmLupa: its language and translator, and the filling of its boxes from the chosen sale line (from its callers).
+' frmLupa: its language and translator, and the filling of its boxes from the chosen sale line.
 Partial Public Class frmLupa
 
     Private idioma As String = _idiomaTrad

@@ -1,5 +1,5 @@
-' frmOpcionesCaja's handlers (shared/EVENTS.md) and DimensionarBotones, written from its controls and the pattern
-' of cmdModificacion_Click: an option either opens the window meant or sets Accion and answers Yes to frm_Caja.
+' frmOpcionesCaja's handlers and DimensionarBotones. As in cmdModificacion_Click, an option either opens the window
+' meant or sets Accion and answers Yes to frm_Caja.
 Partial Public Class frmOpcionesCaja
 
     Private Sub frmOpcionesCaja_Load(sender As Object, e As EventArgs) Handles Me.Load

@@ -1,5 +1,4 @@
-' frm_Caja's handlers (shared/EVENTS.md) and the members its files call that no file holds, written from its
-' controls, its sibling forms and the methods beside them.
+' frm_Caja's handlers and the members its files call.
 Imports System.Data.OleDb
 
 Partial Public Class frm_Caja
@@ -10,7 +9,7 @@ Partial Public Class frm_Caja
 
 #Region "Arranque"
 
-    ''' <summary>Colours, sizes and translates the window, and readies the licence reader (pattern of 006's).</summary>
+    ''' <summary>Colours, sizes and translates the window, and readies the licence reader.</summary>
     Private Sub lanzarPrincipal()
         objColoreado = cUtilidades
         objColorear = cUtilidades

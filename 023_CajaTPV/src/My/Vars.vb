@@ -1,4 +1,4 @@
-' My.Vars: the state of the sale screen that frm_Caja reads and sets (written from its callers).
+' My.Vars: the state of the sale screen that frm_Caja reads and sets.
 Namespace My
 
     Public Module Vars
