@@ -1,4 +1,4 @@
-' Readers of the hidden texts and numbers that this part names (StringTable, EmbeddedBlob) and nobody held: thin
+' Readers of the hidden texts and numbers that this part names (StringTable, EmbeddedBlob): thin
 ' classes that hand on to the library's reader (EmbeddedData.LectorRecursos). They decode nothing; the program's
 ' resources are not in the repository, so at run time they throw, as the code does without them.
 Public NotInheritable Class StringTable

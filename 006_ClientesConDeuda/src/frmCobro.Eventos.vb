@@ -1,7 +1,7 @@
 Imports Ticket
 Imports CustomerDebtSupport
 
-' What the collection window calls and no file held: the keypad, the move to a control, and the finish button.
+' The collection window's keypad, the move to a control, and the finish button.
 Partial Public Class frmCobro
 
     ''' <summary>A keypad key types its text into the amount box that last had focus; "BC" takes off the last character.</summary>
