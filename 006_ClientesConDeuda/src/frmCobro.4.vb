@@ -32,7 +32,7 @@ Partial Public Class frmCobro
                 lblNomFPago.Text = "Pago con Tarjeta Regalo"
                 lblNomFPago.Tag = 2
                 txtEntrega.Text = txtTotal.Text
-                PosicionaUnControl(cmdTerminarVenta, EventArgsHolder.EventData)
+                PosicionaUnControl(cmdTerminarVenta, EventArgs.Empty)
             Else
                 _changeAmount = 0
                 ' The card covers only part of the sale, so the rest stays owed. For example, card
@@ -72,7 +72,7 @@ Partial Public Class frmCobro
                 lblNomFPago.Text = "Pago con Din y Depósitos"
                 lblNomFPago.Tag = 5
                 txtEntrega.Text = txtTotal.Text
-                PosicionaUnControl(cmdTerminarVenta, EventArgsHolder.EventData)
+                PosicionaUnControl(cmdTerminarVenta, EventArgs.Empty)
             Else
                 valorVenta = valorVenta - _depositBalance
 

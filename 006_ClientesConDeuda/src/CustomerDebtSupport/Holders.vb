@@ -1,11 +1,7 @@
-' The empty values the forms compare with and hand on (no window open yet, no event data, no payload).
+' The empty values the forms compare with and hand on (no window open yet, no payload).
 Namespace Global.CustomerDebtSupport
     Public NotInheritable Class DebtClientFormHolder
         Public Shared ReadOnly Form As ClientesConDeuda.frmClientesConDeuda = Nothing
-    End Class
-
-    Public NotInheritable Class EventArgsHolder
-        Public Shared ReadOnly EventData As EventArgs = EventArgs.Empty
     End Class
 
     Public NotInheritable Class ObjectHolder
