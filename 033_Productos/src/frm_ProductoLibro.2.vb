@@ -31,7 +31,7 @@ Partial Public Class frm_ProductoLibro
         _principal.ObtenerDisco_Procesador(_userName, _authCode)
         ' The data key is built only after ObtenerDisco_Procesador, from the values _userName and
         ' _authCode then hold.
-        _initialDataKey = StringPairConcatenator.Concatenate(_userName, _authCode)
+        _initialDataKey = String.Concat(_userName, _authCode)
         _reportConnection = _principal.AbroConexionInformes()
         _connection = _principal.ObtenerConexionManual()
         _buttonConfigKey = _principal.obtenerNombreBD(_connection)
@@ -56,7 +56,7 @@ Partial Public Class frm_ProductoLibro
         _resizer = tamaño
         _authToken = idiomaTrad
 
-        _initialDataKey = StringPairConcatenator.Concatenate(_userName, _authCode)
+        _initialDataKey = String.Concat(_userName, _authCode)
         _reportConnection = _principal.AbroConexionInformes()
         ' obtenerNombreBD reads _connection, so it must come after the connection is assigned.
         _buttonConfigKey = _principal.obtenerNombreBD(_connection)
@@ -109,7 +109,7 @@ Partial Public Class frm_ProductoLibro
         _allowChangeMode = BinaryResourceReader.ReadInt32(12608) <> 0
         ' The colour key joins the assembly name and this form's type name, so renaming either
         ' changes the key passed to Colorear.
-        _colorer = New Utilidades.Colorear(_connection, _userName, _authCode, StringTripleConcatenator.Concatenate(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, StringResourceReader.ReadString(5562), Me.GetType().ToString()))
+        _colorer = New Utilidades.Colorear(_connection, _userName, _authCode, String.Concat(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, StringResourceReader.ReadString(5562), Me.GetType().ToString()))
         _colorer.ColorearFormulario(Me)
         _resizer.ObtenerDimensiones(_savedWidth, _savedHeight)
         _resizer.CambiarTamaño(Me, Me.Width, Me.Height, _savedWidth, _savedHeight, BinaryResourceReader.ReadInt32(12612) <> 0)

@@ -287,8 +287,8 @@ Partial Public Class frm_ProductoTexGenerico
         ' The manual path is Application.StartupPath, a folder part, the lower-cased title with a
         ' text removed, and an extension. Process.Start repeats the same expression, so any change
         ' must be made in both places. If the file is missing, nothing happens.
-        If File.Exists(StringQuadConcatenator.Concatenate(Application.StartupPath, StringResourceReader.ReadString(2111), LCase(Replace(lblTitulo.Text, StringResourceReader.ReadString(2128), "", BinaryResourceReader.ReadInt32(24208), BinaryResourceReader.ReadInt32(24212), CType(BinaryResourceReader.ReadInt32(24216), CompareMethod))), StringResourceReader.ReadString(2131))) Then
-            Dim proceso As Process = Process.Start(StringQuadConcatenator.Concatenate(Application.StartupPath, StringResourceReader.ReadString(2111), LCase(Replace(lblTitulo.Text, StringResourceReader.ReadString(2128), "", BinaryResourceReader.ReadInt32(24220), BinaryResourceReader.ReadInt32(24224), CType(BinaryResourceReader.ReadInt32(24228), CompareMethod))), StringResourceReader.ReadString(2131)))
+        If File.Exists(String.Concat(Application.StartupPath, StringResourceReader.ReadString(2111), LCase(Replace(lblTitulo.Text, StringResourceReader.ReadString(2128), "", BinaryResourceReader.ReadInt32(24208), BinaryResourceReader.ReadInt32(24212), CType(BinaryResourceReader.ReadInt32(24216), CompareMethod))), StringResourceReader.ReadString(2131))) Then
+            Dim proceso As Process = Process.Start(String.Concat(Application.StartupPath, StringResourceReader.ReadString(2111), LCase(Replace(lblTitulo.Text, StringResourceReader.ReadString(2128), "", BinaryResourceReader.ReadInt32(24220), BinaryResourceReader.ReadInt32(24224), CType(BinaryResourceReader.ReadInt32(24228), CompareMethod))), StringResourceReader.ReadString(2131)))
         End If
 
     End Sub

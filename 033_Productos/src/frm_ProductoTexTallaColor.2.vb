@@ -41,7 +41,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
         _mainForm.ObtenerDisco_Procesador(_diskId, _loginPassword)
-        _processorKey = StringPairConcatenator.Concatenate(_diskId, _loginPassword)
+        _processorKey = String.Concat(_diskId, _loginPassword)
         _reportConnection = _mainForm.AbroConexionInformes()
         _dbConnection = _mainForm.ObtenerConexionManual()
         _currentCode = _mainForm.obtenerNombreBD(_dbConnection)
@@ -66,7 +66,7 @@ Partial Public Class frm_ProductoTexTallaColor
         _loginPassword = proc
         _resizer = tamaño
         _companyCode = idiomaTrad
-        _processorKey = StringPairConcatenator.Concatenate(_diskId, _loginPassword)
+        _processorKey = String.Concat(_diskId, _loginPassword)
 
         _reportConnection = _mainForm.AbroConexionInformes()
         _currentCode = _mainForm.obtenerNombreBD(_dbConnection)
@@ -114,7 +114,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
         ' The colour call receives one string joining the assembly name, a resource string and
         ' this form's full type name.
-        _colorizer = New Utilidades.Colorear(_dbConnection, _diskId, _loginPassword, StringTripleConcatenator.Concatenate(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, StringResourceReader.ReadString(5562), Me.GetType.ToString))
+        _colorizer = New Utilidades.Colorear(_dbConnection, _diskId, _loginPassword, String.Concat(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, StringResourceReader.ReadString(5562), Me.GetType.ToString))
         _colorizer.ColorearFormulario(Me)
 
         ' Reads the stored base size into _baseWidth and _baseHeight, which the next call scales

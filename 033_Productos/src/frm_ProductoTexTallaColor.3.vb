@@ -95,12 +95,12 @@ Partial Public Class frm_ProductoTexTallaColor
         If nombre.Length > BinaryResourceReader.ReadInt32(32116) Then
             ' Apostrophes are doubled so the name stays inside a single-quoted SQL literal; for
             ' example O'Neil becomes O''Neil.
-            consulta = StringQuadConcatenator.Concatenate(consulta, StringResourceReader.ReadString(21822), nombre.Replace("'", "''"), StringResourceReader.ReadString(21861))
+            consulta = String.Concat(consulta, StringResourceReader.ReadString(21822), nombre.Replace("'", "''"), StringResourceReader.ReadString(21861))
         End If
 
         ' This tail always goes after the optional name filter, so the filter must be added before
         ' it.
-        consulta = StringPairConcatenator.Concatenate(consulta, StringResourceReader.ReadString(21866))
+        consulta = String.Concat(consulta, StringResourceReader.ReadString(21866))
         Dim dataReader As DataTableReader
         dataReader = _database.ConsultaBD_DataTableReader(consulta)
         Dim colorBoton As Color
@@ -154,10 +154,10 @@ Partial Public Class frm_ProductoTexTallaColor
 
 
         If nombre.Length > BinaryResourceReader.ReadInt32(32144) Then
-            consulta = StringQuadConcatenator.Concatenate(consulta, StringResourceReader.ReadString(21822), nombre.Replace("'", "''"), StringResourceReader.ReadString(21861))
+            consulta = String.Concat(consulta, StringResourceReader.ReadString(21822), nombre.Replace("'", "''"), StringResourceReader.ReadString(21861))
         End If
 
-        consulta = StringPairConcatenator.Concatenate(consulta, StringResourceReader.ReadString(21866))
+        consulta = String.Concat(consulta, StringResourceReader.ReadString(21866))
         Dim dataReader As DataTableReader
         dataReader = _database.ConsultaBD_DataTableReader(consulta)
         Dim colorBoton As Color

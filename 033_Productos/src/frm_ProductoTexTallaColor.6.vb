@@ -12,7 +12,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Private Sub OnShowColorsClick(sender As Object, e As EventArgs) Handles btcolores.Click
         frTallas.Visible = False
         frColores.Visible = True
-        UpdatePanelVisibility(btCerrarPrecios, EventArgsSlot.Args)
+        UpdatePanelVisibility(btCerrarPrecios, EventArgs.Empty)
         frColores.Location = Panel1.Location
         frColores.Visible = True
         Panel1.Visible = False
@@ -22,7 +22,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Private Sub OnShowSizesClick(sender As Object, e As EventArgs) Handles btTallas.Click
         frTallas.Visible = False
         frColores.Visible = False
-        UpdatePanelVisibility(btCerrarPrecios, EventArgsSlot.Args)
+        UpdatePanelVisibility(btCerrarPrecios, EventArgs.Empty)
         frTallas.Location = Panel1.Location
         frTallas.Visible = True
         Panel1.Visible = False
@@ -126,7 +126,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
             frTallas.Visible = False
             frColores.Visible = False
-            UpdatePanelVisibility(btCerrarPrecios, EventArgsSlot.Args)
+            UpdatePanelVisibility(btCerrarPrecios, EventArgs.Empty)
             frTallas.Location = Panel1.Location
             frTallas.Visible = True
             Panel1.Visible = False

@@ -23,7 +23,7 @@ Namespace App.ResourceData
         End Function
     End Class
 
-    ' Empty slots the callers compare with or assign: no form, no value, no row, no arguments.
+    ' Empty slots the callers compare with or assign: no form, no value, no row.
     Public Class ObjectSlot
         Public Shared ReadOnly Item As Object = Nothing
     End Class
@@ -44,10 +44,6 @@ Namespace App.ResourceData
         Public Shared ReadOnly Form As Form = Nothing
     End Class
 
-    Public Class EventArgsSlot
-        Public Shared ReadOnly Args As EventArgs = EventArgs.Empty
-    End Class
-
     Public Class DataGridViewRowSlot
         Public Shared ReadOnly Row As DataGridViewRow = Nothing
     End Class
@@ -55,24 +51,6 @@ Namespace App.ResourceData
     Public Class ObjetoPanelCast
         Public Shared Function Cast(value As Object) As Object
             Return value
-        End Function
-    End Class
-
-    Public Class StringPairConcatenator
-        Public Shared Function Concatenate(a As String, b As String) As String
-            Return a & b
-        End Function
-    End Class
-
-    Public Class StringTripleConcatenator
-        Public Shared Function Concatenate(a As String, b As String, c As String) As String
-            Return a & b & c
-        End Function
-    End Class
-
-    Public Class StringQuadConcatenator
-        Public Shared Function Concatenate(a As String, b As String, c As String, d As String) As String
-            Return a & b & c & d
         End Function
     End Class
 
