@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports Utilidades
 
 ''' <summary>
-''' Members the other files of frm_Principal call and none holds: the set-up by record kind
+''' Members the other files of frm_Principal call: the set-up by record kind
 ''' (ConfigurarBase / CargarBases), the search that cmdBuscar runs for each kind, the grid and
 ''' combo fillers, the on-screen keyboard and the query fragments of fijarCriteriosBusqueda*.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports Utilidades
 
 ''' <summary>
-''' The members the other frmPrincipal files call and none holds: the form's build and start data,
+''' The members the other frmPrincipal files call: the form's build and start data,
 ''' the key and focus handlers of the generated boxes, the resize sizes, and closing the till.
 ''' </summary>
 Partial Public Class frmPrincipal

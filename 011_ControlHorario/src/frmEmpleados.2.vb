@@ -3,8 +3,7 @@ Imports Utilidades
 
 ''' <summary>
 ''' The employees' observations: an employee picks his name and types his password; then he sees his observations
-''' between two dates, writes a new one, or (director) opens his permissions. Written from the window's controls,
-''' SessionData and frmPrincipal.
+''' between two dates, writes a new one, or (director) opens his permissions.
 ''' </summary>
 Partial Public Class frmEmpleados
 

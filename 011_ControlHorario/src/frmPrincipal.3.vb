@@ -3,7 +3,7 @@ Imports Utilidades
 
 ''' <summary>
 ''' The time clock: the employee picks his name, types his password and clocks in or out; each clocking is a row of
-''' Fichajes. Written from the window's controls, SessionData and the sibling windows (frmPermisos, frmAvisoCaducidad).
+''' Fichajes.
 ''' </summary>
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form

@@ -4,7 +4,7 @@ Imports Utilidades
 
 ''' <summary>
 ''' The support / renewal request: name, e-mail, reason and authorisation code go by mail to the support address (the
-''' mail server and address are settings: App.config). Written from the window's controls and its constructor.
+''' mail server and address are settings: App.config).
 ''' </summary>
 Partial Public Class frmSolicitar
 

@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports Utilidades
 
 ''' <summary>
-''' Members the other files of frm_Principal call and none holds, written from their callers. The names of another
+''' Members the other files of frm_Principal call. The names of another
 ''' version of the form (Usuario, Apellido, Conexion_con_Mysql, Accion ...) point at the fields this version sets.
 ''' </summary>
 Partial Public Class frm_Principal

@@ -1,4 +1,4 @@
-' Members the other files of frmPrincipal call and none holds: the start (CargarDatos, AbroConexionPrincipal), the
+' Members the other files of frmPrincipal call: the start (CargarDatos, AbroConexionPrincipal), the
 ' panels, the call-centre list (IniciarVistaPrevia, ProcesarRegistrosAzure), the token delete and the reply texts.
 ' The service addresses, the secret and IP fragments, the tenant, the commune and the employee's rut are settings.
 Partial Public Class frmPrincipal

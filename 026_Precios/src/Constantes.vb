@@ -1,5 +1,4 @@
-' Names frm_Precios uses and no file of the part held: its constants, SQL texts and small holders,
-' written from their callers.
+' Names frm_Precios uses: its constants, SQL texts and small holders.
 
 Friend Module Constantes
     Public Const SEPARADOR As String = "\"

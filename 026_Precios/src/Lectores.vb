@@ -1,5 +1,5 @@
-' Readers of hidden strings and numbers that frm_Precios names (Helpers.EmbeddedDataReader, StringResourceReader) and
-' nobody holds: they hand on to the library's reader (EmbeddedData.LectorRecursos) and decode nothing themselves.
+' Readers of hidden strings and numbers that frm_Precios names (Helpers.EmbeddedDataReader, StringResourceReader):
+' they hand on to the library's reader (EmbeddedData.LectorRecursos) and decode nothing themselves.
 Namespace Global.Helpers
     Public NotInheritable Class EmbeddedDataReader
         Public Shared Function ReadInt32(offset As Integer) As Integer

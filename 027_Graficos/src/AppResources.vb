@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Imports Utilidades
 
-' The program-wide settings the charts read (namespace App.Resources), written from their callers: a host sets the
+' The program-wide settings the charts read (namespace App.Resources): a host sets the
 ' connections, colours and sizes before it builds a chart.
 Namespace Global.App.Resources
 

@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 
-' The price list's own work, written from its callers and its designer: the name and period, the products to pick
+' The price list's own work: the name and period, the products to pick
 ' (with their size and colour), the new prices, and saving the list in Promo and DetPromo.
 Partial Public Class frmAltaTarifa
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-' Constants, globals and enums the product windows name and nobody held, with the values their callers imply.
+' Constants, globals and enums the product windows name, with the values their callers imply.
 Public Module Globales
 
     ' Numbers and flags

@@ -1,4 +1,4 @@
-' Values the product windows read from Principal and nobody held.
+' Values the product windows read from Principal.
 Partial Public Class Principal
     Public Const ARGB_VALOR_ON_COD_COLOR_ETIQUETAS As Integer = 255
     Public Const LONGITUD_COD_COLOR_ETIQUETAS As Integer = 0

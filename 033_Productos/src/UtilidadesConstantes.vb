@@ -1,4 +1,4 @@
-' Utilidades.Constantes: values 033_Productos reads and nobody held.
+' Utilidades.Constantes: values 033_Productos reads.
 Namespace Global.Utilidades
     Public Class Constantes
         Public Const bytes2KB As Integer = 1024

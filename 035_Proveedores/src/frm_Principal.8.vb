@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports Helpers
 
 ''' <summary>
-''' The members the window calls and no file holds: show the current supplier, save it, the SQL of
+''' The members the window calls: show the current supplier, save it, the SQL of
 ''' its lookups and its delete, and the language flags.
 ''' </summary>
 Partial Public Class frm_Principal

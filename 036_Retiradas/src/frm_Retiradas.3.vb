@@ -2,8 +2,8 @@ Imports System.Data.OleDb
 
 ''' <summary>
 ''' Taking cash out of the drawer: the employee picks his name on the touch panel and types his password, the drawer's
-''' totals are shown, and the amount entered is confirmed. Written from the window's controls and the sibling windows
-''' (019 frm_Incidencias, 011's employee panel, 009's regional settings behind the flag).
+''' totals are shown, and the amount entered is confirmed. Its sibling windows: 019's
+''' frm_Incidencias, 011's employee panel, 009's regional settings behind the flag.
 ''' </summary>
 Partial Public Class frm_Retiradas
     Inherits System.Windows.Forms.Form

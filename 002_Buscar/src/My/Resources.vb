@@ -2,7 +2,7 @@ Namespace My.Resources
 
     ''' <summary>
     ''' The part's own resources: only the entries frm_Principal reads (its .resx is not in the
-    ''' repository). Texts, table and column names, written from the code that reads them.
+    ''' repository). Texts, table and column names.
     ''' </summary>
     Friend Module Resources
         ' Name of the regional identity number, and the query / column / fallback that replace it.

@@ -1,5 +1,5 @@
-' The two table adapters of InformesDataSet that frmMostrarInforme and frmGrafico fill (written on the pattern of the
-' part's other adapters): all rows of Informes.accdb's Informes / SubInformes tables, on the part's own setting.
+' The two table adapters of InformesDataSet that frmMostrarInforme and frmGrafico fill: all rows of Informes.accdb's
+' Informes / SubInformes tables, on the part's own setting.
 Namespace InformesDataSetTableAdapters
 
     Public Class InformesTableAdapter

@@ -2,7 +2,7 @@ Namespace My.Resources
 
     ''' <summary>
     ''' The part's own resources (its .resx is not in the repository): only the entries the close of the
-    ''' till reads, the SQL pieces and names written from InsertarCierreCajas and CargarDatosMigracion.
+    ''' till reads, the SQL pieces and names InsertarCierreCajas and CargarDatosMigracion use.
     ''' </summary>
     Friend Module Resources
         ' The opening float of the till (movement type 9): a "+" or "-" mark says it came by migration.

@@ -2,7 +2,7 @@ Namespace My.Resources
 
     ''' <summary>
     ''' The part's own resources: only the entries frm_Principal reads (its .resx is not in the
-    ''' repository), written from the code that reads them and the tables the other parts use.
+    ''' repository).
     ''' </summary>
     Friend Module Resources
         ' Title: form8 & lcase(table) & form9, with the replacements of some kinds.

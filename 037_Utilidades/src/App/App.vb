@@ -1,4 +1,4 @@
-' Classes of namespace App that part 005 (Clientes) calls and no part holds.
+' Classes of namespace App that part 005 (Clientes) calls.
 ' StringTable and IntConstants are hidden readers: they hand on to the existing readers (EmbeddedData.StringPool,
 ' EmbeddedData.EmbeddedIntReader) and decode nothing themselves; with the resource absent they throw.
 Namespace App

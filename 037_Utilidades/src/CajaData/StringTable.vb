@@ -1,5 +1,5 @@
-' Reader of hidden strings that 028_ListadosCajaVentasTpv calls (CajaData.StringTable.DecodeString) and nobody
-' holds: it hands on to the existing reader, EmbeddedData.StringPool, and decodes nothing itself.
+' Reader of hidden strings that 028_ListadosCajaVentasTpv calls (CajaData.StringTable.DecodeString):
+' it hands on to the existing reader, EmbeddedData.StringPool, and decodes nothing itself.
 Namespace Global.CajaData
     Public Class StringTable
         Public Shared Function DecodeString(offset As Integer) As String

@@ -1,4 +1,4 @@
-' Readers of hidden strings and values that 023_CajaTPV (namespace Caja_TPV) calls and no file holds.
+' Readers of hidden strings and values that 023_CajaTPV (namespace Caja_TPV) calls.
 ' Thin classes under the called names: they hand on to the library's own readers (EmbeddedData.StringPool,
 ' EmbeddedData.EmbeddedIntReader) and decode nothing themselves. Without the resources they throw.
 Imports EmbeddedData

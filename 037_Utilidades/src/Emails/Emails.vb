@@ -1,4 +1,4 @@
-' Hidden readers that part 001 (Emails) calls and no part holds: they hand on to the existing readers
+' Hidden readers that part 001 (Emails) calls: they hand on to the existing readers
 ' (EmbeddedData.StringPool, EmbeddedData.EmbeddedIntReader) and decode nothing themselves; with the resource absent they throw.
 Namespace Global.Emails
 

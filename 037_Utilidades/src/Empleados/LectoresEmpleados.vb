@@ -1,5 +1,5 @@
-' Readers of hidden numbers and texts that 014_Empleados names (cF, cW, Textos.Obtener, Valores.Obtener) and nobody
-' held. They decode nothing: they hand on to the library's existing readers (EmbeddedData). Their resources are not
+' Readers of hidden numbers and texts that 014_Empleados names (cF, cW, Textos.Obtener, Valores.Obtener).
+' They decode nothing: they hand on to the library's existing readers (EmbeddedData). Their resources are not
 ' in the repository, so at run time they throw, as the code does without them.
 Namespace Empleados
 

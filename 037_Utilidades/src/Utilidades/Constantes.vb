@@ -1,4 +1,4 @@
-' Members of the library that 006_ClientesConDeuda names and no file held, written from its callers.
+' Members of the library that 006_ClientesConDeuda names.
 Imports System.IO
 
 Namespace Utilidades

@@ -1,4 +1,4 @@
-' Readers and holders that 033_Productos names under App.ResourceData and nobody held.
+' Readers and holders that 033_Productos names under App.ResourceData.
 ' The readers decode nothing: they hand on to the library's existing readers (EmbeddedData).
 ' Their resources are not in the repository, so at run time they throw, as the code does without them.
 Namespace App.ResourceData

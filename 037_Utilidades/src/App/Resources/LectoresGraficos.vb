@@ -1,5 +1,5 @@
 ' Readers of hidden strings and numbers that 027_Graficos calls (App.Resources.StringTable, EmbeddedData.ReadInt32At /
-' ReadDoubleAt) and nobody holds: they hand on to the existing readers (StringPool, EmbeddedIntReader) and decode
+' ReadDoubleAt): they hand on to the existing readers (StringPool, EmbeddedIntReader) and decode
 ' nothing themselves.
 Namespace App.Resources
     Public NotInheritable Class StringTable
