@@ -17,7 +17,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Dim _canModify As Boolean = BinaryResourceReader.ReadInt32(34128) <> 0
     Dim _migracion As Boolean = BinaryResourceReader.ReadInt32(34132) <> 0
     Dim _nomTienda As String = ""
-    Dim _decimalDigits As Integer = BinaryResourceReader.ReadInt32(34136)
+    Dim _numDecimales As Integer = BinaryResourceReader.ReadInt32(34136)
     Dim _selectedSectionName As String = CStr(BinaryResourceReader.ReadInt32(34140))
     Dim _selectedColorName As String = CStr(BinaryResourceReader.ReadInt32(34144))
     Dim _filterText As String = ""

@@ -32,7 +32,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
 
         _mainForm.CargarDatosMigracion(_database, _nomTienda, _migracion)
-        _mainForm.CargarDatosIniciales(_database, _processorKey, _decimalDigits, _segundoImpuesto, _nomPrimerImpuesto, _empleadoQueAbrioPrograma)
+        _mainForm.CargarDatosIniciales(_database, _processorKey, _numDecimales, _segundoImpuesto, _nomPrimerImpuesto, _empleadoQueAbrioPrograma)
         CargarProveedores()
         CargarSecciones()
 

@@ -275,7 +275,7 @@ Partial Public Class frm_ProductoTexTallaColor
         Dim clsComprob As New Utilidades.Comprobaciones
 
         'Solo se permiten caracteres numericos
-        e.KeyChar = clsComprob.textoNumerico(e.KeyChar, sender, _decimalDigits)
+        e.KeyChar = clsComprob.textoNumerico(e.KeyChar, sender, _numDecimales)
     End Sub
 #End Region
 

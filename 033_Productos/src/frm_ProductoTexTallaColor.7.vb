@@ -163,7 +163,7 @@ Partial Public Class frm_ProductoTexTallaColor
     End Sub
     ''' <summary>
     ''' In the price box a configured key submits the form; other keys, and every key in cost and
-    ''' tax, go through the numeric filter with _decimalDigits. Stock and margin are not filtered
+    ''' tax, go through the numeric filter with _numDecimales. Stock and margin are not filtered
     ''' here.
     ''' </summary>
     Private Sub FilterPriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPrecioTC.KeyPress, txtCosteTC.KeyPress, txtImpTC.KeyPress
@@ -172,10 +172,10 @@ Partial Public Class frm_ProductoTexTallaColor
             If Asc(e.KeyChar) = BinaryResourceReader.ReadInt32(33780) Then
                 OnAcceptPriceClick(cmdAceptarPrecio, e)
             Else
-                e.KeyChar = com.textoNumerico(e.KeyChar, sender, _decimalDigits)
+                e.KeyChar = com.textoNumerico(e.KeyChar, sender, _numDecimales)
             End If
         Else
-            e.KeyChar = com.textoNumerico(e.KeyChar, sender, _decimalDigits)
+            e.KeyChar = com.textoNumerico(e.KeyChar, sender, _numDecimales)
         End If
     End Sub
     ''' <summary>
