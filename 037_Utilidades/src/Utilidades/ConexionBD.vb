@@ -491,15 +491,6 @@ Partial Public Class ConexionBD
                           , ByVal dato1_anterior As String, ByVal dato1_nuevo As String, ByVal codigoIncidencia As String, ByVal codEmpleado_Autor As Long, Optional ByVal textolibreincidencia As String = "")
 
         Dim Consulta As String = ""
-        Dim nombre_tabla As String = ""
-        Dim num_reg As String = ""
-        Dim dato1 As String = ""
-        Dim dato2 As String = ""
-        Dim dato3 As String = ""
-        Dim dato4 As String = ""
-        Dim dato5 As String = ""
-        Dim dato6 As String = ""
-        Dim dato7 As String = ""
         Consulta = ""
         Dim n_registro As Long = GetNextId(codigoIncidencia, condicion)
         Consulta = "Insert into Incidencia(fechaMsg,horaMsg,codigoIncidencia,tablaIncidencia,condIncidencia" +
