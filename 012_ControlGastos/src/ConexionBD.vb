@@ -536,14 +536,14 @@ Public Class ConexionBD
         Dim Campo3 As String = ""
         consulta = ""
         If DetalleModificacion = "" Then
-            consulta = "insert into Incidencias (DETALLEINCIDENCIA,FORMALIBREINCIDENCIA,CODIGOINCIDENCIA,TABLA_AFECTADA,REGISTRO_AFECTADO) values ('" & System.DateTime.Now.ToShortDateString & "','" & System.DateTime.Now.ToShortTimeString & "', " & codigoIncidencia & ", '" & Tabla & "','" & Replace(condicion, "'", "''") & "', '" & Replace(textolibreincidencia, "'", "''") & "', " & codEmpleado_Autor & ")"
+            consulta = "insert into Incidencia (fechaMsg,horaMsg,codigoIncidencia,tablaIncidencia,condIncidencia,TextoLibre,codEmpleado) values ('" & System.DateTime.Now.ToShortDateString & "','" & System.DateTime.Now.ToShortTimeString & "', " & codigoIncidencia & ", '" & Tabla & "','" & Replace(condicion, "'", "''") & "', '" & Replace(textolibreincidencia, "'", "''") & "', " & codEmpleado_Autor & ")"
             Dim dr As Integer = GrabacionBD(consulta)
         Else
             Campo1 = Split(DetalleModificacion, "|")(0)
             Campo2 = Split(DetalleModificacion, "|")(1)
             Campo3 = Split(DetalleModificacion, "|")(2)
             If ValidaModificacionesIncidencia(Tabla, condicion, cadenaValores, Campo1, ValorAnterior1, ValorNuevo1, Campo2, ValorAnterior2, ValorNuevo2, Campo3, ValorAnterior3, ValorNuevo3) Then
-                consulta = "insert into Incidencias (DETALLEINCIDENCIA,FORMALIBREINCIDENCIA,CODIGOINCIDENCIA,TABLA_AFECTADA,REGISTRO_AFECTADO) values ('" & System.DateTime.Now.ToShortDateString & "','" & System.DateTime.Now.ToShortTimeString & "', " & codigoIncidencia & ", '" & Tabla & "','" & Replace(condicion, "'", "''") & "','" & Campo1 & "','" & ValorAnterior1 & "','" & ValorNuevo1 & "','" & Campo2 & "','" & ValorAnterior2 & "','" & ValorNuevo2 & "','" & Campo3 & "','" & ValorAnterior3 & "','" & ValorNuevo3 & "','" & Replace(textolibreincidencia, "'", "''") & "', " & codEmpleado_Autor & ")"
+                consulta = "insert into Incidencia (fechaMsg,horaMsg,codigoIncidencia,tablaIncidencia,condIncidencia,dato1_nombre,dato1_anterior,dato1_nuevo,dato2_nombre,dato2_anterior,dato2_nuevo,dato3_nombre,dato3_anterior,dato3_nuevo,TextoLibre,codEmpleado) values ('" & System.DateTime.Now.ToShortDateString & "','" & System.DateTime.Now.ToShortTimeString & "', " & codigoIncidencia & ", '" & Tabla & "','" & Replace(condicion, "'", "''") & "','" & Campo1 & "','" & ValorAnterior1 & "','" & ValorNuevo1 & "','" & Campo2 & "','" & ValorAnterior2 & "','" & ValorNuevo2 & "','" & Campo3 & "','" & ValorAnterior3 & "','" & ValorNuevo3 & "','" & Replace(textolibreincidencia, "'", "''") & "', " & codEmpleado_Autor & ")"
                 Dim dr As Integer = GrabacionBD(consulta)
             End If
         End If
