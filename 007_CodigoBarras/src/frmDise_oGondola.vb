@@ -368,6 +368,7 @@ Public Class frmDiseñoGondola
             End If
 
             lb_impresora.Text = My.Resources.StringMsgBox.Label_cod19731 & ds2(My.Resources.StringMsgBox.Label_cod19774)
+            impresoraSeleccionada = IIf(IsDBNull(ds2(My.Resources.StringMsgBox.Label_cod19774)), "", ds2(My.Resources.StringMsgBox.Label_cod19774))
             txt_e.Text = CStr(ds2(My.Resources.StringMsgBox.Label_cod19567))
         End While
     End Sub
@@ -783,8 +784,6 @@ Public Class frmDiseñoGondola
             Dim arriba_encanter_modi As Integer = My.Resources.StringMsgBox.Label_cod20278
             Dim abajo_encanter_modi As Integer = My.Resources.StringMsgBox.Label_cod20310
 
-            impresoraSeleccionada = lb_impresora.Text
-
             Dim valor1 As String = My.Resources.StringMsgBox.Label_cod9031
 
             If _gondola_40 Then
@@ -818,6 +817,10 @@ Public Class frmDiseñoGondola
             sql += My.Resources.StringMsgBox.Label_cod20838 & abajo_encanter_modi & My.Resources.StringMsgBox.Label_cod5522
             sql += My.Resources.StringMsgBox.Label_cod20861 & valor1 & My.Resources.StringMsgBox.Label_cod5522
             sql += My.Resources.StringMsgBox.Label_cod20890 & Corte & My.Resources.StringMsgBox.Label_cod5522
+            ' The gap and the printer, under the columns the insert writes and DatosDiseño reads. Update_BD_Local
+            ' takes the pairs split at ", " and leaves out the piece after the last one, so the list ends with ", ".
+            sql += " " & My.Resources.StringMsgBox.Label_cod19567 & "=" & Val(txt_e.Text) & My.Resources.StringMsgBox.Label_cod5522
+            sql += " " & My.Resources.StringMsgBox.Label_cod19774 & "=" & impresoraSeleccionada & ", "
 
             ' The row to update is chosen by Val(lb_codigoetiqueta.Text), which DatosDiseño sets
             ' to _Num_asignacion.
