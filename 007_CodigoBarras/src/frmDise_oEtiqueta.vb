@@ -283,6 +283,7 @@ Public Class frmDiseñoEtiqueta
 
 
             lb_impresora.Text = "IMPRESORA:  " & dataREADER("Nombredelaimpresora")
+            nombreImpresora = IIf(IsDBNull(dataREADER("Nombredelaimpresora")), "", dataREADER("Nombredelaimpresora"))
 
             txt_e.Text = dataREADER("NOMBRE_E")
 
@@ -827,7 +828,6 @@ Public Class frmDiseñoEtiqueta
             RRCodigo_x = StringTable.ReadString(20278)
             RRcodigo_y = StringTable.ReadString(20310)
 
-            nombreImpresora = lb_impresora.Text
             Dim R111 As String = "F"
             linea_nombre = StringTable.ReadString(20436) & txt_nombreetiqueta.Text & ","
             linea_nombre = linea_nombre & StringTable.ReadString(20467) & RRnombre_nombre & ","
@@ -854,6 +854,10 @@ Public Class frmDiseñoEtiqueta
             linea_nombre = linea_nombre & StringTable.ReadString(20838) & RRcodigo_y & ","
             linea_nombre = linea_nombre & StringTable.ReadString(20861) & R111 & ","
             linea_nombre = linea_nombre & StringTable.ReadString(20890) & RRnombre_corte & ","
+            ' The gap and the printer, as the insert writes them and datosmanuales reads them. Update_BD_Local
+            ' takes the pairs split at ", " and leaves out the piece after the last one, so the list ends with ", ".
+            linea_nombre = linea_nombre & " NOMBRE_E=" & Val(txt_e.Text) & ","
+            linea_nombre = linea_nombre & " Nombredelaimpresora=" & nombreImpresora & ", "
             DatabaseAccess.Update_BD_Local("MAG_DISENO_ETIQ_HORIZONTAL_CODIGOENBARRAS", linea_nombre, "", False, "WHERE codigo_etiqueta = " & Val(lb_codigoetiqueta.Text) & "", False, "", "", "", -1)
 
         End If
