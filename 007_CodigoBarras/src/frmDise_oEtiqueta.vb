@@ -858,7 +858,7 @@ Public Class frmDiseñoEtiqueta
             ' takes the pairs split at ", " and leaves out the piece after the last one, so the list ends with ", ".
             linea_nombre = linea_nombre & " NOMBRE_E=" & Val(txt_e.Text) & ","
             linea_nombre = linea_nombre & " Nombredelaimpresora=" & nombreImpresora & ", "
-            DatabaseAccess.Update_BD_Local("MAG_DISENO_ETIQ_HORIZONTAL_CODIGOENBARRAS", linea_nombre, "", False, "WHERE codigo_etiqueta = " & Val(lb_codigoetiqueta.Text) & "", False, "", "", "", -1)
+            DatabaseAccess.Update_BD_Local("MAG_DISENO_ETIQ_HORIZONTAL_CODIGOENBARRAS", linea_nombre, "", False, "codigo_etiqueta = " & Val(lb_codigoetiqueta.Text) & "", False, "", "", "", -1)
 
         End If
         cmdGuardarDiseño.Visible = False
