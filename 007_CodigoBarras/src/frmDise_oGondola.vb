@@ -789,10 +789,10 @@ Public Class frmDiseñoGondola
             If _gondola_40 Then
                 valor1 = My.Resources.StringMsgBox.Label_cod26525
             End If
-            ' Only the name is user text, and it is escaped by doubling single quotes.
+            ' Only the name is user text; Update_BD_Local doubles its single quotes.
             ' arriba_etiq, abajo_etiq, arriba_encanter, abajo_encanter, sup_etiqueta, inf_etiqueta
             ' and sup_encanter are never assigned, so each goes into the statement as 0.
-            sql = My.Resources.StringMsgBox.Label_cod20436 & txt_nombreetiqueta.Text.Replace("'", "''") & My.Resources.StringMsgBox.Label_cod5522
+            sql = My.Resources.StringMsgBox.Label_cod20436 & txt_nombreetiqueta.Text & My.Resources.StringMsgBox.Label_cod5522
             sql += My.Resources.StringMsgBox.Label_cod20467 & nombre & My.Resources.StringMsgBox.Label_cod5522
             sql += My.Resources.StringMsgBox.Label_cod20482 & nombre_neg & My.Resources.StringMsgBox.Label_cod5522
             sql += My.Resources.StringMsgBox.Label_cod20513 & nombre_cen & My.Resources.StringMsgBox.Label_cod5522
