@@ -57,6 +57,8 @@ Partial Public Class frmDiseñoFolio
                 NewRowT("NOMBRE") = IIf(IsDBNull(txt_nombreetiqueta.Text), "", txt_nombreetiqueta.Text)
             End If
             ' Each flag is stored as the text "SI" or "NO", never as a boolean.
+            ' Each line's show and bold flags go to its _NEGRITA and _CENTRADO columns, as the modify path
+            ' writes them; the centring boxes keep the REFMADRE, DESCRIPCION and TECLADO columns left over.
             If bt_on_nombre.Valor = "True" Then
                 NewRowT("TITULO_NEGRITA") = "SI"
             Else
@@ -68,37 +70,37 @@ Partial Public Class frmDiseñoFolio
                 NewRowT("TITULO_CENTRADO") = "NO"
             End If
             If check_nombre_cen.Checked = True Then
+                NewRowT("REFMADRE_CENTRADO") = "SI"
+            Else
+                NewRowT("REFMADRE_CENTRADO") = "NO"
+            End If
+
+            If bt_on_talla.Valor Then
                 NewRowT("TALLA_NEGRITA") = "SI"
             Else
                 NewRowT("TALLA_NEGRITA") = "NO"
             End If
 
-            If bt_on_talla.Valor Then
+            If check_talla_neg.Checked = True Then
                 NewRowT("TALLA_CENTRADO") = "SI"
             Else
                 NewRowT("TALLA_CENTRADO") = "NO"
             End If
-
-            If check_talla_neg.Checked = True Then
+            If check_talla_cen.Checked = True Then
+                NewRowT("DESCRIPCION_NEGRITA") = "SI"
+            Else
+                NewRowT("DESCRIPCION_NEGRITA") = "NO"
+            End If
+            If bt_on_color.Valor Then
                 NewRowT("COLOR_NEGRITA") = "SI"
             Else
                 NewRowT("COLOR_NEGRITA") = "NO"
             End If
-            If check_talla_cen.Checked = True Then
+
+            If check_color_neg.Checked = True Then
                 NewRowT("COLOR_CENTRADO") = "SI"
             Else
                 NewRowT("COLOR_CENTRADO") = "NO"
-            End If
-            If bt_on_color.Valor Then
-                NewRowT("PVP_NEGRITA") = "SI"
-            Else
-                NewRowT("PVP_NEGRITA") = "NO"
-            End If
-
-            If check_color_neg.Checked = True Then
-                NewRowT("PVP_CENTRADO") = "SI"
-            Else
-                NewRowT("PVP_CENTRADO") = "NO"
             End If
             If check_color_cen.Checked = True Then
                 NewRowT("REFMADRE_NEGRITA") = "SI"
@@ -108,16 +110,16 @@ Partial Public Class frmDiseñoFolio
 
 
             If bt_on_pvp.Valor Then
-                NewRowT("REFMADRE_CENTRADO") = "SI"
+                NewRowT("PVP_NEGRITA") = "SI"
             Else
-                NewRowT("REFMADRE_CENTRADO") = "NO"
+                NewRowT("PVP_NEGRITA") = "NO"
             End If
 
 
             If check_pvp_neg.Checked = True Then
-                NewRowT("DESCRIPCION_NEGRITA") = "SI"
+                NewRowT("PVP_CENTRADO") = "SI"
             Else
-                NewRowT("DESCRIPCION_NEGRITA") = "NO"
+                NewRowT("PVP_CENTRADO") = "NO"
             End If
             If check_pvp_cen.Checked = True Then
                 NewRowT("DESCRIPCION_CENTRADO") = "SI"
