@@ -63,8 +63,10 @@ Public Class frmTestimonio
         ' Disk and processor come from the report database before the user picks the data file.
         ObtenerDisco_Procesador(_Disco, _Procesador)
 
-        ' DameBD sets conexion, so it must run before ConexionBD is built on it.
+        ' DameBD sets conexion, so it must run before ConexionBD is built on it. With the dialog
+        ' cancelled there is no data file: the window is not built and closes as it loads.
         DameBD()
+        If conexion Is Nothing Then Return
 
         m_ConexionBD = New ConexionBD(Me.conexion)
         _Redimensionar = New Redimensionar(Me.conexion, _Disco, _Procesador)
@@ -220,6 +222,7 @@ Public Class frmTestimonio
     End Sub
 
     Private Sub frmTestimonio_Load(sender As Object, e As EventArgs) Handles Me.Load
+        If conexion Is Nothing Then Close() : Return
         m_ConexionBD = New ConexionBD(conexion)
         ' Placed just after the "Empresa:" label, whose auto-sized width is known by load time.
         lblNomempresa.Left = Label6.Left + Label6.Width

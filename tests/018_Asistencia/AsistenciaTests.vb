@@ -152,6 +152,16 @@ Public Class AsistenciaTests
         Assert.Equal(7, avance)
     End Sub
 
+    ''' <summary>Opened on its own, the testimony asks for the data file: cancelling that builds no window and shows none.</summary>
+    <Fact>
+    Public Sub El_testimonio_sin_fichero_de_datos_elegido_no_se_abre()
+        Dim f As Asistencia.frmTestimonio = Nothing
+        Respondiendo(DialogResult.Cancel, Sub() f = New Asistencia.frmTestimonio())
+        f.Show()
+        Application.DoEvents()
+        Assert.False(f.Visible)
+    End Sub
+
     <Fact>
     Public Sub Si_el_servicio_no_responde_la_consulta_queda_escrita_y_se_avisa()
         Dim f = Abrir()
