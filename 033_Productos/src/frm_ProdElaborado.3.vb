@@ -7,9 +7,9 @@ Partial Public Class frm_ProdElaborado
     Inherits System.Windows.Forms.Form
 
     Public Sub MostrarProducto()
-        ' _flagTwo stays True for the whole load and is cleared only at the end, so anything
+        ' _flagTwo stays False for the whole load and is set only at the end, so anything
         ' that runs while the fields are being filled can tell a load from a user edit.
-        _flagTwo = True
+        _flagTwo = False
         ClearFields()
         Dim P As Integer = 0
         ' With no current row the first row is used. An empty grid fills nothing and leaves
@@ -85,7 +85,7 @@ Partial Public Class frm_ProdElaborado
             frCaracteristicas.visible = True
             frGrids.visible = True
         End If
-        _flagTwo = False
+        _flagTwo = True
         _editMode = ""
 
     End Sub
