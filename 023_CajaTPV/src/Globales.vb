@@ -344,8 +344,9 @@ Partial Public Module Globales
     Public gDecimales As Integer = 2
     Public gDeudaYa As Boolean
     Public gEstaEnRed As Boolean
-    Public gFPagoEfectivo As Integer
-    Public gFPagoMixto As Integer
+    ' Payment type codes (fpagos.Fpago): 1 mixed (SeleccionFPago, CalcularDeuda, CalcularCambio, FinalizarVenta), 2 cash paid exact (SeleccionFPago, Entrega_Exacta).
+    Public gFPagoEfectivo As Integer = 2
+    Public gFPagoMixto As Integer = 1
     Public ReadOnly Property gFacturacion As Venta
         Get
             Return cl_Ventas

@@ -113,15 +113,15 @@ Partial Public Class frmCobrar
 
         Select Case FPagoBotonActivado
 
-            Case gFPagoEfectivo
+            Case gFPagoMixto
                 txtEntrega.Text = ""
                 frPagoMixto.Top = Label2.Top
                 frPagoMixto.Left = Label9.Left
-                frPagoMixto.Visible = False
+                frPagoMixto.Visible = True
                 txtEntrega.Text = FormatNumber(0, gDecimales, TriState.True, TriState.False, TriState.True)
                 txtMixtoTarjeta.Focus()
 
-            Case gFPagoMixto
+            Case gFPagoEfectivo
                 txtEntrega.Text = txtTotal.Text
                 cmdTerminarVenta.Visible = True
 
