@@ -77,4 +77,33 @@ Public Class SinliTests
         End Using
     End Sub
 
+    ' A change-notice file (LIBMOD v01) read by frmImportarLibmod: its 57-character notice ends in the change date, and
+    ' the book it names is found in the catalogue.
+    <Fact>
+    Public Sub UnAvisoDeCambioSeLeeConSuFechaYSuLibro()
+        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), "libmod_" & Guid.NewGuid().ToString("N"))
+        Dim fichero As String = ruta & ".mod"
+        Dim des As String = "DES" & Campo("Distribuidora Ejemplo", 70) & Campo("", 16) & "20240101" & "20240131" & Campo("", 3)
+        Dim aviso As String = "9999" & Campo("9788467040012", 20) & Campo("", 25) & "20240115"
+        IO.File.WriteAllLines(fichero, {Campo("HOLIB0", 26), des, aviso}, Text.Encoding.GetEncoding("iso-8859-1"))
+        Using con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ".mdb")
+            con.Open()
+            Using cmd As New OleDbCommand("INSERT INTO articulos (codigo, titulo, isbn) VALUES (7, 'El libro de prueba', '9788467040012')", con)
+                cmd.ExecuteNonQuery()
+            End Using
+            Using f As New frmImportarLibmod(con, New Utilidades.ConexionBD(con), New Utilidades.Redimensionar(con, "1", "1"),
+                                             New Utilidades.Colorear(con, "1", "1", "Productos.frmImportarLibmod"), Nothing)
+                Dim tipo As Type = GetType(frmImportarLibmod)
+                Dim txtRuta As TextBox = CType(tipo.GetProperty("txtRuta", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), TextBox)
+                txtRuta.Text = fichero
+                tipo.GetMethod("LeerFichero", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                Dim lblResumen As Label = CType(tipo.GetProperty("lblResumen", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Label)
+                Dim dgvAvisos As DataGridView = CType(tipo.GetProperty("dgvAvisos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), DataGridView)
+                Assert.Equal("1 avisos de Distribuidora Ejemplo (01/01/2024 - 31/01/2024). 1 en catálogo.", lblResumen.Text)
+                Assert.Equal("15/01/2024", CStr(dgvAvisos.Rows(0).Cells(2).Value))
+                Assert.Equal("7", CStr(dgvAvisos.Rows(0).Cells(3).Value))
+            End Using
+        End Using
+    End Sub
+
 End Class

@@ -55,7 +55,7 @@ Public Class LectorLibmodV01
             If indentificador.Length = 0 Then Throw New InvalidDataException("Identificador del libro no establecido en registro de cambio linea " & (i + 1).ToString() & " ")
             avisos.Add(New AvisoCambioLibro With {
                        .Isbn = indentificador,
-                       .FechaModificacion = LeerFechaYYYYMMDD(linea.Substring(52, 8), "Fecha de modificación"),
+                       .FechaModificacion = LeerFechaYYYYMMDD(linea.Substring(49, 8), "Fecha de modificación"),
                        .NumeroLinea = i + 1})
 
         Next
