@@ -150,16 +150,19 @@ Partial Public Class GraficosCaja
                       "'" & _toDate.ToShortDateString & "'" & _
                       ")")
         Dim lnNumReg_TAI As Integer
-        lnNumReg_TAI = RecordingDb.GrabacionBD("INSERT INTO VENTANNO " &
+        Using cmdTAI As New OleDb.OleDbCommand("INSERT INTO VENTANNO " &
                       "(" & "CAJA" & "," &
                         "MES" & "," &
                       "MESNUM" &
                       ")" &
                       " VALUES " &
-                      "(" & Observations & "," &
+                      "(" & "?" & "," &
                       " '0'" & "," &
                       "'0'" &
-                      ")")
+                      ")", RecordingDb._conexion)
+            cmdTAI.Parameters.AddWithValue("CAJA", Observations)
+            lnNumReg_TAI = cmdTAI.ExecuteNonQuery()
+        End Using
 
     End Sub
 #End Region
