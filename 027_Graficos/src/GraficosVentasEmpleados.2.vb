@@ -13,10 +13,13 @@ Partial Public Class GraficosVentasEmpleados
     ''' </summary>
     Private Sub LoadSalesReportData()
         Dim consulta As String = ""
-        SecondaryConnection.GrabacionBD(
-            "SELECT *" &
+        Using cmdBorrado As New OleDb.OleDbCommand(
+            "DELETE" &
             " FROM ResumenVentasMensualesEmpleado" &
-            " WHERE IdEmpleado=0")
+            " WHERE Anyo>?", SecondaryConnection._conexion)
+            cmdBorrado.Parameters.AddWithValue("Anyo", añoCondicion)
+            cmdBorrado.ExecuteNonQuery()
+        End Using
         Dim readerBDTotales As DataTableReader
         Dim dtResumenes As New DataTable
         ' Fill loads the whole table so that NewRow gets the table's columns. Every loaded row
@@ -677,9 +680,8 @@ Partial Public Class GraficosVentasEmpleados
 #End Region
 
         ' Update sends only rows in the Added state, meaning the rows appended in this method.
-        ' Rows loaded by Fill stay Unchanged and are not rewritten. This method removes no
-        ' existing summary rows, so a second run over the same years adds another full set of rows
-        ' beside the first.
+        ' Rows loaded by Fill stay Unchanged and are not rewritten. The summary rows of the years
+        ' read here were removed at the start, so a second run over the same years replaces them.
         daResumen.Update(dtResumenes)
 
         ' ToShortDateString follows the current culture's short date pattern. The database must
