@@ -145,19 +145,19 @@ Partial Public Class Listados_Caja
                 Dim efectivoImporte As Double
                 efectivoImporte = CDbl(Math.Abs(rs_cliente.Item("importecliente")))
                 Dim tarjetaImporte As Double
-                tarjetaImporte = CDbl(IIf(efectivo, rs_cliente.Item("importe"), rs_cliente.Item("importe") + efectivoImporte))
+                tarjetaImporte = CDbl(IIf(efectivo, rs.Item("importe"), rs.Item("importe") + efectivoImporte))
                 newFila.Item("campo1") = rs.Item("Fecha")
                 newFila.Item("campo2") = rs.Item("numcliente")
                 newFila.Item("campo3") = rs.Item("numcliente")
                 newFila.Item("campo4") = rs.Item("nombre")
                 newFila.Item("campo5") = CajaData.DbLookups.GetValueOrEmpty(Database, CLng(rs.Item("CentroVenta")))
                 newFila.Item("campo7") = Mid(CStr(rs_cliente.Item("observaciones")), 1, 120)
-                newFila.Item("campo8") = IIf(efectivo, rs_cliente.Item("importe") - efectivoImporte, rs_cliente.Item("importe"))
+                newFila.Item("campo8") = IIf(efectivo, rs.Item("importe") - efectivoImporte, rs.Item("importe"))
                 newFila.Item("campo9") = efectivoImporte
                 newFila.Item("campo10") = tarjetaImporte
                 newFila.Item("campo11") = rs.Item("empresa")
                 tDatos.Rows.Add(newFila)
-                Select Case rs_cliente.Item("fpago")
+                Select Case rs.Item("fpago")
                     Case "X"
                         total_tarjeta = total_tarjeta + tarjetaImporte
                     Case "C"
