@@ -9,6 +9,15 @@ Public Class SinliTests
         Return texto.PadRight(longitud).Substring(0, longitud)
     End Function
 
+    ' The import windows' controls and steps are Friend/Private: read and run by name, as a user's click would.
+    Private Shared Function Privado(Of T)(f As Form, nombre As String) As T
+        Return CType(f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), T)
+    End Function
+
+    Private Shared Sub Llamar(f As Form, metodo As String, ParamArray argumentos As Object())
+        f.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, argumentos)
+    End Sub
+
     Private Shared Function LineaLibro() As String
         Dim linea As New Text.StringBuilder(New String(" "c, 3718))
         Dim poner = Sub(inicio As Integer, longitud As Integer, texto As String)
@@ -35,11 +44,10 @@ Public Class SinliTests
             con.Open()
             Using f As New frmImportarSinli(con, New Utilidades.ConexionBD(con), "", False, New Utilidades.Redimensionar(con, "1", "1"),
                                             New Utilidades.Colorear(con, "1", "1", "Productos.frmImportarSinli"), Nothing)
-                Dim tipo As Type = GetType(frmImportarSinli)
-                Dim txtRuta As TextBox = CType(tipo.GetProperty("txtRuta", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), TextBox)
+                Dim txtRuta As TextBox = Privado(Of TextBox)(f, "txtRuta")
                 txtRuta.Text = fichero
-                tipo.GetMethod("LeerFicheroSinli", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
-                tipo.GetMethod("btnImportar_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
+                Llamar(f, "LeerFicheroSinli")
+                Llamar(f, "btnImportar_Click", f, EventArgs.Empty)
             End Using
             Using cmd As New OleDbCommand("SELECT l.Titulo, l.Pvp, a.Apellidos, e.Nombre FROM T_Libros AS l INNER JOIN T_Autores AS a ON a.Codigo = l.CodAutor INNER JOIN T_Editoriales AS e ON e.Codigo = l.CodEditorial WHERE l.Isbn13 = '9788467040012'", con)
                 Using r = cmd.ExecuteReader()
@@ -67,11 +75,10 @@ Public Class SinliTests
             con.Open()
             Using f As New frmImportarEnvio(con, New Utilidades.ConexionBD(con), "", False, New Utilidades.Redimensionar(con, "1", "1"),
                                             New Utilidades.Colorear(con, "1", "1", "Productos.frmImportarEnvio"), Nothing)
-                Dim tipo As Type = GetType(frmImportarEnvio)
-                Dim txtRuta As TextBox = CType(tipo.GetProperty("txtRuta", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), TextBox)
+                Dim txtRuta As TextBox = Privado(Of TextBox)(f, "txtRuta")
                 txtRuta.Text = fichero
-                tipo.GetMethod("LeerFichero", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
-                Dim lblResumen As Label = CType(tipo.GetProperty("lblResumen", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Label)
+                Llamar(f, "LeerFichero")
+                Dim lblResumen As Label = Privado(Of Label)(f, "lblResumen")
                 Assert.Equal("El tipo de envio debe ser ER, IM o IC", lblResumen.Text)
             End Using
         End Using
@@ -93,12 +100,11 @@ Public Class SinliTests
             End Using
             Using f As New frmImportarLibmod(con, New Utilidades.ConexionBD(con), New Utilidades.Redimensionar(con, "1", "1"),
                                              New Utilidades.Colorear(con, "1", "1", "Productos.frmImportarLibmod"), Nothing)
-                Dim tipo As Type = GetType(frmImportarLibmod)
-                Dim txtRuta As TextBox = CType(tipo.GetProperty("txtRuta", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), TextBox)
+                Dim txtRuta As TextBox = Privado(Of TextBox)(f, "txtRuta")
                 txtRuta.Text = fichero
-                tipo.GetMethod("LeerFichero", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
-                Dim lblResumen As Label = CType(tipo.GetProperty("lblResumen", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Label)
-                Dim dgvAvisos As DataGridView = CType(tipo.GetProperty("dgvAvisos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), DataGridView)
+                Llamar(f, "LeerFichero")
+                Dim lblResumen As Label = Privado(Of Label)(f, "lblResumen")
+                Dim dgvAvisos As DataGridView = Privado(Of DataGridView)(f, "dgvAvisos")
                 Assert.Equal("1 avisos de Distribuidora Ejemplo (01/01/2024 - 31/01/2024). 1 en catálogo.", lblResumen.Text)
                 Assert.Equal("15/01/2024", CStr(dgvAvisos.Rows(0).Cells(2).Value))
                 Assert.Equal("7", CStr(dgvAvisos.Rows(0).Cells(3).Value))
