@@ -107,7 +107,12 @@ Public Class EnviarFacturaCH
         Dim receptor As ReceptorCH = ObtenerDatosReceptor()
         Dim dsFacturaElectronica As DataSet = DetalleFactura()
 
-        NumeroConsecutivo = NumeroFactura
+        NumeroConsecutivo = CheckCodeBuilder.BuildTwentyDigitCode(StringResources.ReadString(4886), StringResources.ReadString(4886), StringResources.ReadString(7237), NumeroFactura)
+        CodSeguridad = CheckCodeBuilder.BuildThirtyFourDigitCode(telefono, fax, StringResources.ReadString(4886), FechaEmision, NumeroFactura)
+
+        Clave = CheckCodeBuilder.BuildFiftyDigitCode(StringResources.ReadString(7300), FechaEmision.ToString(StringResources.ReadString(7307)), FechaEmision.ToString(StringResources.ReadString(7312)), _
+                                                      FechaEmision.ToString(StringResources.ReadString(7317)), _Emisor_numero_identificacion, _
+                                                      NumeroConsecutivo, StringResources.ReadString(4886), CodSeguridad)
         Dim classFactura As FacturaElectronicaCH =
         New FacturaElectronicaCH(NumeroConsecutivo, Clave, emisor, receptor,
                                TipoDocumento, sec, TipoDocReferencia, dsFacturaElectronica,
