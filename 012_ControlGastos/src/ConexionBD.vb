@@ -190,9 +190,9 @@ Public Class ConexionBD
             cmd = New OleDbCommand(consulta, _conexion)
             filas_afectadas = cmd.ExecuteNonQuery()
         Catch Excp As OleDbException
-
+            filas_afectadas = -1
         Catch ex As Exception
-
+            filas_afectadas = -1
         End Try
         If Not cmd Is Nothing Then
             cmd.Dispose()
@@ -251,7 +251,7 @@ Public Class ConexionBD
             End If
             consulta_sql_local = "insert into " & Tabla & " " & cadena & " VALUES " & consulta
             iContador = GrabacionBD(consulta_sql_local)
-            If Migracion Then
+            If Migracion And iContador >= 0 Then
                 MigraOperacion(consulta_sql_local, tienda)
             End If
         End If
@@ -336,7 +336,7 @@ Public Class ConexionBD
             GenerarIncidencia(Tabla, condicion, consulta, DetalleModificacion, CodIncidencia, codEmpleado_autor, textolibreincidencia)
         End If
         iContador = GrabacionBD(consulta_sql_local)
-        If Migracion Then
+        If Migracion And iContador >= 0 Then
             MigraOperacion(consulta_sql_local, tienda)
         End If
     End Sub
@@ -351,7 +351,7 @@ Public Class ConexionBD
             consulta_sql_local = "delete from " & Tabla & " where " & condicion
         End If
         iContador = GrabacionBD(consulta_sql_local)
-        If Migracion Then
+        If Migracion And iContador >= 0 Then
             MigraOperacion(consulta_sql_local, tienda)
         End If
     End Sub
