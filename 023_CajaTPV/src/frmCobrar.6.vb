@@ -35,7 +35,7 @@ Partial Public Class frmCobrar
                     If CDbl(txtEntrega.Text) = 0.0R Then
                         Entrega_Exacta()
                     ElseIf CDbl(txtEntrega.Text) > CDbl(txtTotal.Text) Then
-                        SeleccionFPago(1, "EFECTIVO")
+                        SeleccionFPago(2, "EFECTIVO")
                         cmdTerminarVenta_Click(cmdTerminarVenta, New System.EventArgs())
                     End If
                 Else
