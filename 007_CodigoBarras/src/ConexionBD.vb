@@ -513,7 +513,7 @@ Public Class ConexionBD
         form_Edicion = variables
     End Function
     Public Sub GenerarIncidencia(ByVal Tabla As String, ByVal condicion As String, ByVal cadenaValores As String, ByVal DetalleModificacion As String, ByVal codigoIncidencia As String, ByVal codEmpleado_Autor As Long, Optional ByVal textolibreincidencia As String = "")
-        'Rellena LOG_INCIDENCIAS_MODIFICACION con los valores actuales
+        'Rellena LOG_INCIDENCIAS_MODIFICACION con los valores actuales, o Incidencia con el detalle de la modificacion
         Dim GrabacionLOG_Incidencia As String = ""
         Dim DatoAnterior1 As String = ""
         Dim DatoNuevo1 As String = ""
@@ -540,7 +540,7 @@ Public Class ConexionBD
                 Campo2, DatoAnterior2, DatoNuevo2, _
                 Campo3, DatoAnterior3, DatoNuevo3) Then
 
-                GrabacionLOG_Incidencia = "INSERT INTO LOG_INCIDENCIAS_MODIFICACION (FechaHoraModificacion, CodigoIncidencia, NombreTabla, Condicion, cadenaValoresNuevos, textolibreincidencia, CodEmpleadoAutor) " & _
+                GrabacionLOG_Incidencia = "INSERT INTO Incidencia (fechaMsg, horaMsg, codigoIncidencia, tablaIncidencia, condIncidencia, dato1_nombre, dato1_anterior, dato1_nuevo, dato2_nombre, dato2_anterior, dato2_nuevo, dato3_nombre, dato3_anterior, dato3_nuevo, TextoLibre, codEmpleado) " & _
                                 "VALUES(" & Chr(34) & Date.Now.ToShortDateString & Chr(34) & "," & Chr(34) & Date.Now.ToShortTimeString & Chr(34) & ", " & codigoIncidencia & "," & Chr(34) & Tabla & Chr(34) & "," & Chr(34) & Replace(condicion, Chr(34), "'") & Chr(34) & "," & Chr(34) & Campo1 & Chr(34) & "," & Chr(34) & DatoAnterior1 & Chr(34) & "," & Chr(34) & DatoNuevo1 & Chr(34) & "," & Chr(34) & Campo2 & Chr(34) & "," & Chr(34) & DatoAnterior2 & Chr(34) & "," & Chr(34) & DatoNuevo2 & Chr(34) & "," & Chr(34) & Campo3 & Chr(34) & "," & Chr(34) & DatoAnterior3 & Chr(34) & "," & Chr(34) & DatoNuevo3 & Chr(34) & "," & Chr(34) & textolibreincidencia & Chr(34) & "," & CStr(codEmpleado_Autor) & ")"
                 Dim res As Integer = GrabacionBD(GrabacionLOG_Incidencia)
             End If
