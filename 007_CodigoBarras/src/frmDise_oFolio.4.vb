@@ -232,21 +232,20 @@ Partial Public Class frmDiseñoFolio
                 codigo_centrado = "NO"
             End If
 
-            ' Each box is converted to Integer before any SQL is built. Non-numeric text throws
-            ' here, so nothing is written. A fraction is rounded to an integer, so "12.5" gives
-            ' 12.
-            Dim papel_alto As Integer = txt_altopapel.Text
-            Dim papel_ancho As Integer = txt_anchopapel.Text
-            Dim columnas As Integer = txt_etixcol.Text
-            Dim filas As Integer = txt_etiqxfila.Text
-            Dim etiq_alto As Integer = txt_altoetiqueta.Text
-            Dim etiq_ancho As Integer = txt_anchoetiqueta.Text
-            Dim margen_superior As Integer = txt_a.Text
-            Dim margen_inferior As Integer = txt_b.Text
-            Dim margen_iz As Integer = txt_c.Text
-            Dim margen_de As Integer = txt_d.Text
-            Dim margen_eventos As Integer = txt_e.Text
-            Dim marge_allers As Integer = txt_f.Text
+            ' Each box is read with Val, as the insert path does, and rounded to an Integer before
+            ' any SQL is built: an empty box or non-numeric text gives 0, and "12.5" gives 12.
+            Dim papel_alto As Integer = Val(txt_altopapel.Text)
+            Dim papel_ancho As Integer = Val(txt_anchopapel.Text)
+            Dim columnas As Integer = Val(txt_etixcol.Text)
+            Dim filas As Integer = Val(txt_etiqxfila.Text)
+            Dim etiq_alto As Integer = Val(txt_altoetiqueta.Text)
+            Dim etiq_ancho As Integer = Val(txt_anchoetiqueta.Text)
+            Dim margen_superior As Integer = Val(txt_a.Text)
+            Dim margen_inferior As Integer = Val(txt_b.Text)
+            Dim margen_iz As Integer = Val(txt_c.Text)
+            Dim margen_de As Integer = Val(txt_d.Text)
+            Dim margen_eventos As Integer = Val(txt_e.Text)
+            Dim marge_allers As Integer = Val(txt_f.Text)
 
             ' The name and printer are concatenated into SQL, so single quotes are doubled to keep
             ' the literal intact. O'Brien becomes O''Brien. The numeric fields are Integers and
