@@ -77,9 +77,9 @@ Public Class Comprobaciones
             ' InStr returns 0 when the separator is absent.
             If InStr(cadena.Text, coma) = 0 Then 'es el primer punto decimal
                 If Asc(tecla) = 46 Or Asc(tecla) = 44 Then 'El usuario a pulsado el punto 
-                    ' Example with 2 decimals and Tag 0: text "123" gives 3 > 2, so the separator
-                    ' is refused.
-                    If (cadena.Text.Length - posComa) <= numdecimales Then
+                    ' The digits after the caret become the decimals. Example with 2 decimals: text
+                    ' "123" takes the separator at its end, but not before the "1" (3 > 2).
+                    If (cadena.Text.Length - cadena.SelectionStart) <= numdecimales Then
                         carácter = ComprobarSoloNumerosDecimales(tecla, cadena)
                     End If
                 Else 'es un punto intermedio

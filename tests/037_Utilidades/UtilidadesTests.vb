@@ -66,4 +66,20 @@ Public Class UtilidadesTests
             Assert.Equal(201L, CLng(Valor(cn, "SELECT ICPOper FROM Pro_OperGuardadas WHERE ICPDescripcion = 'SIGUIENTE INDICECOL'")))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A two-decimal box filtered by textoNumerico, as the till's amount boxes are: 125.50 typed key by key gives
+    ''' 125, the separator and 50; a third decimal is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub UnImporteDeTresCifrasTomaSusDosDecimales()
+        Using caja As New TextBox
+            Dim comprobar As New Comprobaciones
+            For Each tecla As Char In "125.505"
+                Dim aceptada As Char = comprobar.textoNumerico(tecla, caja, 2)
+                If aceptada <> ChrW(0) Then caja.SelectedText = aceptada
+            Next
+            Assert.Equal("125" & Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator & "50", caja.Text)
+        End Using
+    End Sub
 End Class

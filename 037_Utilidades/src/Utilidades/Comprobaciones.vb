@@ -93,7 +93,7 @@ Public Class Comprobaciones
                     'y se acaba de introducir
 
 
-                    If (cadena.text.Length - sdigitos <= numdecimales) Then
+                    If (cadena.text.Length - cadena.SelectionStart <= numdecimales) Then
                         'no rebasamos el numero de digitos decimales que se pasa, 
                         'aunque el cero lo introduce el programa automaticamente antes de esto, 
                         'Cada vez que se teclea el separador decimal
