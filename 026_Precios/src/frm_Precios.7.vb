@@ -33,7 +33,7 @@ Partial Public Class frm_Precios
         _databaseName.Contains("ORACLE") Or _
         _databaseName.Contains("ODBC") Then
 
-            strSQL = "SELECT IdImpuesto also_Impuesto ,Iva ,Recargo ,Retencion FROM Articulos WHERE IdImpuesto IS NOT NULL"
+            strSQL = "SELECT IdImpuesto AS impuesto_articulo ,Iva AS Delegado ,Recargo ,Retencion FROM Articulos WHERE IdImpuesto IS NOT NULL"
             rs = _database.ConsultaBD_DataTableReader(strSQL)
 
             Dim grabadoIva As Boolean = False
@@ -61,7 +61,7 @@ Partial Public Class frm_Precios
 
             End While
 
-            strSQL = "SELECT IdImpuesto also_ImpuestoRec ,Recargo FROM Articulos WHERE Recargo IS NOT NULL"
+            strSQL = "SELECT IdImpuesto AS impuesto_articulo ,Recargo AS Delegado FROM Articulos WHERE Recargo IS NOT NULL"
             rs = _database.ConsultaBD_DataTableReader(strSQL)
 
             'Recargo
