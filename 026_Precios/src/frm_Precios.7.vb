@@ -90,7 +90,7 @@ Partial Public Class frm_Precios
 
         ElseIf _databaseName.Contains("ACE") Or _databaseName.Contains("Jet") Then
 
-            strSQL = "SELECT IdImpuesto also_Impuesto , Iva ,Recargo ,Retencion FROM Articulos WHERE IdImpuesto IS NOT NULL"
+            strSQL = "SELECT IdImpuesto AS impuesto_articulo , Iva AS Delegado ,Recargo ,Retencion FROM Articulos WHERE IdImpuesto IS NOT NULL"
             rs = _database.ConsultaBD_DataTableReader(strSQL)
 
             Dim grabadoIva As Boolean = False
@@ -121,7 +121,7 @@ Partial Public Class frm_Precios
 
 
             'Recargo
-            strSQL = "SELECT IdImpuesto also_ImpuestoRec ,Recargo FROM Articulos WHERE Recargo IS NOT NULL"
+            strSQL = "SELECT IdImpuesto AS impuesto_articulo ,Recargo AS Delegado FROM Articulos WHERE Recargo IS NOT NULL"
             rs = _database.ConsultaBD_DataTableReader(strSQL)
 
             grabadoIva = False
