@@ -182,7 +182,7 @@ Partial Public Class frm_Precios
         Else
 
             'Comprobamos que el valor nuevo sea menor a 50
-            If txtNuevo.Text.Length > 50 Then
+            If IsNumeric(txtNuevo.Text) AndAlso CDbl(txtNuevo.Text) < 50 Then
                 Dim answer As MsgBoxResult = MsgBox("El valor es muy grande  , parece que existe un error , ¿Desea continuar?", MsgBoxStyle.Exclamation + MsgBoxStyle.Exclamation, "Aviso precio")
 
                 If answer = MsgBoxResult.Ok Then
