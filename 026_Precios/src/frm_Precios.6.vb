@@ -59,6 +59,7 @@ Partial Public Class frm_Precios
         Dim pvp As Double = IIf(txtPrecio.Text = "", "0", txtPrecio.Text)
         Dim margen_precio As Double = pvp / 100
         Dim mg As Double = IIf(txtMargen.Text = "", "0", txtMargen.Text)
+        Dim margen As Double = mg / 100
 
         ' The cost column name depends on the system. Any other system leaves coste_life empty.
         Select Case Sistema
@@ -80,8 +81,8 @@ Partial Public Class frm_Precios
 
         While dr.Read
             If optSinRedondeo.Checked Then
-                ' Example: a cost of 20 with 10 in txtCoste gives 22, kept unrounded.
-                Dim xCoste As Double = dr(coste_life) + (dr(coste_life) * margen_coste)
+                ' Example: a cost of 20 with 10 in txtMargen gives 22, kept unrounded.
+                Dim xCoste As Double = dr(coste_life) + (dr(coste_life) * margen)
                 Dim xPrecio As Double = dr("PRECIO") + (dr("PRECIO") * margen_precio)
 
                 Dim sql As String = ""
@@ -96,7 +97,7 @@ Partial Public Class frm_Precios
                 _database.Update_BD_Local(coste_life, sql, _pendingMessage, _flagEnabled, StringResourceReader.ReadString(4396) & dr("REFERENCIA"), EmbeddedDataReader.ReadInt32(1076) <> 0, "", "", "", CLng(EmbeddedDataReader.ReadInt32(1080)))
             Else
                 ' Math.Round to 2 decimals sends midpoints to the even digit.
-                Dim xCoste As Double = Math.Round(dr(coste_life) + (dr(coste_life) * margen_coste), 2)
+                Dim xCoste As Double = Math.Round(dr(coste_life) + (dr(coste_life) * margen), 2)
                 Dim xPrecio As Double = Math.Round(dr("PRECIO") + (dr("PRECIO") * margen_precio), 2)
 
                 Dim sql As String = ""
