@@ -86,29 +86,30 @@ Partial Public Class frm_Precios
                 Dim xPrecio As Double = dr("PRECIO") + (dr("PRECIO") * margen_precio)
 
                 Dim sql As String = ""
-                ' The numbers are concatenated as text in the current culture's format.
-                sql = ("UPDATE PRODUCTOS SET " & coste_life & "='" & xCoste & "', PRECIO='" & xPrecio & "'")
+                ' The list is "campo=valor, " as App's Update_BD_Local reads it, for the PRODUCTOS table; the numbers go
+                ' in the current culture's format, which App turns into SQL numbers.
+                sql = (coste_life & "=" & xCoste & ", PRECIO=" & xPrecio & ", ")
 
                 If _labelText <> "SIN IVA" Then
                     'El P.V. si tiene IVA incluido no cambia al modificar el aumento de precio de coste (NO FUNCIONA CON IVA)
                     Dim PVP2 As Double = dr("PRECIO") + (dr("PRECIO") * margen_precio)
-                    sql = sql & (", PV2='" & PVP2 & "'")
+                    sql = sql & ("PV2=" & PVP2 & ", ")
                 End If
-                _database.Update_BD_Local(coste_life, sql, _pendingMessage, _flagEnabled, StringResourceReader.ReadString(4396) & dr("REFERENCIA"), EmbeddedDataReader.ReadInt32(1076) <> 0, "", "", "", CLng(EmbeddedDataReader.ReadInt32(1080)))
+                _database.Update_BD_Local("PRODUCTOS", sql, _pendingMessage, _flagEnabled, StringResourceReader.ReadString(4396) & dr("REFERENCIA"), EmbeddedDataReader.ReadInt32(1076) <> 0, "", "", "", CLng(EmbeddedDataReader.ReadInt32(1080)))
             Else
                 ' Math.Round to 2 decimals sends midpoints to the even digit.
                 Dim xCoste As Double = Math.Round(dr(coste_life) + (dr(coste_life) * margen), 2)
                 Dim xPrecio As Double = Math.Round(dr("PRECIO") + (dr("PRECIO") * margen_precio), 2)
 
                 Dim sql As String = ""
-                sql = ("UPDATE PRODUCTOS SET " & coste_life & "='" & xCoste & "', PRECIO='" & xPrecio & "'")
+                sql = (coste_life & "=" & xCoste & ", PRECIO=" & xPrecio & ", ")
 
                 If _labelText <> "SIN IVA" Then
                     'El P.V. si tiene IVA incluido no cambia al modificar el aumento de precio de coste (NO FUNCIONA CON IVA)
                     Dim PVP2 As Double = Math.Round(dr("PRECIO") + (dr("PRECIO") * margen_precio), 2)
-                    sql = sql & (", PV2='" & PVP2 & "'")
+                    sql = sql & ("PV2=" & PVP2 & ", ")
                 End If
-                _database.Update_BD_Local(coste_life, sql, _pendingMessage, _flagEnabled, StringResourceReader.ReadString(4396) & dr("REFERENCIA"), EmbeddedDataReader.ReadInt32(1076) <> 0, "", "", "", CLng(EmbeddedDataReader.ReadInt32(1080)))
+                _database.Update_BD_Local("PRODUCTOS", sql, _pendingMessage, _flagEnabled, StringResourceReader.ReadString(4396) & dr("REFERENCIA"), EmbeddedDataReader.ReadInt32(1076) <> 0, "", "", "", CLng(EmbeddedDataReader.ReadInt32(1080)))
             End If
         End While
 
