@@ -684,21 +684,30 @@ Partial Public Class GraficosVentasEmpleados
         ' read here were removed at the start, so a second run over the same years replaces them.
         daResumen.Update(dtResumenes)
 
-        ' ToShortDateString follows the current culture's short date pattern. The database must
-        ' read that pattern the same way, or day and month can swap. This update runs even when
-        ' idEmpleado is 0.
-        SecondaryConnection.GrabacionBD(
+        ' The dates go in as parameters, so the database gets them as dates whatever the
+        ' workstation's date order. This update runs even when idEmpleado is 0.
+        Using cmdFechas As New OleDb.OleDbCommand(
                 "UPDATE EmpleadosBellezaActivo" &
-                " SET FechaCalculoVentas='" & StartDate.ToShortDateString() &
-                "', FechaCalculoVentasHasta='" & EndDate.ToShortDateString() & "'" &
-                " WHERE IdEmpleado=" & idEmpleado & ";")
+                " SET FechaCalculoVentas=?" &
+                ", FechaCalculoVentasHasta=?" &
+                " WHERE IdEmpleado=?", SecondaryConnection._conexion)
+            cmdFechas.Parameters.AddWithValue("FechaCalculoVentas", StartDate)
+            cmdFechas.Parameters.AddWithValue("FechaCalculoVentasHasta", EndDate)
+            cmdFechas.Parameters.AddWithValue("IdEmpleado", idEmpleado)
+            cmdFechas.ExecuteNonQuery()
+        End Using
         ' EmpleadosBelleza gets only the start of the range, and only for a nonzero employee.
         ' EmpleadosBellezaActivo above gets both ends.
-        If idEmpleado <> 0 _
-            Then SecondaryConnection.GrabacionBD(
+        If idEmpleado <> 0 Then
+            Using cmdFecha As New OleDb.OleDbCommand(
                 "UPDATE EmpleadosBelleza" &
-                " SET FechaCalculoVentas= '" & StartDate.ToShortDateString() & "'" &
-                " WHERE IdEmpleado=" & idEmpleado)
+                " SET FechaCalculoVentas=?" &
+                " WHERE IdEmpleado=?", SecondaryConnection._conexion)
+                cmdFecha.Parameters.AddWithValue("FechaCalculoVentas", StartDate)
+                cmdFecha.Parameters.AddWithValue("IdEmpleado", idEmpleado)
+                cmdFecha.ExecuteNonQuery()
+            End Using
+        End If
     End Sub
 
 
