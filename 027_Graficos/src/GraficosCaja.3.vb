@@ -253,8 +253,7 @@ Partial Public Class GraficosCaja
 
         'GASTOS (comisiones)
         consulta = "SELECT SUM(SALDO_EUROS) AS Debe, FECHA_ASIENTO FROM [BALANCETEORICO-ANT$A3:U999] Where CODIGO_DIARIO = 2 AND FECHA_ASIENTO >= " & Format(_fromDate, DateFormat) & " AND FECHA_ASIENTO <= " & Format(_toDate, DateFormat) & " AND IVAIMPORTE = 99 GROUP BY FECHA_ASIENTO"
-        ' Entries with IVAIMPORTE 99 are stored negated. The IVAIMPORTE 77 block below keeps its
-        ' sign.
+        ' Entries with IVAIMPORTE 99 are stored negated, as are the IVAIMPORTE 77 entries below.
         lector = DbConnection.ConsultaBD_DataTableReader(consulta)
         While lector.Read()
             Dim fila As DataRow = t.NewRow
@@ -270,7 +269,7 @@ Partial Public Class GraficosCaja
         lector = DbConnection.ConsultaBD_DataTableReader(consulta)
         While lector.Read()
             Dim fila As DataRow = t.NewRow
-            fila("ID") = FormatNumber(lector("Debe"), AppConfig.decimalesMonedaGlobal, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+            fila("ID") = -FormatNumber(lector("Debe"), AppConfig.decimalesMonedaGlobal, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
             fila("FECHAD") = lector("FECHA_ASIENTO")
             fila("AÑO") = _toDate.Year.ToString
             t.Rows.Add(fila)
