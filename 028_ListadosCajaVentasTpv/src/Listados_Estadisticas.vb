@@ -67,7 +67,7 @@ Partial Public Class Listados_Estadisticas
         If tiendaSel <> "" Then
             txt = txt & " AND tienda = '" & Replace(tiendaSel, "'", "''") & "'"
         End If
-        txt = txt & " group by DATEPART(""y"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
+        txt = txt & " group by DATEPART(""ww"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
         Resul = bd_anterior.ConsultaBD(txt)
         If Resul.Read Then
             drSQLOcupHoras = dtOCUPHORAS.NewRow
@@ -96,7 +96,7 @@ Partial Public Class Listados_Estadisticas
             If tiendaSel <> "" Then
                 txt = txt & " AND tienda = '" & Replace(tiendaSel, "'", "''") & "'"
             End If
-            txt = txt & " group by DATEPART(""y"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
+            txt = txt & " group by DATEPART(""m"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
             Resul = bd_anterior.ConsultaBD(txt)
             drSQLOcupHoras = dtOCUPHORAS.NewRow
             If Resul.Read Then
