@@ -32,13 +32,14 @@ Partial Public Class Listados_Estadisticas
             ' literal.
             txt = txt & " AND tienda = '" & Replace(tiendaSel, "'", "''") & "'"
         End If
-        txt = txt & " group by DATEPART(""y"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
+        txt = txt & " group by DATEPART(""y"",FECHA), DATEPART(""h"",HORAsolo) order by DATEPART(""y"",FECHA), CUANTOS desc"
         Resul = bd_anterior.ConsultaBD(txt)
         Dim fechaant As Integer
         Dim drSQLOcupHoras As DataRow
         drSQLOcupHoras = dtOCUPHORAS.NewRow
         ' The first record is read apart so fechaant holds a key before the loop compares against
-        ' it. A new report row starts whenever FECHAN differs from the previous record.
+        ' it. A new report row starts whenever FECHAN differs from the previous record, so the
+        ' records come ordered by FECHAN.
         If Resul.Read Then
             fechaant = Resul("FECHAN")
             drSQLOcupHoras("DIAN_FLD") = Resul("FECHAN")
@@ -67,7 +68,7 @@ Partial Public Class Listados_Estadisticas
         If tiendaSel <> "" Then
             txt = txt & " AND tienda = '" & Replace(tiendaSel, "'", "''") & "'"
         End If
-        txt = txt & " group by DATEPART(""ww"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
+        txt = txt & " group by DATEPART(""ww"",FECHA), DATEPART(""h"",HORAsolo) order by DATEPART(""ww"",FECHA), CUANTOS desc"
         Resul = bd_anterior.ConsultaBD(txt)
         If Resul.Read Then
             drSQLOcupHoras = dtOCUPHORAS.NewRow
@@ -96,7 +97,7 @@ Partial Public Class Listados_Estadisticas
             If tiendaSel <> "" Then
                 txt = txt & " AND tienda = '" & Replace(tiendaSel, "'", "''") & "'"
             End If
-            txt = txt & " group by DATEPART(""m"",FECHA), DATEPART(""h"",HORAsolo) order by CUANTOS desc"
+            txt = txt & " group by DATEPART(""m"",FECHA), DATEPART(""h"",HORAsolo) order by DATEPART(""m"",FECHA), CUANTOS desc"
             Resul = bd_anterior.ConsultaBD(txt)
             drSQLOcupHoras = dtOCUPHORAS.NewRow
             If Resul.Read Then
