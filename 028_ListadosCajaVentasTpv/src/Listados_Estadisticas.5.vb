@@ -178,7 +178,7 @@ Partial Public Class Listados_Estadisticas
         If migracion = True Then
             Dim gr2 As Integer = bdInformes.GrabacionBD(My.Resources.MigracionTiendas & tiendaSel & ")")
         End If
-        bdInformes.GrabacionBD(My.Resources.Where_detalle_beneficios_fecha & desde.ToShortDateString & My.Resources.Sql_and_Fecha & hasta.ToShortDateString & StringTable.DecodeString(7637))
+        bdInformes.GrabacionBD(My.Resources.Where_detalle_beneficios_fecha & Format(desde, DateFormat) & My.Resources.Sql_and_Fecha & Format(hasta, DateFormat) & StringTable.DecodeString(7637))
 
     End Sub
 End Class

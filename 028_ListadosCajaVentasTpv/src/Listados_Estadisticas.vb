@@ -124,7 +124,7 @@ Partial Public Class Listados_Estadisticas
         lh = daSQLOcupHoras.Update(dtOCUPHORAS)
         ' There is no WHERE clause, so every row is stamped. This must run after Update so the
         ' rows exist.
-        bdInformes.GrabacionBD("update OCUPHORAS set EMP_NOM_FLD='" & Replace(Emp_Nombre, "'", "''") & "', ESP_NOM_FLD ='" & Replace(espacio, "'", "''") & "', FEcha_Desde_fld=#" & desde.ToShortDateString & "#, Fecha_Hasta_fld =#" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update OCUPHORAS set EMP_NOM_FLD='" & Replace(Emp_Nombre, "'", "''") & "', ESP_NOM_FLD ='" & Replace(espacio, "'", "''") & "', FEcha_Desde_fld=#" & Format(desde, DateFormat) & "#, Fecha_Hasta_fld =#" & Format(hasta, DateFormat) & "#")
         ' Deletes the shop's movements from the report database, not from bd_anterior, which the
         ' queries read.
         If migracion Then
@@ -194,7 +194,7 @@ Partial Public Class Listados_Estadisticas
         Loop
         lh = daCliente.Update(dtCLIEN)
         ' Only the start date is stamped. The list covers everything since desde.
-        lh = bdInformes.GrabacionBD("update OCUPHORAS set EMP_NOM_FLD='" & Replace(Emp_Nombre, "'", "''") & "', ESP_NOM_FLD ='" & Replace(espacio, "'", "''") & "', FEcha_Desde_fld=#" & desde.ToShortDateString & "#")
+        lh = bdInformes.GrabacionBD("update OCUPHORAS set EMP_NOM_FLD='" & Replace(Emp_Nombre, "'", "''") & "', ESP_NOM_FLD ='" & Replace(espacio, "'", "''") & "', FEcha_Desde_fld=#" & Format(desde, DateFormat) & "#")
     End Sub
 
 End Class

@@ -102,6 +102,25 @@ Public Class ListadosTests
     End Sub
 
     <Fact>
+    Public Sub OcupacionPorHorasGuardaElPeriodoEnUnPuestoEnEspañol()
+        Ejecutar(conexion, "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:15:00', 1, 'Centro')")
+        Dim listado As New Listados_Estadisticas With {.bdInformes = New ConexionBD(informes), .conexionInformes = informes,
+            .bd_anterior = New ConexionBD(conexion), .desde = #3/1/2024#, .hasta = #3/11/2024#, .tiendaSel = "Centro",
+            .Emp_Nombre = "", .espacio = ""}
+        Dim cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            listado.CrearListadoOcupacionXHoras()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+
+        Dim dia As DataRow = Tabla(informes, "select * from OCUPHORAS where DIAN_FLD = 65").Rows(0)
+        Assert.Equal(#3/1/2024#, CDate(dia("FEcha_Desde_fld")))
+        Assert.Equal(#3/11/2024#, CDate(dia("Fecha_Hasta_fld")))
+    End Sub
+
+    <Fact>
     Public Sub ClientesPerdidosSonLosQueNoVuelvenDesdeLaFecha()
         Ejecutar(conexion, "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (1, 'Ana', 'Ruiz', 'Centro')",
                  "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (2, 'Luis', 'Gil', 'Centro')",
