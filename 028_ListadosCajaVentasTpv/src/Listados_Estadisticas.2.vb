@@ -18,7 +18,7 @@ Partial Public Class Listados_Estadisticas
         da.InsertCommand = dc.GetInsertCommand(True)
         da.Fill(datos)
         listintro = "SELECT distinct art_hlp.Tienda, Ventas.nombre, art_hlp.numfact, art_hlp.Total, art_hlp.liq " +
-                      "FROM (select * from [ventas] where (fecha>=" + Format(desde, DateFormat) + " AND Fecha<=" + Format(hasta, DateFormat) + ")"
+                      "FROM (select * from [ventas] where (fecha>=#" + Format(desde, DateFormat) + "# AND Fecha<=#" + Format(hasta, DateFormat) + "#)"
         ' An empty tiendaSel leaves the query without a store filter.
         If tiendaSel <> "" Then
             ' Quotes are doubled so the name stays inside the SQL literal.
@@ -86,7 +86,7 @@ Partial Public Class Listados_Estadisticas
         If list_completo = True Then
             fila = Nothing
             listintro = "SELECT distinct art_hlp.Tienda, Ventas.nombre, art_hlp.numfact, art_hlp.Total, art_hlp.liq " +
-                          "FROM (select * from [ventas] where (fecha>=" + Format(desde, DateFormat) + " AND Fecha<=" + Format(hasta, DateFormat) + ")"
+                          "FROM (select * from [ventas] where (fecha>=#" + Format(desde, DateFormat) + "# AND Fecha<=#" + Format(hasta, DateFormat) + "#)"
             If tiendaSel <> "" Then
                 listintro = listintro + " and (tienda='" + Replace(tiendaSel, "'", "''") + "' or tienda='" + Replace(tiendaSel, "'", "''") + "')"
             End If

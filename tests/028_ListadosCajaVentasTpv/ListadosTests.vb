@@ -121,6 +121,26 @@ Public Class ListadosTests
     End Sub
 
     <Fact>
+    Public Sub RankingDeFacturacionSumaLasVentasDelPeriodo()
+        ' No schema holds these tables: they get the columns the listing reads and writes.
+        Ejecutar(conexion, "create table ventas (fecha DATETIME, tienda TEXT, numfact INTEGER, Total REAL, liq TEXT, art_id INTEGER, idarticulo INTEGER, nombre TEXT)",
+                 "insert into ventas values ('2024-03-05', 'Centro', 7, 10, 'False', 1, 1, 'Corte')",
+                 "insert into ventas values ('2024-03-05', 'Centro', 7, 5, 'True', 2, 2, 'Tinte')")
+        Ejecutar(informes, "create table Estadisticas_tiendas (idmomento INTEGER, Tiendas TEXT, Facturacion TEXT, Transacciones INTEGER, Total REAL, Pendientes REAL, Liquidados REAL)",
+                 "create table Estadisticas_GlobalTienda (empresa TEXT, espacio TEXT)", "create table Estadisticas_fechas (desde TEXT, hasta TEXT)")
+        Dim listado As New Listados_Estadisticas With {.bdInformes = New ConexionBD(informes), .conexionInformes = informes,
+            .bd_anterior = New ConexionBD(conexion), .desde = #3/1/2024#, .hasta = #3/31/2024#, .tiendaSel = "Centro",
+            .Emp_Nombre = "", .espacio = ""}
+
+        listado.CrearListadoRankingFacturacion()
+
+        Dim fila As DataRow = Tabla(informes, "select * from Estadisticas_tiendas").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(2L, CLng(fila("Transacciones")))
+        Assert.Equal(15.0, CDbl(fila("Total")))
+        Assert.Equal(10.0, CDbl(fila("Pendientes")))
+    End Sub
+
+    <Fact>
     Public Sub ClientesPerdidosSonLosQueNoVuelvenDesdeLaFecha()
         Ejecutar(conexion, "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (1, 'Ana', 'Ruiz', 'Centro')",
                  "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (2, 'Luis', 'Gil', 'Centro')",
