@@ -153,7 +153,7 @@ Partial Public Class Listados_Estadisticas
         txt = "Select * from clientes Left join movimientos on clientes.ficha_fld = movimientos.ficha "
 
         If tiendaSel <> "" Then
-            txt = txt & "  WHERE TIENDA = '" & Replace(tiendaSel, "'", "''") & "' or tienda = '" & Replace(tiendaSel, "'", "''") & "'"
+            txt = txt & "  WHERE CLIENTES.TIENDA = '" & Replace(tiendaSel, "'", "''") & "' or movimientos.tienda = '" & Replace(tiendaSel, "'", "''") & "'"
         End If
 
         txt = txt & " ORDER BY CLIENTES.TIENDA, FECHA desc "

@@ -156,6 +156,18 @@ Public Class ListadosTests
     End Sub
 
     <Fact>
+    Public Sub ClientesPerdidosDeUnaTiendaSonSoloLosSuyos()
+        Ejecutar(conexion, "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (1, 'Ana', 'Ruiz', 'Centro')",
+                 "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (2, 'Luis', 'Gil', 'Norte')")
+        Dim listado As New Listados_Estadisticas With {.bdInformes = New ConexionBD(informes), .conexionInformes = informes,
+            .bd_anterior = New ConexionBD(conexion), .desde = #3/1/2024#, .tiendaSel = "Centro", .Emp_Nombre = "", .espacio = ""}
+
+        listado.CrearListadoClientesPerdidos()
+
+        Assert.Equal("Ana Ruiz", Tabla(informes, "select * from OCUPHORAS").Rows.Cast(Of DataRow).Single()("NOMBRE_FLD"))
+    End Sub
+
+    <Fact>
     Public Sub AgendaDeBonosListaLosPendientesYLaMuestra()
         Dim marca As String = Path.Combine(Application.StartupPath, "Spooler_SQLite.txt")
         Dim spooler As String = Path.Combine(Application.StartupPath, "Spooler_SQLite_Agenda_Bonos.mdb")
