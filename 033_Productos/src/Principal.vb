@@ -420,7 +420,7 @@ Partial Public Class Principal
             Else
                 ' Only child articles with an active or missing parent whose Codigo is not null
                 ' are listed, ordered by the parent's code.
-                SqlCad = "SELECT		G8.ID,a.Codigo,p.Codigo as CodigoPadre, a.Referencia, a.Familia, a.Temporada, g.Seccion, p.Proveedor, a.DescripcionAlternativa2, " &
+                SqlCad = "SELECT		a.IdArticulo,a.Codigo,p.Codigo as CodigoPadre, a.Referencia, a.Familia, a.Temporada, g.Seccion, p.Proveedor, a.DescripcionAlternativa2, " &
                     "a.DescATipoTalla, a.DescBTipoTalla, a.DescCTipoTalla, a.DescDBaseImponible " &
                     "FROM         ((FMFamilia as a left JOIN GSeccion as g ON a.IdGSeccion=g.ID )left join ArticulosPadresHijos as m on a.id=m.IdArticuloHijo) left join FMFamilia as p on p.id=m.IdArticuloPadre where a.Inhibido=0 and (p.Inhibido=0 or p.Inhibido is null) and (p.Codigo is not null) order by p.Codigo"
             End If

@@ -142,6 +142,20 @@ Public Class FichaProductoTests
         Assert.Equal(5.0, CDbl(Control(Of TextBox)("txtmargen").Text))
     End Sub
 
+    ' The textile list (textile, not generic) shows the child articles with their parent's code, each with the
+    ' article id the textile windows read to show and save it.
+    <Fact>
+    Public Sub LaListaTextilMuestraLosHijosConSuArticulo()
+        Ejecutar("INSERT INTO FMFamilia (IdArticulo, ID, Codigo, Familia, Inhibido) VALUES (1, 1, 'P1', 'Camisa', 0)")
+        Ejecutar("INSERT INTO FMFamilia (IdArticulo, ID, Codigo, Familia, Inhibido) VALUES (2, 2, 'H1', 'Camisa azul M', 0)")
+        Ejecutar("INSERT INTO ArticulosPadresHijos (Codigo, IdArticuloPadre, IdArticuloHijo) VALUES ('H1', 1, 2)")
+        Dim grid As DataGridView = Control(Of DataGridView)("grid_Productos")
+        Call New Principal().cargarGridProductos(_con, grid, CType(Campo("_bindingSource").GetValue(_f), BindingSource), True, False)
+        Assert.Equal(1, grid.Rows.Count)
+        Assert.Equal("P1", CStr(grid.Rows(0).Cells("CodigoPadre").Value))
+        Assert.Equal(2L, CLng(grid.Rows(0).Cells(c_ordenLista).Value))
+    End Sub
+
     ' A shop with no products yet: a click on a column header of the empty list does nothing.
     <Fact>
     Public Sub UnClicEnLaCabeceraDeLaListaVaciaNoRompe()
