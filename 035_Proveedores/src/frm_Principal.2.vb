@@ -181,7 +181,7 @@ Partial Public Class frm_Principal
         Dim vbSw As String = ""
         ' Unlike the Load check, this is an exact, case-sensitive match on the whole name.
         If _backupText = "Euro2000" Then vbSw = "1"
-        _resizer.AbrirAyuda(vbSw, Application.StartupPath & "\Codigos_Ayuda.mdb" & LCase(Replace(lblTitulo.Text, "&", "", 1, -1, CompareMethod.Text)) & StringResources.ReadString(1487))
+        _resizer.AbrirAyuda(vbSw, Application.StartupPath & "\Ayuda\" & LCase(Replace(lblTitulo.Text, "&", "", 1, -1, CompareMethod.Text)) & StringResources.ReadString(1487))
 
     End Sub
 
