@@ -65,7 +65,7 @@ Public Class ListadosTests
     End Sub
 
     <Fact>
-    Public Sub OcupacionPorHorasDaUnaFilaPorDia()
+    Public Sub OcupacionPorHorasDaUnaFilaPorDiaYPorSemana()
         Ejecutar(conexion, "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:15:00', 1, 'Centro')",
                  "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:40:00', 2, 'Centro')",
                  "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:50:00', 3, 'Centro')",
@@ -78,27 +78,15 @@ Public Class ListadosTests
 
         listado.CrearListadoOcupacionXHoras()
 
+        ' A day whose hours have different counts is one row.
         Dim dia As DataRow = Tabla(informes, "select * from OCUPHORAS where DIAN_FLD = 65").Rows.Cast(Of DataRow).Single()
         Assert.Equal(3L, CLng(dia("HORA4")))
         Assert.Equal(1L, CLng(dia("HORA8")))
         Assert.Equal(4L, CLng(dia("ClientesN_FLD")))
-    End Sub
-
-    <Fact>
-    Public Sub OcupacionPorSemanasSumaLosClientesDeCadaHoraDeLaSemana()
-        Ejecutar(conexion, "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:15:00', 1, 'Centro')",
-                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-06', '2024-03-06 10:20:00', 2, 'Centro')",
-                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-06', '2024-03-06 10:45:00', 3, 'Centro')")
-        Dim listado As New Listados_Estadisticas With {.bdInformes = New ConexionBD(informes), .conexionInformes = informes,
-            .bd_anterior = New ConexionBD(conexion), .desde = #3/1/2024#, .hasta = #3/31/2024#, .tiendaSel = "Centro",
-            .Emp_Nombre = "", .espacio = ""}
-
-        listado.CrearListadoOcupacionXHoras()
-
-        ' Both days fall in week 10.
+        ' Both days fall in week 10, which sums their hours.
         Dim semana As DataRow = Tabla(informes, "select * from OCUPHORAS where DIAN_FLD = 10").Rows.Cast(Of DataRow).Single()
-        Assert.Equal(3L, CLng(semana("HORA4")))
-        Assert.Equal(3L, CLng(semana("ClientesN_FLD")))
+        Assert.Equal(5L, CLng(semana("HORA4")))
+        Assert.Equal(6L, CLng(semana("ClientesN_FLD")))
     End Sub
 
     <Fact>
