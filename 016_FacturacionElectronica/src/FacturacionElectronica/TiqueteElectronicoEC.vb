@@ -158,7 +158,7 @@ Public Class TiqueteElectronicoEC
                 objWriter.WriteElementString("Codigo", row("Codigo").ToString())
                 objWriter.WriteElementString("CodigoComercial", row("Codigo").ToString())
                 objWriter.WriteElementString("Cantidad", row("Cantidad").ToString())
-                objWriter.WriteElementString("UnidadMedida", row("Codigo").ToString())
+                objWriter.WriteElementString("UnidadMedida", row(StringResources.ReadString(4691)).ToString())
                 objWriter.WriteElementString("Detalle", row("Detalle").ToString())
                 objWriter.WriteElementString("PrecioUnitario", String.Format("{0:0,0.00}", row("PrecioUnitario").ToString().Replace(".", ",")))
                 objWriter.WriteElementString("MontoTotal", String.Format("{0:0,0.00}", row("MontoTotal").ToString().Replace(".", ",")))
