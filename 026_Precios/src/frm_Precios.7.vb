@@ -209,7 +209,6 @@ Partial Public Class frm_Precios
         'Función para eliminar el separador tipo miles , dejando todo el valor numerico
         If System.Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator = "." Then
             valorAnt = valorAnt.Replace(",", "")
-            valorAnt = valorAnt.Replace(".", ",")
         Else
             valorAnt = valorAnt.Replace(".", "")
         End If
