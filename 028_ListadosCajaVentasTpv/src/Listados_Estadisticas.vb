@@ -159,7 +159,11 @@ Partial Public Class Listados_Estadisticas
         txt = txt & " ORDER BY CLIENTES.TIENDA, FECHA desc "
         Resul = bd_anterior.ConsultaBD(txt)
 
+        ' A customer's rows come newest first, so only the first one read decides.
+        Dim vistos As New List(Of Object)
         Do While Resul.Read
+            If vistos.Contains(Resul("FICHA_FLD")) Then Continue Do
+            vistos.Add(Resul("FICHA_FLD"))
             If IsDBNull(Resul("FECHA")) OrElse Resul("FECHA") < desde Then
                 ' A null FICHA means there are no movements at all, so there is no town and cp2 is
                 ' set to 0.
@@ -182,8 +186,8 @@ Partial Public Class Listados_Estadisticas
                     Do While resulCli.Read
                         drCliente = dtCLIEN.NewRow
                         drCliente("NOMBRE_FLD") = Resul("NOM_FLD") & " " & Resul("APELLIDOS_FLD")
-                        ' In this branch FICHA_FLD receives the movement date and cp2_fld receives
-                        ' the customer card.
+                        ' In this branch FICHA_FLD receives the latest movement date and cp2_fld
+                        ' receives the customer card.
                         drCliente("FICHA_FLD") = Resul("FECHA")
                         drCliente("Poblacion_FLD") = resulCli("Localidad_FLD")
                         drCliente("cp2_fld") = Resul("Ficha_fld")

@@ -131,16 +131,22 @@ Public Class ListadosTests
     <Fact>
     Public Sub ClientesPerdidosSonLosQueNoVuelvenDesdeLaFecha()
         Ejecutar(conexion, "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (1, 'Ana', 'Ruiz', 'Centro')",
-                 "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, TIENDA) values (2, 'Luis', 'Gil', 'Centro')",
-                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:15:00', 2, 'Centro')")
+                 "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, localidad_fld, CP_FLD, TIENDA) values (2, 'Luis', 'Gil', 'Soria', '42001', 'Centro')",
+                 "insert into clientes (ficha_fld, NOM_FLD, APELLIDOS_FLD, localidad_fld, CP_FLD, TIENDA) values (3, 'Eva', 'Sanz', 'Soria', '42001', 'Centro')",
+                 "insert into Localidades (localidades_fld, CP_FLD, Prov_Fld) values ('Soria', '42001', 'Soria')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-03-05', '2024-03-05 10:15:00', 2, 'Centro')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-01-10', '2024-01-10 10:15:00', 2, 'Centro')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2024-01-20', '2024-01-20 10:15:00', 3, 'Centro')",
+                 "insert into movimientos (FECHA, HORAsolo, ficha, tienda) values ('2023-12-01', '2023-12-01 10:15:00', 3, 'Centro')")
         Dim listado As New Listados_Estadisticas With {.bdInformes = New ConexionBD(informes), .conexionInformes = informes,
             .bd_anterior = New ConexionBD(conexion), .desde = #3/1/2024#, .tiendaSel = "", .Emp_Nombre = "", .espacio = ""}
 
         listado.CrearListadoClientesPerdidos()
 
-        Dim fila As DataRow = Tabla(informes, "select * from OCUPHORAS").Rows.Cast(Of DataRow).Single()
-        Assert.Equal("Ana Ruiz", fila("NOMBRE_FLD"))
-        Assert.Equal(0L, CLng(fila("cp2_fld")))
+        Dim filas As DataRow() = Tabla(informes, "select * from OCUPHORAS order by NOMBRE_FLD").Rows.Cast(Of DataRow).ToArray()
+        Assert.Equal({"Ana Ruiz", "Eva Sanz"}, filas.Select(Function(f) CStr(f("NOMBRE_FLD"))))
+        Assert.Equal(0L, CLng(filas(0)("cp2_fld")))
+        Assert.Equal(#1/20/2024#, CDate(filas(1)("FICHA_FLD")))
     End Sub
 
     <Fact>
