@@ -673,13 +673,13 @@ Partial Public Class Principal
             Else
                 grid.ClearSelection()
 
-                ' With no column given, every cell of every row is compared. The first matching
+                ' With no column given, every non-null cell of every row is compared. The first matching
                 ' row is selected, but this branch leaves the result False.
                 If Columna = String.Empty Then
 
                     Dim s = From row In grid.Rows.Cast(Of DataGridViewRow)()
                             From celda In row.Cells.Cast(Of DataGridViewCell)()
-                            Where celda.OwningRow.Equals(row) And celda.Value = TextoABuscar
+                            Where celda.OwningRow.Equals(row) And celda.Value IsNot DBNull.Value AndAlso celda.Value = TextoABuscar
 
                     Dim l = From row In s
                             Select row.row
@@ -695,11 +695,11 @@ Partial Public Class Principal
                         ' Rows are compared by the value in Columna, and also in Columna2 when one
                         ' is given.
                         s = From row As DataGridViewRow In grid.Rows
-                            Where row.Cells(Columna).Value = TextoABuscar
+                            Where row.Cells(Columna).Value IsNot DBNull.Value AndAlso row.Cells(Columna).Value = TextoABuscar
                             Select row
                     Else
                         s = From row As DataGridViewRow In grid.Rows
-                            Where row.Cells(Columna).Value = TextoABuscar And row.Cells(Columna2).Value.ToString = TextoABuscar2
+                            Where row.Cells(Columna).Value IsNot DBNull.Value AndAlso row.Cells(Columna).Value = TextoABuscar And row.Cells(Columna2).Value.ToString = TextoABuscar2
                             Select row
                     End If
 

@@ -80,6 +80,8 @@ Public Class FichaProductoTests
         Control(Of TextBox)("txtPrecio").Text = "1.5"
         Control(Of TextBox)("txtCoste").Text = "0.5"
         Control(Of ComboBox)("cbSeccion").SelectedValue = "BEBIDAS"
+        ' A product with no code, listed before it, leaves a null cell in the searched column.
+        Ejecutar("INSERT INTO FMFamilia (IdArticulo, Familia, Seccion, Inhibido) VALUES (1, 'Agua', 'BEBIDAS', 0)")
         Llamar("SaveProduct", _f, EventArgs.Empty)
 
         Assert.Equal("Agua mineral", CStr(Escalar("SELECT Familia FROM FMFamilia WHERE Codigo = '101' AND Inhibido = 0")))
