@@ -167,14 +167,14 @@ Partial Public Class frm_Principal
             Dim Dialogo As New Recuperar.Clientes
             recuperaR = Dialogo.Recuperar(_accessConnection)
 
-            ' The dialog returns "Cancelado" when nothing was chosen. Otherwise it returns client
-            ' and pointer joined by Chr(90). The grid is reloaded first so the recovered client
+            ' The dialog returns "" when nothing was chosen. Otherwise it returns client
+            ' and pointer joined by " - ". The grid is reloaded first so the recovered client
             ' can be found in it.
-            If Not recuperaR = "Cancelado" Then
+            If recuperaR <> "" Then
                 'se vuelve a rellenar el grid de clientes...
                 cargarGridClientes()
-                Dim cliente As String = Split(recuperaR, Chr(90))(0)
-                Dim puntero As String = Split(recuperaR, Chr(90))(1)
+                Dim cliente As String = Split(recuperaR, " - ")(0)
+                Dim puntero As String = Split(recuperaR, " - ")(1)
                 BuscarEnGrid(cliente, puntero, "NomCliente", "", grid_Clientes)
                 'se muestra el cliente elegido
                 MostrarCliente()
