@@ -99,7 +99,7 @@ Partial Public Class frm_Principal
     ''' are in txtobs.Tag) and shows the client's observations again.
     ''' </summary>
     Public Sub ModificarObservacion()
-        Dim partes() As String = Split(CStr(txtobs.Tag), Chr(90))
+        Dim partes() As String = Split(CStr(txtobs.Tag), vbNullChar)
         Using cmd As New OleDbCommand("UPDATE OBSERVACIONES SET OBSERVACION=? WHERE CODCLIENTE=? AND EMPLEADO=? AND OBSERVACION=?", _accessConnection)
             cmd.Parameters.AddWithValue("?", txtobs.Text)
             cmd.Parameters.AddWithValue("?", CStr(_clientId))

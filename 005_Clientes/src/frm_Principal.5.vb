@@ -119,9 +119,9 @@ Partial Public Class frm_Principal
         If Not lb_Observaciones.CurrentRow Is Nothing Then
 
             If Nombre.Length > 0 Then
-                ' Name, text and date are joined with Chr(90) in that order, so a reader splits
-                ' them back by position.
-                txtobs.Tag = Nombre & Chr(90) & Observ & Chr(90) & fecha
+                ' Name, text and date are joined with vbNullChar, a character no one can type,
+                ' in that order, so a reader splits them back by position.
+                txtobs.Tag = Nombre & vbNullChar & Observ & vbNullChar & fecha
                 '22/06/09
                 frModObsCaja.Top = lb_Observaciones.Top
                 frModObsCaja.Left = lb_Observaciones.Left
