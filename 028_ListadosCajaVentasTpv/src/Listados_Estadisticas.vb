@@ -160,10 +160,9 @@ Partial Public Class Listados_Estadisticas
         Resul = bd_anterior.ConsultaBD(txt)
 
         ' A customer's rows come newest first, so only the first one read decides.
-        Dim vistos As New List(Of Object)
+        Dim vistos As New HashSet(Of Object)
         Do While Resul.Read
-            If vistos.Contains(Resul("FICHA_FLD")) Then Continue Do
-            vistos.Add(Resul("FICHA_FLD"))
+            If Not vistos.Add(Resul("FICHA_FLD")) Then Continue Do
             If IsDBNull(Resul("FECHA")) OrElse Resul("FECHA") < desde Then
                 ' A null FICHA means there are no movements at all, so there is no town and cp2 is
                 ' set to 0.
